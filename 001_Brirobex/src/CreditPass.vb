@@ -1,0 +1,114 @@
+Imports System.Data.SqlClient
+
+Public Class CreditPass
+
+    Private i As Int32 = 0
+
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+    Private _baseform As Documentos
+
+    Public Property BaseForm() As Documentos
+        Get
+            Return My.Forms.Documentos
+        End Get
+
+        Set(ByVal value As Documentos)
+            _baseform = value
+        End Set
+    End Property
+
+    Public Function SimpleCrypt(ByVal Text As String) As String
+
+        Dim buf As String = ""
+        Dim i As Integer
+
+        'encrypt
+        For i = 1 To Len(Text)
+            If Asc(Mid$(Text, i, 1)) < 128 Then
+                buf = Asc(Mid$(Text, i, 1)) + 128
+            Else
+                If Asc(Mid$(Text, i, 1)) > 128 Then
+                    buf = Asc(Mid$(Text, i, 1)) - 128
+                End If
+            End If
+            Mid(Text, i, 1) = Chr(buf)
+        Next i
+
+        'return
+        Return Text
+
+    End Function
+
+    Private Sub CreditPass_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        Call Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - FECHAR")
+        Principal.Refresh()
+    End Sub
+
+    Private Function GetCreditPass()
+        Dim Result As String = String.Empty
+        Dim conn As SqlConnection = Nothing
+        Dim connectionString As String = My.Settings.BrirobexConnectionString
+        Try
+            conn = New SqlConnection(connectionString)
+            Dim objCmd As New SqlCommand()
+            objCmd.CommandType = CommandType.Text
+            objCmd.CommandText = "SELECT CREDITPASS FROM CONFIGURACOES"
+            objCmd.Connection = conn
+            conn.Open()
+            Result = objCmd.ExecuteScalar()
+        Catch ex As Exception
+            BrirobexComponents.MessageBox.Show("Erro ao verificar senha de limite de crédito!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+        Finally
+            conn.Close()
+        End Try
+        Return Result
+    End Function
+
+    Private Sub CreditPass_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
+        Me.WindowState = FormWindowState.Normal
+        Principal.Refresh()
+        Me.DELPASSTextBox.Text = GetCreditPass()
+        Principal.DelPass = False
+    End Sub
+
+    Private Sub TextBox1_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
+        If e.KeyChar = Convert.ToChar(13) Then
+            Button2.PerformClick()
+            Me.Close()
+        End If
+    End Sub
+
+    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
+
+        Dim enc_pass As String
+
+        enc_pass = SimpleCrypt(Me.TextBox1.Text)
+
+        If i < 3 Then
+            If enc_pass = Me.DELPASSTextBox.Text Then
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
+                Me.Close()
+            Else
+                BrirobexComponents.MessageBox.Show("Código Inválido!" & vbCrLf & "Não tem permissões para realizar esta operação!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Principal.DelPass = False
+                Me.TextBox1.Clear()
+                Me.TextBox1.Focus()
+                i += 1
+                If i = 3 Then
+                    Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+                    Me.Close()
+                End If
+            End If
+        End If
+
+    End Sub
+
+    Private Sub Button3_Click(sender As System.Object, e As System.EventArgs) Handles Button3.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+End Class

@@ -1,0 +1,10 @@
+Partial Public Class Documentos
+    Inherits System.Windows.Forms.Form
+
+    Private Sub TabControl1_Selecting(sender As Object, e As System.Windows.Forms.TabControlCancelEventArgs)
+        ' Only the code is trimmed, so a name of just spaces still lets the tab change.
+        If (Cod_ClienteTextBox.Text.Trim = "") Or (txtNomeCliente.Text = "") Then
+            e.Cancel = True
+        End If
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class FrmCreditNoteStock
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class Ordem_Prod_Man
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ARMAZENSDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents Cod_Armazem As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Descricao As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Area_UnitTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents btnDelete As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CodigoTextBox2 As System.Windows.Forms.TextBox
+    Friend WithEvents Codigo_AutoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ORDEM_PROD_MAN_CBDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Codigo_AutoTextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents TRANSFORM_CBDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Codigo As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Nome As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Nif As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ToolStripDropDownButton2 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ExportarParaGuiaDeRemessaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DGWorks As System.Windows.Forms.DataGridView
+    Friend WithEvents ArestaMMNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NArestasAltNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents NArestasLargNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents DGPrecoWorks As System.Windows.Forms.DataGridView
+    Friend WithEvents Stock_Descontado As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents CodAuto As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Cod_Prod As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Quantidade As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Largura As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Altura As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents CBarras As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewCheckBoxColumn3 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents DataGridViewCheckBoxColumn4 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents Area As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Area_Unit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Peso_Unit As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Peso_TL As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Notas As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TpProd As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DescricaoLN As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ArestaMM As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn27 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn28 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents NArestasLarg As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents NArestasAlt As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Total_VDTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents OPrintedCheckBox As System.Windows.Forms.CheckBox
+End Class

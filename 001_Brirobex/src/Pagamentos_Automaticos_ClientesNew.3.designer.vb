@@ -1,0 +1,4 @@
+Partial Class Pagamentos_Automaticos_ClientesNew
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+End Class

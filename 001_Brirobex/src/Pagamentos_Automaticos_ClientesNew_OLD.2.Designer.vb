@@ -1,0 +1,53 @@
+Partial Class Pagamentos_Automaticos_ClientesNew_OLD
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents BrirobexDataSet As Brirobex.BrirobexDataset
+    Friend WithEvents CLIENTESBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents CLIENTESTableAdapter As Brirobex.BrirobexDatasetTableAdapters.CLIENTESTableAdapter
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents CLIENTESDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents DOCUMENTO_CBBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents DOCUMENTO_CBTableAdapter As Brirobex.BrirobexDatasetTableAdapters.DOCUMENTO_CBTableAdapter
+    Friend WithEvents RECIBOS_FOR_CBBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents btnReloadForn As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PesquisaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripTextBox1 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents CódigoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NomeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PAGAMENTO_AUTO_FORN_CBBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents PAGAMENTO_AUTO_FORN_CBTableAdapter As Brirobex.BrirobexDatasetTableAdapters.PAGAMENTO_AUTO_FORN_CBTableAdapter
+    Friend WithEvents PAGAMENTO_AUTO_Cli_CBDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents MenuStrip2 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NomeToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NIFToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtPesquisa As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents CodigoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Cod_FornecedorTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Data_EmissaoDateTimePicker As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Nome_FornecedorTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Num_ChequeTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Num_Conta_TrfTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Valor_PagamentoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PAGAMENTO_AUTO_FORN_LNBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents PAGAMENTO_AUTO_FORN_LNTableAdapter As Brirobex.BrirobexDatasetTableAdapters.PAGAMENTO_AUTO_FORN_LNTableAdapter
+    Friend WithEvents PAGAMENTO_AUTO_Cli_LNDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents LetrasRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents TransferenciaRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents NumerarioRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents ChequeRadioButton As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox5 As System.Windows.Forms.GroupBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
+End Class

@@ -1,0 +1,51 @@
+Partial Class Pagamentos_Automaticos_FornecedoresNew
+    Inherits DevComponents.DotNetBar.Office2007Form
+
+    Friend WithEvents GrpFornecedores As System.Windows.Forms.GroupBox
+    Friend WithEvents DgvFornecedores As System.Windows.Forms.DataGridView
+    Friend WithEvents GrpDocumentos As System.Windows.Forms.GroupBox
+    Friend WithEvents MnuFornecedores As System.Windows.Forms.MenuStrip
+    Friend WithEvents LblFornecedoresFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TxtFornecedoresFind As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents DgvPagamentos As System.Windows.Forms.DataGridView
+    Friend WithEvents TstPagamentos As System.Windows.Forms.ToolStrip
+    Friend WithEvents BtnToolbarCreate As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BtnToolbarSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents BtnToolbarCancel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PnlList As System.Windows.Forms.Panel
+    Friend WithEvents MnuPagamentos As System.Windows.Forms.MenuStrip
+    Friend WithEvents LblPagamentosFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TxtPagamentosFilter As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents PnlDetail As System.Windows.Forms.Panel
+    Friend WithEvents TxtPagamentoCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPagamentoEntidadeCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents DtpPagamentoDataEmissao As System.Windows.Forms.DateTimePicker
+    Friend WithEvents TxtPagamentoEntidadeNome As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPagamentoDocumentoCodigo As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPagamentoTransferenciaNib As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPagamentoValor As System.Windows.Forms.TextBox
+    Friend WithEvents RadPagamentoTipoLetra As System.Windows.Forms.RadioButton
+    Friend WithEvents RadPagamentoTipoTransferencia As System.Windows.Forms.RadioButton
+    Friend WithEvents RadPagamentoTipoNumerario As System.Windows.Forms.RadioButton
+    Friend WithEvents RadPagamentoTipoCheque As System.Windows.Forms.RadioButton
+    Friend WithEvents GrpPagamentoDocumento As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpPagamentoTransferencia As System.Windows.Forms.GroupBox
+    Friend WithEvents GrpPagamentoTipo As System.Windows.Forms.GroupBox
+    Friend WithEvents PnlTransition As System.Windows.Forms.Panel
+    Friend WithEvents BtnToolbarCompute As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DgvPagamentoDocumentos As System.Windows.Forms.DataGridView
+    Friend WithEvents NomeForn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents TxtPagamentoDescontos As System.Windows.Forms.TextBox
+    Friend WithEvents RadPagamentoTipoEncontroContas As System.Windows.Forms.RadioButton
+    Friend WithEvents RadPagamentoTipoDebitoConta As System.Windows.Forms.RadioButton
+    Friend WithEvents BtnToolbarRemove As System.Windows.Forms.ToolStripButton
+    Friend WithEvents DgvFornecedorDocumentos As System.Windows.Forms.DataGridView
+    Friend WithEvents TxtPagamentoValorAtribuido As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPagamentoValorNaoAtribuido As System.Windows.Forms.TextBox
+    Friend WithEvents TxtPagamentoCredito As System.Windows.Forms.TextBox
+    Friend WithEvents RadPagamentoTipoConta As System.Windows.Forms.RadioButton
+    Friend WithEvents LblFornecedorDividaValue As System.Windows.Forms.Label
+    Friend WithEvents LblDocumentoDividaValue As System.Windows.Forms.Label
+    Friend WithEvents LblDocumentoDividaCurrency As System.Windows.Forms.Label
+    Friend WithEvents LblDocumentoDividaPercentValue As System.Windows.Forms.Label
+End Class

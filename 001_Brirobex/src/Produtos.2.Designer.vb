@@ -1,0 +1,54 @@
+Partial Class Produtos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents BrirobexDataSet As Brirobex.BrirobexDataset
+    Friend WithEvents PRODUTOSBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents PRODUTOSTableAdapter As Brirobex.BrirobexDatasetTableAdapters.PRODUTOSTableAdapter
+    Friend WithEvents PRODUTOSBindingNavigator As System.Windows.Forms.BindingNavigator
+    Friend WithEvents BindingNavigatorAddNewItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PRODUTOSBindingNavigatorSaveItem As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Cod_AutoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents CodigoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents DescricaoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PesoTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents EspessuraTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripDropDownButton1 As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CATEGORIASBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents CATEGORIASTableAdapter As Brirobex.BrirobexDatasetTableAdapters.CATEGORIASTableAdapter
+    Friend WithEvents CORESBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents CORESTableAdapter As Brirobex.BrirobexDatasetTableAdapters.CORESTableAdapter
+    Friend WithEvents ARMAZENSBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents ARMAZENSTableAdapter As Brirobex.BrirobexDatasetTableAdapters.ARMAZENSTableAdapter
+    Friend WithEvents UMEDIDABindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents UMEDIDATableAdapter As Brirobex.BrirobexDatasetTableAdapters.UMEDIDATableAdapter
+    Friend WithEvents TIPOS_IVABindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents TIPOS_IVATableAdapter As Brirobex.BrirobexDatasetTableAdapters.TIPOS_IVATableAdapter
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents PopupArvore As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FORNECEDORESBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents FORNECEDORESTableAdapter As Brirobex.BrirobexDatasetTableAdapters.FORNECEDORESTableAdapter
+    Friend WithEvents ExistenciasTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Med_XTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Med_YTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents NotasTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents TreeView1 As System.Windows.Forms.TreeView
+    Friend WithEvents CodigoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NomeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NIFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PRODUTOSDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents PesquisarToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CodigoToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NomeToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NIFToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+End Class

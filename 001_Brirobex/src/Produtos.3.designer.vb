@@ -1,0 +1,51 @@
+Partial Class Produtos
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ToolStripTextBox2 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents FORNECEDORESDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents Cod_AutoLabel As System.Windows.Forms.Label
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PRODUTOS_FORNECEDORESBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents PRODUTOS_FORNECEDORESTableAdapter As Brirobex.BrirobexDatasetTableAdapters.PRODUTOS_FORNECEDORESTableAdapter
+    Friend WithEvents btnApagarArtigo As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TabPage4 As System.Windows.Forms.TabPage
+    Friend WithEvents TabPage5 As System.Windows.Forms.TabPage
+    Friend WithEvents PRODUTOS_CLIENTESTableAdapter As Brirobex.BrirobexDatasetTableAdapters.PRODUTOS_CLIENTESTableAdapter
+    Friend WithEvents CodClienteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents PrecoTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Data_InicialDateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents Data_FinalDateTimePicker1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents FixoCheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents PRODUTOS_CLIENTESDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents CodAutoTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents CodProdutoTextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripButton9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton10 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton11 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripButton12 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CLIENTESBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents CLIENTESTableAdapter As Brirobex.BrirobexDatasetTableAdapters.CLIENTESTableAdapter
+    Friend WithEvents CLIENTESDataGridView As System.Windows.Forms.DataGridView
+    Friend WithEvents PRODUTOS_CLIENTESBindingSource1 As System.Windows.Forms.BindingSource
+    Friend WithEvents MenuStrip2 As System.Windows.Forms.MenuStrip
+    Friend WithEvents PesquisaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DescriçãoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CódigoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripTextBox1 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents Existen_EncomTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents Existen_MinTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents CBarrasLabel1 As System.Windows.Forms.Label
+    Friend WithEvents CodForn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents GrupoContabTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents TableAdapterManager As Brirobex.BrirobexDatasetTableAdapters.TableAdapterManager
+    Friend WithEvents Move_StockCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents NomeClienteTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents ListagemGeralPorCategoriasToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListagemGeralDePreçosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ListagemVendaDeArtigosToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
