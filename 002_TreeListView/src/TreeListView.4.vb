@@ -12,11 +12,13 @@ Public Enum NodeState
     Collapsed
 End Enum
 Public Enum SortType
-    TextAscending
-    TextDescending
-    IDAscending
-    IDDescending
+    StringAscending
+    StringDescending
+    NumberAscending
+    NumberDescending
     NoSort
+    Index = NumberAscending
+    Text = StringAscending
 End Enum
 ''' <summary>
 ''' An entry shown under a Node in a TreeListView. Its Bounds are the hit area for mouse clicks,
@@ -205,7 +207,7 @@ End Class
 Public Enum ColumnAlignment
     left
     center
-    rigth
+    right
 End Enum
 <TypeConverterAttribute(GetType(ColumnTypeConverter)), Serializable()> _
     Public Class Column

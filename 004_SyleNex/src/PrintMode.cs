@@ -3,6 +3,7 @@ namespace SyleNex
 	public enum PrintMode
 	{
 		Direct = 0,
+		DoNotSave = 0,
 		Server = 1,
 		Database = 2,
 		Cloud = 3,

@@ -152,12 +152,12 @@ public class PDFSigner
         // (128,32). A page of 0 or less selects the last page.
         signerAppearance.SetVisibleSignature(new iTextSharp.text.Rectangle(_signFieldRect.X, _signFieldRect.Y, _signFieldRect.Width, _signFieldRect.Height), _signFieldPage <= 0 ? reader.NumberOfPages : _signFieldPage, _signFieldName);
         signerAppearance.Render = PdfSignatureAppearance.SignatureRender.Description;
-        signerAppearance.SetCrypto(privateKey, chain, null, PdfName.ADOBE_PPKLITE);
+        signerAppearance.SetCrypto(privateKey, chain, null, PdfName.AdobePpklite);
         signerAppearance.Acro6Layers = true;
 
         reader.Appendable = true;
 
-        PdfSignature dic = new PdfSignature(PdfName.ADOBE_PPKLITE, PdfName.ADBE_PKCS7_DETACHED);
+        PdfSignature dic = new PdfSignature(PdfName.AdobePpklite, PdfName.AdbePkcs7Detached);
         dic.Reason = signerAppearance.Reason;
         dic.Contact = signerAppearance.Contact;
         dic.Location = signerAppearance.Location;
@@ -170,7 +170,7 @@ public class PDFSigner
         // Space reserved for the signature in the file: each byte is written as two hex digits
         // plus the two delimiters of a hex string, so 15000 bytes take 15000 * 2 + 2 = 30002
         // characters.
-        exc[PdfName.CONTENTS] = (contentEstimated * 2) + 2;
+        exc[PdfName.Contents] = (contentEstimated * 2) + 2;
         signerAppearance.PreClose(exc);
 
         PdfPKCS7 sign = new PdfPKCS7(privateKey, chain, null, _hashAlgorithm, false);
@@ -248,8 +248,10 @@ public class PDFSigner
         }
 
         PdfDictionary dic2 = new PdfDictionary();
-        dic2.Put(PdfName.CONTENTS, new PdfString(paddedSig).SetHexWriting(true));
+        dic2.Put(PdfName.Contents, new PdfString(paddedSig).SetHexWriting(true));
         signerAppearance.Close(dic2);
+        // The served package leaves the output stream open where iText 5 closed it.
+        fs.Close();
 
         return true;
     }

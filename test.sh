@@ -1,0 +1,8 @@
+#!/usr/bin/env bash
+# Builds every project and runs every test (the README's test command).
+# The tests that need the program's services find them started here (scripts/services.sh).
+set -euo pipefail
+cd "$(dirname "$0")"
+export MONO_IOMAP=all
+dotnet build Brirobex.sln -nologo -v:q
+xvfb-run -a dotnet test Brirobex.sln --no-build -nologo
