@@ -5,4 +5,5 @@ set -euo pipefail
 cd "$(dirname "$0")"
 export MONO_IOMAP=all
 dotnet build Brirobex.sln -nologo -v:q
+scripts/services.sh
 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo
