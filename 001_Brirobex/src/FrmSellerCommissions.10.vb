@@ -14,7 +14,7 @@ Partial Public Class FrmSellerCommissions
     Private Function _LoadSalesProcessor() As Boolean
 
         ' In read-only mode nothing is processed and the grid keeps its current source.
-        If Me._formMode = FormModeENU.Consulta Then
+        If Me._formMode = FormModeEnum.Consult Then
             Return True
         End If
 

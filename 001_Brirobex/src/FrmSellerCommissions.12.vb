@@ -18,6 +18,11 @@ Partial Public Class FrmSellerCommissions
         CreditNotesPaymentCheck
         SalesProcessor
         CommissionsPayment
+        Selection
+        ManageCommissions
+        [Default]
+        Consult
+        CommissionGenerate
     End Enum
 
     Private Function _PaySellerCommissions() As Boolean

@@ -259,6 +259,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
         Master = 0
         Detail = 1
         Transition = 2
+        List = 3
+        Browse = 4
+        Query = 5
     End Enum
 
 End Class

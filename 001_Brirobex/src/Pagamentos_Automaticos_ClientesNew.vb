@@ -12,14 +12,8 @@ Imports Brirobex.Erp
 
 Partial Public Class Pagamentos_Automaticos_ClientesNew
 
-    Private Enum FormModeEnum
-        Master
-        Detail
-    End Enum
-
-
     ''' <summary>
-    ''' The form always starts in Master mode, and FormModeEnum allows only Master or Detail.
+    ''' The form always starts in Master mode.
     ''' </summary>
     Private _formMode As FormModeEnum = FormModeEnum.Master
 

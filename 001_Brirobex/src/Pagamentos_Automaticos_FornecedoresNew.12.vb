@@ -13,6 +13,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
         [Master]
         [Detail]
         [Transition]
+        [Browse]
     End Enum
 
 #End Region
