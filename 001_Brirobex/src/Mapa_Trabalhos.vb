@@ -154,7 +154,7 @@ Public Class Mapa_Trabalhos
 
     End Sub
 
-    Private Sub AppointmentStartTimeReached(ByVal sender As Object, ByVal e As Model.AppointmentEventArgs)
+    Private Sub AppointmentStartTimeReached(ByVal sender As Object, ByVal e As DevComponents.Schedule.Model.AppointmentEventArgs)
 
         System.Windows.Forms.MessageBox.Show(String.Format("Appointment StartTime Reached for Appointment: '{0}'", e.Appointment.Subject))
 
