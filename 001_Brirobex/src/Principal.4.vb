@@ -121,7 +121,7 @@ Partial Public Class Principal
     End Sub
     Private Sub ButtonItem68_Click_1(sender As System.Object, e As System.EventArgs) Handles ButtonItem68.Click
         m_ChildFormNumber += 1
-        AddChildForm(Of VendasArtigos)(sender, True, Nothing)
+        AddChildForm(Of Intrastat)(sender, True, Nothing)
     End Sub
 #End Region
 

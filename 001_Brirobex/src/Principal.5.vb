@@ -125,7 +125,7 @@ Partial Public Class Principal
     Private Sub ButtonX27_Click(sender As Object, e As EventArgs) Handles ButtonX27.Click
         Escreve_Log(lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString & " @ " & Me.Text & " - Click: " + ButtonX27.Text)
         ' The SAF-T window receives the connection string as its only constructor argument.
-        Me.AddChildFormArgs(GetType(FrmSaft10401), sender, New Object() {My.Settings.BrirobexConnectionString}, True, Nothing)
+        Me.AddChildFormArgs(GetType(frmSaft), sender, New Object() {My.Settings.BrirobexConnectionString}, True, Nothing)
     End Sub
 
 #End Region

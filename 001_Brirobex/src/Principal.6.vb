@@ -203,7 +203,7 @@ Partial Public Class Principal
 
     Private Sub ButtonX26_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonX26.Click
         Escreve_Log(lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Click: " & ButtonX26.Text)
-        AddChildForm(Of ComunicaStocks)(sender)
+        AddChildForm(Of ComunicaStocksOLD)(sender)
     End Sub
 
     Private Sub ButtonItem39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItem39.Click

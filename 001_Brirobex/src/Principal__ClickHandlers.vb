@@ -97,7 +97,7 @@ Partial Public Class Principal
 
         ' This screen is opened through AddChildFormArgs with its type and an argument array
         ' instead of the generic overload. The array carries the connection string from settings.
-        AddChildFormArgs(GetType(FrmSaft10401), sender, New Object() {My.Settings.BrirobexConnectionString}, True, Nothing)
+        AddChildFormArgs(GetType(frmSaft), sender, New Object() {My.Settings.BrirobexConnectionString}, True, Nothing)
 
     End Sub
 #End Region
