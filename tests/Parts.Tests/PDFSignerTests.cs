@@ -68,6 +68,28 @@ public class PDFSignerTests
         Assert.Equal("Recibo", pkcs7.Reason);
     }
 
+    // The URL the program uses (Pagamentos_Automaticos_ClientesNew.17.vb) reaches this machine's
+    // timestamp stand-in (stubs/Tsa, started by scripts/services.sh).
+    [Fact]
+    public void Sign_WithATimestampServer_EmbedsAVerifiedTimestampToken()
+    {
+        string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
+        var signer = new PDFSigner(MakePfx(folder, "segredo"), "segredo", "SHA-512");
+        var tsaServers = new System.Collections.Specialized.OrderedDictionary();
+        tsaServers.Add(0, new System.Net.NetworkCredential("", "", "https://freetsa.org/tsr"));
+        signer.TsaServers = tsaServers;
+        string output = Path.Combine(folder, "out.pdf");
+
+        Assert.True(signer.Sign(MakePdf(folder), output), signer.ErrorMessage);
+
+        var fields = new PdfReader(output).AcroFields;
+        var pkcs7 = fields.VerifySignature(fields.GetSignatureNames()[0]);
+        Assert.True(pkcs7.Verify());
+        Assert.NotNull(pkcs7.TimeStampToken);
+        Assert.True(pkcs7.VerifyTimestampImprint());
+        Assert.True(Math.Abs((pkcs7.TimeStampDate.ToUniversalTime() - DateTime.UtcNow).TotalMinutes) < 5);
+    }
+
     [Fact]
     public void Sign_WithAWrongPassword_ReportsAndStaysFailed()
     {
