@@ -373,7 +373,7 @@ Private Function Apaga_Linha_OP(ByVal LinhaOP As String) As Boolean
     ' transacao
     ' --------------
     '
-    Dim objTrx As New Brirobex.ModeloObjectos.DocumentosController(My.Settings.BrirobexConnectionString, Principal.lblUser.Text)
+    Dim objTrx As New DocumentosController(My.Settings.BrirobexConnectionString, Principal.lblUser.Text)
     ' If the transaction cannot be started, nothing has been deleted yet and False is returned.
     If objTrx.ModelContext.BeginTransaction = False Then
         BrirobexComponents.MessageBox.Show("Erro ao iniciar transação para atualização de stock disponível!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -447,7 +447,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
         ' The total is rounded to 2 decimals with halves going away from zero, so 2.345 becomes
         ' 2.35 before it is turned into words. After the proper-case conversion, " E " is put back
         ' to lower case.
-        Extenso = StrConv(Funcoes_Partilhadas.Ext(Math.Round(GrandTotalTextBox.Text, 2, MidpointRounding.AwayFromZero)), VbStrConv.ProperCase).Replace(" E ", " e ")
+        Extenso = StrConv(Funcoes_Partilhadas.Ext(Math.Round(CDec(GrandTotalTextBox.Text), 2, MidpointRounding.AwayFromZero)), VbStrConv.ProperCase).Replace(" E ", " e ")
 
         ' Substring(0, 3) needs at least three characters, hence the length check. The leading "Um
         ' " is dropped only when the payment is above 10.

@@ -6,6 +6,102 @@ Namespace BrirobexDatasetTableAdapters
     Partial Public Class PRODUTOSTableAdapter
         Inherits Global.System.ComponentModel.Component
         
+        Private _connection As Global.System.Data.SqlClient.SqlConnection
+
+        Private _commandCollection() As Global.System.Data.SqlClient.SqlCommand
+
+        Private WithEvents _adapter As Global.System.Data.SqlClient.SqlDataAdapter
+
+        Private _transaction As Global.System.Data.SqlClient.SqlTransaction
+
+        Private _clearBeforeFill As Boolean
+
+        Public Sub New()
+            MyBase.New
+            Me.ClearBeforeFill = true
+        End Sub
+
+        Protected Friend ReadOnly Property Adapter() As Global.System.Data.SqlClient.SqlDataAdapter
+            Get
+                If (Me._adapter Is Nothing) Then
+                    Me.InitAdapter
+                End If
+                Return Me._adapter
+            End Get
+        End Property
+
+        Friend Property Connection() As Global.System.Data.SqlClient.SqlConnection
+            Get
+                If (Me._connection Is Nothing) Then
+                    Me.InitConnection
+                End If
+                Return Me._connection
+            End Get
+            Set
+                Me._connection = value
+                If (Not (Me.Adapter.InsertCommand) Is Nothing) Then
+                    Me.Adapter.InsertCommand.Connection = value
+                End If
+                If (Not (Me.Adapter.DeleteCommand) Is Nothing) Then
+                    Me.Adapter.DeleteCommand.Connection = value
+                End If
+                If (Not (Me.Adapter.UpdateCommand) Is Nothing) Then
+                    Me.Adapter.UpdateCommand.Connection = value
+                End If
+                Dim i As Integer = 0
+                Do While (i < Me.CommandCollection.Length)
+                    If (Not (Me.CommandCollection(i)) Is Nothing) Then
+                        CType(Me.CommandCollection(i),Global.System.Data.SqlClient.SqlCommand).Connection = value
+                    End If
+                    i = (i + 1)
+                Loop
+            End Set
+        End Property
+
+        Friend Property Transaction() As Global.System.Data.SqlClient.SqlTransaction
+            Get
+                Return Me._transaction
+            End Get
+            Set
+                Me._transaction = value
+                Dim i As Integer = 0
+                Do While (i < Me.CommandCollection.Length)
+                    Me.CommandCollection(i).Transaction = Me._transaction
+                    i = (i + 1)
+                Loop
+                If ((Not (Me.Adapter) Is Nothing)  _
+                            AndAlso (Not (Me.Adapter.DeleteCommand) Is Nothing)) Then
+                    Me.Adapter.DeleteCommand.Transaction = Me._transaction
+                End If
+                If ((Not (Me.Adapter) Is Nothing)  _
+                            AndAlso (Not (Me.Adapter.InsertCommand) Is Nothing)) Then
+                    Me.Adapter.InsertCommand.Transaction = Me._transaction
+                End If
+                If ((Not (Me.Adapter) Is Nothing)  _
+                            AndAlso (Not (Me.Adapter.UpdateCommand) Is Nothing)) Then
+                    Me.Adapter.UpdateCommand.Transaction = Me._transaction
+                End If
+            End Set
+        End Property
+
+        Protected ReadOnly Property CommandCollection() As Global.System.Data.SqlClient.SqlCommand()
+            Get
+                If (Me._commandCollection Is Nothing) Then
+                    Me.InitCommandCollection
+                End If
+                Return Me._commandCollection
+            End Get
+        End Property
+
+        Public Property ClearBeforeFill() As Boolean
+            Get
+                Return Me._clearBeforeFill
+            End Get
+            Set
+                Me._clearBeforeFill = value
+            End Set
+        End Property
+
         ''' <summary>
         ''' Builds every query this adapter can run, each bound to the adapter's current connection.
         ''' Commands are stored by position, so inserting one in the middle shifts the index of
@@ -438,6 +534,87 @@ Namespace BrirobexDatasetTableAdapters
             ' products that share the first 15 characters.
             Me._commandCollection(30).Parameters.Add(New Global.System.Data.SqlClient.SqlParameter("@CodProd", Global.System.Data.SqlDbType.VarChar, 15, Global.System.Data.ParameterDirection.Input, 0, 0, "Codigo", Global.System.Data.DataRowVersion.Original, false, Nothing, "", "", ""))
         End Sub
+
+        Private Sub InitConnection()
+            Me._connection = New Global.System.Data.SqlClient.SqlConnection()
+            Me._connection.ConnectionString = My.MySettings.Default.BrirobexConnectionString
+        End Sub
+
+        ' The queries the forms call, by their place in the command collection above.
+        Private Function FillWith(ByVal index As Integer, ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal ParamArray values() As Object) As Integer
+            Me.Adapter.SelectCommand = Me.CommandCollection(index)
+            For i As Integer = 0 To values.Length - 1
+                If (values(i) Is Nothing) Then
+                    Me.Adapter.SelectCommand.Parameters(i).Value = Global.System.DBNull.Value
+                Else
+                    Me.Adapter.SelectCommand.Parameters(i).Value = values(i)
+                End If
+            Next
+            If (Me.ClearBeforeFill = true) Then
+                dataTable.Clear
+            End If
+            Return Me.Adapter.Fill(dataTable)
+        End Function
+
+        Public Overloads Overridable Function Fill(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable) As Integer
+            Return Me.FillWith(0, dataTable)
+        End Function
+
+        Public Overloads Overridable Function FillbyActualizaStocks(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable) As Integer
+            Return Me.FillWith(2, dataTable)
+        End Function
+
+        Public Overloads Overridable Function FillByCategoria(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal Categoria As String) As Integer
+            Return Me.FillWith(3, dataTable, Categoria)
+        End Function
+
+        Public Overloads Overridable Function FillByCategoriaSemSub(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal CATEGORIA As String) As Integer
+            Return Me.FillWith(4, dataTable, CATEGORIA)
+        End Function
+
+        Public Overloads Overridable Function FillByCodigo(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal Codigo As String) As Integer
+            Return Me.FillWith(5, dataTable, Codigo)
+        End Function
+
+        Public Overloads Overridable Function FillByCodigoTodos(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal Codigo As String) As Integer
+            Return Me.FillWith(6, dataTable, Codigo)
+        End Function
+
+        Public Overloads Overridable Function FillByDescricao(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal Descricao As String) As Integer
+            Return Me.FillWith(8, dataTable, Descricao)
+        End Function
+
+        Public Overloads Overridable Function FillByDescricaoTodos(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal Descricao As String) As Integer
+            Return Me.FillWith(9, dataTable, Descricao)
+        End Function
+
+        Public Overloads Overridable Function FillByDistinctCodigo(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable) As Integer
+            Return Me.FillWith(10, dataTable)
+        End Function
+
+        Public Overloads Overridable Function FillByDistinctCodigoTodos(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable) As Integer
+            Return Me.FillWith(11, dataTable)
+        End Function
+
+        Public Overloads Overridable Function FillBySubCategoria(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable, ByVal SUBCATEGORIA As String) As Integer
+            Return Me.FillWith(20, dataTable, SUBCATEGORIA)
+        End Function
+
+        Public Overloads Overridable Function Update(ByVal dataTable As BrirobexDataset.PRODUTOSDataTable) As Integer
+            Return Me.Adapter.Update(dataTable)
+        End Function
+
+        Public Overloads Overridable Function Update(ByVal dataSet As BrirobexDataset) As Integer
+            Return Me.Adapter.Update(dataSet, "PRODUTOS")
+        End Function
+
+        Public Overloads Overridable Function Update(ByVal dataRow As Global.System.Data.DataRow) As Integer
+            Return Me.Adapter.Update(New Global.System.Data.DataRow() {dataRow})
+        End Function
+
+        Public Overloads Overridable Function Update(ByVal dataRows() As Global.System.Data.DataRow) As Integer
+            Return Me.Adapter.Update(dataRows)
+        End Function
         
     End Class
     
