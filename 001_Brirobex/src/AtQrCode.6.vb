@@ -635,21 +635,21 @@ Partial Public Class AtQrCode
                 ' to 123. A document base of 249.2 with VPago 50 and Valor_Recibo 100 gives 124.6,
                 ' which rounds to 125. The difference of 2 fails.
                 Dim iTotalBaseRound As Decimal = Math.Round(iTotalBase, 0, MidpointRounding.AwayFromZero)
-                If Math.Abs(iTotalBaseRound - Math.Round((documentoCb.Valor_Base * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo, 0, MidpointRounding.AwayFromZero)) > 1 Then
+                If Math.Abs(iTotalBaseRound - Math.Round(((documentoCb.Valor_Base * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo).GetValueOrDefault, 0, MidpointRounding.AwayFromZero)) > 1 Then
                     errorMessage = "Invalid Base Amount Sum (linesBaseSum <> Document Base Amount)"
                     Return Nothing
                 End If
                 ' The VAT shares are held to the paid share of ValorIva with the same rounding and
                 ' tolerance as the base.
                 Dim iTotalVATRound As Decimal = Math.Round(iTotalVAT, 0, MidpointRounding.AwayFromZero)
-                If Math.Abs(iTotalVATRound - Math.Round((documentoCb.ValorIva * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo, 0, MidpointRounding.AwayFromZero)) > 1 Then
+                If Math.Abs(iTotalVATRound - Math.Round(((documentoCb.ValorIva * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo).GetValueOrDefault, 0, MidpointRounding.AwayFromZero)) > 1 Then
                     errorMessage = "Invalid VAT Amount Sum (linesVATSum <> Document VAT Amount)"
                     Return Nothing
                 End If
                 ' The base plus VAT shares must match the paid share of GrandTotal, with the same
                 ' whole-unit tolerance.
                 Dim iTotal3DRound As Decimal = Math.Round(iTotal3D, 0, MidpointRounding.AwayFromZero)
-                If Math.Abs(iTotal3DRound - Math.Round((documentoCb.GrandTotal * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo, 0, MidpointRounding.AwayFromZero)) > 1 Then
+                If Math.Abs(iTotal3DRound - Math.Round(((documentoCb.GrandTotal * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo).GetValueOrDefault, 0, MidpointRounding.AwayFromZero)) > 1 Then
                     errorMessage = "Invalid GrandTotal Amount Sum (linesTotalSum <> Document GrandTotal3D Amount)"
                     Return Nothing
                 End If

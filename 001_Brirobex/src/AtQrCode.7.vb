@@ -191,7 +191,7 @@ Partial Public Class AtQrCode
                     ' Each line's stored VAT may differ from base times rate by at most 1.00. With
                     ' base 100 at rate 23 the computed VAT is 23.00, so 23.60 passes and 24.50
                     ' fails. The sums below use the computed VAT, not the stored one.
-                    If Math.Abs(valorIvaCalculado - valorIva) > 1.0 Then
+                    If Math.Abs((valorIvaCalculado - valorIva).GetValueOrDefault) > 1.0 Then
                         errorMessage = "IVA Round Errors"
                         Return False
                     End If
@@ -346,7 +346,7 @@ Partial Public Class AtQrCode
                 'N
                 Dim valorIva As String
                 If Not IsNothing(_documentoCb.ValorIva) Then
-                    valorIva = Math.Round(_documentoCb.ValorIva, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".")
+                    valorIva = Math.Round((_documentoCb.ValorIva).GetValueOrDefault, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".")
                 Else
                     valorIva = String.Empty
                 End If
@@ -355,7 +355,7 @@ Partial Public Class AtQrCode
                 'O
                 Dim total As String
                 If Not IsNothing(_documentoCb.Total_Sem_Retencao) Then
-                    total = Math.Round(_documentoCb.Total_Sem_Retencao, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".")
+                    total = Math.Round((_documentoCb.Total_Sem_Retencao).GetValueOrDefault, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".")
                 Else
                     total = String.Empty
                 End If
@@ -418,17 +418,17 @@ Partial Public Class AtQrCode
                 ' Both sides are rounded to whole units before a difference of up to 1 is allowed.
                 ' Lines at 100.40 round to 100 and a document at 101.49 rounds to 101, which
                 ' passes; a document at 102.50 rounds to 103 and fails.
-                If Math.Abs(Math.Round(linesBaseSum, 0, MidpointRounding.AwayFromZero) - Math.Round(_documentoCb.Valor_Base, 0, MidpointRounding.AwayFromZero)) > 1 Then
+                If Math.Abs(Math.Round(linesBaseSum, 0, MidpointRounding.AwayFromZero) - Math.Round((_documentoCb.Valor_Base).GetValueOrDefault, 0, MidpointRounding.AwayFromZero)) > 1 Then
                     errorMessage = "Invalid Base Amount Sum (linesBaseSum <> Document Base Amount)"
                     Return False
                 End If
 
-                If Math.Abs(Math.Round(linesVatSum, 0, MidpointRounding.AwayFromZero) - Math.Round(_documentoCb.ValorIva, 0, MidpointRounding.AwayFromZero)) > 1 Then
+                If Math.Abs(Math.Round(linesVatSum, 0, MidpointRounding.AwayFromZero) - Math.Round((_documentoCb.ValorIva).GetValueOrDefault, 0, MidpointRounding.AwayFromZero)) > 1 Then
                     errorMessage = "Invalid VAT Amount Sum (linesVATSum <> Document VAT Amount)"
                     Return False
                 End If
 
-                If Math.Abs(Math.Round(linesTotalSum, 0, MidpointRounding.AwayFromZero) - Math.Round(_documentoCb.GrandTotal, 0, MidpointRounding.AwayFromZero)) > 1 Then
+                If Math.Abs(Math.Round(linesTotalSum, 0, MidpointRounding.AwayFromZero) - Math.Round((_documentoCb.GrandTotal).GetValueOrDefault, 0, MidpointRounding.AwayFromZero)) > 1 Then
                     errorMessage = "Invalid GrandTotal Amount Sum (linesTotalSum <> Document GrandTotal3D Amount)"
                     Return False
                 End If

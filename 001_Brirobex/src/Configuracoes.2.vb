@@ -490,7 +490,7 @@ Partial Public Class Configuracoes
         End If
     End Sub
 
-    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         Me.Validate()
         Me.CONFIGURACOESBindingSource.EndEdit()
         Me.CONFIGURACOESTableAdapter.Update(Me.BrirobexDataSet.CONFIGURACOES)
@@ -508,7 +508,7 @@ Partial Public Class Configuracoes
         End Select
     End Sub
 
-    Private Sub Button9_Click(sender As Object, e As EventArgs)
+    Private Sub Button9_Click(sender As Object, e As EventArgs) Handles Button9.Click
         With OpenFileDialog1
             .InitialDirectory = "C:\"
             .Filter = "Todos os ficheiros|*.*|JPEGs|*.jpg|PNGs|*.png"
@@ -525,7 +525,7 @@ Partial Public Class Configuracoes
         ' holds. With no image at all, Save throws and nothing is written.
         GravarImagemDocumento()
     End Sub
-    Private Sub Button10_Click(sender As Object, e As EventArgs)
+    Private Sub Button10_Click(sender As Object, e As EventArgs) Handles Button10.Click
         With OpenFileDialog1
             .InitialDirectory = "C:\"
             .Filter = "Todos os ficheiros|*.*|JPEGs|*.jpg|PNGs|*.png"

@@ -58,7 +58,7 @@ Partial Public Class Configuracoes
         End Try
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         If BrirobexComponents.MessageBox.Show("Atenção, vai iniciar um novo período de facturação inicializando todos os contadores dos documentos com o valor 1!" & vbNewLine &
             "Deseja continuar?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             'Executa a instrução na Base de Dados
@@ -69,7 +69,7 @@ Partial Public Class Configuracoes
         End If
     End Sub
 
-    Private Sub BtnSerials_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnSerials_Click(sender As System.Object, e As System.EventArgs) Handles BtnSerials.Click
         Principal.AddChildForm(Of FrmSerials)(sender, True, Nothing)
     End Sub
 
@@ -104,7 +104,7 @@ Partial Public Class Configuracoes
         End If
     End Sub
 
-    Private Sub BtnImageToFile_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnImageToFile_Click(sender As System.Object, e As System.EventArgs) Handles BtnImageToFile.Click
         Dim colImagem As Integer = 0
         Dim cnImageReader As New SqlConnection(My.Settings.BrirobexConnectionString)
         Dim cmdImageReader As New SqlCommand("SELECT ImagemDoc FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)
@@ -121,7 +121,7 @@ Partial Public Class Configuracoes
         oFile.Close()
     End Sub
 
-    Private Sub BtnLogoToFile_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub BtnLogoToFile_Click(sender As System.Object, e As System.EventArgs) Handles BtnLogoToFile.Click
         Dim colImagem As Integer = 0
         Dim cnImageReader As New SqlConnection(My.Settings.BrirobexConnectionString)
         Dim cmdImageReader As New SqlCommand("SELECT Logotipo FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)

@@ -24,7 +24,7 @@ Partial Public Class Documentos
     ''' come the password dialog, the void or removal call, a second log line and releasing the
     ''' lock.
     ''' </summary>
-    Private Sub btnDeleteFactura_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnDeleteFactura_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDeleteFactura.Click
         ' One connection serves only the line query below. All the other checks and actions go
         ' through their own calls.
         Dim connection As String = My.Settings.BrirobexConnectionString

@@ -69,7 +69,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub NotasDeDébitoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NotasDeDébitoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NotasDeDébitoToolStripMenuItem.Click
 
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Exportar Documento para Notas de Débito")
 

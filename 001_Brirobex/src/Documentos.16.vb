@@ -1,7 +1,7 @@
 Partial Public Class Documentos
     Inherits System.Windows.Forms.Form
 
-    Private Sub GuiaDeDevoluçãoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub GuiaDeDevoluçãoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles GuiaDeDevoluçãoToolStripMenuItem.Click
         Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Exportar Documento para Guias de Devolução")
         Select Case lblTipoDoc.Text
             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "19", "33", "34"
@@ -14,7 +14,7 @@ Partial Public Class Documentos
         Principal.TpDocOrigem = CInt(lblTipoDoc.Text)
         Principal.AddChildFormArgs(GetType(Tree_Export_Doc), sender, New Object() {"EXPORTA", CodigoTextBox2.Text}, True, Nothing)
     End Sub
-    Private Sub Preco_M2TextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Preco_M2TextBox_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Preco_M2TextBox.KeyPress
         If ("0123456789,.").IndexOf(e.KeyChar) = -1 And Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
@@ -25,12 +25,12 @@ Partial Public Class Documentos
             SendKeys.Send(",")
         End If
     End Sub
-    Private Sub DOCUMENTO_CBDataGridView_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DOCUMENTO_CBDataGridView_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DOCUMENTO_CBDataGridView.MouseDown
         ' Stored so MouseUp selects by the press position.
         hit = DOCUMENTO_CBDataGridView.HitTest(e.X, e.Y)
     End Sub
 
-    Private Sub DOCUMENTO_CBDataGridView_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub DOCUMENTO_CBDataGridView_MouseUp(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles DOCUMENTO_CBDataGridView.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Right Then
             For i As Integer = 0 To DOCUMENTO_CBDataGridView.RowCount - 1 Step 1
                 DOCUMENTO_CBDataGridView.Rows(i).Selected = False

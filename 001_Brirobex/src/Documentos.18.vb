@@ -3,7 +3,7 @@ Imports System.Data.SqlClient
 Partial Public Class Documentos
     Inherits System.Windows.Forms.Form
 
-    Private Sub PrecoManualCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub PrecoManualCheckBox_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles PrecoManualCheckBox.CheckedChanged
         ' The box is unlocked or locked only while adding or editing. Otherwise its read-only
         ' state stays as it was.
         If (NewReg) Or (EditReg) Then
@@ -104,7 +104,7 @@ Partial Public Class Documentos
     ''' Colours: yellow for empty, green when the text matches an item exactly, red otherwise.
     ''' FindStringExact ignores case.
     ''' </summary>
-    Private Sub Vd1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Vd1_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Vd1.TextChanged
         Vd1.BackColor = Color.LightYellow
 
         If Vd1.Text.Trim.Length <> 0 Then
@@ -117,7 +117,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub Vd1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub Vd1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Vd1.KeyPress
         Dim caracteresvalidos As String = " ABCÇDEFGHIJKLMNOPQRSTUVWXYZabcçdefghijklmnopqrstuvwxyz.-+/0123456789"
         ' Keys outside the set are swallowed, while control keys such as Backspace and Enter pass
         ' through. Accepted letters are turned upper case.
@@ -128,7 +128,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub Vd1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub Vd1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Vd1.KeyDown
         If e.KeyCode = Keys.Enter Then
             If Vd1.Text.Trim = My.Settings.ArtigoLivre.ToString Or Vd1.Text.Trim = My.Settings.ArtigoFSE.ToString Or Vd1.Text.Trim = My.Settings.ArtigoAFT.ToString Then
                 DescricaoTextBox1.Focus()
@@ -140,7 +140,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub Vd1_Validated(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Vd1_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Vd1.Validated
         LblPreviousPrices.Text = String.Empty
 
         ' Index 0 is the blank row, so 0, -1 and empty text all count as no product.
@@ -442,7 +442,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub cboRefForn_TextChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub cboRefForn_TextChanged(sender As System.Object, e As System.EventArgs) Handles cboRefForn.TextChanged
         cboRefForn.BackColor = Color.LightYellow
 
         If cboRefForn.Text.Trim.Length <> 0 Then
@@ -455,12 +455,12 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub cboRefForn_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub cboRefForn_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles cboRefForn.KeyPress
         ' The reference box shares the product box's key filter.
         Vd1_KeyPress(sender, e)
     End Sub
 
-    Private Sub cboRefForn_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub cboRefForn_KeyDown(sender As System.Object, e As System.Windows.Forms.KeyEventArgs) Handles cboRefForn.KeyDown
         ' Enter here is judged by the product box's text, not the reference box's.
         Vd1_KeyDown(sender, e)
     End Sub

@@ -30,7 +30,7 @@ Partial Public Class Documentos
     ''' Reloads DOCUMENTO_CB for the type in lblTipoDoc from the status tab and the year and month
     ''' combos, then remembers the current row and refreshes the export list.
     ''' </summary>
-    Private Sub TDocs_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub TDocs_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles TDocs.SelectedIndexChanged
 
         ' NewJanela is always False after this point, whatever its value on entry.
         If NewJanela = True Then

@@ -161,7 +161,7 @@ Partial Public Class Documentos
         If valor Is Nothing Then Return String.Empty
         Return valor.Replace("'", "''")
     End Function
-    Private Sub ChMdCalcCheckBox_Click(sender As Object, e As EventArgs)
+    Private Sub ChMdCalcCheckBox_Click(sender As Object, e As EventArgs) Handles ChMdCalcCheckBox.Click
         If ChMdCalcCheckBox.Checked = True Then
             MdCalcComboBox.Enabled = False
         Else
@@ -234,7 +234,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub Remover2ªViaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub Remover2ªViaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles Remover2ªViaToolStripMenuItem.Click
         Dim SecCode As String = String.Empty
         Dim Desb As New Desbloqueia
         If Desb.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -334,7 +334,7 @@ Partial Public Class Documentos
         Return RES
     End Function
 
-    Private Sub BloquearExportaçõesToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub BloquearExportaçõesToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles BloquearExportaçõesToolStripMenuItem.Click
         Dim SecCode As String = String.Empty
         Dim Desb As New Desbloqueia
         Select Case My.Settings.idioma
@@ -364,7 +364,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub DesbloquaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DesbloquaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DesbloquaToolStripMenuItem.Click
         Dim DPass As New Delete_Pass
         If DPass.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim Conn As SqlConnection = Nothing
@@ -390,7 +390,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub TabControl1_KeyDown(sender As Object, e As KeyEventArgs)
+    Private Sub TabControl1_KeyDown(sender As Object, e As KeyEventArgs) Handles TabControl1.KeyDown
 
         'Abertura Zoom
         If e.KeyCode = Keys.F1 Then
@@ -405,7 +405,7 @@ Partial Public Class Documentos
             ToolStripButton5.PerformClick()
         End If
     End Sub
-    Private Sub EtiquetaPequenaBToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub EtiquetaPequenaBToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EtiquetaPequenaBToolStripMenuItem.Click
         Dim Verifica As Boolean = False, CodOrdem As String = String.Empty
         Dim x As Integer
         Dim Report As New Report

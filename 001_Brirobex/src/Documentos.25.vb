@@ -6,7 +6,7 @@ Imports System.Data.SqlClient
 Partial Public Class Documentos
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnCalculaLinhas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnCalculaLinhas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCalculaLinhas.Click
 
 
         ' Answering No leaves before anything is logged or changed.
@@ -182,7 +182,7 @@ Carregado:
         Return 0
     End Function
 
-    Private Sub MarcaDocumentoEmContenciosoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MarcaDocumentoEmContenciosoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles MarcaDocumentoEmContenciosoToolStripMenuItem.Click
         ' Chr(10) & Chr(13) puts "Deseja continuar ?" on its own line.
         If MessageBox.Show("Vai marcar o documento " & CodigoTextBox2.Text & " como contencioso." & Chr(10) & Chr(13) & "Deseja continuar ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             ' Delete_Pass must close with OK. The log entry is written before the update is
@@ -194,7 +194,7 @@ Carregado:
             End If
         End If
     End Sub
-    Private Sub DesmarcarDocumentoDeContenciosoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub DesmarcarDocumentoDeContenciosoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles DesmarcarDocumentoDeContenciosoToolStripMenuItem.Click
         If MessageBox.Show("Vai desmarcar o documento " & CodigoTextBox2.Text & " do contencioso." & Chr(10) & Chr(13) & "Deseja continuar ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             If New Delete_Pass().ShowDialog = Windows.Forms.DialogResult.OK Then
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Desmarcar documento em contencioso " & CodigoTextBox2.Text)

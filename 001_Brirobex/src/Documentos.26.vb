@@ -8,7 +8,7 @@ Partial Public Class Documentos
     ''' This exports each selected document to its own XML file and flags it as exported. The run
     ''' stops at the first document that is already flagged, or at a cancelled folder choice.
     ''' </summary>
-    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         Dim Documentos_Exportar As String = String.Empty
         Dim Codigos_Exportar As New List(Of String)
 

@@ -88,7 +88,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub btnVZeroLinhas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnVZeroLinhas_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVZeroLinhas.Click
         ' Issued, executing or ready documents are left untouched with no message.
         If EmitirCheckBox.Checked Or ChkExecuting.Checked Or ChkPronto.Checked Then Return
         Select Case My.Settings.idioma
@@ -207,25 +207,25 @@ Partial Public Class Documentos
 
     End Function
 
-    Private Sub DescriçãoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DescriçãoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DescriçãoToolStripMenuItem.Click
         DescriçãoToolStripMenuItem.Checked = True
         CategoriaToolStripMenuItem.Checked = False
         SubCategoriaToolStripMenuItem.Checked = False
     End Sub
 
-    Private Sub CategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub CategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CategoriaToolStripMenuItem.Click
         DescriçãoToolStripMenuItem.Checked = False
         CategoriaToolStripMenuItem.Checked = True
         SubCategoriaToolStripMenuItem.Checked = False
     End Sub
 
-    Private Sub SubCategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub SubCategoriaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SubCategoriaToolStripMenuItem.Click
         DescriçãoToolStripMenuItem.Checked = False
         CategoriaToolStripMenuItem.Checked = False
         SubCategoriaToolStripMenuItem.Checked = True
     End Sub
 
-    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem9.Click
         Me.Painel_Pesq_Artigo.Visible = False
     End Sub
 
@@ -329,7 +329,7 @@ Partial Public Class Documentos
     End Sub
 
 
-    Private Sub PRODUTOSDataGridView_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub PRODUTOSDataGridView_CellContentDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles PRODUTOSDataGridView.CellContentDoubleClick
 
         ' The chosen code is put into Vd1 before VD1_VALIDA, which validates the new selection.
         Vd1.SelectedValue = Me.PRODUTOSDataGridView.CurrentRow.Cells("Codigo").Value.ToString
@@ -338,7 +338,7 @@ Partial Public Class Documentos
     End Sub
 
 
-    Private Sub PRODUTOSDataGridView_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub PRODUTOSDataGridView_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles PRODUTOSDataGridView.CellDoubleClick
 
         Vd1.SelectedValue = Me.PRODUTOSDataGridView.CurrentRow.Cells("Codigo").Value.ToString
         Painel_Pesq_Artigo.Visible = False
@@ -348,7 +348,7 @@ Partial Public Class Documentos
     ''' <summary>
     ''' This runs a fresh query on every keystroke. An empty box shows the full list again.
     ''' </summary>
-    Private Sub ToolStripTextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripTextBox4_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripTextBox4.TextChanged
 
         If Me.ToolStripTextBox4.Text = "" Then
             Fill_Grid_Artigos()
@@ -371,7 +371,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub AlterarMatriculaDataDeCargaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub AlterarMatriculaDataDeCargaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlterarMatriculaDataDeCargaToolStripMenuItem.Click
         Dim login As New InEditPass
         If login.ShowDialog() = Windows.Forms.DialogResult.OK Then
 

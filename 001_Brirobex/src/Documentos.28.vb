@@ -2,7 +2,7 @@ Imports System.Data.SqlClient
 Partial Public Class Documentos
     Inherits System.Windows.Forms.Form
 
-    Private Sub btnCodAT_Click(sender As Object, e As EventArgs)
+    Private Sub btnCodAT_Click(sender As Object, e As EventArgs) Handles btnCodAT.Click
 
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Importar Códigos AT para as guias ")
 
@@ -51,7 +51,7 @@ Partial Public Class Documentos
 
 #End Region
 
-    Private Sub CopiarDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub CopiarDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopiarDocumentoToolStripMenuItem.Click
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Copiar Documento")
 
         ' Origin and destination get the same type, so the copy is a document of the current type.
@@ -68,7 +68,7 @@ Partial Public Class Documentos
     ''' A single space in the combo means no exemption. Once the document is issued, executing or
     ''' ready, choosing a reason no longer changes the rate.
     ''' </summary>
-    Private Sub RIsencaoComboBox_TextChanged1(sender As Object, e As EventArgs)
+    Private Sub RIsencaoComboBox_TextChanged1(sender As Object, e As EventArgs) Handles RIsencaoComboBox.TextChanged
 
         If EmitirCheckBox.Checked = False And ChkExecuting.Checked = False And ChkPronto.Checked = False AndAlso RIsencaoComboBox.Text <> " " Then
             Taxa_IvaTextBox.Text = "0"
@@ -169,7 +169,7 @@ Partial Public Class Documentos
 
 #Region "Substitui Retorno"
 
-    Private Sub Preco_M2TextBox_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Preco_M2TextBox_TextChanged(sender As Object, e As EventArgs) Handles Preco_M2TextBox.TextChanged
         ' Setting Text here raises this event again, but the box is no longer empty, so it runs
         ' only once more.
         If Preco_M2TextBox.Text = "" Then
@@ -178,7 +178,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub Taxa_IvaTextBox_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Taxa_IvaTextBox_TextChanged(sender As Object, e As EventArgs) Handles Taxa_IvaTextBox.TextChanged
         If Taxa_IvaTextBox.Text = "" Then
             Taxa_IvaTextBox.Text = "0"
             Taxa_IvaTextBox.SelectAll()
@@ -225,7 +225,7 @@ Partial Public Class Documentos
 
 #End Region
 
-    Private Sub AlterarDadosDeEnvioToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AlterarDadosDeEnvioToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlterarDadosDeEnvioToolStripMenuItem.Click
 
         ' This check runs before the security code is asked for, so a sent document never reaches
         ' the unlock dialog.
@@ -257,7 +257,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub AlterarObservaçõesDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AlterarObservaçõesDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlterarObservaçõesDocumentoToolStripMenuItem.Click
 
         Dim Flag = String.Empty
         Dim objform As New Desbloqueia
@@ -286,7 +286,7 @@ Partial Public Class Documentos
     ''' Only digits, comma, dot and control keys get through. A dot is swallowed and re-sent as a
     ''' comma so the decimal separator is always a comma.
     ''' </summary>
-    Private Sub Percent_RetencaoTextbox_KeyPress(sender As Object, e As KeyPressEventArgs)
+    Private Sub Percent_RetencaoTextbox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Percent_RetencaoTextbox.KeyPress
         If Not (".,0123456789".IndexOf(e.KeyChar) <> -1) And Not Char.IsControl(e.KeyChar) Then
             e.Handled = True
         End If
@@ -297,7 +297,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub Percent_RetencaoTextbox_TextChanged(sender As Object, e As EventArgs)
+    Private Sub Percent_RetencaoTextbox_TextChanged(sender As Object, e As EventArgs) Handles Percent_RetencaoTextbox.TextChanged
 
 
         ' An emptied box is refilled with zero at once. SelectAll lets the next keystroke replace
@@ -347,7 +347,7 @@ Partial Public Class Documentos
 
     End Function
 
-    Private Sub ImportarExcelToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ImportarExcelToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportarExcelToolStripMenuItem.Click
 
         Dim IFCONF As New ImportExcel(TpDoc)
 
@@ -358,7 +358,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub AlterarVendedorToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AlterarVendedorToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AlterarVendedorToolStripMenuItem.Click
 
         ' This form never allows the salesperson to be changed.
         BrirobexComponents.MessageBox.Show("O vendedor não pode ser alterado neste formulário!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -366,7 +366,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub GerarPackingListToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub GerarPackingListToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles GerarPackingListToolStripMenuItem.Click
 
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
 

@@ -37,7 +37,7 @@ Partial Public Class Documentos
     '-----------------------------------------------------------------------------------
     '                       OPERAÇÕES COM IMAGENS DA LINHA
     '-----------------------------------------------------------------------------------
-    Private Sub InserirImagemDaLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub InserirImagemDaLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles InserirImagemDaLinhaToolStripMenuItem.Click
         Dim idLinha As String = Codigo_AutoTextBox1.Text
 
         ' The lines are reloaded only when the image dialog returns OK.
@@ -46,7 +46,7 @@ Partial Public Class Documentos
         End If
     End Sub
 
-    Private Sub RemoverImagemDaLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub RemoverImagemDaLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles RemoverImagemDaLinhaToolStripMenuItem.Click
         Dim idLinha As String = Codigo_AutoTextBox1.Text
         Dim oSqlCnn As SqlConnection = Nothing
         Dim sQueryString As String = My.Settings.BrirobexConnectionString
@@ -82,13 +82,13 @@ Partial Public Class Documentos
         End Try
     End Sub
 
-    Private Sub VisualizarImagemDaLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub VisualizarImagemDaLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VisualizarImagemDaLinhaToolStripMenuItem.Click
         Dim idLinha As String = Codigo_AutoTextBox1.Text
 
         Principal.AddChildFormArgs(GetType(Imagem_Linha), sender, New Object() {"Consulta", idLinha}, True, Nothing)
     End Sub
 
-    Private Sub AnexarImagemAoDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub AnexarImagemAoDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles AnexarImagemAoDocumentoToolStripMenuItem.Click
         Dim iddocumento As String = Codigo_AutoTextBox.Text
 
         ' Attaching opens a modal dialog and reloads nothing afterwards.
@@ -96,7 +96,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub StockRastrearLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StockRastrearLinhaToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StockRastrearLinhaToolStripMenuItem.Click
         Dim stok As StockHeaderTable = New StockHeaderTable(_modelContext, Nothing, Nothing)
         stok.Init()
 
@@ -217,7 +217,7 @@ Partial Public Class Documentos
 
     End Function
 
-    Private Sub VisualizarImagensAnexadasAoDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub VisualizarImagensAnexadasAoDocumentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles VisualizarImagensAnexadasAoDocumentoToolStripMenuItem.Click
         Dim iTotImagens As Integer
         iTotImagens = Verifica_Ficheiros_Documento()
 
@@ -232,7 +232,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub btnOutrosDestinos_Click(sender As Object, e As EventArgs)
+    Private Sub btnOutrosDestinos_Click(sender As Object, e As EventArgs) Handles btnOutrosDestinos.Click
         Select Case lblTipoDoc.Text
             ' For these document types the delivery address cannot be changed here.
             Case "14", "15", "16", "17", "18", "19", "20", "22", "23", "25"
@@ -268,7 +268,7 @@ Partial Public Class Documentos
     '                       OPERAÇÕES COM RECLAMAÇÃO
     '-----------------------------------------------------------------------------------
 
-    Private Sub MarcarDocumentoComReclamaçãoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub MarcarDocumentoComReclamaçãoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MarcarDocumentoComReclamaçãoToolStripMenuItem.Click
         ' Chr(10) and Chr(13) split the question onto a second line.
         Dim result As DialogResult = BrirobexComponents.MessageBox.Show("Vai marcar o documento " & CodigoTextBox2.Text & " como reclamado." & Chr(10) & Chr(13) & "Deseja continuar ?",
                                 Application.ProductName, MessageBoxButtons.YesNo,
@@ -285,7 +285,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub DesmarcarDocumentoComReclamaçãoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub DesmarcarDocumentoComReclamaçãoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles DesmarcarDocumentoComReclamaçãoToolStripMenuItem.Click
         Dim result As DialogResult = BrirobexComponents.MessageBox.Show("Vai desmarcar o documento " & CodigoTextBox2.Text & " como reclamado." & Chr(10) & Chr(13) & "Deseja continuar ?",
                                 Application.ProductName, MessageBoxButtons.YesNo,
                                 MessageBoxIcon.Question)

@@ -23,7 +23,7 @@ Partial Public Class Documentos
     ''' numbered and a saved one has its totals recalculated. The currency fields are stored,
     ''' emission runs if it was requested, the row is reloaded and the save flag is released last.
     ''' </summary>
-    Private Sub DOCUMENTO_CBBindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DOCUMENTO_CBBindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DOCUMENTO_CBBindingNavigatorSaveItem.Click
         Dim ret As Integer
         Dim totalpc As Double
         Dim minuto, dia, mes As String
@@ -477,7 +477,7 @@ Partial Public Class Documentos
                             ' LimiteCredito option equals SimpleCrypt("NADA"). Cancelling the
                             ' prompt aborts the save the same way as answering No.
                             If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                If New OptionPWD("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
+                                If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
                                     ToolStripButton3.PerformClick()
                                     Exit Sub
                                 End If
@@ -505,7 +505,7 @@ Partial Public Class Documentos
                                 Exit Sub
                             Else
                                 If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                    If New OptionPWD("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
+                                    If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
                                         ToolStripButton3.PerformClick()
                                         Exit Sub
                                     End If
@@ -527,7 +527,7 @@ Partial Public Class Documentos
                                     Exit Sub
                                 Else
                                     If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                        If New OptionPWD("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
+                                        If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
                                             ToolStripButton3.PerformClick()
                                             Exit Sub
                                         End If
@@ -543,7 +543,7 @@ Partial Public Class Documentos
                                         Exit Sub
                                     Else
                                         If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                            If New OptionPWD("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
+                                            If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
                                                 ToolStripButton3.PerformClick()
                                                 Exit Sub
                                             End If
@@ -556,7 +556,7 @@ Partial Public Class Documentos
                                         Exit Sub
                                     Else
                                         If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                            If New OptionPWD("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
+                                            If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> DialogResult.OK Then
                                                 ToolStripButton3.PerformClick()
                                                 Exit Sub
                                             End If

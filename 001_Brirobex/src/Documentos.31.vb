@@ -79,7 +79,7 @@ Partial Public Class Documentos
 
 #Region "Pagamentos de Clientes"
 
-    Private Sub MarcarDocumentoComPagamentoSEPAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MarcarDocumentoComPagamentoSEPAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MarcarDocumentoComPagamentoSEPAToolStripMenuItem.Click
 
 
         ' A client without a SEPA contract, or a failed lookup, blocks the marking. Unmarking has
@@ -106,7 +106,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub DesmarcarDocumentoComPagamentoSEPAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DesmarcarDocumentoComPagamentoSEPAToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesmarcarDocumentoComPagamentoSEPAToolStripMenuItem.Click
 
         If BrirobexComponents.MessageBox.Show("Vai desmarcar o documento " & CodigoTextBox2.Text & " como pagamento por débito directo SEPA" & Chr(13) & Chr(10) & "Deseja continuar ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
 
@@ -159,7 +159,7 @@ Partial Public Class Documentos
 
 #End Region
 
-    Private Sub VerificarPagamentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub VerificarPagamentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerificarPagamentosToolStripMenuItem.Click
 
         Call Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Verificar Pagamentos : " & CodigoTextBox2.Text)
         ' The document code comes from grid row Nrow. CodigoTextBox2 is only used in the log line.
@@ -168,7 +168,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub NIFTextBox_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NIFTextBox_Validated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NIFTextBox.Validated
 
         ' Nothing is checked while the form is loading or while saving is disabled.
         If Not _isFormLoaded Or Not DOCUMENTO_CBBindingNavigatorSaveItem.Enabled Then Return
@@ -184,7 +184,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub PRODUTOSDataGridView_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub PRODUTOSDataGridView_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles PRODUTOSDataGridView.CellClick
 
         If DOCUMENTO_CBDataGridView.SelectedRows.Count <> 1 Then Exit Sub
 
@@ -226,7 +226,7 @@ Partial Public Class Documentos
 
 #Region "Verificação dos NIF's"
 
-    Private Sub NIFTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub NIFTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NIFTextBox.TextChanged
 
         ' The same guard as the validation handler, so text loaded into the box does not count as
         ' a user edit.
@@ -445,7 +445,7 @@ Partial Public Class Documentos
 
 #End Region
 
-    Private Sub RastrearV2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub RastrearV2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RastrearV2ToolStripMenuItem.Click
         Call Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Rastrear Documento v2" & CodigoTextBox2.Text)
         ' Show the form
         Principal.AddChildFormArgs(GetType(FrmTraceDocumentosV2), sender,

@@ -150,7 +150,7 @@ Partial Public Class Documentos
     ''' owns the lock. Every failed step adds one to _tmrInEditLockFailCount, and a full success
     ''' resets it to 0.
     ''' </summary>
-    Private Sub TmrInEditLock_Tick(sender As Object, e As EventArgs)
+    Private Sub TmrInEditLock_Tick(sender As Object, e As EventArgs) Handles TmrInEditLock.Tick
 
         '
         ' Verificar o contador de erros
@@ -396,7 +396,7 @@ Partial Public Class Documentos
     ''' of its totals are zero. The checks run in this order, and the first failing one stops the
     ''' process.
     ''' </summary>
-    Private Sub TsmiLiquidarDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TsmiLiquidarDoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TsmiLiquidarDoc.Click
         '
         ' Obter o codigo auto do documento
         '

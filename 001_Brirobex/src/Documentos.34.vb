@@ -181,7 +181,7 @@ Partial Public Class Documentos
 
     End Function
 
-    Private Sub ReenviaEmailsSEPAToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub ReenviaEmailsSEPAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ReenviaEmailsSEPAToolStripMenuItem.Click
 
         ' The checks run in this order: the document's SEPA flag, then the client's SEPA contract,
         ' then confirmation, then the password dialog. Any failure stops before anything is logged
@@ -347,7 +347,7 @@ Partial Public Class Documentos
 
     End Function
 
-    Private Sub BtnSendEmail_Click(sender As Object, e As EventArgs)
+    Private Sub BtnSendEmail_Click(sender As Object, e As EventArgs) Handles BtnSendEmail.Click
         Dim Mensagem As String
 
         Mensagem = " Estimado Cliente " & Nome_ClienteTextBox.Text & "  " & vbLf & vbCr & "Vimos por este meio informar que procedemos à emissão do documento N.º " & CodigoTextBox2.Text & vbLf & vbCr & " Para mais informações consultar documento em anexo." & vbLf & vbCr & vbLf & vbCr & Verifica_Empresa().ToString & vbLf & vbCr & "(enviado pelo software BRIROBEX INDUSTRY®)"

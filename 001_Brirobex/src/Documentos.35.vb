@@ -24,7 +24,7 @@ Partial Public Class Documentos
     ''' Runs only when the box becomes ticked. Unticking returns at once and leaves the list as it
     ''' was.
     ''' </summary>
-    Private Sub ChkExecuting_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub ChkExecuting_CheckedChanged(sender As Object, e As EventArgs) Handles ChkExecuting.CheckedChanged
         If Not ChkExecuting.Checked Then
             Return
         End If

@@ -59,7 +59,7 @@ End Function
 ''' <summary>
 ''' Node text "1º", "2º" or "3º" selects 1 to 3; any other text falls back to 1.
 ''' </summary>
-Private Sub AdvTree1_AfterExpand(sender As Object, e As AdvTreeNodeEventArgs)
+Private Sub AdvTree1_AfterExpand(sender As Object, e As AdvTreeNodeEventArgs) Handles AdvTree1.AfterExpand
 
     Select Case e.Node.Text
         Case "1º" : AVidro = 1
@@ -314,7 +314,7 @@ End Function
 ''' <summary>
 ''' While the issued, executing or ready box is checked, the Delete key does nothing.
 ''' </summary>
-Private Sub AdvTree1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+Private Sub AdvTree1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles AdvTree1.KeyDown
     '
     If (EmitirCheckBox.Checked = True Or ChkExecuting.Checked = True Or ChkPronto.Checked = True) Then
         '
@@ -554,7 +554,7 @@ End Function
 ''' <summary>
 ''' Issued, executing or ready documents return here before anything is logged or deleted.
 ''' </summary>
-Private Sub RemoverLinhaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs)
+Private Sub RemoverLinhaToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles RemoverLinhaToolStripMenuItem.Click
     '
     ' Não permite apagar uma linha de um documento emitido
     ' --------------------------------------------------------
@@ -613,7 +613,7 @@ End Sub
 ''' Deletes after a Yes confirmation unless the document is a credit note. The log entry is written
 ''' only after the user confirms.
 ''' </summary>
-Private Sub btnDeleteLinha_Click(sender As System.Object, e As EventArgs)
+Private Sub btnDeleteLinha_Click(sender As System.Object, e As EventArgs) Handles btnDeleteLinha.Click
 
 
     If lblTipoDoc.Text = "11" Then

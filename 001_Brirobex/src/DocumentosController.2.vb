@@ -262,7 +262,7 @@ Partial Public Class DocumentosController
                 ' the base. Supplier types use DataDocFor as the base, others use DataEmissao.
                 ' DataEmissao still holds its earlier value here because it is only replaced on
                 ' the next lines. Without payment terms the due date is the server date.
-                documentosCbTB.DataVencimento = DateAdd(DateInterval.Day, condPagTb.Prazo1, If(Model.DocumentoCbTable.TipoDocumentosFornecedor.Contains(documentosCbTB.Tipo_Doc), documentosCbTB.DataDocFor, documentosCbTB.DataEmissao))
+                documentosCbTB.DataVencimento = DateAdd(DateInterval.Day, condPagTb.Prazo1, If(Model.DocumentoCbTable.TipoDocumentosFornecedor.Contains(documentosCbTB.Tipo_Doc), documentosCbTB.DataDocFor, documentosCbTB.DataEmissao).Value)
             Else
                 documentosCbTB.DataVencimento = dataEntrada
             End If

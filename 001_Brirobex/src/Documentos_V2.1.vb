@@ -14,7 +14,7 @@ Partial Public Class Documentos
 
 #Region " OBJECTOS_MENU_CONTEXTUAL_FICHEIROS"
 
-    Private Sub MargensDeDocumentoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MargensDeDocumentoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MargensDeDocumentoToolStripMenuItem.Click
         '' exemplo de relatório de stocks
         Dim codDoc_Auto As Long
 
@@ -113,7 +113,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub ListagemDeDocumentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ListagemDeDocumentosToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListagemDeDocumentosToolStripMenuItem.Click
         Dim codDoc_Auto As String = String.Empty
         Dim Report As FastReport.Report
 
@@ -184,7 +184,7 @@ Partial Public Class Documentos
 
 #Region " INTRODUÇÃO_LINHAS_SECUNDARIO"
 
-    Private Sub AdvTree1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub AdvTree1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdvTree1.SelectedIndexChanged
         Try
             ' Cells(8) of the selected node holds the Codigo_Auto. Any failure is ignored and
             ' leaves the lines grid as it was.
@@ -195,7 +195,7 @@ Partial Public Class Documentos
         End Try
     End Sub
 
-    Private Sub btnAdicionaDesconto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAdicionaDesconto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdicionaDesconto.Click
         Dim xdesc As String = Nothing
         Do While Not IsNumeric(xdesc)
             xdesc = InputBox("Aplicar desconto a todas as linhas." & vbCrLf & "Introduza o valor de desconto a aplicar :", Application.ProductName)
@@ -430,7 +430,7 @@ Partial Public Class Documentos
 
 #End Region
 
-    Private Sub DesbloquearDocumentoAbertoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub DesbloquearDocumentoAbertoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DesbloquearDocumentoAbertoToolStripMenuItem.Click
         ' Nothing from InEditCheck means nothing is done. "_legacy" goes through the password and
         ' manual unlock. Any other value only tells the user to wait and reopen.
         Dim ret As String = InEditCheck(False)
@@ -489,7 +489,7 @@ Partial Public Class Documentos
 
     End Function
 
-    Private Sub EstadoDoDocumentoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EstadoDoDocumentoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EstadoDoDocumentoToolStripMenuItem.Click
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Estado Documento " & Me.CodigoTextBox2.Text)
         ' Opens EstadoOrdem with the CodDoc of row Nrow as its only argument.
         Principal.AddChildFormArgs(GetType(EstadoOrdem), sender, New Object() {DOCUMENTO_CBDataGridView.Rows(Nrow).Cells("CodDoc").Value.ToString}, True, Nothing)

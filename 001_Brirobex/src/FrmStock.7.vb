@@ -481,7 +481,7 @@ Partial Public Class FrmStock
                     Exit Sub
                 End If
 
-                Dim _UnidadeMedida As UMedidasTable = _Produto.GetCompraUMedida
+                Dim _UnidadeMedida As UMedidaTable = _Produto.GetCompraUMedida
                 If IsNothing(_UnidadeMedida) Then
                     MessageBox.Show("Erro ao ler unidade de medida de produto!",
                                 Application.ProductName,

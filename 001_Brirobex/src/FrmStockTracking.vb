@@ -479,18 +479,18 @@ Public Class FrmStockTracking
                                             End If
 
                                             'get purchase price
-                                            Dim purchasePriceQty As Decimal = Math.Round(If(Not orgData.Quantidade Is Nothing AndAlso orgData.Quantidade = 0, 0, If(orgData.Quantidade Is Nothing OrElse orgData.Preco_Total Is Nothing, Nothing, orgData.Preco_Total / orgData.Quantidade)), 3, MidpointRounding.AwayFromZero)
+                                            Dim purchasePriceQty As Decimal = Math.Round((If(Not orgData.Quantidade Is Nothing AndAlso orgData.Quantidade = 0, 0, If(orgData.Quantidade Is Nothing OrElse orgData.Preco_Total Is Nothing, Nothing, orgData.Preco_Total / orgData.Quantidade))).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                             ' The total uses the unrounded unit price before
                                             ' rounding. So 2 × 10/3 shows 6.667, not 2 × 3.333 =
                                             ' 6.666.
-                                            Dim stockPriceQty As Decimal = Math.Round(linkedStockBody.OQuantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                            Dim stockPriceQty As Decimal = Math.Round((linkedStockBody.OQuantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                             Dim value_Sale_PriceQty As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
                                             Dim stockPrice_Sale_PriceQty As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
                                             Dim margin As Decimal = Math.Round(0, 2, MidpointRounding.AwayFromZero)
 
                                             If Not IsNothing(lnkData) Then
-                                                value_Sale_PriceQty = Math.Round(If(Not lnkData.Quantidade Is Nothing AndAlso lnkData.Quantidade = 0, 0, If(lnkData.Quantidade Is Nothing OrElse lnkData.Preco_Total Is Nothing, Nothing, lnkData.Preco_Total / lnkData.Quantidade)), 3, MidpointRounding.AwayFromZero)
-                                                stockPrice_Sale_PriceQty = Math.Round(linkedStockBody.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                                value_Sale_PriceQty = Math.Round((If(Not lnkData.Quantidade Is Nothing AndAlso lnkData.Quantidade = 0, 0, If(lnkData.Quantidade Is Nothing OrElse lnkData.Preco_Total Is Nothing, Nothing, lnkData.Preco_Total / lnkData.Quantidade))).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
+                                                stockPrice_Sale_PriceQty = Math.Round((linkedStockBody.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                                 ' Margin is the share of the sale total left after
                                                 ' the purchase total, in percent with 2 decimals.
                                                 ' Example: sale 10.000, purchase 6.667 gives 33.33.
@@ -592,15 +592,15 @@ Public Class FrmStockTracking
                                     End If
 
                                     'get purchase price
-                                    Dim purchasePriceQty As Decimal = Math.Round(If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade), 3, MidpointRounding.AwayFromZero)
-                                    Dim stockPriceQty As Decimal = Math.Round(linkedStockBody.OQuantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                    Dim purchasePriceQty As Decimal = Math.Round((If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
+                                    Dim stockPriceQty As Decimal = Math.Round((linkedStockBody.OQuantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                     Dim order_value_Sale_PriceQty As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
                                     Dim order_stockPrice_Sale_PriceQty As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
                                     Dim order_margin As Decimal = Math.Round(0, 2, MidpointRounding.AwayFromZero)
 
                                     If Not IsNothing(lnkData) Then
-                                        order_value_Sale_PriceQty = Math.Round(If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade), 3, MidpointRounding.AwayFromZero)
-                                        order_stockPrice_Sale_PriceQty = Math.Round(linkedStockBody.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                        order_value_Sale_PriceQty = Math.Round((If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
+                                        order_stockPrice_Sale_PriceQty = Math.Round((linkedStockBody.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                         order_margin = Math.Round((order_stockPrice_Sale_PriceQty - stockPriceQty) / order_stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero)
                                     End If
 
@@ -694,28 +694,28 @@ Public Class FrmStockTracking
                                         End If
 
                                         'get returned per line stock price
-                                        Dim purchasePriceQty As Decimal = Math.Round(If(Not orgData.Quantidade Is Nothing AndAlso orgData.Quantidade = 0, 0, If(orgData.Quantidade Is Nothing OrElse orgData.Preco_Total Is Nothing, Nothing, orgData.Preco_Total / orgData.Quantidade)), 3, MidpointRounding.AwayFromZero)
+                                        Dim purchasePriceQty As Decimal = Math.Round((If(Not orgData.Quantidade Is Nothing AndAlso orgData.Quantidade = 0, 0, If(orgData.Quantidade Is Nothing OrElse orgData.Preco_Total Is Nothing, Nothing, orgData.Preco_Total / orgData.Quantidade))).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                         ' The returned value uses Quantity, while the damaged
                                         ' value below uses OQuantity. Both are priced at the same
                                         ' purchase unit price.
-                                        Dim returnedStockPrice As Decimal = Math.Round(orig.Quantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                        Dim returnedStockPrice As Decimal = Math.Round((orig.Quantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
 
                                         Dim returned_value_Sale_Pricequantity As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
                                         Dim returned_stockPrice_Sale_PriceQty As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
                                         Dim returned_margin As Decimal = Math.Round(0, 2, MidpointRounding.AwayFromZero)
 
                                         If Not IsNothing(lnkData) Then
-                                            returned_value_Sale_Pricequantity = Math.Round(If(Not lnkData.Quantidade Is Nothing AndAlso lnkData.Quantidade = 0, 0, If(lnkData.Quantidade Is Nothing OrElse lnkData.Preco_Total Is Nothing, Nothing, lnkData.Preco_Total / lnkData.Quantidade)), 3, MidpointRounding.AwayFromZero)
-                                            returned_stockPrice_Sale_PriceQty = Math.Round(orig.Quantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                            returned_value_Sale_Pricequantity = Math.Round((If(Not lnkData.Quantidade Is Nothing AndAlso lnkData.Quantidade = 0, 0, If(lnkData.Quantidade Is Nothing OrElse lnkData.Preco_Total Is Nothing, Nothing, lnkData.Preco_Total / lnkData.Quantidade))).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
+                                            returned_stockPrice_Sale_PriceQty = Math.Round((orig.Quantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                             returned_margin = Math.Round((returned_stockPrice_Sale_PriceQty - returnedStockPrice) / returned_stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero)
                                         End If
 
                                         'get damaged per line stock price
-                                        Dim damagedStockPrice As Decimal = Math.Round(orig.OQuantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                        Dim damagedStockPrice As Decimal = Math.Round((orig.OQuantity * If(orgData.Quantidade = 0, 0, orgData.Preco_Total / orgData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                         Dim damaged_stockPrice_Sale_PriceQty As Decimal = Math.Round(0, 3, MidpointRounding.AwayFromZero)
 
                                         If Not IsNothing(lnkData) Then
-                                            damaged_stockPrice_Sale_PriceQty = Math.Round(orig.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade), 3, MidpointRounding.AwayFromZero)
+                                            damaged_stockPrice_Sale_PriceQty = Math.Round((orig.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                         End If
 
                                         'increment counters

@@ -162,7 +162,7 @@ Public Class OrdensPendentes
     Private Sub RastrearDocumentoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RastrearDocumentoToolStripMenuItem.Click
         Call Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Rastrear Documento " & DataGridViewX1.CurrentRow.Cells("Codigo").Value.ToString)
         ' The "3" matches the Tipo_Doc = 3 filter on the grid's binding source.
-        Principal.AddChildFormArgs(GetType(Trace_Documentos), sender, New Object() {DataGridViewX1.CurrentRow.Cells("Codigo").Value.ToString, "3"}, True, Nothing)
+        Principal.AddChildFormArgs(GetType(FrmTraceDocumentosV2), sender, New Object() {DataGridViewX1.CurrentRow.Cells("Codigo").Value.ToString, "3"}, True, Nothing)
     End Sub
 
     ' To store the location of the mouse.

@@ -396,7 +396,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                                             .IntervalValue = docImpairmentLine.IntervalValue
                                             ' Days between the settled document's issue date and
                                             ' the receipt's server date.
-                                            .IssueDays = DateDiff(DateInterval.Day, documentCb.DataEmissao, date2)
+                                            .IssueDays = DateDiff(DateInterval.Day, documentCb.DataEmissao.Value, date2)
                                             .IDocID = docImpairmentLine.IDocID
                                             .IDocDebtTotal = Nothing
                                             .IDocDebtAmount = Nothing
@@ -416,7 +416,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                                             ' VAT-to-total ratio. Example: ValorIva 23 and
                                             ' Total_Sem_Retencao 123 with RTotal 61.5 give
                                             ' RTaxAmount 11.5 and RAmount 50.
-                                            .RTaxAmount = Math.Round(documentCb.ValorIva * .RTotal / documentCb.Total_Sem_Retencao, 3)
+                                            .RTaxAmount = Math.Round((documentCb.ValorIva * .RTotal / documentCb.Total_Sem_Retencao).GetValueOrDefault, 3)
                                             ' The base part is whatever is left after removing the
                                             ' tax part, so base plus tax always equals RTotal.
                                             .RAmount = Math.Round(.RTotal - .RTaxAmount, 3)

@@ -253,15 +253,16 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
     End Sub
 
     ''' <summary>
-    ''' The form's modes. The store action only runs in Master.
+    ''' The form's modes. The store action only runs in Master. List, Browse and Query name the
+    ''' Master mode too: it is the mode that shows the payments list they act on.
     ''' </summary>
     Public Enum FormModeEnum As Integer
         Master = 0
         Detail = 1
         Transition = 2
-        List = 3
-        Browse = 4
-        Query = 5
+        List = Master
+        Browse = Master
+        Query = Master
     End Enum
 
 End Class

@@ -13,7 +13,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
         [Master]
         [Detail]
         [Transition]
-        [Browse]
+        [Browse] = [Master] ' the payments list, shown in Master mode
     End Enum
 
 #End Region
@@ -302,7 +302,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
 
         Try
 
-            Report.Load(My.Settings.Reports.ToString + "\Pagamentos_for.frx")
+            Report.Load(My.Settings.Reports.ToString + "\Pagamentos_For.frx")
 
             For j As Integer = 0 To Report.Dictionary.Connections.Count - 1
                 Report.Dictionary.Connections(j).ConnectionString = My.Settings.BrirobexConnectionString

@@ -337,7 +337,7 @@ Public Class Tabelas_Precos
         End If
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
         Principal.AddChildForm(Of ListaDePrecos)(sender, True, Nothing)
     End Sub
 

@@ -10,7 +10,7 @@ Partial Public Class frmSaft
     ''' Validate commits the focused control's pending value, and EndEdit then pushes the current
     ''' edit into the dataset row. Without both, the last change never reaches UpdateAll.
     ''' </summary>
-    Private Sub EMPRESABindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub EMPRESABindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EMPRESABindingNavigatorSaveItem.Click
         Me.Validate()
         Me.EMPRESABindingSource.EndEdit()
         Me.TableAdapterManager.UpdateAll(Me.BrirobexDataset)

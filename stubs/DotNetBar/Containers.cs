@@ -240,6 +240,7 @@ namespace DevComponents.DotNetBar
 
         public SuperTabControl()
         {
+            SetStyle(ControlStyles.SupportsTransparentBackColor, true);
             Tabs = new SubItemsCollection(null, Changed) { Control = this };
             Controls.Add(strip);
         }

@@ -59,6 +59,10 @@ Namespace Model
                 Return New Exception(_lastException.Message, _lastException)
             End Get
         End Property
+        ' Lets the entities report a failure that is not a SqlClient exception (row not found).
+        Friend Sub SetLastException(ex As Exception)
+            _lastException = ex
+        End Sub
 
         Public Sub New(connectionString As String)
             _sqlConnection = New SqlConnection(connectionString)

@@ -1420,9 +1420,9 @@ Partial Public Class StockHeaderTable
                 End If
                 ' Rounded to 3 places, away from zero. Continuing the example: net is
                 ' 100-16.21=83.79, and 23% VAT on 83.79 is 19.2717, which rounds to 19.272.
-                documentoLn3.Descontos = Math.Round(documentoLn3.Descontos, 3, MidpointRounding.AwayFromZero)
-                documentoLn3.Preco_Total = Math.Round(documentoLn3.Preco_Unit * documentoLn3.Quantidade, 3, MidpointRounding.AwayFromZero) - documentoLn3.Descontos
-                documentoLn3.Valor_Iva = Math.Round(documentoLn3.Preco_Total * (documentoLn3.Taxa_Iva / 100), 3, MidpointRounding.AwayFromZero)
+                documentoLn3.Descontos = Math.Round(CDec(documentoLn3.Descontos), 3, MidpointRounding.AwayFromZero)
+                documentoLn3.Preco_Total = Math.Round(CDec(documentoLn3.Preco_Unit * documentoLn3.Quantidade), 3, MidpointRounding.AwayFromZero) - documentoLn3.Descontos
+                documentoLn3.Valor_Iva = Math.Round(CDec(documentoLn3.Preco_Total * (documentoLn3.Taxa_Iva / 100)), 3, MidpointRounding.AwayFromZero)
 
                 If documentoLn3.Save() = False Then
                     exception = New Exception("Erro ao criar nova linha de documento!")
@@ -1467,9 +1467,9 @@ Partial Public Class StockHeaderTable
                         documentoLn2.Descontos += (documentoLn2.Preco_Total - documentoLn2.Descontos) * documentoLn2.Desconto_3 / 100
                     End If
                 End If
-                documentoLn2.Descontos = Math.Round(documentoLn2.Descontos, 3, MidpointRounding.AwayFromZero)
-                documentoLn2.Preco_Total = Math.Round(documentoLn2.Preco_Unit * documentoLn2.Quantidade, 3, MidpointRounding.AwayFromZero) - documentoLn2.Descontos
-                documentoLn2.Valor_Iva = Math.Round(documentoLn2.Preco_Total * (documentoLn2.Taxa_Iva / 100), 3, MidpointRounding.AwayFromZero)
+                documentoLn2.Descontos = Math.Round(CDec(documentoLn2.Descontos), 3, MidpointRounding.AwayFromZero)
+                documentoLn2.Preco_Total = Math.Round(CDec(documentoLn2.Preco_Unit * documentoLn2.Quantidade), 3, MidpointRounding.AwayFromZero) - documentoLn2.Descontos
+                documentoLn2.Valor_Iva = Math.Round(CDec(documentoLn2.Preco_Total * (documentoLn2.Taxa_Iva / 100)), 3, MidpointRounding.AwayFromZero)
 
                 If documentoLn2.Save("Quantidade", "QuantProduzir", "Descontos", "Preco_Total", "Valor_Iva") = False Then
                     exception = New Exception("Erro ao atualizar linha de documento!")

@@ -12,7 +12,7 @@ Namespace Model
         ''' without undoing earlier saves.
         ''' </summary>
         Public Function UpdateLinesAndRelatedIsArchived(ByVal stockHeader As StockHeaderTable, _
-                                                        ByRef iCodesUpdated As String) As Boolean
+                                                        Optional ByRef iCodesUpdated As String = Nothing) As Boolean
 
             ' Or does not short-circuit, so every operand is evaluated.
             If IsNothing(stockHeader.EntityId) _
