@@ -71,6 +71,7 @@ Public Class Contactos
 
     Private Sub BindingNavigatorAddNewItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorAddNewItem.Click
         ContactosBindingSource.AddNew()
+        ContactosBindingSource.Position = ContactosBindingSource.Count - 1
         NomeTextBox.Focus()
     End Sub
 

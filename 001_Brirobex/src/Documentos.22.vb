@@ -24,7 +24,7 @@ Partial Public Class Documentos
         ' if the user chooses to print.
         Dim numCopias As Integer = GetNCopiasDoc(lblTipoDoc.Text)
 
-        Dim Report As New FastReport.Report
+        Report = New FastReport.Report
         strNomeFile = My.Settings.Reports.ToString & "\Documento.frx"
 
         ' These shared fields are reset on every call so values from an earlier print do not carry

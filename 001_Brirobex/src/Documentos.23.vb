@@ -25,7 +25,7 @@ Partial Public Class Documentos
         Dim countnum As String = String.Empty
         ' Read up front, but used only if the user confirms printing.
         Dim CopyNumber As Integer = GetNCopiasDoc(lblTipoDoc.Text)
-        Dim Report As New FastReport.Report
+        Report = New FastReport.Report
         countnum = My.Settings.Reports.ToString & "\Documento.frx"
         ' These form-level fields are reset on each run. Nothing below reads them.
         NotPrinted = ""

@@ -405,7 +405,7 @@ Partial Public Class Documentos
             ToolStripButton5.PerformClick()
         End If
     End Sub
-    Private Sub EtiquetaPequenaBToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EtiquetaPequenaBToolStripMenuItem.Click
+    Private Sub EtiquetaPequenaBToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles EtiquetaPequenaBToolStripMenuItem.Click, EtiquetaPorArtigoToolStripMenuItem.Click
         Dim Verifica As Boolean = False, CodOrdem As String = String.Empty
         Dim x As Integer
         Dim Report As New Report

@@ -371,7 +371,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub AlterarMatriculaDataDeCargaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlterarMatriculaDataDeCargaToolStripMenuItem.Click
+    Private Sub AlterarMatriculaDataDeCargaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlterarMatriculaDataDeCargaToolStripMenuItem.Click, Button1.Click
         Dim login As New InEditPass
         If login.ShowDialog() = Windows.Forms.DialogResult.OK Then
 

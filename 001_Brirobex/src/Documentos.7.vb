@@ -59,7 +59,7 @@ End Function
 ''' <summary>
 ''' Node text "1º", "2º" or "3º" selects 1 to 3; any other text falls back to 1.
 ''' </summary>
-Private Sub AdvTree1_AfterExpand(sender As Object, e As AdvTreeNodeEventArgs) Handles AdvTree1.AfterExpand
+Private Sub AdvTree1_AfterExpand(sender As Object, e As AdvTreeNodeEventArgs)
 
     Select Case e.Node.Text
         Case "1º" : AVidro = 1

@@ -193,7 +193,7 @@ Partial Public Class Documentos
             e.Value = row("Codigo") & " => " & row("Mencao_Doc")
         End If
     End Sub 'Formatação da Combo do Regime de Isenção de IVA
-    Private Sub AdvTree1_AfterNodeSelect(ByVal sender As Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs) Handles AdvTree1.AfterNodeSelect
+    Private Sub AdvTree1_AfterNodeSelect(ByVal sender As Object, ByVal e As DevComponents.AdvTree.AdvTreeNodeEventArgs)
         Try
             ' Cell 8 holds the line ID, and it is converted to Long for RIsencaoCodeDatabaseRead.
             ' If either call throws, the same is tried on the parent node and then on the

@@ -184,13 +184,13 @@ Partial Public Class Documentos
 
 #Region " INTRODUÇÃO_LINHAS_SECUNDARIO"
 
-    Private Sub AdvTree1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles AdvTree1.SelectedIndexChanged
+    Private Sub AdvTree1_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         Try
-            ' Cells(8) of the selected node holds the Codigo_Auto. Any failure is ignored and
+            ' Cells(7) of the selected node holds the Codigo_Auto. Any failure is ignored and
             ' leaves the lines grid as it was.
-            Me.DOCUMENTO_LNTableAdapter.FillByCodSelec(Me.BrirobexDataSet.DOCUMENTO_LN, CLng(Me.AdvTree1.SelectedNode.Cells(8).Text.ToString))
+            Me.DOCUMENTO_LNTableAdapter.FillByCodSelec(Me.BrirobexDataSet.DOCUMENTO_LN, CLng(Me.AdvTree1.SelectedNode.Cells(7).Text.ToString))
             ' para detectar se é isento de iva
-            RIsencaoCodeDatabaseRead(CLng(Me.AdvTree1.SelectedNode.Cells(8).Text.ToString))
+            RIsencaoCodeDatabaseRead(CLng(Me.AdvTree1.SelectedNode.Cells(7).Text.ToString))
         Catch
         End Try
     End Sub

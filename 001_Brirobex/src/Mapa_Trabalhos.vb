@@ -717,7 +717,7 @@ Public Class Mapa_Trabalhos
 
     ' When the user selects the show side bar context item
     ' then show the month grid
-    Private Sub miShowSideBar_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub miShowSideBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InHeaderShowSideBarContextItem.Click
         Dim monthView As MonthView = TryCast(TryCast(sender, ButtonItem).Parent.Tag, MonthView)
 
         If monthView IsNot Nothing Then
@@ -730,7 +730,7 @@ Public Class Mapa_Trabalhos
 
     ' When the user selects the hide side bar context item
     ' then hide the month grid
-    Private Sub miHideSideBar_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub miHideSideBar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles InHeaderHideSideBarContextItem.Click, InSideBarHideContextItem.Click
 
         Dim monthView As MonthView = TryCast(TryCast(sender, ButtonItem).Parent.Tag, MonthView)
 

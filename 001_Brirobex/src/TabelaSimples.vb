@@ -91,7 +91,10 @@ Public Class TabelaSimples
     End Sub
 
     Private Sub BindingNavigatorAddNewItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorAddNewItem.Click
-        Dim linha As DataRowView = CType(TabelaBindingSource.AddNew(), DataRowView)
+        TabelaBindingSource.AddNew()
+        ' The grid may move to its first row when the list grows; the new row stays the current one.
+        TabelaBindingSource.Position = TabelaBindingSource.Count - 1
+        Dim linha As DataRowView = CType(TabelaBindingSource.Current, DataRowView)
         ' A new row starts with its check boxes off instead of NULL.
         For Each dc As DataColumn In Tabela.Columns
             If dc.DataType Is GetType(Boolean) Then linha(dc.ColumnName) = False

@@ -539,7 +539,7 @@ Public Class Vendedores
         End Select
     End Sub
 
-    Private Sub FUNCIONARIOSBindingNavigator_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub FUNCIONARIOSBindingNavigator_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles FUNCIONARIOSBindingNavigator.KeyDown
         Select Case Principal.User_Level.Text.Substring(0, 1)
             Case 1
                 If (e.KeyCode = Keys.F2) Then
@@ -637,7 +637,7 @@ Public Class Vendedores
     ''' <summary>
     ''' Level 3 lock reasserted whenever this handler runs.
     ''' </summary>
-    Private Sub FUNCIONARIOSBindingNavigator_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub FUNCIONARIOSBindingNavigator_MouseHover(ByVal sender As Object, ByVal e As System.EventArgs) Handles FUNCIONARIOSBindingNavigator.MouseHover
         If Principal.User_Level.Text.Substring(0, 1) = "3" Then
             FUNCIONARIOSBindingNavigatorSaveItem.Enabled = False
             BindingNavigatorAddNewItem.Enabled = False
