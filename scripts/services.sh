@@ -3,6 +3,8 @@
 # program and the tests reach them as they would reach the real ones:
 #   - the host names fixed in the code are pointed at 127.0.0.1 in /etc/hosts;
 #   - NTP: Debian's chrony, serving this machine's clock (part 005 and document issuing ask it);
+#   - SQL Server: the stand-in in stubs/SqlServer over a PostgreSQL cluster of the project's own; the
+#     program's databases (001_Brirobex/db) are loaded on first use;
 #   - the stand-ins in stubs/ and the Debian servers for the other services (see the sections below).
 # Usage: scripts/services.sh        (idempotent: what already runs is left running)
 set -euo pipefail
@@ -28,6 +30,17 @@ driftfile $state/chrony.drift
 cmdport 0
 CONF
   chronyd -x -f "$state/chrony.conf"
+fi
+
+# SQL Server stand-in, and the program's four databases, loaded when PostgreSQL doesn't hold them yet.
+"$root/stubs/SqlServer/run.sh" >/dev/null
+if ! runuser -u postgres -- /usr/lib/postgresql/15/bin/psql -h 127.0.0.1 -p "${SQLSTUB_PGPORT:-55432}" -U postgres -Atqc \
+     "SELECT 1 FROM pg_database WHERE lower(datname) = 'newindustry'" postgres | grep -q 1; then
+  db=$root/001_Brirobex/db
+  for d in NewIndustryImages NewIndustryImages2018 NewIndustryDoc; do
+    "$root/stubs/SqlServer/run.sh" --load $d "$db/$d.sql" >"$state/load-$d.log"
+  done
+  "$root/stubs/SqlServer/run.sh" --load NewIndustry "$db/NewIndustry.sql" "$db/NewIndustry.seed.sql" >"$state/load-NewIndustry.log"
 fi
 
 # ---------------------------------------------------------------------------------------------------
