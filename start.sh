@@ -8,7 +8,7 @@ cd "$(dirname "$0")"
 dotnet build 001_Brirobex/src/Brirobex.vbproj -nologo -v:q
 scripts/services.sh
 cd 001_Brirobex/src/bin/Debug/net48
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=pt_PT.UTF-8
 if [ -n "${DISPLAY:-}" ]; then
   exec mono "Brirobex Industry.exe"
 else

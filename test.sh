@@ -3,7 +3,7 @@
 # The tests that need the program's services find them started here (scripts/services.sh).
 set -euo pipefail
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=pt_PT.UTF-8
 dotnet build Brirobex.sln -nologo -v:q
 scripts/services.sh
 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo

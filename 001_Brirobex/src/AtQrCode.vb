@@ -160,13 +160,13 @@ Partial Public Class AtQrCode
         If _data.I1.Length > 0 Then
             qrText += "I1" + _dataConfig.DataSeparator.Trim() + _data.I1.Trim() + _dataConfig.FieldSeparator.Trim()
         End If
-        ' Blank amounts count as 0.00 here, and a non-numeric amount makes CDec throw. When I2 to
+        ' Blank amounts count as 0.00 here, and the amounts are read with "." as the decimal point whatever the culture. When I2 to
         ' I8 add up to zero the whole group is omitted. For example, I2 "10.00" and I3 "-10.00"
         ' sum to 0, so neither is written.
-        If (CDec(If(_data.I2.Trim.Length = 0, "0.00", _data.I2)) + CDec(If(_data.I3.Trim.Length = 0, "0.00", _data.I3)) _
-            + CDec(If(_data.I4.Trim.Length = 0, "0.00", _data.I4)) + CDec(If(_data.I5.Trim.Length = 0, "0.00", _data.I5)) _
-            + CDec(If(_data.I6.Trim.Length = 0, "0.00", _data.I6)) + CDec(If(_data.I7.Trim.Length = 0, "0.00", _data.I7)) _
-            + CDec(If(_data.I8.Trim.Length = 0, "0.00", _data.I8))) <> 0 Then
+        If (Val(If(_data.I2.Trim.Length = 0, "0.00", _data.I2)) + Val(If(_data.I3.Trim.Length = 0, "0.00", _data.I3)) _
+            + Val(If(_data.I4.Trim.Length = 0, "0.00", _data.I4)) + Val(If(_data.I5.Trim.Length = 0, "0.00", _data.I5)) _
+            + Val(If(_data.I6.Trim.Length = 0, "0.00", _data.I6)) + Val(If(_data.I7.Trim.Length = 0, "0.00", _data.I7)) _
+            + Val(If(_data.I8.Trim.Length = 0, "0.00", _data.I8))) <> 0 Then
             ' A nonzero group total does not force every field out. Only the exact texts "0" and
             ' "0.00" are skipped, so "0.0" is still written.
             If _data.I2.Length > 0 And _data.I2.Trim <> "0" And _data.I2.Trim <> "0.00" Then
@@ -195,10 +195,10 @@ Partial Public Class AtQrCode
         If _data.J1.Length > 0 Then
             qrText += "J1" + _dataConfig.DataSeparator.Trim() + _data.J1.Trim() + _dataConfig.FieldSeparator.Trim()
         End If
-        If (CDec(If(_data.J2.Trim.Length = 0, "0.00", _data.J2)) + CDec(If(_data.J3.Trim.Length = 0, "0.00", _data.J3)) _
-            + CDec(If(_data.J4.Trim.Length = 0, "0.00", _data.J4)) + CDec(If(_data.J5.Trim.Length = 0, "0.00", _data.J5)) _
-            + CDec(If(_data.J6.Trim.Length = 0, "0.00", _data.J6)) + CDec(If(_data.J7.Trim.Length = 0, "0.00", _data.J7)) _
-            + CDec(If(_data.J8.Trim.Length = 0, "0.00", _data.J8))) <> 0 Then
+        If (Val(If(_data.J2.Trim.Length = 0, "0.00", _data.J2)) + Val(If(_data.J3.Trim.Length = 0, "0.00", _data.J3)) _
+            + Val(If(_data.J4.Trim.Length = 0, "0.00", _data.J4)) + Val(If(_data.J5.Trim.Length = 0, "0.00", _data.J5)) _
+            + Val(If(_data.J6.Trim.Length = 0, "0.00", _data.J6)) + Val(If(_data.J7.Trim.Length = 0, "0.00", _data.J7)) _
+            + Val(If(_data.J8.Trim.Length = 0, "0.00", _data.J8))) <> 0 Then
             If _data.J2.Length > 0 And _data.J2.Trim <> "0" And _data.J2.Trim <> "0.00" Then
                 qrText += "J2" + _dataConfig.DataSeparator.Trim() + _FormatDecimalValue(_data.J2.Trim()) + _dataConfig.FieldSeparator.Trim()
             End If
@@ -225,10 +225,10 @@ Partial Public Class AtQrCode
         If _data.K1.Length > 0 Then
             qrText += "K1" + _dataConfig.DataSeparator.Trim() + _data.K1.Trim() + _dataConfig.FieldSeparator.Trim()
         End If
-        If (CDec(If(_data.K2.Trim.Length = 0, "0.00", _data.K2)) + CDec(If(_data.K3.Trim.Length = 0, "0.00", _data.K3)) _
-            + CDec(If(_data.K4.Trim.Length = 0, "0.00", _data.K4)) + CDec(If(_data.K5.Trim.Length = 0, "0.00", _data.K5)) _
-            + CDec(If(_data.K6.Trim.Length = 0, "0.00", _data.K6)) + CDec(If(_data.K7.Trim.Length = 0, "0.00", _data.K7)) _
-            + CDec(If(_data.K8.Trim.Length = 0, "0.00", _data.K8))) <> 0 Then
+        If (Val(If(_data.K2.Trim.Length = 0, "0.00", _data.K2)) + Val(If(_data.K3.Trim.Length = 0, "0.00", _data.K3)) _
+            + Val(If(_data.K4.Trim.Length = 0, "0.00", _data.K4)) + Val(If(_data.K5.Trim.Length = 0, "0.00", _data.K5)) _
+            + Val(If(_data.K6.Trim.Length = 0, "0.00", _data.K6)) + Val(If(_data.K7.Trim.Length = 0, "0.00", _data.K7)) _
+            + Val(If(_data.K8.Trim.Length = 0, "0.00", _data.K8))) <> 0 Then
             If _data.K2.Length > 0 And _data.K2.Trim <> "0" And _data.K2.Trim <> "0.00" Then
                 qrText += "K2" + _dataConfig.DataSeparator.Trim() + _FormatDecimalValue(_data.K2.Trim()) + _dataConfig.FieldSeparator.Trim()
             End If

@@ -104,7 +104,7 @@ Partial Class Contactos
         Me.NomeLabel.AutoSize = True
         Me.NomeLabel.Name = "NomeLabel"
         Me.NomeLabel.Text = "Nome :"
-        Me.NomeTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Nome", True))
+        Me.NomeTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Nome", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.NomeTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.NomeTextBox.Name = "NomeTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.NomeLabel, 0, 0)
@@ -116,7 +116,7 @@ Partial Class Contactos
         Me.MoradaLabel.AutoSize = True
         Me.MoradaLabel.Name = "MoradaLabel"
         Me.MoradaLabel.Text = "Morada :"
-        Me.MoradaTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Morada", True))
+        Me.MoradaTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Morada", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.MoradaTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.MoradaTextBox.Name = "MoradaTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.MoradaLabel, 2, 0)
@@ -128,7 +128,7 @@ Partial Class Contactos
         Me.Cod_PostalLabel.AutoSize = True
         Me.Cod_PostalLabel.Name = "Cod_PostalLabel"
         Me.Cod_PostalLabel.Text = "Código Postal :"
-        Me.Cod_PostalTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Cod_Postal", True))
+        Me.Cod_PostalTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Cod_Postal", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.Cod_PostalTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Cod_PostalTextBox.Name = "Cod_PostalTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.Cod_PostalLabel, 0, 1)
@@ -140,7 +140,7 @@ Partial Class Contactos
         Me.CidadeLabel.AutoSize = True
         Me.CidadeLabel.Name = "CidadeLabel"
         Me.CidadeLabel.Text = "Cidade :"
-        Me.CidadeTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Cidade", True))
+        Me.CidadeTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Cidade", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.CidadeTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.CidadeTextBox.Name = "CidadeTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.CidadeLabel, 2, 1)
@@ -152,7 +152,7 @@ Partial Class Contactos
         Me.PaisLabel.AutoSize = True
         Me.PaisLabel.Name = "PaisLabel"
         Me.PaisLabel.Text = "País :"
-        Me.PaisTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Pais", True))
+        Me.PaisTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Pais", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.PaisTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PaisTextBox.Name = "PaisTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.PaisLabel, 0, 2)
@@ -164,7 +164,7 @@ Partial Class Contactos
         Me.TelefoneLabel.AutoSize = True
         Me.TelefoneLabel.Name = "TelefoneLabel"
         Me.TelefoneLabel.Text = "Telefone :"
-        Me.TelefoneTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Telefone", True))
+        Me.TelefoneTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Telefone", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.TelefoneTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TelefoneTextBox.Name = "TelefoneTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.TelefoneLabel, 2, 2)
@@ -176,7 +176,7 @@ Partial Class Contactos
         Me.EmailLabel.AutoSize = True
         Me.EmailLabel.Name = "EmailLabel"
         Me.EmailLabel.Text = "Email :"
-        Me.EmailTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Email", True))
+        Me.EmailTextBox.DataBindings.Add(New System.Windows.Forms.Binding("Text", Me.ContactosBindingSource, "Email", True, System.Windows.Forms.DataSourceUpdateMode.OnPropertyChanged))
         Me.EmailTextBox.Dock = System.Windows.Forms.DockStyle.Fill
         Me.EmailTextBox.Name = "EmailTextBox"
         Me.TableLayoutPanel1.Controls.Add(Me.EmailLabel, 0, 3)

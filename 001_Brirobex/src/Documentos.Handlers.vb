@@ -30,7 +30,25 @@ Partial Public Class Documentos
         lblTipoDoc.Text = Principal.TipoDocumento
         TpDoc = CInt(lblTipoDoc.Text)
 
+        Liga_Bindings(Me)
+        ' Mono's BindingSource takes no relation of another BindingSource as its member (it keeps
+        ' none from InitializeComponent); these tables only ever hold the rows of the current
+        ' document or line (FillLinhasDoc, FillByCodSelec...), so they are bound to them directly.
+        For Each bs As BindingSource In {DOCUMENTO_LNBindingSource, DOCUMENTO_BBindingSource, PERFIL_VD_DOCUMENTOBindingSource, DOCUMENTO_WORK_LNBindingSource}
+            If bs.DataMember = String.Empty Then
+                Dim tabela As String = If(bs Is DOCUMENTO_LNBindingSource, "DOCUMENTO_LN", If(bs Is DOCUMENTO_BBindingSource, "DOCUMENTO_B", If(bs Is DOCUMENTO_WORK_LNBindingSource, "DOCUMENTO_WORK_LN", "PERFIL_VD_DOCUMENTO")))
+                bs.DataSource = BrirobexDataSet
+                bs.DataMember = tabela
+            End If
+        Next
+
         _modelContext = New Model.ModelContext(My.Settings.BrirobexConnectionString)
+        If Not _modelContext.Open() Then
+            Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - INICIO - Erro ao aceder a base de dados!")
+            MessageBox.Show("Erro ao aceder a base de dados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.Close()
+            Exit Sub
+        End If
         _documentoLnListBegin = New Dictionary(Of String, Model.DocumentoLnTable)
         Report = New FastReport.Report
 
@@ -55,6 +73,16 @@ Partial Public Class Documentos
             MessageBox.Show("Erro ao carregar tabelas auxiliares!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         LoadCmbCmbAddressToCountries()
+        ' Mono's ComboBox finds no item by SelectedValue when its list is a BindingSource, so the
+        ' bound lookup combos take the BindingSource's view itself.
+        For Each cbo As ComboBox In {cboPagamento, VendedorComboBox, RIsencaoComboBox, MdCalcComboBox, CodFornecedorComboBox}
+            If TypeOf cbo.DataSource Is BindingSource Then
+                Dim exibe As String = cbo.DisplayMember, valor As String = cbo.ValueMember
+                cbo.DataSource = CType(cbo.DataSource, BindingSource).List
+                cbo.DisplayMember = exibe
+                cbo.ValueMember = valor
+            End If
+        Next
 
         _emailNotifySmtp = Get_Notify_SMTP()
         _emailNotifyPort = Get_Notify_PORT()
@@ -76,10 +104,53 @@ Partial Public Class Documentos
         _isFormLoaded = True
     End Sub
 
+    ''' <summary>
+    ''' What Windows Forms' bindings do with formatting enabled and Mono's do not: a Boolean shown as
+    ''' a CheckState (and back), an empty column (DBNull) shown as empty text, an unchecked box or
+    ''' the control's current value, and empty text stored as an empty column. Mono's EndEdit also
+    ''' takes no value from the controls, so a value the code writes into a box reaches the row at
+    ''' once.
+    ''' </summary>
+    Private Shared Sub Liga_Bindings(ByVal pai As Control)
+        For Each c As Control In pai.Controls
+            For Each b As Binding In c.DataBindings
+                Dim ligacao As Binding = b
+                b.DataSourceUpdateMode = DataSourceUpdateMode.OnPropertyChanged
+                AddHandler b.Format, Sub(s As Object, ev As ConvertEventArgs)
+                                         If ev.Value Is Nothing OrElse IsDBNull(ev.Value) Then
+                                             If ev.DesiredType Is GetType(String) Then
+                                                 ev.Value = String.Empty
+                                             ElseIf ev.DesiredType Is GetType(CheckState) Then
+                                                 ev.Value = CheckState.Unchecked
+                                             ElseIf ev.DesiredType IsNot Nothing AndAlso ev.DesiredType.IsValueType Then
+                                                 ev.Value = System.ComponentModel.TypeDescriptor.GetProperties(ligacao.Control)(ligacao.PropertyName).GetValue(ligacao.Control)
+                                             Else
+                                                 ev.Value = Nothing
+                                             End If
+                                         ElseIf TypeOf ev.Value Is Boolean AndAlso ev.DesiredType Is GetType(CheckState) Then
+                                             ev.Value = If(CBool(ev.Value), CheckState.Checked, CheckState.Unchecked)
+                                         End If
+                                     End Sub
+                AddHandler b.Parse, Sub(s As Object, ev As ConvertEventArgs)
+                                        If TypeOf ev.Value Is CheckState Then
+                                            ev.Value = (CType(ev.Value, CheckState) <> CheckState.Unchecked)
+                                        ElseIf TypeOf ev.Value Is String AndAlso CStr(ev.Value).Trim.Length = 0 AndAlso ev.DesiredType IsNot GetType(String) Then
+                                            ev.Value = DBNull.Value
+                                        End If
+                                    End Sub
+            Next
+            Liga_Bindings(c)
+        Next
+    End Sub
+
     ''' <summary>Releases this device's edit lock on the open document.</summary>
     Private Sub Documentos_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If TmrInEditLock.Enabled Then InEditUnlock()
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "FECHAR")
+    End Sub
+
+    Private Sub Documentos_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        If _modelContext IsNot Nothing Then _modelContext.Close()
     End Sub
 
     ''' <summary>Keeps Nrow on the document the user picked in the list.</summary>
@@ -130,8 +201,10 @@ Partial Public Class Documentos
         DOCUMENTO_LNBindingSource.CancelEdit()
         DOCUMENTO_CBBindingSource.CancelEdit()
         Dim row As DataRowView = CType(DOCUMENTO_CBBindingSource.AddNew(), DataRowView)
+        DOCUMENTO_CBBindingSource.Position = DOCUMENTO_CBBindingSource.IndexOf(row)
         row("Tipo_Doc") = TpDoc
         row("Percent_Retencao") = 0
+        row("InvoiceStatus") = "N"
         row("DataEmissao") = Now
         row("Data_Pedido") = Today
         row("Data_Entrega") = Today
@@ -139,8 +212,11 @@ Partial Public Class Documentos
         row("DataDocFor") = Today
         row("Hora_Carga") = Now.ToString("HH:mm")
         Sem_Marcas(row)
+        DOCUMENTO_CBBindingSource.ResetBindings(False)
         If COND_PAGAMENTOBindingSource.Count > 0 Then cboPagamento.SelectedIndex = 0
         LoadCmbSerial()
+        ' Mono's list combo raises no TextChanged on a selection made in code.
+        row("Serie") = If(CmbSerial.Text.Length = 0, CObj(DBNull.Value), CmbSerial.Text)
 
         NewReg = True
         EditReg = False
@@ -313,6 +389,7 @@ Partial Public Class Documentos
         DOCUMENTO_LNBindingSource.CancelEdit()
         If Vd1.DataSource Is Nothing Then Carrega_Combo_Produtos()
         Dim row As DataRowView = CType(DOCUMENTO_LNBindingSource.AddNew(), DataRowView)
+        DOCUMENTO_LNBindingSource.Position = DOCUMENTO_LNBindingSource.IndexOf(row)
         row("Codigo") = CLng(Codigo_AutoTextBox.Text)
         row("Linha") = AdvTree1.Nodes.Count + 1
         row("Quantidade") = 1
@@ -323,7 +400,10 @@ Partial Public Class Documentos
         row("Taxa_Iva") = 0
         row("Valor_Iva") = 0
         Sem_Marcas(row)
-        If MODO_CALCULOBindingSource.Count > 0 AndAlso IsDBNull(row("MdCalc")) Then MdCalcComboBox.SelectedIndex = 0
+        row("MdCalc") = 2
+        DOCUMENTO_LNBindingSource.ResetBindings(False)
+        ' The customer's (or supplier's) VAT exemption, else none (M17).
+        If Not SetDefaultRIsencaoComboBoxSelectedValue() Then RIsencaoComboBox.SelectedValue = " "
         NovoPedido = True
         For Each caixa As TextBox In {QuantidadeTextBox, Desconto_1TextBox, Desconto_2TextBox, Desconto_3TextBox, ReferenciaTextBox, NotasTextBox, Taxa_IvaTextBox}
             caixa.ReadOnly = False

@@ -116,8 +116,8 @@ Public Class ImportExcel
                     If prod Is Nothing Then Throw New ApplicationException("O artigo " & r(colArtigo).ToString & " não existe!")
                     Dim quantidade As Decimal = Numero(r(colQuant))
                     Dim preco As Decimal = If(colPreco Is Nothing, 0D, Numero(r(colPreco)))
-                    Dim total As Decimal = Math.Round(quantidade * preco, 2)
-                    Dim valorIva As Decimal = Math.Round(total * CDec(prod("Taxa")) / 100D, 2)
+                    Dim total As Decimal = Math.Round(quantidade * preco, 2, MidpointRounding.AwayFromZero)
+                    Dim valorIva As Decimal = Math.Round(total * CDec(prod("Taxa")) / 100D, 2, MidpointRounding.AwayFromZero)
                     Dim descricao As String = If(colDesc IsNot Nothing AndAlso r(colDesc).ToString.Length > 0, r(colDesc).ToString, prod("Descricao").ToString)
                     Comando(ctx, "INSERT INTO DOCUMENTO_LN (Codigo, Linha, Cod_Prod, Descricao, UMedida, Quantidade, Preco_Unit, PrecoBase, Preco_Total, Descontos, Desconto_1, Desconto_2, Desconto_3, " &
                         "Taxa_Iva, Valor_Iva, Requisicao) VALUES (@Id, @Linha, @Artigo, @Descricao, @UMedida, @Quantidade, @Preco, @Preco, @Total, 0, 0, 0, 0, @Taxa, @Iva, @Requisicao)",

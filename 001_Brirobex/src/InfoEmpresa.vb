@@ -22,7 +22,7 @@ Public Class InfoEmpresa
             Dim partes() As String = Campos(i).Split(":"c)
             Dim etiqueta As New Label With {.Text = partes(1) & " :", .AutoSize = True, .Anchor = AnchorStyles.Left}
             Dim caixa As New TextBox With {.Name = partes(0) & "TextBox", .Dock = DockStyle.Fill}
-            caixa.DataBindings.Add(New Binding("Text", EMPRESABindingSource, partes(0), True))
+            caixa.DataBindings.Add(New Binding("Text", EMPRESABindingSource, partes(0), True, DataSourceUpdateMode.OnPropertyChanged))
             TableLayoutPanel1.Controls.Add(etiqueta, 0, i)
             TableLayoutPanel1.Controls.Add(caixa, 1, i)
         Next

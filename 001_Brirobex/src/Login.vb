@@ -91,8 +91,12 @@ Public Class Login
 
         Funcoes_Partilhadas.Escreve_Log(utilizador & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - ENTRAR")
 
-        Principal.Show()
         Me.Hide()
+        Try
+            Principal.Show()
+        Catch ex As ObjectDisposedException
+            ' Principal closed itself while loading: its licence checks end the program there.
+        End Try
     End Sub
 
 End Class

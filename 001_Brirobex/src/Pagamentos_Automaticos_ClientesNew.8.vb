@@ -110,12 +110,12 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                                 DgvPagamentoDocumentos.Rows(index).Cells("GrandTotal").Value = iDocumentoCB.GrandTotal
                                 DgvPagamentoDocumentos.Rows(index).Cells("VPendente").Value = iDocumentoCB.VPendente
                                 DgvPagamentoDocumentos.Rows(index).Cells("Codigo_Auto").Value = iDocumentoCB.Codigo_Auto
-                                DgvPagamentoDocumentos.Rows(index).Cells("VDesconto").Value = 0
+                                DgvPagamentoDocumentos.Rows(index).Cells("VDesconto").Value = "0" ' as text, so the grid keeps typed amounts as text too
                                 DgvPagamentoDocumentos.Rows(index).Cells("Tipo_Doc").Value = iDocumentoCB.Tipo_Doc
                                 ' By default a debit document is paid in full, at its pending
                                 ' value.
                                 DgvPagamentoDocumentos.Rows(index).Cells("VPagar").Value = iDocumentoCB.VPendente
-                                DgvPagamentoDocumentos.Rows(index).Cells("Pagamento").Value = 0
+                                DgvPagamentoDocumentos.Rows(index).Cells("Pagamento").Value = "0"
 
                                 Select Case CType(iDocumentoCB.Tipo_Doc, DocumentoCbTable.TipoDocumento)
                                     Case DocumentoCbTable.TipoDocumento.FaturaCliente

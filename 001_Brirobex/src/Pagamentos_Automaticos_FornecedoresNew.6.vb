@@ -138,12 +138,12 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
                             DgvPagamentoDocumentos.Rows(newRowIndex).Cells("GrandTotal").Value = documento.GrandTotal
                             DgvPagamentoDocumentos.Rows(newRowIndex).Cells("VPendente").Value = documento.VPendente
                             DgvPagamentoDocumentos.Rows(newRowIndex).Cells("Codigo_Auto").Value = documento.Codigo_Auto
-                            DgvPagamentoDocumentos.Rows(newRowIndex).Cells("VDesconto").Value = 0
+                            DgvPagamentoDocumentos.Rows(newRowIndex).Cells("VDesconto").Value = "0" ' as text, so the grid keeps typed amounts as text too
                             DgvPagamentoDocumentos.Rows(newRowIndex).Cells("Tipo_Doc").Value = documento.Tipo_Doc
                             ' By default the whole pending amount is proposed for payment, with no
                             ' discount and no payment entered yet.
                             DgvPagamentoDocumentos.Rows(newRowIndex).Cells("VPagar").Value = documento.VPendente
-                            DgvPagamentoDocumentos.Rows(newRowIndex).Cells("Pagamento").Value = 0
+                            DgvPagamentoDocumentos.Rows(newRowIndex).Cells("Pagamento").Value = "0"
 
                             Select Case documento.Tipo_Doc
                                 Case DocumentoCbTable.TipoDocumento.FaturaFornecedor

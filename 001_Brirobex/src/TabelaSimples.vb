@@ -117,6 +117,7 @@ Public Class TabelaSimples
     Private Sub TabelaBindingNavigatorSaveItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabelaBindingNavigatorSaveItem.Click
         Try
             Me.Validate()
+            TabelaDataGridView.EndEdit()
             TabelaBindingSource.EndEdit()
             Grava()
         Catch ex As Exception

@@ -407,6 +407,7 @@ Partial Class frmSaft
         'DtpFinal
         '
         Me.DtpFinal.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.DtpFinal.CustomFormat = "dd-MM-yyyy"
         Me.DtpFinal.Location = New System.Drawing.Point(358, 17)
         Me.DtpFinal.Name = "DtpFinal"
         Me.DtpFinal.Size = New System.Drawing.Size(85, 20)
@@ -415,6 +416,7 @@ Partial Class frmSaft
         'DtpInicio
         '
         Me.DtpInicio.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        Me.DtpInicio.CustomFormat = "dd-MM-yyyy"
         Me.DtpInicio.Location = New System.Drawing.Point(188, 17)
         Me.DtpInicio.MinDate = New Date(2008, 10, 14, 0, 0, 0, 0)
         Me.DtpInicio.Name = "DtpInicio"

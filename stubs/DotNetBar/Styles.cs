@@ -7,7 +7,22 @@ using System.Windows.Forms;
 
 namespace DevComponents.DotNetBar
 {
-    public class Office2007Form : Form { }
+    public class Office2007Form : Form
+    {
+        /// <summary>
+        /// Validates the focused control and writes its data bindings back to their source, as the
+        /// program's save buttons expect (Mono's ContainerControl.Validate leaves the bindings unwritten).
+        /// </summary>
+        public new bool Validate()
+        {
+            bool valid = base.Validate();
+            for (Control c = ActiveControl; c != null; c = (c as ContainerControl)?.ActiveControl)
+            {
+                foreach (Binding b in c.DataBindings) b.WriteValue();
+            }
+            return valid;
+        }
+    }
     public class OfficeForm : Office2007Form { }
     public class Office2007RibbonForm : Office2007Form { }
 

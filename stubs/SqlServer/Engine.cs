@@ -190,13 +190,24 @@ namespace SqlServerStandIn
         public void Dispose()
         {
             try { tx?.Rollback(); } catch { }
-            Conn?.Dispose();
+            try { Conn?.Dispose(); } catch { }
+        }
+
+        /// <summary>After a failure that broke the PostgreSQL connection (e.g. a cancel), opens a new one.</summary>
+        public void Heal()
+        {
+            if (Conn.FullState == System.Data.ConnectionState.Open) return;
+            Dispose();
+            tx = null; savepoints.Clear();
+            Conn = Open(Database);
         }
 
         static string PgName(string db) => db.Trim('[', ']', '"').ToLowerInvariant();
         static string ConnString(string pgDb) => PgBase + $";Database={pgDb};Search Path=public,tsql,pg_catalog;Command Timeout=0;Include Error Detail=true;Options=-c datestyle=ISO,DMY";
 
-        /// <summary>Opens the PostgreSQL database for a SQL Server database, creating and preparing it on first use.</summary>
+        /// <summary>Opens the PostgreSQL database for a SQL Server database, creating and preparing it on first use.
+        /// Other processes (another stand-in, --load) may do the same at once: an advisory lock keeps them apart, and
+        /// tsql.sql runs only where the schema tsql does not carry this script's hash yet.</summary>
         public static NpgsqlConnection Open(string db)
         {
             string name = PgName(db);
@@ -204,9 +215,10 @@ namespace SqlServerStandIn
             {
                 if (!initialized.Contains(name))
                 {
-                    using (var admin = new NpgsqlConnection(PgBase + ";Database=postgres"))
+                    using (var admin = new NpgsqlConnection(PgBase + ";Database=postgres;Pooling=false"))
                     {
                         admin.Open();
+                        Exec(admin, "SELECT pg_advisory_lock(1433)");
                         using var check = new NpgsqlCommand("SELECT 1 FROM pg_database WHERE datname = @n", admin);
                         check.Parameters.AddWithValue("n", name);
                         if (check.ExecuteScalar() == null)
@@ -217,13 +229,22 @@ namespace SqlServerStandIn
                             Exec(admin, $"ALTER DATABASE {q} SET datestyle = 'ISO, DMY'");
                         }
                     }
-                    using (var c = new NpgsqlConnection(ConnString(name)))
+                    using (var c = new NpgsqlConnection(ConnString(name) + ";Pooling=false"))
                     {
                         c.Open();
                         using var s = typeof(Engine).Assembly.GetManifestResourceStream("tsql.sql");
                         string script = new StreamReader(s).ReadToEnd();
-                        foreach (var part in script.Split("\n;;"))
-                            if (part.Trim().Length > 0) Exec(c, part);
+                        string hash = Convert.ToHexString(System.Security.Cryptography.MD5.HashData(Encoding.UTF8.GetBytes(script)));
+                        using var tx = c.BeginTransaction();
+                        Exec(c, "SELECT pg_advisory_xact_lock(1433)");
+                        using var done = new NpgsqlCommand("SELECT obj_description(oid, 'pg_namespace') FROM pg_namespace WHERE nspname = 'tsql'", c);
+                        if (done.ExecuteScalar() as string != hash)
+                        {
+                            foreach (var part in script.Split("\n;;"))
+                                if (part.Trim().Length > 0) Exec(c, part);
+                            Exec(c, $"COMMENT ON SCHEMA tsql IS '{hash}'");
+                        }
+                        tx.Commit();
                     }
                     initialized.Add(name);
                 }
@@ -354,13 +375,20 @@ namespace SqlServerStandIn
                     "23505" => $"Violation of {(e.ConstraintName.EndsWith("_pkey") ? "PRIMARY KEY" : "UNIQUE KEY")} constraint '{e.ConstraintName}'. " +
                                $"Cannot insert duplicate key in object 'dbo.{e.TableName}'. The duplicate key value is ({key}).",
                     "23502" => $"Cannot insert the value NULL into column '{e.ColumnName}', table 'dbo.{e.TableName}'; column does not allow nulls.",
+                    "22012" => "Divide by zero error encountered.",
                     "23503" => $"The statement conflicted with the FOREIGN KEY constraint \"{e.ConstraintName}\". The conflict occurred in table \"dbo.{e.TableName}\".",
                     _ => e.MessageText
                 };
                 throw new SqlError(number, msg);
             }
         }
-        static string Quoted(string m) { int a = m.IndexOf('"'), b = m.IndexOf('"', a + 1); return a >= 0 && b > a ? m.Substring(a + 1, b - a - 1) : m; }
+        static string Quoted(string m)
+        {
+            int a = m.IndexOf('"'), b = m.IndexOf('"', a + 1);
+            if (a >= 0 && b > a) return m.Substring(a + 1, b - a - 1);
+            var c = System.Text.RegularExpressions.Regex.Match(m, @"^column (?:\S+\.)?(\S+) does not exist"); // column t.c does not exist
+            return c.Success ? c.Groups[1].Value : m;
+        }
 
         /// <summary>Runs one translated statement and hands its rows or count to the sink.</summary>
         void Query(string sql, List<string> names, List<string> assign, Dictionary<string, Var> vars, int curCmd, ISink sink)
@@ -399,7 +427,9 @@ namespace SqlServerStandIn
                 {
                     if (r.IsDBNull(i)) continue;
                     object v;
-                    try { v = r.GetValue(i); } catch (InvalidCastException) { v = r.GetFieldValue<string>(i); }
+                    try { v = r.GetValue(i); }
+                    catch (InvalidCastException) { v = r.GetFieldValue<string>(i); }
+                    catch (OverflowException) { throw new SqlError(8115, "Arithmetic overflow error converting numeric to data type numeric."); }
                     if (v is DateOnly d) v = d.ToDateTime(TimeOnly.MinValue);
                     else if (v is DateTime dt && dt.Kind == DateTimeKind.Utc) v = dt.ToLocalTime();
                     else if (v is DateTimeOffset dto) v = dto.LocalDateTime;
@@ -598,8 +628,9 @@ namespace SqlServerStandIn
                     {
                         int ex = -1;
                         for (int i = a; i < b; i = tr.Next(i)) if (t[i].Is("EXEC") || t[i].Is("EXECUTE")) { ex = i; break; }
-                        if (ex < 0) { Query(tr.Statement(a, b), null, null, c.Vars, 0xC3, c.Sink); tr.Names = null; InsertDone(); return; }
-                        string into = tr.Statement(a, ex);
+                        int at = ColumnsAt(c, a, b, out string cols);
+                        if (ex < 0) { Query(cols == null ? tr.Statement(a, b) : tr.Statement(a, at) + cols + " " + tr.Expr(at, b), null, null, c.Vars, 0xC3, c.Sink); tr.Names = null; InsertDone(); return; }
+                        string into = tr.Statement(a, cols == null ? ex : at) + cols;
                         var capture = new Capture();
                         ExecCall(ex, b, c, capture);
                         long total = 0;
@@ -648,6 +679,28 @@ namespace SqlServerStandIn
                 case "GRANT": case "DENY": case "REVOKE": case "DBCC": case "CHECKPOINT": return;
             }
             throw new SqlError(102, $"Incorrect syntax near '{t[a].T}'.");
+        }
+
+        /// <summary>INSERT [INTO] t SELECT/VALUES/EXEC without a column list: SQL Server fills the columns other than
+        /// the identity column (unless IDENTITY_INSERT is on). Gives where the list belongs and the list, or null.</summary>
+        int ColumnsAt(Ctx c, int a, int b, out string cols)
+        {
+            var t = c.T; int i = a + 1; cols = null;
+            if (i < b && t[i].Is("INTO")) i++;
+            while (i + 2 < b && t[i + 1].IsOp(".")) { i += 2; if (t[i].IsOp(".")) i++; } // [db].[dbo].t, db..t
+            int at = i + 1;
+            if (at >= b || t[at].Is("DEFAULT") || t[at].IsOp("(") && !(at + 1 < b && (t[at + 1].Is("SELECT") || t[at + 1].Is("WITH")))) return at;
+            string table = t[i].K == TK.Var ? (c.Vars.TryGetValue(t[i].T, out var v) ? v.Table : null) : t[i].T.ToLowerInvariant();
+            if (table == null || identityInsert.Contains(table)) return at;
+            cols = Guard(() =>
+            {
+                using var cmd = new NpgsqlCommand("SELECT string_agg(quote_ident(attname), ', ' ORDER BY attnum) FILTER (WHERE attidentity = ''), " +
+                    "bool_or(attidentity <> '') FROM pg_attribute WHERE attrelid = to_regclass(quote_ident(@t)) AND attnum > 0 AND NOT attisdropped", Conn);
+                cmd.Parameters.AddWithValue("t", table);
+                using var r = cmd.ExecuteReader();
+                return r.Read() && !r.IsDBNull(1) && r.GetBoolean(1) && !r.IsDBNull(0) ? " (" + r.GetString(0) + ")" : null;
+            });
+            return at;
         }
 
         /// <summary>'' in a UNION column takes the column's type: 0, false, 1900-01-01 or ''.</summary>
@@ -867,6 +920,7 @@ namespace SqlServerStandIn
                         bool temp = name.StartsWith("#");
                         Run($"CREATE {(temp ? "TEMP " : "")}TABLE {Translator.Q(name)} ({TableBody(t, i, tr, out var cols)})");
                         if (!temp) Record(name, cols.Select(x => (x.Name, x.Type)), spelling);
+                        else foreach (var col in cols) localNames[col.Name.ToLowerInvariant()] = (col.Name, col.Type);
                         c.Sink.Done(0, 0, false, procDepth > 0);
                         return;
                     }
@@ -973,7 +1027,7 @@ namespace SqlServerStandIn
             {
                 string col = t[i + 2].T; int k = i + 3;
                 var ty = SqlTypeName.Parse(t, ref k, false);
-                string sql = q + $"ALTER COLUMN {Translator.Q(col)} TYPE {ty.Pg} USING {Translator.Q(col)}::{ty.Pg}";
+                string sql = q + $"ALTER COLUMN {Translator.Q(col)} TYPE {ty.Pg}{ty.Collate} USING {Translator.Q(col)}::{ty.Pg}";
                 if (k < b && t[k].Is("NOT")) sql += $", ALTER COLUMN {Translator.Q(col)} SET NOT NULL";
                 else if (k < b && t[k].Is("NULL")) sql += $", ALTER COLUMN {Translator.Q(col)} DROP NOT NULL";
                 Run(sql);
@@ -1071,7 +1125,7 @@ namespace SqlServerStandIn
             {
                 // RETURNS @t TABLE (...) AS BEGIN INSERT INTO @t SELECT ... RETURN END
                 string tv = t[i].T; i += 2;
-                string colsSql = TableBody(t, i, c.Tr, out var cols);
+                string colsSql = TableBody(t, i, c.Tr, out var cols).Replace(SqlTypeName.Ci, ""); // no COLLATE in RETURNS TABLE
                 i = c.Tr.Match(i) + 1;
                 while (t[i].Is("AS") || t[i].Is("WITH") || t[i].U == "SCHEMABINDING") i++;
                 var stmts = new Parser(t.GetRange(0, b), c.Tr, i).All();

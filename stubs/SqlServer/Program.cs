@@ -50,9 +50,9 @@ namespace SqlServerStandIn
                 {
                     if (batch.Trim().Length == 0) continue;
                     try { eng.Batch(batch, Engine.NewVars(), sink); }
-                    catch (SqlError e)
+                    catch (Exception e)
                     {
-                        Console.Error.WriteLine($"{file}: error {e.Number}: {e.Message}\n--- in batch:\n{batch.Trim()}");
+                        Console.Error.WriteLine($"{file}: error {(e as SqlError)?.Number ?? 50000}: {(e is SqlError ? e.Message : e.ToString())}\n--- in batch:\n{batch.Trim()}");
                         return 1;
                     }
                 }
@@ -148,12 +148,14 @@ namespace SqlServerStandIn
                         w.Done(rpc ? 0xFE : 0xFD, TokenWriter.DoneError, 0, 0);
                     }
                     inRpc = false; busy = false;
+                    eng.Heal();
                     io.WriteMessage(4, w.Buf.ToArray());
                 }
             }
             catch (IOException) { }
             catch (ObjectDisposedException) { }
-            finally { eng?.Dispose(); client.Close(); }
+            catch (Exception e) { Console.Error.WriteLine(e); } // a failure ends this session, never the server
+            finally { try { eng?.Dispose(); client.Close(); } catch (Exception) { } }
         }
 
         static string Short(object v) { var s = v is byte[] b ? $"<{b.Length} bytes>" : Convert.ToString(v, CultureInfo.InvariantCulture) ?? "NULL"; return s.Length > 100 ? s.Substring(0, 100) + "..." : s; }

@@ -92,6 +92,9 @@ namespace SqlServerStandIn
     public class SqlTypeName
     {
         public string Pg, TSql; public char Kind; // s string, i integer, d date/time, b bit, n other number, x other
+        /// <summary>Stored strings compare without regard to case (SQL Server's CI collation; tsql.sql).</summary>
+        public string Collate => Kind == 's' ? Ci : "";
+        public const string Ci = " COLLATE tsql.ci";
         public static SqlTypeName Parse(List<Tok> t, ref int i, bool castContext)
         {
             var name = t[i].K == TK.QIdent ? t[i].T.ToUpperInvariant() : t[i].U; i++;
@@ -310,6 +313,7 @@ namespace SqlServerStandIn
             switch (k.U)
             {
                 case "SELECT": return Select(i, end, o, ref limit, forXml, xmlType, top, union);
+                case "CASE": return Case(i, end, o);
                 case "CURRENT_TIMESTAMP": o.Add("getdate()"); return i + 1;
                 case "CURRENT_USER": case "SYSTEM_USER": case "SESSION_USER": case "USER": o.Add("current_user"); return i + 1;
                 case "COLLATE": return i + 2;
@@ -392,9 +396,11 @@ namespace SqlServerStandIn
                 case "IIF":
                     {
                         var args = Split(open + 1, close);
-                        o.Add($"(CASE WHEN {Expr(args[0].Item1, args[0].Item2)} THEN {Expr(args[1].Item1, args[1].Item2)} ELSE {Expr(args[2].Item1, args[2].Item2)} END)");
+                        var rs = Branches(args.Skip(1).ToList());
+                        o.Add($"(CASE WHEN {Expr(args[0].Item1, args[0].Item2)} THEN {rs[0]} ELSE {rs[1]} END)");
                         return close + 1;
                     }
+                case "COALESCE": o.Add("coalesce(" + string.Join(", ", Branches(Split(open + 1, close))) + ")"); return close + 1;
                 case "DATEADD": case "DATEDIFF": case "DATEDIFF_BIG": case "DATEPART": case "DATENAME":
                     {
                         var part = t[open + 1];
@@ -406,6 +412,44 @@ namespace SqlServerStandIn
             string name = Renamed.TryGetValue(u, out var rn) ? rn : Functions.Contains(u) ? u.ToLowerInvariant() : Q(k.T);
             o.Add(name + "(" + Expr(open + 1, close) + ")");
             return close + 1;
+        }
+
+        /// <summary>CASE ... END: the results as Branches gives them.</summary>
+        int Case(int i, int end, Out o)
+        {
+            var marks = new List<int>(); int depth = 0, j = i + 1;
+            for (; j < end; j = Next(j))
+            {
+                if (t[j].Is("CASE")) depth++;
+                else if (t[j].Is("END")) { if (depth == 0) break; depth--; }
+                else if (depth == 0 && (t[j].Is("WHEN") || t[j].Is("THEN") || t[j].Is("ELSE"))) marks.Add(j);
+            }
+            if (j >= end) { o.Add("CASE"); return i + 1; }
+            marks.Add(j);
+            var results = new List<(int, int)>();
+            for (int m = 0; m + 1 < marks.Count; m++) if (t[marks[m]].Is("THEN") || t[marks[m]].Is("ELSE")) results.Add((marks[m] + 1, marks[m + 1]));
+            var rs = Branches(results);
+            var sb = new StringBuilder("CASE");
+            int p = i + 1, r = 0;
+            foreach (int m in marks)
+            {
+                string piece = p > i + 1 && (t[p - 1].Is("THEN") || t[p - 1].Is("ELSE")) ? rs[r++] : Expr(p, m);
+                if (piece.Length > 0) sb.Append(' ').Append(piece);
+                sb.Append(' ').Append(t[m].U);
+                p = m + 1;
+            }
+            o.Add(sb.ToString());
+            return j + 1;
+        }
+
+        /// <summary>Results of CASE, IIF or COALESCE. Where numbers mix with other values (a bit column, '', text),
+        /// the others are read as numbers (tsql.num), as SQL Server gives the result the number's type.</summary>
+        List<string> Branches(List<(int A, int B)> rs)
+        {
+            bool Num((int A, int B) x) => x.B - x.A == 1 && t[x.A].K == TK.Num || x.B - x.A == 2 && t[x.A].IsOp("-") && t[x.A + 1].K == TK.Num;
+            bool Plain((int A, int B) x) => Num(x) || x.B - x.A == 1 && t[x.A].Is("NULL");
+            bool wrap = rs.Any(Num) && rs.Any(x => !Plain(x));
+            return rs.Select(x => wrap && !Plain(x) ? $"tsql.num({Expr(x.A, x.B)})" : Expr(x.A, x.B)).ToList();
         }
 
         static bool EndsValue(Tok k) => k.K == TK.Str || k.K == TK.Num || k.K == TK.Var || k.K == TK.QIdent || k.K == TK.Bin
@@ -563,7 +607,7 @@ namespace SqlServerStandIn
             into.Add(t[a]);
             int i = a + 1;
             var ty = SqlTypeName.Parse(t, ref i, false);
-            into.Add(new Tok(TK.Raw, ty.Pg));
+            into.Add(new Tok(TK.Raw, ty.Pg + ty.Collate));
             into.AddRange(DdlFilter(t, i, b));
             return ty;
         }

@@ -20,7 +20,7 @@ port=${SQLSTUB_PORT:-1433}
 pgport=${SQLSTUB_PGPORT:-55432}
 pgbin=/usr/lib/postgresql/15/bin
 pgdir=$state/pg
-dll=$here/bin/Release/net10.0/SqlServer.dll
+dll=$state/sqlserver-bin/bin/SqlServer/release/SqlServer.dll
 export SQLSTUB_PG="Host=127.0.0.1;Port=$pgport;Username=postgres"
 export SQLSTUB_BACKUP_DIR=$state/backup PG_DUMP=$pgbin/pg_dump
 mkdir -p "$state"
@@ -46,7 +46,8 @@ if ! as_pg "$pgbin/pg_ctl" -D "$pgdir/data" status >/dev/null 2>&1; then
 fi
 
 # the stand-in
-out=$(dotnet build "$here/SqlServer.csproj" -c Release -nologo -v:q -clp:ErrorsOnly 2>&1) || { echo "$out" >&2; exit 1; }
+# built into the state folder, so that a build elsewhere never replaces the files of a running stand-in
+out=$(dotnet build "$here/SqlServer.csproj" -c Release -nologo -v:q -clp:ErrorsOnly --artifacts-path "$state/sqlserver-bin" 2>&1) || { echo "$out" >&2; exit 1; }
 
 if [ "${1:-}" = --init ]; then
   if "$pgbin/psql" -h 127.0.0.1 -p "$pgport" -U postgres -d postgres -Atc \

@@ -9,6 +9,10 @@ CREATE TABLE IF NOT EXISTS tsql.cols (tbl text NOT NULL, col text NOT NULL, spel
 ;;
 CREATE TABLE IF NOT EXISTS tsql.procs (name text PRIMARY KEY, spelling text, params text, body text)
 ;;
+-- the collation of the string columns the stand-in creates: SQL Server's CI_AS (=, GROUP BY, DISTINCT, UNION and
+-- keys without regard to case). PostgreSQL can't search substrings in it: the functions below use "default" there.
+CREATE COLLATION IF NOT EXISTS tsql.ci (provider = icu, locale = 'und-u-ks-level2', deterministic = false)
+;;
 CREATE OR REPLACE FUNCTION tsql.mkop(op text, l text, r text, fn text) RETURNS void LANGUAGE plpgsql
 SET search_path = pg_catalog AS $$
 BEGIN
@@ -53,7 +57,8 @@ BEGIN
 END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.t_like(text, text) RETURNS boolean LANGUAGE sql IMMUTABLE AS
-$$ SELECT CASE WHEN strpos($2, '[') = 0 THEN $1 ILIKE $2 ESCAPE '' ELSE $1 ~* tsql.like_re($2) END $$
+$$ SELECT CASE WHEN strpos($2 COLLATE "default", '[') = 0 THEN $1 COLLATE "default" ILIKE $2 ESCAPE ''
+              ELSE $1 COLLATE "default" ~* tsql.like_re($2 COLLATE "default") END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.t_nlike(text, text) RETURNS boolean LANGUAGE sql IMMUTABLE AS
 $$ SELECT NOT tsql.t_like($1, $2) $$
@@ -131,7 +136,12 @@ CREATE OR REPLACE FUNCTION tsql.n_nlike(numeric, text) RETURNS boolean LANGUAGE 
 ;;
 CREATE OR REPLACE FUNCTION tsql.nn_like(numeric, numeric) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT tsql.t_like($1::text, $2::text) $$
 ;;
+CREATE OR REPLACE FUNCTION tsql.tn_like(text, numeric) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT tsql.t_like($1, $2::text) $$
+;;
+CREATE OR REPLACE FUNCTION tsql.tn_nlike(text, numeric) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT tsql.t_nlike($1, $2::text) $$
+;;
 SELECT tsql.mkop('~~', 'numeric', 'text', 'tsql.n_like'), tsql.mkop('!~~', 'numeric', 'text', 'tsql.n_nlike'),
+       tsql.mkop('~~', 'text', 'numeric', 'tsql.tn_like'), tsql.mkop('!~~', 'text', 'numeric', 'tsql.tn_nlike'),
        tsql.mkop('~~', 'numeric', 'numeric', 'tsql.nn_like')
 ;;
 SELECT tsql.mkop('=', 'boolean', 'integer', 'tsql.bi_eq'), tsql.mkop('<>', 'boolean', 'integer', 'tsql.bi_ne'),
@@ -213,6 +223,19 @@ CREATE OR REPLACE FUNCTION tsql.isnull(text, text) RETURNS text LANGUAGE sql IMM
 ;;
 CREATE OR REPLACE FUNCTION tsql.isnull(boolean, integer) RETURNS boolean LANGUAGE sql IMMUTABLE AS $$ SELECT coalesce($1, $2 <> 0) $$
 ;;
+-- a number where CASE, IIF or COALESCE mix numbers with other values (bit 1/0, '' 0, text read as a number)
+CREATE OR REPLACE FUNCTION tsql.num(boolean) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT $1::integer $$
+;;
+CREATE OR REPLACE FUNCTION tsql.num(text) RETURNS numeric LANGUAGE sql IMMUTABLE AS $$ SELECT tsql.tonum($1) $$
+;;
+DO $$
+DECLARE t text;
+BEGIN
+  FOREACH t IN ARRAY ARRAY['smallint', 'integer', 'bigint', 'numeric', 'real', 'double precision'] LOOP
+    EXECUTE format('CREATE OR REPLACE FUNCTION tsql.num(%s) RETURNS %s LANGUAGE sql IMMUTABLE AS $f$ SELECT $1 $f$', t, t);
+  END LOOP;
+END $$
+;;
 CREATE OR REPLACE FUNCTION tsql.getdate() RETURNS timestamp LANGUAGE sql VOLATILE AS
 $$ SELECT clock_timestamp()::timestamp(3) $$
 ;;
@@ -228,16 +251,16 @@ CREATE OR REPLACE FUNCTION tsql.datalength(text) RETURNS integer LANGUAGE sql IM
 CREATE OR REPLACE FUNCTION tsql.datalength(bytea) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT octet_length($1) $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.charindex(text, text, integer DEFAULT 1) RETURNS integer LANGUAGE sql IMMUTABLE AS
-$$ SELECT CASE WHEN strpos(lower(substr($2, greatest($3, 1))), lower($1)) = 0 THEN 0
-              ELSE strpos(lower(substr($2, greatest($3, 1))), lower($1)) + greatest($3, 1) - 1 END $$
+$$ SELECT CASE WHEN strpos(lower(substr($2 COLLATE "default", greatest($3, 1))), lower($1)) = 0 THEN 0
+              ELSE strpos(lower(substr($2 COLLATE "default", greatest($3, 1))), lower($1)) + greatest($3, 1) - 1 END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.stuff(text, integer, integer, text) RETURNS text LANGUAGE sql IMMUTABLE AS
 $$ SELECT CASE WHEN $2 < 1 OR $2 > length($1) OR $3 < 0 THEN NULL
               ELSE overlay($1 placing coalesce($4, '') from $2 for $3) END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.parsename(text, integer) RETURNS text LANGUAGE sql IMMUTABLE AS
-$$ SELECT CASE WHEN cardinality(string_to_array($1, '.')) > 4 THEN NULL
-              ELSE (string_to_array($1, '.'))[cardinality(string_to_array($1, '.')) - $2 + 1] END $$
+$$ SELECT CASE WHEN cardinality(string_to_array($1 COLLATE "default", '.')) > 4 THEN NULL
+              ELSE (string_to_array($1 COLLATE "default", '.'))[cardinality(string_to_array($1 COLLATE "default", '.')) - $2 + 1] END $$
 ;;
 -- string functions given a number read it as text
 CREATE OR REPLACE FUNCTION tsql.parsename(numeric, integer) RETURNS text LANGUAGE sql IMMUTABLE AS $$ SELECT tsql.parsename($1::text, $2) $$
@@ -251,6 +274,11 @@ CREATE OR REPLACE FUNCTION tsql.ltrim(numeric) RETURNS text LANGUAGE sql IMMUTAB
 CREATE OR REPLACE FUNCTION tsql.rtrim(numeric) RETURNS text LANGUAGE sql IMMUTABLE AS $$ SELECT $1::text $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.substring(numeric, integer, integer) RETURNS text LANGUAGE sql IMMUTABLE AS $$ SELECT substring($1::text, $2, $3) $$
+;;
+-- REPLACE finds the text without regard to case
+CREATE OR REPLACE FUNCTION tsql.replace(text, text, text) RETURNS text LANGUAGE sql IMMUTABLE AS
+$$ SELECT CASE WHEN $2 OPERATOR(pg_catalog.=) '' THEN $1 ELSE regexp_replace($1 COLLATE "default",
+     regexp_replace($2 COLLATE "default", '([.^$*+?(){}|\[\]\\])', '\\\1', 'g'), pg_catalog.replace($3 COLLATE "default", '\', '\\'), 'gi') END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.replace(numeric, text, text) RETURNS text LANGUAGE sql IMMUTABLE AS $$ SELECT replace($1::text, $2, $3) $$
 ;;
@@ -267,7 +295,7 @@ CREATE OR REPLACE FUNCTION tsql.round(numeric, integer, integer) RETURNS numeric
 $$ SELECT CASE WHEN $3 = 0 THEN round($1, $2) ELSE trunc($1, $2) END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.isnumeric(text) RETURNS integer LANGUAGE sql IMMUTABLE AS
-$$ SELECT CASE WHEN $1 ~ '^\s*[-+]?([0-9]+\.?[0-9]*|\.[0-9]+)([eE][-+]?[0-9]+)?\s*$' THEN 1 ELSE 0 END $$
+$$ SELECT CASE WHEN $1 COLLATE "default" ~ '^\s*[-+]?([0-9]+\.?[0-9]*|\.[0-9]+)([eE][-+]?[0-9]+)?\s*$' THEN 1 ELSE 0 END $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.isdate(text) RETURNS integer LANGUAGE plpgsql STABLE AS
 $$ BEGIN PERFORM $1::timestamp; RETURN 1; EXCEPTION WHEN others THEN RETURN 0; END $$
@@ -308,7 +336,7 @@ CREATE OR REPLACE FUNCTION tsql.db_name() RETURNS text LANGUAGE sql STABLE AS $$
 CREATE OR REPLACE FUNCTION tsql.newid() RETURNS uuid LANGUAGE sql VOLATILE AS $$ SELECT gen_random_uuid() $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.xmlesc(text) RETURNS text LANGUAGE sql IMMUTABLE AS
-$$ SELECT replace(replace(replace($1, '&', '&amp;'), '<', '&lt;'), '>', '&gt;') $$
+$$ SELECT pg_catalog.replace(pg_catalog.replace(pg_catalog.replace($1 COLLATE "default", '&', '&amp;'), '<', '&lt;'), '>', '&gt;') $$
 ;;
 -- dates: DATEADD, DATEDIFF, DATEPART, DATENAME, YEAR, MONTH, DAY, EOMONTH
 CREATE OR REPLACE FUNCTION tsql.dpart(text) RETURNS text LANGUAGE sql IMMUTABLE AS
