@@ -45,9 +45,19 @@ if ! as_pg "$pgbin/pg_ctl" -D "$pgdir/data" status >/dev/null 2>&1; then
     -o "-p $pgport -k $pgdir -c listen_addresses=127.0.0.1 -c synchronous_commit=off" start >/dev/null
 fi
 
-# the stand-in
-# built into the state folder, so that a build elsewhere never replaces the files of a running stand-in
-out=$(dotnet build "$here/SqlServer.csproj" -c Release -nologo -v:q -clp:ErrorsOnly --artifacts-path "$state/sqlserver-bin" 2>&1) || { echo "$out" >&2; exit 1; }
+# the stand-in, built into the state folder: the server and the loader each into their own, so that a
+# build never replaces the files of a running stand-in
+up() { (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; }
+build() {
+  local out
+  out=$(dotnet build "$here/SqlServer.csproj" -c Release -nologo -v:q -clp:ErrorsOnly --artifacts-path "$1" 2>&1) || { echo "$out" >&2; exit 1; }
+}
+if [ "${1:-}" = --init ] || [ "${1:-}" = --load ]; then
+  build "$state/sqlserver-tool"
+  dll=$state/sqlserver-tool/bin/SqlServer/release/SqlServer.dll
+elif ! up; then
+  build "$state/sqlserver-bin"
+fi
 
 if [ "${1:-}" = --init ]; then
   if "$pgbin/psql" -h 127.0.0.1 -p "$pgport" -U postgres -d postgres -Atc \
@@ -61,7 +71,6 @@ if [ "${1:-}" = --load ]; then
   exec dotnet "$dll" --load "$@"
 fi
 
-up() { (exec 3<>"/dev/tcp/127.0.0.1/$port") 2>/dev/null; }
 if ! up; then
   nohup dotnet "$dll" --port "$port" >>"$state/sqlserver.log" 2>&1 &
   echo $! >"$state/sqlserver.pid"
