@@ -20,10 +20,10 @@ INSERT INTO EMPRESA (CompanyID, TaxRegistrationNumber, TaxAccountingBasis, Compa
     BuildingNumber, StreetName, AddressDetail, City, PostalCode, Region, Country, FiscalYear, StartDate,
     EndDate, CurrencyCode, DateCreated, TaxEntity, HeaderComment, Telephone, Fax, Email, Website,
     AuditFileVersion, HashControl, FAZ_RETENCAO, IdSepa)
-VALUES ('123456789', '123456789', 'F', 'Empresa de Demonstração, Lda', 'Rua Principal, 1',
+VALUES ('999999990', '999999990', 'F', 'Empresa de Demonstração, Lda', 'Rua Principal, 1',
     '1', 'Rua Principal', 'Rua Principal, 1', 'Lisboa', '1000-001', 'Lisboa', 'PT', '2024', '2024-01-01',
     '2024-12-31', 'EUR', '2024-01-01', 'Global', NULL, '210000000', NULL, 'geral@localhost', NULL,
-    '1.04_01', '1', 0, 'PT00ZZZ123456789')
+    '1.04_01', '1', 0, 'PT11ZZZ999999990')
 GO
 
 -- One row per company name (Funcoes_Partilhadas.Verifica_Empresa gives EMPRESA.CompanyName);
@@ -31,9 +31,14 @@ GO
 INSERT INTO IMAGEMEMPRESA (Empresa, Logotipo, ImagemDoc) VALUES ('Empresa de Demonstração, Lda', NULL, NULL)
 GO
 
--- Settings. Mail and service addresses point at this machine; report and product-image folders
--- are relative to the program folder; backups go to /tmp/ (server and client are one machine).
--- Options off unless the code needs them on. DTA, DTV and DTI (licence dates) are left NULL.
+-- Settings. Mail, update and tax-authority settings name the services scripts/services.sh starts
+-- on this machine (smtp.brisavio.example:25, updates.brisavio.example:8080 with user brirobex,
+-- the AT sub-user 999999990/1 and the certificate password of stubs/AtWebServices/certs).
+-- BD_updatePassword is SimpleCrypt("atualizacoes"), as Principal decodes it. Report and
+-- product-image folders are relative to the program folder; backups and the accounting export go
+-- to /tmp/ (server and client are one machine). Options off unless the code needs them on
+-- (Actualiza_Automatico 0: Principal reads a missing value as False). DTA, DTV and DTI (licence
+-- dates) are left NULL.
 INSERT INTO CONFIGURACOES (
     Usar_Planning, Usar_Agravamentos, AgrDimensionaisMin, Ins_Abrev_Docs, Ins_Ano_Docs, Var_Peso_Vidro,
     Vd_Duplo_Preco_Base, AllowZcut, Forca_Vertical, Forca_Horizontal, Horizontal_Vertical, Mostra_Medidas,
@@ -48,7 +53,7 @@ INSERT INTO CONFIGURACOES (
     SMTP, SmtpPort, SmtpSsl, FROMEMAIL, USERNAME, USERPASS, BccEmail, EMAILNOTIFICAR, EMAILNOTIFICARSEPA,
     BD_updateServer, BD_updateFileName, BD_changesFileName, BD_updateUserName, BD_updatePassword,
     CobrancasDiarias, CobrancasSemanais, Pasta_Emails_Enviados, RincaoTotal, Actualiza_Optiview, MoedaSec,
-    CGUIAS_ON, PBACKUP, PBACKUPLOCAL)
+    CGUIAS_ON, PBACKUP, PBACKUPLOCAL, PWDCertPFX, SubUserAT, SubUserATpwd, ContPath)
 VALUES (
     0, 0, 0, 1, 1, 0,
     0, 0, 0, 0, 0, 0,
@@ -60,10 +65,11 @@ VALUES (
     0, 0, 0, 0, 0, 0, 0,
     N'ãòåäéôï', N'äåóâìïñõåáò', 0, 0, N'ãïîæó', N'åäéôáò',
     0, 0, 0, 0, 0,
-    '127.0.0.1', 25, 0, 'brirobex@localhost', '', '', NULL, 'admin@localhost', 'admin@localhost',
-    '127.0.0.1', 'http://127.0.0.1/UPDATES/update.txt', 'http://127.0.0.1/UPDATES/changes.txt', '', '',
+    'smtp.brisavio.example', 25, 0, 'brirobex@localhost', '', '', NULL, 'admin@localhost', 'admin@localhost',
+    'updates.brisavio.example', 'http://updates.brisavio.example:8080/UPDATES/brirobex.txt',
+    'http://updates.brisavio.example:8080/UPDATES/alteracoes.txt', 'brirobex', N'áôõáìéúáãïåó',
     0, 0, 'Emails', 0, 0, 'EUR',
-    0, '/tmp/', '/tmp/')
+    0, '/tmp/', '/tmp/', 'brirobex', '999999990/1', 'brirobex-at', '/tmp/')
 GO
 
 INSERT INTO DELETEPASS (DELPASS) VALUES (N'áðáçáò')
@@ -98,41 +104,45 @@ GO
 
 -- Document types. Rows are inserted in Codigo order so that Codigo_Auto = Codigo (the code opens
 -- TiposDocumentosTable by key with the Tipo_Doc number). TmpAbrv prefixes the temporary code of a
--- document not yet issued.
+-- document not yet issued. Numbers and names as the code treats them (Documentos.2
+-- Actualiza_CodOrigem, Tree_Export_Doc.9, AtQrCode.7, DocumentosController.4): 1-13, 19, 26, 28,
+-- 30, 32-36 are customer documents, 14-18, 20-25, 27, 31 supplier documents; 13 and 24 are the
+-- simplified invoices (customer / supplier) that issuing may turn into 1 / 14; 17 and 18 the
+-- supplier debit and credit notes; 26 / 27 receipts and supplier payments; 37-43 stock notes.
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (1, 'Fatura', 'FT', 'TFT', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (2, 'Fatura Pró-forma', 'PF', 'TPF', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (3, 'Ordem de Produção', 'OP', 'TOP', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (2, 'Recibo', 'REC', 'TREC', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (3, 'Ordem de Produção Automática', 'OP', 'TOP', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (4, 'Ordem de Produção Manual', 'OPM', 'TOPM', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (5, 'Ordem de Produção NC', 'OPNC', 'TOPNC', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (6, 'Ordem de Produção Montagem', 'OPMT', 'TOPMT', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (5, 'Ordem de Produção Não Conforme', 'OPNC', 'TOPNC', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (6, 'Requisição Interna', 'OPMT', 'TOPMT', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (7, 'Guia de Remessa', 'GR', 'TGR', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (8, 'Guia de Transporte', 'GT', 'TGT', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (9, 'Guia de Transporte (Outros)', 'GTO', 'TGTO', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (9, 'Guia de Transporte de Obra', 'GTO', 'TGTO', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (10, 'Nota de Débito', 'ND', 'TND', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (11, 'Nota de Crédito', 'NC', 'TNC', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (12, 'Orçamento', 'ORC', 'TORC', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (13, 'Fatura Simplificada', 'FS', 'TFS', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (14, 'Fatura de Fornecedor', 'FTF', 'TFTF', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (15, 'Guia de Transporte de Fornecedor', 'GTF', 'TGTF', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (15, 'Guia de Movimentação', 'GA', 'TGA', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (16, 'Guia de Remessa de Fornecedor', 'GRF', 'TGRF', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (17, 'Nota de Débito de Fornecedor', 'NDF', 'TNDF', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (18, 'Nota de Crédito de Fornecedor', 'NCF', 'TNCF', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (19, 'Devolução de Cliente', 'DC', 'TDC', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (20, 'Devolução a Fornecedor', 'DF', 'TDF', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (21, 'Empréstimo de Fornecedor', 'EP', 'TEP', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (22, 'Depósito de Fornecedor', 'DP', 'TDP', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (23, 'Encomenda a Fornecedor', 'ENC', 'TENC', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (24, 'Orçamento de Fornecedor', 'ORF', 'TORF', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (25, 'Encomenda de Cliente', 'ECL', 'TECL', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (19, 'Guia de Devolução de Cliente', 'DC', 'TDC', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (20, 'Guia de Devolução a Fornecedor', 'DF', 'TDF', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (21, 'Guia de Empréstimo de Fornecedor', 'EP', 'TEP', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (22, 'Guia de Transporte de Fornecedor', 'DP', 'TDP', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (23, 'Guia de Encomenda a Fornecedor', 'ENC', 'TENC', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (24, 'Fatura Simplificada de Fornecedor', 'FSF', 'TFSF', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (25, 'Não Conformidade', 'NCO', 'TNCO', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (26, 'Recibo', 'RG', 'TRG', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (27, 'Pagamento a Fornecedor', 'PGF', 'TPGF', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (28, 'Nota de Crédito de Adiantamento', 'NCA', 'TNCA', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (28, 'Nota de Crédito BCP', 'NTB', 'TNTB', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (29, 'Documento Interno', 'DI', 'TDI', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (30, 'Fatura Simplificada (Offline)', 'FSO', 'TFSO', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (31, 'Orçamento (Offline)', 'ORO', 'TORO', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (32, 'Orçamento Simplificado', 'ORS', 'TORS', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (33, 'Fatura (2)', 'FT2', 'TFT2', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (34, 'Nota de Crédito (2)', 'NC2', 'TNC2', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (33, 'Fatura de Adiantamento', 'FTA', 'TFTA', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (34, 'Nota de Crédito de Adiantamento', 'NCA', 'TNCA', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (35, 'Fatura-Recibo', 'FR', 'TFR', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (36, 'Nota de Crédito de Adiantamento (2)', 'NCA2', 'TNCA2', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (37, 'Nota de Entrada de Stock', 'NES', 'TNES', 1, 1)
@@ -144,7 +154,8 @@ INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador,
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (43, 'Nota de Stock', 'NST', 'TNST', 1, 1)
 GO
 
--- One series, valid and default, with a line (counter from 1) for every document type.
+-- One series, valid and default, with a line (counter from 1) for every document type (2, 28, 30
+-- and 31 inactive, as FrmSerial keeps them).
 -- The AT validation codes are local placeholders until the series is communicated (FrmSerial).
 INSERT INTO Serial (Code, Description, Type, Period, BeginDate, EndDate, ATCode, IsImport, IsBoxVAT,
     IsDefault, IsActive, IsDeleted, CreatedAt, CreatedBy)
@@ -159,7 +170,8 @@ SELECT td.Abreviatura + '@A', s.ID, s.Code, td.Codigo, td.Abreviatura,
         WHEN 15 THEN 'GA' WHEN 12 THEN 'OR' WHEN 3 THEN 'NE' WHEN 4 THEN 'NE' WHEN 9 THEN 'FO'
         WHEN 26 THEN 'RG' ELSE NULL END,
     'AAAA' + RIGHT('0000' + CAST(td.Codigo AS varchar(4)), 4),
-    1, 1, 1, 1, 0, GETDATE(), 'admin'
+    1, 1, CASE WHEN td.Codigo IN (2, 28, 30, 31) THEN 0 ELSE 1 END, CASE WHEN td.Codigo IN (2, 28, 30, 31) THEN 0 ELSE 1 END,
+    0, GETDATE(), 'admin'
 FROM TIPOS_DOCUMENTOS td CROSS JOIN Serial s
 WHERE s.Code = 'A'
 GO

@@ -386,7 +386,7 @@ CREATE TABLE TIPOS_CLIENTE (
 GO
 
 CREATE TABLE TIPOS_DESCONTOS (
-    Codigo      int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo      int NOT NULL PRIMARY KEY,
     Descricao   varchar(50) NULL
 )
 GO
@@ -443,6 +443,30 @@ GO
 CREATE TABLE FABRICANTES_MAQUINAS (
     Codigo_Auto bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
     Descricao   varchar(100) NOT NULL
+)
+GO
+
+-- Machines and production lines. Only the TableAdapterManager names these (no code reads their
+-- columns). MAQUINAS.Fabricante = FABRICANTES_MAQUINAS.Codigo_Auto, LINHA_MAQUINAS.Codigo =
+-- MAQUINAS.Codigo_Auto.
+CREATE TABLE MAQUINAS (
+    Codigo_Auto bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Descricao   varchar(100) NULL,
+    Fabricante  bigint NULL
+)
+GO
+
+CREATE TABLE LINHA_MAQUINAS (
+    Codigo_Auto bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo      bigint NULL,
+    Descricao   varchar(100) NULL
+)
+GO
+
+-- SNC chart of accounts (accounting link); only the TableAdapterManager names it.
+CREATE TABLE CONTAS_SNC (
+    Conta       varchar(20)  NOT NULL PRIMARY KEY,
+    Descricao   varchar(150) NULL
 )
 GO
 
@@ -661,6 +685,15 @@ CREATE TABLE DESCONTOS_SUBCATEGORIA (
 )
 GO
 
+-- Discounts of a customer per work (CodWork); only the TableAdapterManager names it.
+CREATE TABLE DESCONTOS_CLIENTES_WORKS (
+    ID              bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodCliente      varchar(10) NULL,
+    CodWork         varchar(50) NULL,
+    Desconto        decimal(18,2) NULL
+)
+GO
+
 -- Transformations (ListaDePrecos): Transform_CB.TipoTR = Tipos_Transform.Codigo.
 CREATE TABLE TIPOS_TRANSFORM (
     Codigo      varchar(20) NOT NULL PRIMARY KEY,
@@ -677,6 +710,15 @@ CREATE TABLE TRANSFORM_CB (
 )
 GO
 
+-- Values of a transformation (ListaDePrecos grid: Descricao, Valor); CodigoCB = TRANSFORM_CB.CodigoCB.
+CREATE TABLE TRANSFORM_LN (
+    Codigo_Auto int IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    CodigoCB    int NULL,
+    Descricao   varchar(100) NULL,
+    Valor       decimal(18,3) NULL
+)
+GO
+
 -- Stock movements typed in by hand (EntradaStocks).
 CREATE TABLE LANCASTOCKS (
     ID          bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
@@ -685,6 +727,24 @@ CREATE TABLE LANCASTOCKS (
     Quantidade  decimal(18,3) NULL,
     CodProduto  varchar(50)  NULL,
     Artigo      varchar(100) NULL
+)
+GO
+
+-- Lots being put together (only the TableAdapterManager names these); LOTES_TEMP_LN.Codigo =
+-- LOTES_TEMP_CB.Codigo_Auto.
+CREATE TABLE LOTES_TEMP_CB (
+    Codigo_Auto bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo      varchar(50) NULL,
+    Utilizador  varchar(50) NULL
+)
+GO
+
+CREATE TABLE LOTES_TEMP_LN (
+    Codigo_Auto bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo      bigint NULL,
+    Cod_Lote    varchar(50) NULL,
+    Cod_Prod    varchar(50) NULL,
+    Quantidade  decimal(18,3) NULL
 )
 GO
 
@@ -1046,7 +1106,7 @@ CREATE TABLE Serial (
     Period      int NULL,
     BeginDate   datetime NULL,
     EndDate     datetime NULL,
-    ATCode      varchar(20)  NULL,
+    ATCode      varchar(35)  NULL,
     IsImport    bit NULL,
     IsBoxVAT    bit NULL,
     IsDefault   bit NULL,
@@ -1069,7 +1129,7 @@ CREATE TABLE SerialDocType (
     DocTypeID           int NULL,
     DocTypeCode         varchar(10) NULL,
     ATDocTypeCode       varchar(10) NULL,
-    ATCode              varchar(20) NULL,
+    ATCode              varchar(35) NULL,
     Start               int NULL,
     Counter             int NULL,
     CounterUpdatedAt    datetime NULL,
@@ -1396,6 +1456,14 @@ CREATE TABLE DOCUMENTO_LN (
     RIsencaoCode      varchar(4) NULL,
     CodNC             varchar(max) NULL,
     CodNTB            varchar(max) NULL
+)
+GO
+
+-- Child rows of a document header in the DataSet (relation FK__DOCUMENTO_B_Codigo);
+-- Codigo = DOCUMENTO_CB.Codigo_Auto.
+CREATE TABLE DOCUMENTO_B (
+    Codigo_Auto bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo      bigint NULL
 )
 GO
 
@@ -1838,6 +1906,80 @@ CREATE TABLE DOCUMENTO_WORK_LN_3 (
 )
 GO
 
+-- Manual production orders (Ordem_Prod_Man; its TableAdapters write every column, so the flags
+-- take NULL). ORDEM_PROD_MAN_LN.Codigo = ORDEM_PROD_MAN_CB.Codigo_Auto.
+CREATE TABLE ORDEM_PROD_MAN_CB (
+    Codigo_Auto     bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo          varchar(50)  NULL,
+    Cod_Cliente     varchar(10)  NULL,
+    Nome_Cliente    varchar(150) NULL,
+    Requisicao      varchar(100) NULL,
+    Data_Pedido     datetime NULL,
+    Data_Entrega    datetime NULL,
+    N_Linhas        int NULL,
+    Area_Total      decimal(18,3) NULL,
+    Peso_Total      decimal(18,3) NULL,
+    Total_PC        decimal(18,3) NULL,
+    Total_VD        decimal(18,3) NULL,
+    Executing       bit NULL,
+    Pronto          bit NULL,
+    OPrinted        bit NULL,
+    CBarras         varchar(50)  NULL,
+    Observacoes     varchar(max) NULL,
+    Modificado      varchar(50)  NULL
+)
+GO
+
+CREATE TABLE ORDEM_PROD_MAN_LN (
+    Codigo_Auto         bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo              bigint NULL,
+    Cod_Prod            varchar(50)  NULL,
+    Cod_Chapa           varchar(50)  NULL,
+    Descricao           varchar(250) NULL,
+    TpProd              varchar(10)  NULL,
+    CBarras             varchar(50)  NULL,
+    CodWork             varchar(50)  NULL,
+    Quantidade          decimal(18,3) NULL,
+    Quant_Desc          decimal(18,3) NULL,
+    Largura             decimal(18,3) NULL,
+    Altura              decimal(18,3) NULL,
+    Area                decimal(18,3) NULL,
+    Area_Unit           decimal(18,3) NULL,
+    Peso_Unit           decimal(18,3) NULL,
+    Peso_TL             decimal(18,3) NULL,
+    ArestaMM            decimal(18,3) NULL,
+    NArestasAlt         int NULL,
+    NArestasLarg        int NULL,
+    Executing           bit NULL,
+    Pronto              bit NULL,
+    Stock_Descontado    bit NULL,
+    Notas               varchar(500) NULL
+)
+GO
+
+-- Production work of a manual order and of its lines, as DOCUMENTO_WORK_CB / _LN are for a
+-- document (Codigo = ORDEM_PROD_MAN_CB.Codigo_Auto; CodLinhaOrdem = ORDEM_PROD_MAN_LN.Codigo_Auto).
+CREATE TABLE ORDEM_WORK_MAN_CB (
+    Codigo_Auto     bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo          bigint NULL,
+    CodOrdem        varchar(50) NULL,
+    Executing       bit NULL,
+    Pronto          bit NULL
+)
+GO
+
+CREATE TABLE ORDEM_WORK_MAN_LN (
+    Codigo_Auto     bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
+    Codigo          bigint NULL,
+    CodLinhaOrdem   bigint NULL,
+    CodWork         varchar(50)  NULL,
+    Descricao       varchar(250) NULL,
+    Quantidade      decimal(18,3) NULL,
+    Executing       bit NULL,
+    Pronto          bit NULL
+)
+GO
+
 ------------------------------------------------------------------------------------------------
 -- Receipts and payments
 ------------------------------------------------------------------------------------------------
@@ -1871,12 +2013,12 @@ CREATE TABLE PAGAMENTO_AUTO_CLI_CB (
     PgPConta                bit NULL,
     ExportCont              bit NULL,
     Documentos              varchar(max) NULL,
-    Modificado              varchar(50)  NULL,
+    Modificado              varchar(100) NULL,
     Literal                 varchar(250) NULL,
     Multibanco              bit NULL,
     Criado                  varchar(150) NULL,
     Cod_Cliente             varchar(10)  NULL,
-    Cod_Letra               varchar(50)  NULL,
+    Cod_Letra               varchar(600) NULL,
     NaoReconciliado         decimal(18,3) NULL,
     Depositado              bit NULL,
     PaymentStatus           varchar(1)   NULL DEFAULT 'N',
@@ -1955,11 +2097,11 @@ CREATE TABLE PAGAMENTO_AUTO_FORN_CB (
     PgPConta                bit NULL,
     ExportCont              bit NULL,
     Documentos              varchar(max) NULL,
-    Modificado              varchar(50)  NULL,
+    Modificado              varchar(100) NULL,
     Literal                 varchar(250) NULL,
     Multibanco              bit NULL,
     Criado                  varchar(150) NULL,
-    Cod_Letra               varchar(50)  NULL,
+    Cod_Letra               varchar(600) NULL,
     NaoReconciliado         decimal(18,3) NULL,
     Cod_Fornecedor          varchar(10)  NULL,
     PaymentStatus           varchar(1)   NULL DEFAULT 'N',
@@ -2539,6 +2681,11 @@ GO
 ------------------------------------------------------------------------------------------------
 -- Views, functions and procedures the code reads
 ------------------------------------------------------------------------------------------------
+
+-- The DataSet's second table over EMPRESA (EMPRESA1TableAdapter reads SELECT * FROM EMPRESA1).
+CREATE VIEW EMPRESA1 AS
+SELECT * FROM EMPRESA
+GO
 
 -- Customer current account: documents that still owe, one row each (Controlo_Deb_ClientesNEW,
 -- ClientesList, MenuPrincipal's debt e-mails, ListaClientesVendedor). Debit documents: 1 FT,

@@ -644,7 +644,7 @@ Partial Public Class BrirobexDataset
     Public Class CATEGORIASDataTable
         Inherits TypedTable
         Public Sub New()
-            MyBase.New("CATEGORIAS", "Cod_Categoria:s* Descricao:s")
+            MyBase.New("CATEGORIAS", "Cod_Categoria:i+ Descricao:s")
         End Sub
     End Class
 

@@ -82,8 +82,11 @@ namespace FastReport
         /// <summary>Reads a report layout (.frx); a missing file throws FileNotFoundException.</summary>
         public void Load(string fileName)
         {
-            if (!File.Exists(fileName)) throw new FileNotFoundException("Could not find file '" + fileName + "'.", fileName);
-            var doc = XDocument.Load(fileName);
+            // The full path lets Mono's MONO_IOMAP map the program's backslash paths.
+            var path = Path.GetFullPath(fileName);
+            if (!File.Exists(path)) throw new FileNotFoundException("Could not find file '" + fileName + "'.", fileName);
+            XDocument doc;
+            using (var stream = File.OpenRead(path)) doc = XDocument.Load(stream);
             if (doc.Root == null || doc.Root.Name.LocalName != "Report") throw new FormatException(fileName + " is not a report file.");
             Clear();
             FileName = fileName;

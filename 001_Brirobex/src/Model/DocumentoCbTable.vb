@@ -21,8 +21,8 @@ Namespace Model
             OrcamentoSimplificado = 13
             FaturaFornecedor = 14
             FaturaSimplificadaOffline = 14
-            NotaCreditoFornecedor = 17
-            NotaDebitoFornecedor = 18
+            NotaCreditoFornecedor = 18
+            NotaDebitoFornecedor = 17
             OrcamentoOffline = 24
             ReciboCliente = 26
             ReciboFornecedor = 27
