@@ -184,7 +184,7 @@ Partial Public Class Documentos
                 Return False
             End If
 
-        ElseIf Me.Tipo_DocTextBox.Text = "3" And Me.ChkExecuting.Checked = True Or Me.ChkPronto.Checked = True Then
+        ElseIf Me.Tipo_DocTextBox.Text = "3" And (Me.ChkExecuting.Checked = True Or Me.ChkPronto.Checked = True) Then
             If Not IsNumeric(codeNumeric) Then
                 _modelContext.RollbackTransaction()
                 MessageBox.Show("Erro ao obter o ID do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -116,6 +116,10 @@ Partial Public Class Documentos
             For Each b As Binding In c.DataBindings
                 Dim ligacao As Binding = b
                 b.DataSourceUpdateMode = DataSourceUpdateMode.OnPropertyChanged
+                If TypeOf c Is CheckBox AndAlso b.PropertyName = "CheckState" Then
+                    AddHandler CType(c, CheckBox).CheckStateChanged, Sub(s As Object, ev As EventArgs) ligacao.WriteValue()
+                    AddHandler CType(c, CheckBox).CheckedChanged, Sub(s As Object, ev As EventArgs) ligacao.WriteValue()
+                End If
                 AddHandler b.Format, Sub(s As Object, ev As ConvertEventArgs)
                                          If ev.Value Is Nothing OrElse IsDBNull(ev.Value) Then
                                              If ev.DesiredType Is GetType(String) Then
@@ -242,10 +246,18 @@ Partial Public Class Documentos
         Painel_DocCB.Visible = False
     End Sub
 
-    ''' <summary>A new row starts with every flag (bit column) cleared: not issued, not exported, not ready...</summary>
+    ''' <summary>
+    ''' A new row starts as the database's defaults would make it (the adapter writes every column):
+    ''' every flag cleared (not issued, not exported, not ready...) and every amount 0.
+    ''' </summary>
     Private Shared Sub Sem_Marcas(ByVal row As DataRowView)
         For Each col As DataColumn In row.Row.Table.Columns
-            If col.DataType Is GetType(Boolean) AndAlso IsDBNull(row(col.ColumnName)) Then row(col.ColumnName) = False
+            If Not IsDBNull(row(col.ColumnName)) OrElse col.AutoIncrement Then Continue For
+            If col.DataType Is GetType(Boolean) Then
+                row(col.ColumnName) = False
+            ElseIf col.DataType Is GetType(Decimal) OrElse col.DataType Is GetType(Double) Then
+                row(col.ColumnName) = 0
+            End If
         Next
     End Sub
 
@@ -387,7 +399,7 @@ Partial Public Class Documentos
         If NewReg OrElse Not IsNumeric(Codigo_AutoTextBox.Text) OrElse CLng(Codigo_AutoTextBox.Text) <= 0 Then Exit Sub
         If EmitirCheckBox.Checked Or ChkExecuting.Checked Or ChkPronto.Checked Then Exit Sub
         DOCUMENTO_LNBindingSource.CancelEdit()
-        If Vd1.DataSource Is Nothing Then Carrega_Combo_Produtos()
+        Carrega_Combo_Produtos()
         Dim row As DataRowView = CType(DOCUMENTO_LNBindingSource.AddNew(), DataRowView)
         DOCUMENTO_LNBindingSource.Position = DOCUMENTO_LNBindingSource.IndexOf(row)
         row("Codigo") = CLng(Codigo_AutoTextBox.Text)

@@ -234,7 +234,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.DataPropertyName = "TypeID"
                     tmpDgc.HeaderText = "TypeID"
                     tmpDgc.Name = "DgcTypeID"
-                    tmpDgc.Width = 0
+                    tmpDgc.Width = tmpDgc.MinimumWidth ' hidden; a width under MinimumWidth throws
                     tmpDgc.Visible = False
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing
@@ -803,7 +803,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.Name = "DgcTypeID"
                     ' As in CommissionsPaymentQuery, TypeID is hidden and bound, so rows keep
                     ' their type id for reading from code.
-                    tmpDgc.Width = 0
+                    tmpDgc.Width = tmpDgc.MinimumWidth ' hidden; a width under MinimumWidth throws
                     tmpDgc.Visible = False
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing

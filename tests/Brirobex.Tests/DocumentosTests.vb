@@ -1,0 +1,782 @@
+Imports System.Data.SqlClient
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+Namespace Documentos
+
+''' <summary>
+''' What the document screens need in a test: the program's settings and Principal's user fields
+''' as the login sets them, the database, and an answer to each message box or dialog they open.
+''' </summary>
+Friend Module Apoio
+
+    Private _pronto As Boolean
+
+    Public ReadOnly Property Ligacao As String
+        Get
+            Return If(Environment.GetEnvironmentVariable("BRIROBEX_CONNECTION"), "Server=127.0.0.1,1433;Database=NewIndustry;User Id=sa;Password=brirobex")
+        End Get
+    End Property
+
+    Public ReadOnly Property Principal As Global.Brirobex.Principal
+        Get
+            Return Global.Brirobex.My.MyProject.Forms.Principal
+        End Get
+    End Property
+
+    ''' <summary>A control (Friend WithEvents) of a form by name.</summary>
+    Public Function Ctl(Of T)(ByVal form As Object, ByVal nome As String) As T
+        Return CType(form.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), T)
+    End Function
+
+    Public Sub Prepara()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("pt-PT")
+        Thread.CurrentThread.CurrentUICulture = New CultureInfo("pt-PT")
+        If _pronto Then Return
+        Dim s = Global.Brirobex.My.MySettings.Default
+        s("BrirobexConnectionString") = Ligacao
+        s.idioma = "pt-PT"
+        Dim pasta As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Documentos).Assembly.CodeBase).LocalPath), "Reports")
+        ' The code names each layout as the folder followed by "\name.frx".
+        For Each f In Directory.GetFiles(pasta, "*.frx")
+            If Path.DirectorySeparatorChar <> "\"c AndAlso Not File.Exists(pasta & "\" & Path.GetFileName(f)) Then File.Copy(f, pasta & "\" & Path.GetFileName(f))
+        Next
+        s.Reports = pasta
+        Principal.lblUser.Text = "admin"
+        Principal.lbluserLevel.Text = "1 - Administrador"
+        Principal.User_Level.Text = "1 - Administrador"
+        Principal.LblDeviceID.Text = Environment.MachineName
+        _pronto = True
+    End Sub
+
+    Private Function Comando(ByVal cn As SqlConnection, ByVal sql As String, ByVal valores() As Object) As SqlCommand
+        Dim cmd As New SqlCommand(sql, cn)
+        For i As Integer = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
+        Next
+        Return cmd
+    End Function
+
+    Public Function Exec(ByVal sql As String, ParamArray valores() As Object) As Integer
+        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Function Linhas(ByVal sql As String, ParamArray valores() As Object) As DataTable
+        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
+            Dim dt As New DataTable
+            cn.Open()
+            dt.Load(cmd.ExecuteReader())
+            Return dt
+        End Using
+    End Function
+
+    Public Function NovoCodigo(ByVal prefixo As String) As String
+        Return prefixo & (DateTime.Now.Ticks Mod 100000000L).ToString("00000000")
+    End Function
+
+    ''' <summary>Lets the form's queued work (BeginInvoke, timers) run for a while.</summary>
+    Public Sub Espera(Optional ByVal ms As Integer = 300)
+        Dim fim As DateTime = DateTime.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While DateTime.Now < fim
+    End Sub
+
+    Public Sub Abre(ByVal form As Form)
+        form.Show()
+        Espera(600)
+    End Sub
+
+End Module
+
+''' <summary>
+''' Answers the message boxes and dialogs opened while it lives (a WinForms timer, so it ticks inside
+''' their modal loops), and keeps their texts and the report previews shown.
+''' </summary>
+Friend NotInheritable Class Dialogos
+    Implements IDisposable
+
+    Private ReadOnly _relogio As New System.Windows.Forms.Timer With {.Interval = 60}
+    Private ReadOnly _regras As New List(Of KeyValuePair(Of String, DialogResult))
+    Public ReadOnly Mensagens As New List(Of String)
+    Public ReadOnly Relatorios As New List(Of String)
+    ''' <summary>Other forms opened modally: return True when handled.</summary>
+    Public Outros As Func(Of Form, Boolean)
+
+    Public Sub New()
+        AddHandler _relogio.Tick, AddressOf Tick
+        _relogio.Start()
+    End Sub
+
+    ''' <summary>A message box whose text holds <paramref name="texto"/> gets <paramref name="resposta"/>; others get No, or OK.</summary>
+    Public Function Responde(ByVal texto As String, ByVal resposta As DialogResult) As Dialogos
+        _regras.Add(New KeyValuePair(Of String, DialogResult)(texto, resposta))
+        Return Me
+    End Function
+
+    Public Function Viu(ByVal texto As String) As Boolean
+        Return Mensagens.Any(Function(m) m.Contains(texto))
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible Then Continue For
+            Dim tipo As String = f.GetType().Name
+            If tipo = "MessageBoxForm" Then
+                Dim texto As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+                If f.Tag Is Nothing Then
+                    f.Tag = "visto"
+                    Mensagens.Add(texto)
+                    If Environment.GetEnvironmentVariable("DOCS_LOG") IsNot Nothing Then File.AppendAllText(Environment.GetEnvironmentVariable("DOCS_LOG"), texto & vbLf)
+                End If
+                Dim botoes = CType(f.GetType().GetField("buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
+                Dim quer As DialogResult = _regras.Where(Function(r) texto.Contains(r.Key)).Select(Function(r) r.Value).DefaultIfEmpty(DialogResult.No).First()
+                Dim botao As Button = Nothing
+                For Each alvo In {quer, DialogResult.No, DialogResult.OK, DialogResult.Cancel}
+                    botao = botoes.FirstOrDefault(Function(b) Resultado(b) = alvo)
+                    If botao IsNot Nothing Then Exit For
+                Next
+                If botao IsNot Nothing Then botao.PerformClick() Else f.Close()
+            ElseIf tipo = "PreviewForm" Then
+                Relatorios.Add(f.Text)
+                f.Close()
+            ElseIf tipo = "Form" AndAlso f.Modal AndAlso f.AcceptButton IsNot Nothing AndAlso (Outros Is Nothing OrElse Not Outros(f)) Then
+                ' An InputBox: its default answer.
+                f.AcceptButton.PerformClick()
+            ElseIf f.Modal AndAlso (Outros Is Nothing OrElse Not Outros(f)) AndAlso f.Tag Is Nothing Then
+                f.Tag = "visto"
+                If Environment.GetEnvironmentVariable("DOCS_LOG") IsNot Nothing Then File.AppendAllText(Environment.GetEnvironmentVariable("DOCS_LOG"), "modal " & tipo & vbLf)
+            End If
+        Next
+    End Sub
+
+    ''' <summary>The answer a message box button gives (its DialogResult, or its caption).</summary>
+    Private Shared Function Resultado(ByVal b As Button) As DialogResult
+        If b.DialogResult <> DialogResult.None Then Return b.DialogResult
+        Select Case b.Text.Replace("&", "").Trim().ToLowerInvariant()
+            Case "yes", "sim" : Return DialogResult.Yes
+            Case "no", "não" : Return DialogResult.No
+            Case "ok" : Return DialogResult.OK
+            Case "cancel", "cancelar" : Return DialogResult.Cancel
+        End Select
+        Return DialogResult.None
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _relogio.Stop()
+        _relogio.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' The jobs of the documents screen (Documentos), opened from Principal's ribbon buttons as the
+''' user does, with the document helpers it opens (Tree_Export_Doc, FrmTraceDocumentosV2,
+''' DocumentosSEPA). Uses the shared test support of PagamentosTests.vb (Rec, Dialogos).
+''' </summary>
+<Collection("Forms")>
+Public Class DocumentosTests
+
+    Public Sub New()
+        Prepara()
+        ' The files the program keeps beside itself (Application.StartupPath, which in a test is the
+        ' test host's folder): the document signing key and the AT public key.
+        Dim programa As String = Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Documentos).Assembly.CodeBase).LocalPath)
+        For Each ficheiro In {"ChavePrivada.xml", "ChaveCifraPublicaAT2027.cer"}
+            If Not File.Exists(Path.Combine(Application.StartupPath, ficheiro)) Then File.Copy(Path.Combine(programa, ficheiro), Path.Combine(Application.StartupPath, ficheiro))
+        Next
+    End Sub
+
+    ''' <summary>Clicks a Principal ribbon button and returns the Documentos window it opened.</summary>
+    Private Shared Function AbreDocumentos(ByVal botao As String) As Global.Brirobex.Documentos
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If TypeOf f Is Global.Brirobex.Documentos Then f.Close() : f.Dispose()
+        Next
+        ' The button sets Principal.TipoDocumento and adds the window as an MDI child; Principal
+        ' itself is not shown in tests (its Load checks the licence), so a window of its own reads
+        ' the type the button set.
+        Ctl(Of Object)(Principal, botao).RaiseClick()
+        Principal.ChildDocumentos.Dispose()
+        Dim frm As New Global.Brirobex.Documentos
+        Abre(frm)
+        Return frm
+    End Function
+
+    Private Shared Function TB(ByVal frm As Object, ByVal nome As String) As TextBox
+        Return Ctl(Of TextBox)(frm, nome)
+    End Function
+
+    Private Shared Sub Clica(ByVal frm As Object, ByVal nome As String)
+        Ctl(Of ToolStripItem)(frm, nome).PerformClick()
+        Espera(200)
+    End Sub
+
+    ''' <summary>
+    ''' A new document of the screen's type for a new customer, with one line per (product, qty,
+    ''' price, discount, VAT) given, saved (not issued). Returns the header's Codigo_Auto.
+    ''' </summary>
+    Private Shared Function NovoDocumento(ByVal frm As Global.Brirobex.Documentos, ByVal cliente As String, ParamArray linhas()() As Object) As Long
+        Clica(frm, "BindingNavigatorAddNewItem")
+        TB(frm, "Cod_ClienteTextBox").Text = cliente
+        TB(frm, "txtNomeCliente").Text = "Cliente " & cliente
+        TB(frm, "NomeTextBox").Text = "Cliente " & cliente
+        TB(frm, "MoradaTextBox").Text = "Rua Um"
+        TB(frm, "LocalidadeTextBox").Text = "Lisboa"
+        TB(frm, "Cod_PostalTextBox").Text = "1000-001"
+        TB(frm, "CidadeTextBox").Text = "Lisboa"
+        TB(frm, "PaísTextBox").Text = "Portugal"
+        TB(frm, "NIFTextBox").Text = "123456789"
+        Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+        Espera()
+        For Each l As Object() In linhas
+            Clica(frm, "ToolStripButton5")
+            Ctl(Of ComboBox)(frm, "Vd1").SelectedValue = l(0)
+            TB(frm, "QuantidadeTextBox").Text = CStr(l(1))
+            Ctl(Of CheckBox)(frm, "PrecoManualCheckBox").Checked = True
+            TB(frm, "Preco_M2TextBox").Text = CStr(l(2))
+            TB(frm, "Desconto_1TextBox").Text = CStr(l(3))
+            TB(frm, "Taxa_IvaTextBox").Text = CStr(l(4))
+            Clica(frm, "ToolStripButton4")
+        Next
+        Return CLng(TB(frm, "Codigo_AutoTextBox").Text)
+    End Function
+
+    ''' <summary>Issues the open document (Emitir + save) and returns its Codigo.</summary>
+    Private Shared Function Emite(ByVal frm As Global.Brirobex.Documentos, ByVal id As Long) As String
+        Ctl(Of CheckBox)(frm, "EmitirCheckBox").Checked = True
+        Clica(frm, "DOCUMENTO_CBBindingNavigatorSaveItem")
+        Espera(800)
+        Return CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id))
+    End Function
+
+    ''' <summary>Selects a document in the list by its Codigo_Auto (the grid shows the current filter).</summary>
+    Private Shared Sub Seleciona(ByVal frm As Global.Brirobex.Documentos, ByVal id As Long)
+        Clica(frm, "ToolStripButton2")
+        Dim grelha = Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView")
+        Dim linha = grelha.Rows.Cast(Of DataGridViewRow)().First(Function(r) CLng(r.Cells("CodigoAutoDataGridViewTextBoxColumn").Value) = id)
+        grelha.CurrentCell = linha.Cells("CodDoc")
+        Espera(100)
+    End Sub
+
+    ''' <summary>A customer with a numeric code, as the program's codes are (suppliers' links compare them as numbers).</summary>
+    Private Shared Function NovoClienteDoc() As String
+        Dim codigo As String = NovoCodigo("9").Substring(0, 9)
+        Exec("INSERT INTO CLIENTES (Nome_Cliente, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email, Activo, Moeda) VALUES (@p0, @p1, '123456789', 'Rua Um', 'Lisboa', '1000-001', 'Lisboa', 'Portugal', 'cliente@example.com', 1, 'EUR')",
+             "Cliente " & codigo, codigo)
+        Exec("UPDATE CLIENTES SET ContratoSEPA = 0 WHERE Codigo_Manual = @p0", codigo)
+        Return codigo
+    End Function
+
+    Private Shared Function NovoProduto() As String
+        Dim codigo As String = NovoCodigo("P")
+        Exec("INSERT INTO PRODUTOS (Codigo, Descricao, Visivel, TipoInventario, Tipo, TpArtigo, IVA, Peso) VALUES (@p0, @p1, 1, 'M', 'P', 'Produto', 'NOR', 0)", codigo, "Produto " & codigo)
+        Return codigo
+    End Function
+
+    <Fact>
+    Public Sub AbreNoTipoDoBotaoEListaSoEsseTipo()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Assert.Equal("1", Ctl(Of Label)(frm, "lblTipoDoc").Text)
+            Dim grelha = Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView")
+            Dim tabela = Ctl(Of DataSet)(frm, "BrirobexDataSet").Tables("DOCUMENTO_CB")
+            Assert.True(tabela.Rows.Cast(Of DataRow)().All(Function(r) CInt(r("Tipo_Doc")) = 1))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FaturaComLinhasDescontoEIvaEmitidaComNumeroHashAtcudEQr()
+        Using d As New Dialogos()
+            Dim cliente As String = NovoClienteDoc()
+            Dim produto As String = NovoProduto()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {produto, 2, "100", "10", "23"})
+            Dim ln = Linhas("SELECT Quantidade, Preco_Total, Valor_Iva FROM DOCUMENTO_LN WHERE Codigo = @p0", id)
+            Assert.Equal(1, ln.Rows.Count)
+            Assert.Equal(180D, CDec(ln.Rows(0)("Preco_Total")))
+            Assert.Equal(41.4D, CDec(ln.Rows(0)("Valor_Iva")))
+            Ctl(Of CheckBox)(frm, "EmitirCheckBox").Checked = True
+            Clica(frm, "DOCUMENTO_CBBindingNavigatorSaveItem")
+            Espera(1000)
+            Dim cb = Linhas("SELECT Codigo, Emitir, Hash, ATCUD, GrandTotal FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)
+            Assert.True(CBool(cb.Rows(0)("Emitir")), String.Join(" | ", d.Mensagens))
+            Assert.StartsWith("FT A/", CStr(cb.Rows(0)("Codigo")))
+            Assert.False(String.IsNullOrEmpty(CStr(cb.Rows(0)("Hash"))))
+            Assert.StartsWith("AAAA0001-", CStr(cb.Rows(0)("ATCUD")))
+            Assert.Equal(221.4D, CDec(cb.Rows(0)("GrandTotal")))
+            Assert.Contains("O:221.40", CStr(Valor("SELECT QRCodeMessage FROM ImageDocQRCode WHERE DocumentID = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+
+    <Fact>
+    Public Sub ImprimeComLogotipoMostraODocumento()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "50", "0", "23"})
+            Dim codigo As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "ComLogotipoToolStripMenuItem").PerformClick()
+            Espera(500)
+            Assert.True(d.Relatorios.Count > 0, String.Join(" | ", d.Mensagens))
+            Assert.True(d.Viu("Deseja imprimir"), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EnviaPorEmailComOPdfEmAnexo()
+        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form)
+                           If TypeOf f Is Global.Brirobex.EnderecosEmail Then
+                               Ctl(Of Button)(f, "Button1").PerformClick()
+                               Return True
+                           End If
+                           Return False
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "50", "0", "23"})
+            Dim codigo As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Clica(frm, "BtnSendEmail")
+            Espera(1500)
+            Dim pdf As String = Path.Combine(Path.GetTempPath(), codigo.Replace(" ", "_").Replace("/", "-") & ".pdf")
+            Dim anexo As String = "filename=" & Path.GetFileName(pdf)
+            Dim eml = Directory.GetFiles(pasta, "*.eml").Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains(anexo)).ToList()
+            Assert.True(eml.Any(Function(t) t.Contains("To: cliente@example.com") AndAlso t.Contains("application/pdf") AndAlso t.Contains("JVBERi0")), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub EmitirSemLinhasOuSemClienteERecusado()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Clica(frm, "BindingNavigatorAddNewItem")
+            ' No customer: the lines tab is refused and the document stays unsaved.
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Espera()
+            Assert.Equal(0, Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex)
+            Clica(frm, "ToolStripButton3")
+            ' A customer but no lines (no VAT and no exemption reason): issuing is refused with the
+            ' program's message.
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc())
+            Emite(frm, id)
+            Assert.False(CBool(Valor("SELECT Emitir FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            Assert.True(d.Viu("Tem de preencher"), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A menu item that Principal answers with a child window (AddChildFormArgs): Principal is not
+    ''' shown in tests, so its hidden child is closed and the same window is opened on its own.
+    ''' </summary>
+    Private Shared Function AbreFilho(Of T As Form)(ByVal criar As Func(Of T)) As T
+        For Each f As Form In Principal.MdiChildren
+            If TypeOf f Is T Then f.Dispose()
+        Next
+        Dim frm As T = criar()
+        Abre(frm)
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub OrcamentoConvertidoEmFatura()
+        Using d As New Dialogos()
+            Dim cliente As String = NovoClienteDoc()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 3, "10", "0", "23"})
+            Dim orcamento As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "FacturaToolStripMenuItem").PerformClick()
+            Assert.Equal(12, Principal.TpDocOrigem)
+            Assert.Equal(1, Principal.TpDocDestino)
+            Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", orcamento))
+            Dim arvore = Ctl(Of Object)(exp, "TreeListView")
+            CType(arvore, ListView).Items(0).Selected = True
+            Ctl(Of Button)(exp, "btnOK").PerformClick()
+            Espera(500)
+            exp.Close()
+            Assert.True(d.Viu("exportado com sucesso"), String.Join(" | ", d.Mensagens))
+            Dim fatura = Linhas("SELECT Codigo_Auto, Cod_Cliente FROM DOCUMENTO_CB WHERE Tipo_Doc = 1 AND Cod_Cliente = @p0", cliente)
+            Assert.Equal(1, fatura.Rows.Count)
+            Assert.Equal(3D, CDec(Valor("SELECT SUM(Quantidade) FROM DOCUMENTO_LN WHERE Codigo = @p0", fatura.Rows(0)("Codigo_Auto"))))
+
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Answers the delete code dialog with the code of the seed (DELETEPASS: "apagar").</summary>
+    Private Shared Function CodigoApagar(ByVal f As Form) As Boolean
+        If TypeOf f Is Global.Brirobex.Delete_Pass Then
+            Ctl(Of TextBox)(f, "TextBox1").Text = "apagar"
+            Ctl(Of Button)(f, "Button2").PerformClick()
+            Return True
+        End If
+        Return False
+    End Function
+
+    <Fact>
+    Public Sub RascunhoApagadoEFaturaEmitidaAnulada()
+        Using d As New Dialogos()
+            d.Responde("Tem a certeza", DialogResult.Yes)
+            d.Outros = AddressOf CodigoApagar
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim rascunho As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Clica(frm, "ToolStripButton3")
+            Seleciona(frm, rascunho)
+            Clica(frm, "btnDeleteFactura")
+            Assert.True(0 = CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", rascunho)), String.Join(" | ", d.Mensagens))
+            frm = AbreDocumentos("ButtonItem30")
+            Dim emitida As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Emite(frm, emitida)
+            Seleciona(frm, emitida)
+            Clica(frm, "btnDeleteFactura")
+            Espera(500)
+            Assert.True("A" = CStr(Valor("SELECT InvoiceStatus FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", emitida)), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RastreioMostraAOrigemEODestino()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "RastrearV2ToolStripMenuItem").PerformClick()
+            Dim rastreio = AbreFilho(Function() New Global.Brirobex.FrmTraceDocumentosV2(id))
+            Espera(500)
+            Assert.True(Ctl(Of ListView)(rastreio, "TlvTracking").Items.Count > 0, String.Join(" | ", d.Mensagens))
+            rastreio.Close()
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LinhaDuplicadaSubdivididaEDesmultiplicada()
+        Using d As New Dialogos()
+            d.Responde("Deseja duplicar", DialogResult.Yes).Responde("Deseja desmultiplicar", DialogResult.Yes)
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 4, "10", "0", "23"})
+            Dim arvore = Ctl(Of TreeView)(frm, "AdvTree1")
+            arvore.SelectedNode = arvore.Nodes(0)
+            Espera(200)
+            Ctl(Of ToolStripMenuItem)(frm, "DuplicarLinhaToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            Assert.Equal(8D, CDec(Valor("SELECT SUM(Quantidade) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            ' Split 1 off the first line (the InputBox's default): 3 + 1.
+            arvore.SelectedNode = arvore.Nodes(0)
+            Espera(200)
+            Ctl(Of ToolStripMenuItem)(frm, "SubDividirLinhaToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.Equal(3, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            Assert.Equal(8D, CDec(Valor("SELECT SUM(Quantidade) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            ' Un-multiply the line of 3 into 3 lines of 1 (its quantity is the tree's third cell).
+            arvore.SelectedNode = arvore.Nodes.Cast(Of Object)().First(Function(n) Val(CStr(n.Cells(2).Text).Replace(",", ".")) = 3)
+            Espera(200)
+            Ctl(Of ToolStripMenuItem)(frm, "DesmultiplicarLinhaToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.Equal(5, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            Assert.Equal(8D, CDec(Valor("SELECT SUM(Quantidade) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            Assert.Equal(80D, CDec(Valor("SELECT SUM(Preco_Total) FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnexoGuardadoNoDocumento()
+        Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "anexo_documento.png")
+        Using b As New Bitmap(4, 4)
+            b.Save(ficheiro, System.Drawing.Imaging.ImageFormat.Png)
+        End Using
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form)
+                           If TypeOf f Is Global.Brirobex.Imagens_Doc Then
+                               If f.Tag Is Nothing Then
+                                   f.Tag = "visto"
+                                   ' The user drops the file on the window and saves it (after this tick,
+                                   ' so the message boxes it shows are answered).
+                                   f.BeginInvoke(New Action(Sub()
+                                                                Dim largar As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {ficheiro}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                                                                f.GetType().GetMethod("Form1_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f, largar})
+                                                                Ctl(Of Button)(f, "Button2").PerformClick()
+                                                                f.Close()
+                                                            End Sub))
+                               End If
+                               Return True
+                           End If
+                           Return False
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Clica(frm, "ToolStripButton3")
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "AnexarImagemAoDocumentoToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM IMAGENS_DOCUMENTO WHERE Id_Documento = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub GuiaDeTransporteComunicadaAAT()
+        ' The company's AT access as Configuracoes keeps it (the AT stand-in's sub-user and certificate).
+        Exec("UPDATE CONFIGURACOES SET CGuiasWBS = 1, SubUserAT = '999999990/1', SubUserATpwd = 'brirobex-at', PWDCertPFX = 'brirobex'")
+        Exec("UPDATE EMPRESA SET TaxRegistrationNumber = '999999990'")
+        Dim guia As String = Nothing
+        Using d As New Dialogos()
+            d.Responde("hora de carga", DialogResult.Yes)
+            d.Outros = Function(f As Form)
+                           If TypeOf f Is Global.Brirobex.GuiasAT_wbs AndAlso f.Tag Is Nothing Then
+                               f.Tag = "visto"
+                               f.BeginInvoke(New Action(Sub()
+                                                            Dim g = Ctl(Of DataGridView)(f, "DataGridView1")
+                                                            g.ClearSelection()
+                                                            For Each r As DataGridViewRow In g.Rows
+                                                                r.Selected = CStr(r.Cells("Codigo").Value) = guia
+                                                            Next
+                                                            Ctl(Of ToolStripItem)(f, "BtnComunicar").PerformClick()
+                                                            f.Close()
+                                                        End Sub))
+                               Return True
+                           End If
+                           Return False
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem31")
+            Assert.Equal("8", Ctl(Of Label)(frm, "lblTipoDoc").Text)
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 2, "10", "0", "23"})
+            guia = Emite(frm, id)
+            Assert.StartsWith("GT A/", guia)
+            Clica(frm, "btnCodAT")
+            Espera(1500)
+            Dim codigoAT As String = CStr(Valor("SELECT ATDocCodeID FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id))
+            Assert.False(String.IsNullOrEmpty(codigoAT), String.Join(" | ", d.Mensagens))
+            Assert.True(CBool(Valor("SELECT SentAT FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Each kind of document, from its Principal button: lines, discount and VAT, saved and issued with the series' number.</summary>
+    <Theory>
+    <InlineData("ButtonItem28", "12")>
+    <InlineData("ButtonItem29", "3")>
+    <InlineData("ButtonItem34", "13")>
+    <InlineData("ButtonItem36", "7")>
+    <InlineData("ButtonItem32", "10")>
+    <InlineData("ButtonItem37", "19")>
+    <InlineData("ButtonItem92", "6")>
+    Public Sub CadaTipoDeDocumentoEmitidoComNumeroDaSerie(ByVal botao As String, ByVal tipo As String)
+        Using d As New Dialogos()
+            d.Responde("hora de carga", DialogResult.Yes).Responde("não existem entradas para stock", DialogResult.Yes)
+            d.Outros = Function(f As Form)
+                           If TypeOf f Is Global.Brirobex.FrmCreditNoteStock AndAlso f.Tag Is Nothing Then
+                               f.Tag = "visto"
+                               f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "BtnSubmit").PerformClick()))
+                               Return True
+                           End If
+                           Return False
+                       End Function
+            Dim frm = AbreDocumentos(botao)
+            Assert.Equal(tipo, Ctl(Of Label)(frm, "lblTipoDoc").Text)
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 2, "50", "10", "23"})
+            Dim codigo As String = Emite(frm, id)
+            Dim abrev As String = CStr(Valor("SELECT Abreviatura FROM TIPOS_DOCUMENTOS WHERE Codigo = @p0", CInt(tipo)))
+            Assert.True(codigo.StartsWith(abrev & " A/"), codigo & " : " & String.Join(" | ", d.Mensagens))
+            Assert.Equal(110.7D, CDec(Valor("SELECT GrandTotal FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Supplier documents (supplier invoice, purchase order) with the supplier's document number.</summary>
+    <Theory>
+    <InlineData("ButtonItem52", "14")>
+    <InlineData("ButtonItem46", "23")>
+    Public Sub DocumentoDeFornecedorEmitido(ByVal botao As String, ByVal tipo As String)
+        Dim fornecedor As String = NovoCodigo("8").Substring(0, 9)
+        Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email) VALUES (@p0, @p1, '123456789', 'Rua Dois', 'Porto', '4000-001', 'Porto', 'Portugal', 'fornecedor@example.com')", "Fornecedor " & fornecedor, fornecedor)
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos(botao)
+            Assert.Equal(tipo, Ctl(Of Label)(frm, "lblTipoDoc").Text)
+            Dim id As Long = NovoDocumento(frm, fornecedor, New Object() {NovoProduto(), 5, "8", "0", "23"})
+            TB(frm, "CodDocForTextBox").Text = "FF " & fornecedor
+            Dim codigo As String = Emite(frm, id)
+            Dim abrev As String = CStr(Valor("SELECT Abreviatura FROM TIPOS_DOCUMENTOS WHERE Codigo = @p0", CInt(tipo)))
+            Assert.True(codigo.StartsWith(abrev & " A/"), codigo & " : " & String.Join(" | ", d.Mensagens))
+            Assert.Equal(49.2D, CDec(Valor("SELECT GrandTotal FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DocumentoCopiado()
+        Using d As New Dialogos()
+            Dim cliente As String = NovoClienteDoc()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 3, "10", "0", "23"})
+            Dim orcamento As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "CopiarDocumentoToolStripMenuItem").PerformClick()
+            Dim cop = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("COPIA", orcamento))
+            Ctl(Of ListView)(cop, "TreeListView").Items(0).Selected = True
+            Ctl(Of Button)(cop, "btnOK").PerformClick()
+            Espera(500)
+            cop.Close()
+            Assert.True(d.Viu("copiado com sucesso"), String.Join(" | ", d.Mensagens))
+            Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Tipo_Doc = 12 AND Cod_Cliente = @p0", cliente)))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>Every control of a form, nested ones included.</summary>
+    Private Shared Function Todos(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Todos(x)))
+    End Function
+
+    ''' <summary>Types a file name in Mono's save/open file dialog (its DialogForm) and confirms it.</summary>
+    Private Shared Function EscolheFicheiro(ByVal f As Form, ByVal ficheiro As String) As Boolean
+        If f.GetType().Name <> "DialogForm" OrElse f.Tag IsNot Nothing Then Return False
+        f.Tag = "visto"
+        f.BeginInvoke(New Action(Sub()
+                                     ' The file name box is the dialog's last plain combo box (after the file type's).
+                                     Todos(f).Where(Function(c) c.GetType() Is GetType(ComboBox)).Last().Text = ficheiro
+                                     Todos(f).OfType(Of Button)().First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+                                 End Sub))
+        Return True
+    End Function
+
+    <Fact>
+    Public Sub FicheiroSepaDaFaturaComDebitoDirecto()
+        Dim cliente As String = NovoClienteDoc()
+        Exec("UPDATE CLIENTES SET ContratoSEPA = 1, DataSEPA = '2020-01-01', IBAN = 'PT50000201231234567890154', SWIFT = 'CGDIPTPL', Mandato_SEPA = @p1 WHERE Codigo_Manual = @p0", cliente, "MND" & cliente)
+        Exec("UPDATE BANCOS SET SEPA = 1, IBAN = ISNULL(IBAN, 'PT50003300004531234567890'), SWIFT = ISNULL(SWIFT, 'BCOMPTPL')")
+        Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "sepa_" & cliente & ".xml")
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form) EscolheFicheiro(f, ficheiro)
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 1, "100", "0", "23"})
+            Ctl(Of CheckBox)(frm, "SEPACheckBox").Checked = True
+            Dim fatura As String = Emite(frm, id)
+            frm.Close()
+            ' "No file yet" is FicheiroSEPA = 0, the column's default in the program's database (the
+            ' schema here leaves it NULL: see the report).
+            Exec("UPDATE DOCUMENTO_CB SET FicheiroSEPA = 0 WHERE Codigo_Auto = @p0 AND FicheiroSEPA IS NULL", id)
+            Ctl(Of Object)(Principal, "ButtonItem97").RaiseClick()
+            Dim sepa = AbreFilho(Function() New Global.Brirobex.DocumentosSEPA())
+            Dim grelha = Ctl(Of DataGridView)(sepa, "DataGridViewX1")
+            grelha.CurrentCell = grelha.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Documento").Value) = fatura).Cells("Documento")
+            Ctl(Of ToolStripMenuItem)(sepa, "GerarFicheiroSEPAToolStripMenuItem").PerformClick()
+            Espera(500)
+            Assert.True(File.Exists(ficheiro), String.Join(" | ", d.Mensagens))
+            Dim xml As String = File.ReadAllText(ficheiro)
+            Assert.Contains("pain.008.001.02", xml)
+            Assert.Contains("MND" & cliente, xml)
+            Assert.True(CBool(Valor("SELECT FicheiroSEPA FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            sepa.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DocumentoExportadoEmXml()
+        ' The dialog shows the Desktop's folders (RootFolder).
+        Dim pasta As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "xml_" & NovoCodigo(""))
+        Directory.CreateDirectory(pasta)
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form)
+                           ' Mono's folder dialog: the folder is chosen in its tree, then OK.
+                           Dim arvore = Todos(f).FirstOrDefault(Function(c) c.GetType().Name = "FolderBrowserTreeView")
+                           If arvore Is Nothing OrElse f.Tag IsNot Nothing Then Return False
+                           f.Tag = "visto"
+                           f.BeginInvoke(New Action(Sub()
+                                                        Dim p = arvore.GetType().GetProperty("SelectedPath", BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic)
+                                                        If p IsNot Nothing Then p.SetValue(arvore, pasta)
+                                                        Todos(f).OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                                                    End Sub))
+                           Return True
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "100", "0", "23"})
+            Dim fatura As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView").CurrentRow.Selected = True
+            Clica(frm, "ToolStripButton10")
+            Espera(500)
+            Dim xml As String = Path.Combine(pasta, fatura.Replace("/", "_") & ".XML")
+            Assert.True(File.Exists(xml), String.Join(" | ", d.Mensagens))
+            Assert.Contains(fatura, File.ReadAllText(xml))
+            frm.Close()
+            Directory.Delete(pasta, True)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControloDeLinhasMostraAsEncomendasDoPeriodo()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem29")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 2, "10", "0", "23"})
+            Dim encomenda As String = Emite(frm, id)
+            frm.Close()
+            Ctl(Of Object)(Principal, "ButtonItem47").RaiseClick()
+            Dim controlo = AbreFilho(Function() New Global.Brirobex.Controlo_Linhas())
+            Ctl(Of RadioButton)(controlo, "RadioButton1").Checked = True
+            Ctl(Of Button)(controlo, "Button1").PerformClick()
+            Espera(300)
+            Dim arvore = Ctl(Of TreeView)(controlo, "AdvTree1")
+            Assert.True(arvore.Nodes.Cast(Of TreeNode)().Any(Function(n) n.Text.StartsWith(encomenda)), String.Join(" | ", d.Mensagens))
+            controlo.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DadosDeEnvioCorrigidosComOCodigoDeDesbloqueio()
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form)
+                           If f.Tag IsNot Nothing Then Return False
+                           If TypeOf f Is Global.Brirobex.Desbloqueia Then
+                               f.Tag = "visto"
+                               Ctl(Of TextBox)(f, "TextBox1").Text = "desbloquear"
+                               f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "Button1").PerformClick()))
+                               Return True
+                           ElseIf TypeOf f Is Global.Brirobex.Corrigir_Morada Then
+                               f.Tag = "visto"
+                               f.BeginInvoke(New Action(Sub()
+                                                            Ctl(Of TextBox)(f, "txtMorada").Text = "Avenida Nova, 5"
+                                                            Ctl(Of Button)(f, "Button1").PerformClick()
+                                                            If f.Visible Then f.Close()
+                                                        End Sub))
+                               Return True
+                           End If
+                           Return False
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Dim fatura As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "AlterarDadosDeEnvioToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.True("Avenida Nova, 5" = CStr(Valor("SELECT Morada FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)), String.Join(" | ", d.Mensagens))
+            Assert.Equal("Avenida Nova, 5", CStr(Valor("SELECT Morada FROM DOCFINAL_CB WHERE Codigo = @p0", fatura)))
+            frm.Close()
+        End Using
+    End Sub
+End Class
+
+End Namespace

@@ -1,0 +1,1151 @@
+Imports System.Collections
+Imports System.Data.SqlClient
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' What the receipts, payments, debts and commissions screens need in a test: the program's
+''' settings and Principal's user fields as the login sets them, the database, and an answer to
+''' each message box or dialog the screens open.
+''' </summary>
+Friend Module Rec
+
+    Private _pronto As Boolean
+
+    ''' <summary>
+    ''' The program's connection string as the tests' app.config gives it (not as a saved user
+    ''' setting may have overridden it), or BRIROBEX_CONNECTION when set.
+    ''' </summary>
+    Public ReadOnly Property Ligacao As String
+        Get
+            Dim configurada = System.Configuration.ConfigurationManager.ConnectionStrings("Brirobex.My.MySettings.BrirobexConnectionString")
+            Return If(Environment.GetEnvironmentVariable("BRIROBEX_CONNECTION"), If(configurada Is Nothing, Global.Brirobex.My.MySettings.Default.BrirobexConnectionString, configurada.ConnectionString))
+        End Get
+    End Property
+
+    ''' <summary>The program's settings (My.Settings).</summary>
+    Public ReadOnly Property Definicoes As System.Configuration.SettingsBase
+        Get
+            Return Global.Brirobex.My.MySettings.Default
+        End Get
+    End Property
+
+    ''' <summary>Principal's default instance, as the program's code reaches it.</summary>
+    Public ReadOnly Property Principal As Global.Brirobex.Principal
+        Get
+            Return Global.Brirobex.My.MyProject.Forms.Principal
+        End Get
+    End Property
+
+    ''' <summary>A control (Friend WithEvents) of a form by name.</summary>
+    Public Function Ctl(Of T)(ByVal form As Object, ByVal nome As String) As T
+        Return CType(form.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), T)
+    End Function
+
+    ''' <summary>
+    ''' Once per run: the culture of the program (pt-PT), its settings (database, report folder
+    ''' beside the program) and the user fields of Principal for an administrator.
+    ''' </summary>
+    Public Sub Prepara()
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("pt-PT")
+        Thread.CurrentThread.CurrentUICulture = New CultureInfo("pt-PT")
+        Dim s = Global.Brirobex.My.MySettings.Default
+        s("BrirobexConnectionString") = Ligacao
+        s.idioma = "pt-PT"
+        s.Reports = PastaRelatorios()
+        ' Principal's default instance is made anew when another test has closed it (its fields read
+        ' CONFIGURACOES and may warn).
+        Using d As New Dialogos
+            Dim p = Principal
+            p.lblUser.Text = "admin"
+            p.lbluserLevel.Text = "1 - Administrador"
+            p.User_Level.Text = "1 - Administrador"
+        End Using
+        If _pronto Then Return
+        Exec("IF NOT EXISTS (SELECT 1 FROM PRODUTOS WHERE Codigo = 'VTESTE') INSERT INTO PRODUTOS (Codigo, Descricao, Tipo, IVA) VALUES ('VTESTE', 'Vidro', 'P', 'NOR')")
+        _pronto = True
+    End Sub
+
+    ''' <summary>
+    ''' The report folder shipped beside the program. The code names each layout as the folder
+    ''' followed by "\name.frx"; where the file system keeps that backslash in the name, each layout
+    ''' is also given under that name.
+    ''' </summary>
+    Private Function PastaRelatorios() As String
+        Dim pasta As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "Reports")
+        If Path.DirectorySeparatorChar <> "\"c Then
+            For Each f In Directory.GetFiles(pasta, "*.frx")
+                Dim nome As String = pasta & "\" & Path.GetFileName(f)
+                File.Copy(f, nome, True)
+            Next
+        End If
+        Return pasta
+    End Function
+
+    ''' <summary>The tests' own connections are not pooled, so they never share a session with the program's.</summary>
+    Private ReadOnly Property LigacaoTeste As String
+        Get
+            Return Ligacao & ";Pooling=false"
+        End Get
+    End Property
+
+    Public Function Exec(ByVal sql As String, ParamArray valores() As Object) As Integer
+        Using cn As New SqlConnection(LigacaoTeste), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlConnection(LigacaoTeste), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Function Linhas(ByVal sql As String, ParamArray valores() As Object) As DataTable
+        Using cn As New SqlConnection(LigacaoTeste), cmd As SqlCommand = Comando(cn, sql, valores)
+            Dim dt As New DataTable
+            cn.Open()
+            dt.Load(cmd.ExecuteReader())
+            Return dt
+        End Using
+    End Function
+
+    ''' <summary>@p0, @p1... take the values in order.</summary>
+    Private Function Comando(ByVal cn As SqlConnection, ByVal sql As String, ByVal valores() As Object) As SqlCommand
+        Dim cmd As New SqlCommand(sql, cn)
+        For i As Integer = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
+        Next
+        Return cmd
+    End Function
+
+    Private _ultimo As Long
+
+    ''' <summary>A new number of 9 digits, different each call (entity codes are numbers: the receipts list casts them to INT).</summary>
+    Public Function NovoCodigo(Optional ByVal prefixo As String = "") As String
+        Dim n As Long = Math.Max(DateTime.Now.Ticks \ 1000L Mod 900000000L + 100000000L, _ultimo + 1)
+        _ultimo = n
+        Return prefixo & n.ToString()
+    End Function
+
+    Public Function NovoCliente(Optional ByVal email As String = "cliente@example.com") As String
+        Dim codigo As String = NovoCodigo()
+        Exec("INSERT INTO CLIENTES (Nome_Cliente, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email, Activo, Moeda) VALUES (@p0, @p1, '123456789', 'Rua Um', 'Lisboa', '1000-001', 'Lisboa', 'Portugal', @p2, 1, 'EUR')",
+             "Cliente " & codigo, codigo, email)
+        Return codigo
+    End Function
+
+    ''' <summary>An issued invoice (or another customer document type) with one line at 23% VAT, still open.</summary>
+    Public Function NovaFatura(ByVal cliente As String, ByVal base As Decimal, Optional ByVal tipo As Integer = 1, Optional ByVal dias As Integer = 10) As Long
+        Dim iva As Decimal = Math.Round(base * 0.23D, 2)
+        Dim codigo As String = "FT T" & NovoCodigo() & "/1"
+        Dim id As Long = CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, DataVencimento, Emitir, InvoiceStatus, Liquidado, ValorTotal, Valor_Base, ValorIva, GrandTotal, Total_Sem_Retencao, VPendente, NIF, Pais, Moeda) " &
+                                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 1, 'N', 0, @p6, @p6, @p7, @p8, @p8, @p8, '123456789', 'Portugal', 'EUR'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)",
+                                    codigo, cliente, "Cliente " & cliente, tipo, Date.Today.AddDays(-dias), Date.Today.AddDays(30 - dias), base, iva, base + iva))
+        Exec("INSERT INTO DOCUMENTO_LN (Codigo, Linha, Cod_Prod, TpProd, Quantidade, Descricao, UMedida, MdCalc, Preco_M2, Preco_Unit, PrecoBase, Preco_Total, Taxa_Iva, Valor_Iva, TaxCountryRegion, TaxCode) " &
+             "VALUES (@p0, 1, 'VTESTE', 'P', 1, 'Vidro', 'un', 'Quantidade', @p1, @p1, @p1, @p1, 23, @p2, 'PT', 'NOR')", id, base, iva)
+        Return id
+    End Function
+
+    ''' <summary>A value from the documents' database (NewIndustryDoc), as the program derives its connection.</summary>
+    Public Function ValorDoc(ByVal sql As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlConnection(LigacaoTeste.Replace("NewIndustry", "NewIndustryDoc")), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    ''' <summary>A double-click on a grid cell, as the user's.</summary>
+    Public Sub DuploClique(ByVal dgv As DataGridView, ByVal celula As DataGridViewCell)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dgv, New Object() {New DataGridViewCellEventArgs(celula.ColumnIndex, celula.RowIndex)})
+        Espera()
+    End Sub
+
+    ''' <summary>A file dropped on a window from the file manager.</summary>
+    Public Sub LargaFicheiro(ByVal form As Form, ByVal ficheiro As String)
+        Dim dados As New DataObject(DataFormats.FileDrop, New String() {ficheiro})
+        GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, New Object() {New DragEventArgs(dados, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
+    End Sub
+
+    ''' <summary>Accepts an input box (Interaction.InputBox) with the text it proposes.</summary>
+    Public Function RespondeInputBox(ByVal f As Form) As Boolean
+        Dim botao = Todos(f).OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "OK")
+        If botao Is Nothing OrElse Not Todos(f).OfType(Of TextBox)().Any() Then Return False
+        botao.PerformClick()
+        Return True
+    End Function
+
+    Public Function Todos(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Todos(x)))
+    End Function
+
+    ''' <summary>
+    ''' What the receipt archive (Pagamentos_Automaticos_ClientesNew.18.vb) needs on this machine: its
+    ''' work folder "D:\Temp" and the file server's XML and PDF folders, named as the code names them
+    ''' (on this file system each is one folder of that name in the current folder), the PDF-sealing
+    ''' certificate where the code opens it (the program's folder followed by "\506122590.pfx") and
+    ''' its password in CONFIGURACOES.
+    ''' </summary>
+    Public Sub PreparaArquivo()
+        For Each pasta In {"D:\Temp", "\\fileserver.example\Public\Temp\XML", "\\fileserver.example\Public\Temp\PDF"}
+            Directory.CreateDirectory(pasta)
+        Next
+        Dim certificado As String = Application.StartupPath & "\506122590.pfx"
+        Dim origem As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "506122590.pfx")
+        If Not File.Exists(certificado) Then File.Copy(origem, certificado)
+        Exec("UPDATE CONFIGURACOES SET PWDCertPFX = 'brirobex' WHERE PWDCertPFX IS NULL OR PWDCertPFX = ''")
+    End Sub
+
+    Public Function NovoFornecedor() As String
+        Dim codigo As String = NovoCodigo()
+        Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais) VALUES (@p0, @p1, '987654321', 'Rua Dois', 'Porto', '4000-001', 'Porto', 'Portugal')",
+             "Fornecedor " & codigo, codigo)
+        Return codigo
+    End Function
+
+    ''' <summary>A supplier's invoice (or another supplier document type) as registered, still open.</summary>
+    Public Function NovaFaturaFornecedor(ByVal fornecedor As String, ByVal base As Decimal, Optional ByVal tipo As Integer = 14, Optional ByVal retencao As Decimal = 0D) As Long
+        Dim iva As Decimal = Math.Round(base * 0.23D, 2)
+        Dim numero As String = NovoCodigo()
+        Return CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Nome, Tipo_Doc, DataEmissao, CodDocFor, DataDocFor, DataVencimento, Emitir, InvoiceStatus, Liquidado, ValorTotal, Valor_Base, ValorIva, GrandTotal, Total_Sem_Retencao, Percent_Retencao, Valor_Retencao, VPendente, NIF, Pais, Moeda) " &
+                          "VALUES (@p0, @p1, @p2, @p2, @p3, @p4, @p5, @p4, @p6, 1, 'N', 0, @p7, @p7, @p8, @p9, @p9, @p10, @p11, @p9, '987654321', 'Portugal', 'EUR'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)",
+                          "FTF T" & numero & "/1", fornecedor, "Fornecedor " & fornecedor, tipo, Date.Today.AddDays(-5), "F" & numero, Date.Today.AddDays(25), base, iva, base + iva, If(retencao = 0D, 0D, Math.Round(retencao / base * 100D, 2)), retencao))
+    End Function
+
+    ''' <summary>Chooses a combo box item by value and commits it, as the user's pick does.</summary>
+    Public Sub Escolhe(ByVal combo As ComboBox, ByVal valor As Object)
+        combo.SelectedValue = valor
+        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(combo, New Object() {EventArgs.Empty})
+        Espera()
+    End Sub
+
+    ''' <summary>Lets the form's queued work (Shown, BeginInvoke, timers) run for a while.</summary>
+    Public Sub Espera(Optional ByVal ms As Integer = 300)
+        Dim fim As DateTime = DateTime.Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While DateTime.Now < fim
+    End Sub
+
+    Public Sub Abre(ByVal form As Form)
+        form.Show()
+        Espera(600)
+    End Sub
+
+    ''' <summary>Ends a grid cell edit with a new value, as typing it and leaving the cell does.</summary>
+    Public Sub EditaCelula(ByVal dgv As DataGridView, ByVal linha As Integer, ByVal coluna As String, ByVal novo As Object)
+        dgv.CurrentCell = dgv.Rows(linha).Cells(coluna)
+        dgv.BeginEdit(True)
+        If dgv.EditingControl IsNot Nothing Then dgv.EditingControl.Text = Convert.ToString(novo) Else dgv.CurrentCell.Value = novo
+        dgv.NotifyCurrentCellDirty(True)
+        dgv.EndEdit()
+        Espera(50)
+    End Sub
+
+End Module
+
+''' <summary>
+''' Answers the message boxes and dialogs that open while it is alive, on the UI thread (a Windows
+''' Forms timer, so it also runs inside their modal loops), and keeps what they said.
+''' </summary>
+Friend NotInheritable Class Dialogos
+    Implements IDisposable
+
+    Private ReadOnly _relogio As New System.Windows.Forms.Timer With {.Interval = 60}
+    Private ReadOnly _regras As New List(Of KeyValuePair(Of String, DialogResult))
+    ''' <summary>Texts of the message boxes shown, in order.</summary>
+    Public ReadOnly Mensagens As New List(Of String)
+    ''' <summary>Names of the report previews shown (the layout's file name), in order.</summary>
+    Public ReadOnly Relatorios As New List(Of String)
+    ''' <summary>The text of each report preview shown (its cells, one line per row).</summary>
+    Public ReadOnly Textos As New List(Of String)
+    ''' <summary>Other forms opened modally: return True when handled.</summary>
+    Public Outros As Func(Of Form, Boolean)
+
+    Public Sub New()
+        AddHandler _relogio.Tick, AddressOf Tick
+        _relogio.Start()
+    End Sub
+
+    ''' <summary>A message box whose text holds <paramref name="texto"/> gets <paramref name="resposta"/>; others get OK, or No.</summary>
+    Public Function Responde(ByVal texto As String, ByVal resposta As DialogResult) As Dialogos
+        _regras.Add(New KeyValuePair(Of String, DialogResult)(texto, resposta))
+        Return Me
+    End Function
+
+    Public Function Viu(ByVal texto As String) As Boolean
+        Return Mensagens.Any(Function(m) m.Contains(texto))
+    End Function
+
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible Then Continue For
+            Dim tipo As String = f.GetType().Name
+            If tipo = "MessageBoxForm" Then
+                Dim texto As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+                If f.Tag Is Nothing Then
+                    f.Tag = "visto"
+                    Mensagens.Add(texto)
+                End If
+                Dim botoes = CType(f.GetType().GetField("buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
+                Dim quer As DialogResult = _regras.Where(Function(r) texto.Contains(r.Key)).Select(Function(r) r.Value).DefaultIfEmpty(DialogResult.OK).First()
+                Dim botao As Button = Nothing
+                For Each alvo In {quer, DialogResult.No, DialogResult.OK, DialogResult.Cancel}
+                    botao = botoes.FirstOrDefault(Function(b) Resultado(b) = alvo)
+                    If botao IsNot Nothing Then Exit For
+                Next
+                If botao IsNot Nothing Then botao.PerformClick() Else f.Close()
+            ElseIf tipo = "PreviewForm" Then
+                Relatorios.Add(f.Text.Substring(f.Text.LastIndexOfAny({"\"c, "/"c}) + 1))
+                Textos.Add(TextoDe(f))
+                f.Close()
+            ElseIf f.Modal AndAlso Outros IsNot Nothing Then
+                Try
+                    Outros(f)
+                Catch ex As Exception
+                    Mensagens.Add("Erro no teste: " & ex.Message)
+                    f.Close()
+                End Try
+            End If
+        Next
+    End Sub
+
+    ''' <summary>What the preview window of the report stand-in shows: the cells of its prepared pages.</summary>
+    Private Shared Function TextoDe(ByVal preview As Form) As String
+        Dim linhas As New List(Of String)
+        Dim preparado = preview.GetType().GetField("report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(preview)
+        For Each pagina In CType(preparado.GetType().GetField("Pages").GetValue(preparado), IEnumerable)
+            For Each linha In CType(pagina.GetType().GetField("Rows").GetValue(pagina), IEnumerable)
+                linhas.Add(String.Join(" | ", CType(linha.GetType().GetField("Cells").GetValue(linha), String())))
+            Next
+        Next
+        Return String.Join(vbLf, linhas)
+    End Function
+
+    ''' <summary>The answer a message box button gives (its DialogResult, or its caption).</summary>
+    Private Shared Function Resultado(ByVal b As Button) As DialogResult
+        If b.DialogResult <> DialogResult.None Then Return b.DialogResult
+        Select Case b.Text.Replace("&", "").Trim().ToLowerInvariant()
+            Case "yes", "sim" : Return DialogResult.Yes
+            Case "no", "não" : Return DialogResult.No
+            Case "ok" : Return DialogResult.OK
+            Case "cancel", "cancelar" : Return DialogResult.Cancel
+        End Select
+        Return DialogResult.None
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _relogio.Stop()
+        _relogio.Dispose()
+    End Sub
+End Class
+
+
+Namespace Pagamentos
+
+''' <summary>
+''' The jobs of the customer receipts screen (Principal, ribbon Sales: ButtonItem44).
+''' </summary>
+Public Class RecebimentosTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    ''' <summary>Runs the screen up to a new receipt (Detail mode) over every open document of the customer.</summary>
+    Friend Shared Function NovoRecibo(ByVal frm As Global.Brirobex.Pagamentos_Automaticos_ClientesNew, ByVal cliente As String) As DataGridView
+        frm.BtnToolbarCreateNew.PerformClick() : Espera()
+        frm.TxtClientesFind.Text = cliente
+        Espera()
+        Dim linha = frm.DgvClientes.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Codigo_Manual").Value) = cliente)
+        frm.DgvClientes.CurrentCell = linha.Cells("Codigo_Manual")
+        Espera()
+        frm.DgvClienteDocumentos.SelectAll()
+        frm.BtnToolbarCompute.PerformClick() : Espera()
+        Return frm.DgvPagamentoDocumentos
+    End Function
+
+    ''' <summary>Pays each document of the receipt in full, as typing its pending value in the Pagamento cell does.</summary>
+    Friend Shared Sub PagaTudo(ByVal frm As Global.Brirobex.Pagamentos_Automaticos_ClientesNew)
+        Dim linhas = frm.DgvPagamentoDocumentos
+        Dim total As Decimal = linhas.Rows.Cast(Of DataGridViewRow)().Sum(Function(r) CDec(r.Cells("VPendente").Value))
+        frm.TxtPagamentoValor.Text = total.ToString("0.00")
+        For i As Integer = 0 To linhas.Rows.Count - 1
+            EditaCelula(linhas, i, "Pagamento", CDec(linhas.Rows(i).Cells("VPendente").Value).ToString("0.00"))
+        Next
+    End Sub
+
+    ''' <summary>A receipt in cash over the given open invoices, made through the screen; its id.</summary>
+    Friend Shared Function Recibo(ByVal cliente As String) As Long
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            NovoRecibo(frm, cliente)
+            PagaTudo(frm)
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+        Return CLng(Valor("SELECT MAX(Codigo_Auto) FROM PAGAMENTO_AUTO_CLI_CB WHERE Cod_Cliente = @p0", cliente))
+    End Function
+
+    ''' <summary>Makes the receipt the current row of the payments list (Master mode).</summary>
+    Friend Shared Sub Seleciona(ByVal frm As Global.Brirobex.Pagamentos_Automaticos_ClientesNew, ByVal id As Long)
+        Dim linha = frm.DgvPagamentos.Rows.Cast(Of DataGridViewRow)().First(Function(r) CLng(r.Cells("Codigo_Auto").Value) = id)
+        frm.DgvPagamentos.CurrentCell = linha.Cells("Codigo")
+        Espera(100)
+    End Sub
+
+    <Fact>
+    Public Sub ReciboPorChequeDeDuasFaturas_GravaComNumeroDeSerieAtcudEQr()
+        Dim cliente As String = NovoCliente()
+        Dim ft1 As Long = NovaFatura(cliente, 100D)
+        Dim ft2 As Long = NovaFatura(cliente, 50D)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            Dim linhas = NovoRecibo(frm, cliente)
+            Assert.Equal(2, linhas.Rows.Count)
+            frm.RadPagamentoTipoCheque.Checked = True
+            frm.TxtPagamentoDocumentoCodigo.Text = "CH-0001"
+            frm.CmbPagamentoDocumentoBanco.SelectedIndex = 1
+            PagaTudo(frm)
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+
+        Dim r = Linhas("SELECT p.Codigo_Auto, p.Codigo, p.ATCUD, p.Cheque, p.Num_Cheque, p.Banco, p.Valor_Pagamento, q.QRCodeMessage FROM PAGAMENTO_AUTO_CLI_CB p LEFT JOIN ImageDocQRCode q ON q.CustomerPaymentID = p.Codigo_Auto WHERE p.Cod_Cliente = @p0", cliente).Rows.Cast(Of DataRow).Single()
+        Dim numero As String = CStr(r("Codigo")).Substring("RG A/".Length)
+        Assert.StartsWith("RG A/", CStr(r("Codigo")))
+        Assert.Equal("AAAA0026-" & numero, r("ATCUD"))
+        Assert.True(CBool(r("Cheque")))
+        Assert.Equal("CH-0001", r("Num_Cheque"))
+        Assert.Equal("Banco Local", r("Banco"))
+        Assert.Equal(184.5D, CDec(r("Valor_Pagamento")))
+        Assert.Contains("*D:RG*", CStr(r("QRCodeMessage")))
+        Assert.Contains("*H:AAAA0026-" & numero & "*", CStr(r("QRCodeMessage")))
+        Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM PAGAMENTO_AUTO_CLI_LN WHERE Codigo = @p0", r("Codigo_Auto"))))
+        Assert.Equal(0D, CDec(Valor("SELECT SUM(VPendente) FROM DOCUMENTO_CB WHERE Codigo_Auto IN (@p0, @p1)", ft1, ft2)))
+        Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Liquidado = 1 AND CodPagamento = @p0 AND Codigo_Auto IN (@p1, @p2)", r("Codigo"), ft1, ft2)))
+    End Sub
+
+    <Theory>
+    <InlineData("Numerario")>
+    <InlineData("Transferencia")>
+    Public Sub ReciboPorOutroMeioDePagamento_GravaOMeio(ByVal meio As String)
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 80D)
+        Dim letra As String = "L" & NovoCodigo()
+        If meio = "Letra" Then Exec("INSERT INTO LETRAS_CB (Codigo, DataLetra, DataVencimento, Valor, Banco, Cliente) VALUES (@p0, @p1, @p2, 98.4, 'Banco Local', @p3)", letra, Date.Today, Date.Today.AddDays(60), "Cliente " & cliente)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            ' The bill is picked in the bills screen opened in picker mode: choosing its row closes it with OK.
+            d.Outros = Function(f)
+                           Dim picker = TryCast(f, Global.Brirobex.Letras)
+                           If picker Is Nothing Then Return False
+                           Dim escolhida = picker.LETRAS_CBDataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(x) CStr(x.Cells(1).Value) = letra)
+                           If escolhida Is Nothing Then Return False
+                           picker.LETRAS_CBDataGridView.CurrentCell = escolhida.Cells(1)
+                           picker.DialogResult = DialogResult.OK
+                           Return True
+                       End Function
+            Abre(frm)
+            NovoRecibo(frm, cliente)
+            Select Case meio
+                Case "Numerario"
+                    frm.RadPagamentoTipoNumerario.Checked = True
+                Case "Transferencia"
+                    frm.RadPagamentoTipoTransferencia.Checked = True
+                    frm.CmbPagamentoDocumentoBanco.SelectedIndex = 1
+                    frm.TxtPagamentoTransferenciaNib.Text = "PT50000000000000000000099"
+                Case "Letra"
+                    frm.RadPagamentoTipoLetra.Checked = True
+                    frm.BtnPagamentoDocumento.PerformClick() : Espera()
+                    Assert.Equal(letra, frm.TxtPagamentoDocumentoCodigo.Text)
+            End Select
+            PagaTudo(frm)
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+
+        Dim r = Linhas("SELECT Numerario, Transferencia, Letras, Num_Conta_Trf, Num_Cheque, Valor_Pagamento FROM PAGAMENTO_AUTO_CLI_CB WHERE Cod_Cliente = @p0", cliente).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(meio = "Numerario", CBool(r("Numerario")))
+        Assert.Equal(meio = "Transferencia", CBool(r("Transferencia")))
+        Assert.Equal(meio = "Letra", CBool(r("Letras")))
+        If meio = "Transferencia" Then Assert.Equal("PT50000000000000000000099", r("Num_Conta_Trf"))
+        If meio = "Letra" Then Assert.Equal(letra, r("Num_Cheque"))
+        Assert.Equal(98.4D, CDec(r("Valor_Pagamento")))
+    End Sub
+
+    <Fact>
+    Public Sub ReciboSemValorNemDocumentosPagos_ERecusado()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 40D)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            NovoRecibo(frm, cliente)
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Equal({"Não tem documentos a descontar nem valor em crédito a usar!"}, d.Mensagens)
+        End Using
+
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM PAGAMENTO_AUTO_CLI_CB WHERE Cod_Cliente = @p0", cliente)))
+        Assert.Equal(49.2D, CDec(Valor("SELECT VPendente FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft)))
+    End Sub
+
+    <Fact>
+    Public Sub Recibo_ImprimeComESemLogotipoEAListagem()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 10D)
+        Dim id As Long = Recibo(cliente)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            d.Responde("Deseja imprimir os documentos?", DialogResult.No)
+            Abre(frm)
+            Seleciona(frm, id)
+            frm.BtnToolbarPrintLogo1.PerformClick() : Espera()
+            frm.BtnToolbarPrintLogo0.PerformClick() : Espera()
+            frm.BtnToolbarPrintList.PerformClick() : Espera()
+            Assert.Equal({"Pagamento", "Pagamento", "Pagamentos_Cli"}, d.Relatorios)
+            Assert.Equal({"Deseja imprimir os documentos?", "Deseja imprimir os documentos?"}, d.Mensagens)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Recibo_EnviadoPorEmailComOPdf()
+        Dim cliente As String = NovoCliente("recibos." & NovoCodigo() & "@example.com")
+        NovaFatura(cliente, 20D)
+        Dim id As Long = Recibo(cliente)
+        Dim codigo As String = CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id))
+        Dim email As String = CStr(Valor("SELECT Email FROM CLIENTES WHERE Codigo_Manual = @p0", cliente))
+        Dim caixa As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim antes As Integer = If(Directory.Exists(caixa), Directory.GetFiles(caixa).Length, 0)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Dim proposto As String = Nothing
+            d.Outros = Function(f)
+                           Dim enderecos = TryCast(f, Global.Brirobex.EnderecosEmail)
+                           If enderecos Is Nothing Then Return False
+                           proposto = enderecos.TextBox1.Text
+                           enderecos.Button1.PerformClick()
+                           Return True
+                       End Function
+            Abre(frm)
+            Seleciona(frm, id)
+            frm.BtnToolbarEmail.PerformClick() : Espera()
+            Assert.Equal(email, proposto)
+            Assert.Equal({"email enviado com sucesso!"}, d.Mensagens)
+        End Using
+
+        Dim mensagem = Directory.GetFiles(caixa).Select(Function(f) File.ReadAllText(f)).Where(Function(t) t.Contains("To: " & email)).ToList()
+        Assert.True(Directory.GetFiles(caixa).Length > antes)
+        Assert.Single(mensagem)
+        Assert.Contains("application/pdf", mensagem(0))
+        Assert.Contains(codigo.Replace(" ", "_").Replace("/", "-") & ".pdf", mensagem(0))
+    End Sub
+
+    <Fact>
+    Public Sub Recibo_ArquivadoEmPdfAssinadoComCarimboTemporalNoFtpENaBaseDeDocumentos()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 30D)
+        Dim id As Long = Recibo(cliente)
+        Dim codigo As String = CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id))
+        PreparaArquivo()
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            Seleciona(frm, id)
+            frm.ToolStripButton1.PerformClick() : Espera()
+            ' One "OK" per copy sent to the FTP archive: original, duplicate ... quintuplicate.
+            Assert.Equal(Enumerable.Repeat("OK", 5), d.Mensagens)
+        End Using
+
+        Dim nome As String = codigo.Replace(" ", "_").Replace("/", "-") & "__N10"
+        Dim ftp As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "ftp/FE/Doc/BrisaVio/PDF/A/RG", nome & "1.pdf")
+        Assert.True(File.Exists(ftp), ftp)
+        Dim pdf As Byte() = CType(ValorDoc("SELECT FileData FROM DocData WHERE Code = @p0", codigo & "@N10"), Byte())
+        Dim texto As String = Text.Encoding.ASCII.GetString(pdf)
+        Assert.StartsWith("%PDF", texto)
+        Assert.Contains("/ByteRange", texto)
+        ' The signature carries the timestamp server's token (id-smime-aa-timeStampToken, 1.2.840.113549.1.9.16.2.14).
+        Assert.Contains("060b2a864886f70d010910020e", texto.ToLowerInvariant())
+    End Sub
+
+    <Fact>
+    Public Sub Recibo_AnuladoReabreAsFaturas()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 60D)
+        Dim id As Long = Recibo(cliente)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            d.Responde("Deseja anular o pagamento seleccionado?", DialogResult.Yes)
+            Abre(frm)
+            Seleciona(frm, id)
+            DuploClique(frm.DgvPagamentos, frm.DgvPagamentos.CurrentCell)
+            Assert.True(frm.BtnToolbarRemove.Visible)
+            frm.BtnToolbarRemove.PerformClick() : Espera()
+            Assert.Equal({"Deseja anular o pagamento seleccionado?", "Pagamento Anulado!"}, d.Mensagens)
+        End Using
+
+        Assert.Equal("A", Valor("SELECT PaymentStatus FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id))
+        Dim f = Linhas("SELECT VPendente, Liquidado, CodPagamento FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft).Rows(0)
+        Assert.Equal(73.8D, CDec(f("VPendente")))
+        Assert.False(CBool(f("Liquidado")))
+        Assert.True(IsDBNull(f("CodPagamento")))
+    End Sub
+
+    <Fact>
+    Public Sub ChequeDevolvido_AnulaOReciboComOMotivo()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 25D)
+        Dim id As Long
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            NovoRecibo(frm, cliente)
+            frm.RadPagamentoTipoCheque.Checked = True
+            frm.TxtPagamentoDocumentoCodigo.Text = "CH-DEV-1"
+            frm.CmbPagamentoDocumentoBanco.SelectedIndex = 1
+            PagaTudo(frm)
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            id = CLng(Valor("SELECT Codigo_Auto FROM PAGAMENTO_AUTO_CLI_CB WHERE Cod_Cliente = @p0", cliente))
+        End Using
+
+        ' The receipts screen opens the return of cheques as Principal's child (BtnToolbarCreateDevolucao).
+        Using d As New Dialogos, devolucao As New Global.Brirobex.DevolucaoCheque
+            d.Outros = AddressOf Rec.RespondeInputBox
+            Abre(devolucao)
+            devolucao.TxtFiltro.Text = "CH-DEV-1"
+            devolucao.BtnFiltrar.PerformClick() : Espera()
+            Assert.Equal(1, devolucao.DgvListagem.Rows.Count)
+            devolucao.DgvListagem.CurrentCell = devolucao.DgvListagem.Rows(0).Cells("Recibo")
+            devolucao.BtnDevolver.PerformClick() : Espera()
+            Assert.Single(d.Mensagens, Function(m) m.Contains("anulado por devolução"))
+        End Using
+
+        Dim r = Linhas("SELECT PaymentStatus, PaymentStatusSource, PaymentStatusReason FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id).Rows(0)
+        Assert.Equal("A", r("PaymentStatus"))
+        Assert.Equal("D", r("PaymentStatusSource"))
+        Assert.Equal("Cheque devolvido", r("PaymentStatusReason"))
+        Assert.Equal(30.75D, CDec(Valor("SELECT VPendente FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft)))
+    End Sub
+
+    <Fact>
+    Public Sub Recibo_AnexoGuardadoEConsultado()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 15D)
+        Dim id As Long = Recibo(cliente)
+        Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "comprovativo_" & id & ".pdf")
+        File.WriteAllText(ficheiro, "%PDF-1.4 comprovativo")
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            d.Outros = Function(f)
+                           Dim anexos = TryCast(f, Global.Brirobex.Imagens_Recebimentos)
+                           If anexos Is Nothing OrElse anexos.Tag IsNot Nothing Then Return False
+                           anexos.Tag = "visto"
+                           ' A file dropped on the window, then "Gravar".
+                           LargaFicheiro(anexos, ficheiro)
+                           anexos.BeginInvoke(New Action(AddressOf anexos.Button2.PerformClick))
+                           Return True
+                       End Function
+            Abre(frm)
+            Seleciona(frm, id)
+            frm.BtnPagamentosAnexoCreate.PerformClick() : Espera()
+            Assert.Equal({"Ficheiro anexo gravado com sucesso!"}, d.Mensagens)
+            ' "Ver anexos" opens the attachments as Principal's child (shown once Principal is).
+            Seleciona(frm, id)
+            frm.BtnPagamentosAnexoView.PerformClick() : Espera()
+            Global.Brirobex.My.MyProject.Forms.Principal.MdiChildren.OfType(Of Global.Brirobex.Imagens_Recebimentos)().Single().Dispose()
+        End Using
+        Using vista As New Global.Brirobex.Imagens_Recebimentos("Consulta", id.ToString)
+            Abre(vista)
+            ' The documents tab lists the attached files.
+            Dim vistos = CType(vista.DataGridView2.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Ficheiro"))).ToList()
+            Assert.Single(vistos)
+            Assert.EndsWith("comprovativo_" & id & ".pdf", vistos(0))
+        End Using
+
+        Dim a = Linhas("SELECT FileType, Imagem FROM IMAGENS_RECEBIMENTOS WHERE Id_Documento = @p0", id).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(".pdf", a("FileType"))
+        Assert.Equal("%PDF-1.4 comprovativo", Text.Encoding.ASCII.GetString(CType(a("Imagem"), Byte())))
+    End Sub
+
+End Class
+
+''' <summary>
+''' The jobs of the supplier payments screen (Principal, ribbon Purchases: ButtonItem62).
+''' </summary>
+Public Class PagamentosFornecedoresTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoPorChequeDeUmaFaturaDeFornecedor_GravaEFicaNaCarteiraDeCheques()
+        Dim fornecedor As String = NovoFornecedor()
+        Dim ft As Long = NovaFaturaFornecedor(fornecedor, 200D)
+        Dim cheque As String = "CHF-" & NovoCodigo()
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew
+            Abre(frm)
+            frm.BtnToolbarCreate.PerformClick() : Espera()
+            frm.TxtFornecedoresFind.Text = fornecedor
+            Espera()
+            Dim linha = frm.DgvFornecedores.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells("Codigo_Manual").Value) = fornecedor)
+            frm.DgvFornecedores.CurrentCell = linha.Cells("Codigo_Manual")
+            Espera()
+            frm.DgvFornecedorDocumentos.SelectAll()
+            frm.BtnToolbarCompute.PerformClick() : Espera()
+            Dim linhas = frm.DgvPagamentoDocumentos
+            Assert.Equal(1, linhas.Rows.Count)
+            frm.RadPagamentoTipoCheque.Checked = True
+            frm.TxtPagamentoDocumentoCodigo.Text = cheque
+            frm.CmbPagamentoDocumentoBanco.SelectedIndex = 1
+            frm.DtpPagamentoDocumentoData.Value = Date.Today.AddDays(20)
+            frm.TxtPagamentoValor.Text = "246,00"
+            EditaCelula(linhas, 0, "Pagamento", "246,00")
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+
+            ' The cheques given to suppliers and not yet due.
+            frm.BtnToolbarWalletChecks.PerformClick() : Espera()
+            Assert.Equal({"ChequesCarteira_For"}, d.Relatorios)
+            Assert.Contains(cheque, d.Textos(0))
+        End Using
+
+        Dim r = Linhas("SELECT Codigo, Cheque, Num_Cheque, Valor_Pagamento, PaymentStatus FROM PAGAMENTO_AUTO_FORN_CB WHERE Cod_Fornecedor = @p0", fornecedor).Rows.Cast(Of DataRow).Single()
+        Assert.True(CBool(r("Cheque")))
+        Assert.Equal(cheque, r("Num_Cheque"))
+        Assert.Equal(246D, CDec(r("Valor_Pagamento")))
+        Dim f = Linhas("SELECT VPendente, Liquidado FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft).Rows(0)
+        Assert.Equal(0D, CDec(f("VPendente")))
+        Assert.True(CBool(f("Liquidado")))
+    End Sub
+
+End Class
+
+''' <summary>
+''' Cheques received and not yet deposited, deposited with a bank slip (Principal ButtonItem81), and
+''' the summaries of receipts, supplier payments and deposits (ButtonItem7, 9 and 95).
+''' </summary>
+Public Class ChequesEResumosTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    ''' <summary>A customer receipt paid by cheque, dated today, made through the receipts screen.</summary>
+    Private Shared Function ReciboCheque(ByVal cliente As String, ByVal cheque As String) As Long
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            RecebimentosTests.NovoRecibo(frm, cliente)
+            frm.RadPagamentoTipoCheque.Checked = True
+            frm.TxtPagamentoDocumentoCodigo.Text = cheque
+            frm.CmbPagamentoDocumentoBanco.SelectedIndex = 1
+            RecebimentosTests.PagaTudo(frm)
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+        Return CLng(Valor("SELECT Codigo_Auto FROM PAGAMENTO_AUTO_CLI_CB WHERE Num_Cheque = @p0", cheque))
+    End Function
+
+    <Fact>
+    Public Sub ChequesPorDepositar_DepositadosComTalaoImpressoEResumidos()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 90D)
+        Dim cheque As String = "CHD-" & NovoCodigo()
+        Dim id As Long = ReciboCheque(cliente, cheque)
+        Dim recibo As String = CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id))
+
+        ' The cheques of the till (the dashboard's dialog): today's cheque is listed.
+        Using verifica As New Global.Brirobex.Verifica_Cheques
+            Abre(verifica)
+            Assert.Contains(cheque, CType(verifica.DataGridViewX1.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Cheque"))))
+        End Using
+
+        Using d As New Dialogos, talao As New Global.Brirobex.TalaoDeposito
+            d.Responde("Depositar 1 cheque(s)", DialogResult.Yes).Responde("Deseja imprimir o talão?", DialogResult.Yes).Responde("Deseja anexar", DialogResult.No)
+            Abre(talao)
+            talao.TxtFiltro.Text = cheque
+            talao.BtnFiltrar.PerformClick() : Espera()
+            Assert.Equal(1, talao.DgvListagem.Rows.Count)
+            talao.DgvListagem.Rows(0).Selected = True
+            talao.BtnDepositar.PerformClick() : Espera()
+            Assert.Equal({"TalaoDeposito"}, d.Relatorios)
+            Assert.Contains(cheque, d.Textos(0))
+            Assert.Equal(0, talao.DgvListagem.Rows.Count)
+        End Using
+
+        Assert.True(CBool(Valor("SELECT Depositado FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id)))
+        Dim banco As String = CStr(Valor("SELECT cb.Banco FROM TALAO_DEPOSITO_LN ln INNER JOIN TALAO_DEPOSITO_CB cb ON cb.ID = ln.ID_CB WHERE ln.Pagamento = @p0", recibo))
+        Assert.Equal("Banco Local", banco)
+
+        ' The deposits' summary of the bank lists it, and prints it.
+        Using d As New Dialogos, resumo As New Global.Brirobex.ResTaloesDeposito
+            Abre(resumo)
+            resumo.DateTimePicker1.Value = Date.Today.AddDays(-1)
+            resumo.DateTimePicker2.Value = Date.Today.AddDays(1)
+            resumo.cboBancos.SelectedItem = "Banco Local"
+            resumo.Button1.PerformClick() : Espera()
+            Assert.Contains(recibo, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Pagamento"))))
+            resumo.ToolStripButton1.PerformClick() : Espera()
+            Assert.Equal({"Resumo_Despositos"}, d.Relatorios)
+            Assert.Contains(cheque, d.Textos(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResumosDeRecebimentosEDePagamentos_ListamEImprimemOPeriodo()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 12D)
+        Dim recibo As String = CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", RecebimentosTests.Recibo(cliente)))
+        Dim pagamento As String = "PGF T" & NovoCodigo() & "/1"
+        Exec("INSERT INTO PAGAMENTO_AUTO_FORN_CB (Codigo, Data_Emissao, Cod_Fornecedor, Nome_Fornecedor, Numerario, Valor_Pagamento, GrandTotal, PaymentStatus) VALUES (@p0, @p1, @p2, 'Fornecedor', 1, 77, 77, 'N')", pagamento, Date.Today, NovoFornecedor())
+
+        Using d As New Dialogos, resumo As New Global.Brirobex.ResPagamentos
+            Abre(resumo)
+            resumo.ToolStripButton1.PerformClick() : Espera()
+            Assert.Equal({"Tem de filtrar o período a visualizar!"}, d.Mensagens)
+            resumo.DateTimePicker1.Value = Date.Today.AddDays(-1)
+            resumo.DateTimePicker2.Value = Date.Today
+            resumo.Button1.PerformClick() : Espera()
+            Assert.Contains(recibo, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo"))))
+            resumo.ToolStripButton1.PerformClick() : Espera()
+            Assert.Equal({"Recibos_Pagos"}, d.Relatorios)
+            Assert.Contains(recibo, d.Textos(0))
+        End Using
+
+        Using d As New Dialogos, resumo As New Global.Brirobex.ResPagamentos_FOR
+            Abre(resumo)
+            resumo.DateTimePicker1.Value = Date.Today.AddDays(-1)
+            resumo.DateTimePicker2.Value = Date.Today
+            resumo.Button1.PerformClick() : Espera()
+            Assert.Contains(pagamento, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo"))))
+            resumo.ToolStripButton1.PerformClick() : Espera()
+            Assert.Equal({"Recibos_Pagos_Fornecedor"}, d.Relatorios)
+            Assert.Contains(pagamento, d.Textos(0))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Debt control of customers (ButtonItem74) with its payment reminders A, B and C, of suppliers
+''' (ButtonItem69), and Principal's general and monthly debt maps (ButtonItem75, 76, 70, 71).
+''' </summary>
+Public Class DebitosTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub ControloDeDebitosDeUmCliente_ListaADividaEImprimeOsAvisosDeCobrancaABC()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 300D, dias:=40)
+        Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Controlo_Deb_ClientesNEW
+            d.Responde("Deseja imprimir o mapa detalhado?", DialogResult.Yes)
+            Abre(frm)
+            frm.DtpData_Inicio.Value = Date.Today.AddDays(-60)
+            frm.DtpData_Fim.Value = Date.Today
+            frm.GbConsulta.SelectedIndex = 1
+            Espera()
+            frm.FiltroDataGridView.ClearSelection()
+            Dim linha = frm.FiltroDataGridView.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = cliente)
+            linha.Selected = True
+            frm.BtnOk.PerformClick() : Espera()
+            ' Due 10 days before today: among the overdue documents, with its whole amount owed.
+            Dim atraso = CType(frm.Controlo_DEbitos_Fora_ValidadeDataGridView.DataSource, DataTable)
+            Dim divida = atraso.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("Documento")) = documento)
+            Assert.Equal(369D, CDec(divida("Divida")))
+
+            ' The reminders are offered in the per-customer query.
+            frm.ToolStripDropDownButton2.PerformClick()
+            frm.AAvisoToolStripMenuItem.PerformClick() : Espera()
+            frm.BAvisoToolStripMenuItem.PerformClick() : Espera()
+            frm.CAvisoToolStripMenuItem.PerformClick() : Espera()
+            frm.SemLogotipoToolStripMenuItem.PerformClick() : Espera()
+            Assert.Equal({"Controlo_Debitos_Clientes_C1", "Controlo_Debitos_Clientes_C2", "Controlo_Debitos_Clientes_C3", "Controlo_Debitos_Clientes"}, d.Relatorios)
+            For i As Integer = 0 To 2
+                Assert.Contains("Cliente " & cliente, d.Textos(i))
+                Assert.Contains(documento, d.Textos(i))
+            Next
+            Assert.Contains("Segundo Aviso", d.Textos(1))
+            Assert.Contains("Último Aviso", d.Textos(2))
+            Assert.Contains(documento, d.Textos(3))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ControloDeDebitosAFornecedores_ListaEImprimeDetalhadoEResumido()
+        Dim fornecedor As String = NovoFornecedor()
+        Dim ft As Long = NovaFaturaFornecedor(fornecedor, 80D)
+        Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Controlo_Deb_FornecedoresNEW
+            Abre(frm)
+            frm.DtpData_Inicio.Value = Date.Today.AddDays(-30)
+            frm.DtpData_Fim.Value = Date.Today
+            frm.GbConsulta.SelectedIndex = 0
+            frm.BtnOk.PerformClick() : Espera()
+            Dim dentro = CType(frm.Controlo_DEbitos_Dentro_ValidadeDataGridView.DataSource, DataTable)
+            Assert.Equal(98.4D, CDec(dentro.Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("Documento")) = documento)("Divida")))
+            d.Responde("Deseja imprimir o mapa detalhado?", DialogResult.Yes)
+            frm.SemLogotipoToolStripMenuItem.PerformClick() : Espera()
+            Assert.Equal({"Controlo_Debitos_Fornecedores"}, d.Relatorios)
+            Assert.Contains(documento, d.Textos(0))
+        End Using
+        Using d As New Dialogos, frm As New Global.Brirobex.Controlo_Deb_FornecedoresNEW
+            d.Responde("Deseja imprimir o mapa detalhado?", DialogResult.No)
+            Abre(frm)
+            frm.DtpData_Inicio.Value = Date.Today.AddDays(-30)
+            frm.DtpData_Fim.Value = Date.Today
+            frm.GbConsulta.SelectedIndex = 0
+            frm.BtnOk.PerformClick() : Espera()
+            frm.ComLogotipoToolStripMenuItem.PerformClick() : Espera()
+            Assert.Equal({"Controlo_Debitos_Fornecedores_SP"}, d.Relatorios)
+            Assert.Contains("Fornecedor " & fornecedor, d.Textos(0))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MapasDeDebitosDoPrincipal_GeraisEMensais_DetalhadosETotais()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 55D)
+        Dim fornecedor As String = NovoFornecedor()
+        NovaFaturaFornecedor(fornecedor, 65D)
+        Dim p = Global.Brirobex.My.MyProject.Forms.Principal
+        Dim botoes = {p.ButtonItem75, p.ButtonItem76, p.ButtonItem70, p.ButtonItem71}
+
+        For Each detalhado In {DialogResult.Yes, DialogResult.No}
+            Using d As New Dialogos
+                d.Responde("Deseja imprimir o mapa detalhado?", detalhado)
+                For Each botao In botoes
+                    botao.RaiseClick() : Espera()
+                Next
+                Dim sufixo As String = If(detalhado = DialogResult.Yes, "", "_TL")
+                Assert.Equal({"MapaGeralDebitos" & sufixo, "MapaDebitosMensal" & sufixo, "MapaGeralDebitosFornecedores" & sufixo, "MapaDebitosMensal_For" & sufixo}, d.Relatorios)
+                Assert.Contains("Cliente " & cliente, d.Textos(0))
+                Assert.Contains("Fornecedor " & fornecedor, d.Textos(2))
+                If detalhado = DialogResult.Yes Then Assert.Contains("Cliente " & cliente, d.Textos(1)) Else Assert.Contains(Date.Today.AddDays(20).Year.ToString(), d.Textos(1))
+            End Using
+        Next
+    End Sub
+
+End Class
+
+''' <summary>
+''' The withholding-tax summaries of suppliers (ButtonItem43) and customers (ButtonItem13).
+''' </summary>
+Public Class RetencoesTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub RetencoesDeFornecedores_DetalhadasETotalizadas_ImpressasGeralEAgrupado()
+        Dim fornecedor As String = NovoFornecedor()
+        Dim ft As Long = NovaFaturaFornecedor(fornecedor, 400D, retencao:=100D)
+        Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Retencoes_Fornecedores
+            Abre(frm)
+            frm.DtpData_Inicio.Value = Date.Today.AddDays(-5)
+            frm.DtpData_Fim.Value = Date.Today.AddDays(-5)
+            frm.chkResumido.Checked = False
+            frm.BtnOk.PerformClick() : Espera()
+            Dim linhas = CType(frm.ResumoVendasDataGridView.DataSource, DataTable).Rows.Cast(Of DataRow)().ToList()
+            Dim linha = linhas.Single(Function(r) CStr(r("Codigo")) = documento)
+            Assert.Equal(100D, CDec(linha("Total Retencao")))
+            Assert.Equal(25D, CDec(linha("Perc Retencao")))
+            Assert.Equal(linhas.Sum(Function(r) CDec(r("Total Retencao"))), CDec(frm.txtTotalRetencao.Text.Replace("€", "").Trim()))
+
+            frm.GeralToolStripMenuItem.PerformClick() : Espera()
+            frm.AgrupadoToolStripMenuItem.PerformClick() : Espera()
+            Assert.Equal({"Retencao_Fornecedores_detalhado", "Retencao_Fornecedores_Detalhado_AG"}, d.Relatorios)
+            Assert.All(d.Textos, Sub(t) Assert.Contains(documento, t))
+            Assert.Empty(d.Mensagens)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RetencoesDeClientes_ListadasEImpressas()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 1000D)
+        Exec("UPDATE DOCUMENTO_CB SET Percent_Retencao = 25, Valor_Retencao = 250 WHERE Codigo_Auto = @p0", ft)
+        Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Retencoes_Clientes
+            Abre(frm)
+            frm.DtpInicio.Value = Date.Today.AddDays(-30)
+            frm.DtpFim.Value = Date.Today
+            frm.TxtFiltro.Text = cliente
+            frm.BtnFiltrar.PerformClick() : Espera()
+            Dim linha = CType(frm.DgvListagem.DataSource, DataTable).Rows.Cast(Of DataRow)().Single()
+            Assert.Equal(documento, linha("Codigo"))
+            Assert.Equal(250D, CDec(linha("Retencao")))
+            frm.BtnImprimir.PerformClick() : Espera()
+            Assert.Equal({"Retencao_Clientes"}, d.Relatorios)
+            Assert.Contains(documento, d.Textos(0))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' The impairment of old customer debts (RtiAccounting: BtnImpairments) and its reversal when a
+''' receipt pays the impaired document.
+''' </summary>
+Public Class ImparidadesTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    Private Shared Function Preparado(ByVal relatorio As String) As String
+        Return File.ReadAllText(Path.Combine(Path.GetTempPath(), relatorio & ".fpx"))
+    End Function
+
+    <Fact>
+    Public Sub CorridaDeImparidades_ImparidadeDaFaturaAntiga_RevertidaPeloRecibo()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 100D)
+        ' Issued 213 days before the run's end date (31-12-2019): the 181-365 days bracket, 25%.
+        Exec("UPDATE DOCUMENTO_CB SET DataEmissao = '2019-06-01', DataVencimento = '2019-07-01' WHERE Codigo_Auto = @p0", ft)
+        Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.FrmImpairments
+            Abre(frm)
+            frm.TabControl1.SelectedTab = frm.TabPage2
+            Espera()
+            frm.BtnCreateSave.PerformClick() : Espera()
+            frm.BtnImparidades_D.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+        Dim i = Linhas("SELECT TypeID, IntervalValue, IssueDays, IDocDebtTotal, ITotal FROM ImpairmentBody WHERE IDocID = @p0", ft).Rows.Cast(Of DataRow).Single()
+        Assert.Equal("I", i("TypeID"))
+        Assert.Equal(213, CInt(i("IssueDays")))
+        Assert.Equal(25D, CDec(i("IntervalValue")))
+        Assert.Equal(123D, CDec(i("IDocDebtTotal")))
+        Assert.Equal(30.75D, CDec(i("ITotal")))
+        Assert.Contains(documento, Preparado("Imparidades_D"))
+
+        ' A receipt paying the document reverses its impairment (at most what it paid).
+        Dim recibo As Long = RecebimentosTests.Recibo(cliente)
+        Dim r = Linhas("SELECT TypeID, RTotal, RAmount, RTaxAmount FROM ImpairmentBody WHERE IDocID = @p0 AND RDocID = @p1", ft, recibo).Rows.Cast(Of DataRow).Single()
+        Assert.Equal("R", r("TypeID"))
+        Assert.Equal(30.75D, CDec(r("RTotal")))
+        Assert.Equal(5.75D, CDec(r("RTaxAmount")))
+        Assert.Equal(25D, CDec(r("RAmount")))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.FrmImpairments
+            Abre(frm)
+            frm.BtnReversoes_D.PerformClick() : Espera()
+            Assert.Contains(CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", recibo)), Preparado("Reversoes_D"))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Seller commissions (ButtonItem6): the monthly sales computed after the checks, and the
+''' commission on what the customers paid, paid and listed.
+''' </summary>
+Public Class ComissoesTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub ComissoesDoVendedor_CalculadasDepoisDasVerificacoes_PagasEListadas()
+        Dim codigo As String = NovoCodigo()
+        Dim vendedor As Integer = CInt(Valor("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo, Vendedor, CodContabilistico, TComissoes, Data_Criacao, Criado_por) VALUES (@p0, @p1, 2, 1, 1, @p1, 1, GETDATE(), 'admin'); SELECT CAST(SCOPE_IDENTITY() AS INT)", "Vendedor " & codigo, codigo))
+        Exec("UPDATE PRODUTOS SET Move_Stock = 1 WHERE Codigo = 'VTESTE'")
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 500D)
+        Dim mesPassado As Date = New Date(Date.Today.Year, Date.Today.Month, 10).AddMonths(-1)
+        Exec("UPDATE DOCUMENTO_CB SET Vendedor = @p1, DataEmissao = @p2 WHERE Codigo_Auto = @p0", ft, vendedor, mesPassado)
+        Dim recibo As Long = RecebimentosTests.Recibo(cliente)
+        ' The monthly processing is done once a month: earlier runs of this month count as last month's.
+        Exec("UPDATE Commission SET CreatedAt = DATEADD(MONTH, -1, CreatedAt) WHERE CreatedAt >= @p0", New Date(Date.Today.Year, Date.Today.Month, 1))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.FrmSellerCommissions
+            d.Responde("Confirma o Processamento", DialogResult.Yes)
+            Abre(frm)
+            frm.BtnSalesProcessor.PerformClick() : Espera()
+            Assert.Contains(d.Mensagens, Function(m) m.StartsWith("Antes de Processar as Vendas Mensais"))
+            frm.BtnDocumentSellerCheck.PerformClick() : Espera()
+            frm.BtnCreditNotesPaymentCheck.PerformClick() : Espera()
+            frm.BtnSalesProcessor.PerformClick() : Espera()
+            Assert.Contains(d.Mensagens, Function(m) m.StartsWith("Este é Um Processo DEFINITIVO!"))
+        End Using
+        Dim c = Linhas("SELECT ID, Amount, Percentage FROM Commission WHERE SellerID = @p0", vendedor).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(500D, CDec(c("Amount")))
+        Assert.Equal(2D, CDec(c("Percentage")))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.FrmSellerCommissions
+            d.Responde("Selecionou apenas uma linha", DialogResult.Yes)
+            Abre(frm)
+            frm.BtnCommissionsPayment.PerformClick() : Espera()
+            Escolhe(frm.CmbSeller, vendedor)
+            Assert.Equal(1, frm.DgvData.Rows.Count)
+            frm.DgvData.Rows(0).Selected = True
+            Espera()
+            frm.BtnCommissionsPaymentSave.PerformClick() : Espera()
+        End Using
+        Dim b = Linhas("SELECT b.Amount, b.Percentage, b.Commission, b.PaymentLineID FROM CommissionPayBody b INNER JOIN CommissionPayHeader h ON h.ID = b.HeaderID WHERE h.SellerID = @p0", vendedor).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(CLng(Valor("SELECT Codigo_Auto FROM PAGAMENTO_AUTO_CLI_LN WHERE Codigo = @p0", recibo)), CLng(b("PaymentLineID")))
+        Assert.Equal(2D, CDec(b("Percentage")))
+        Assert.Equal(Math.Round(CDec(b("Amount")) * 0.02D, 2), Math.Round(CDec(b("Commission")), 2))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.FrmSellerCommissions
+            Abre(frm)
+            frm.BtnCommissionsPaymentQuery.PerformClick() : Espera()
+            Escolhe(frm.CmbSeller, vendedor)
+            frm.BtnPrint.PerformClick() : Espera()
+            Assert.Equal({"CommissionsPaymentQuery"}, d.Relatorios)
+            Assert.Contains(CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", recibo)), d.Textos(0))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' Bills of exchange (Principal ButtonItem82, Letras "Create"): the wallet of bills and the bill
+''' printed.
+''' </summary>
+Public Class LetrasTests
+
+    Public Sub New()
+        Rec.Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub Letras_CarteiraEALetraImpressas()
+        Dim letra As String = "L" & NovoCodigo()
+        Exec("INSERT INTO LETRAS_CB (Codigo, DataLetra, DataVencimento, Valor, Banco, Cliente) VALUES (@p0, @p1, @p2, 250, 'Banco Local', 'Cliente das letras')", letra, Date.Today, Date.Today.AddDays(90))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Letras("Create")
+            Abre(frm)
+            ' Wallet: the bills and renewals due today or later.
+            frm.ToolStripButton9.PerformClick() : Espera()
+            ' The bill shown in the editor.
+            Dim atual As String = frm.CodigoTextBox.Text
+            frm.ToolStripButton2.PerformClick() : Espera()
+            Assert.Equal({"LetrasCarteira", "LetrasCB"}, d.Relatorios)
+            Assert.Contains(letra, d.Textos(0))
+            Assert.Contains(atual, d.Textos(1))
+            Assert.Empty(d.Mensagens)
+        End Using
+    End Sub
+
+End Class
+
+End Namespace
