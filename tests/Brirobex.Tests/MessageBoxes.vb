@@ -39,3 +39,41 @@ Public NotInheritable Class MessageBoxes
     End Sub
 
 End Class
+
+''' <summary>
+''' No message box may wait forever for a user who isn't there: a background watchdog answers any
+''' box that stays open longer than a test waits for one (with its first button), so that a test
+''' which didn't expect it fails on what it checks instead of hanging the whole run.
+''' </summary>
+<AttributeUsage(AttributeTargets.Assembly)>
+Public NotInheritable Class AnswerForgottenMessageBoxesAttribute
+    Inherits Xunit.Sdk.BeforeAfterTestAttribute
+
+    Private Shared _watchdog As Threading.Thread
+
+    Public Overrides Sub Before(methodUnderTest As MethodInfo)
+        If _watchdog IsNot Nothing Then Return
+        _watchdog = New Threading.Thread(AddressOf Watch) With {.IsBackground = True}
+        _watchdog.Start()
+    End Sub
+
+    Private Shared Sub Watch()
+        Dim seen As New Dictionary(Of Form, Date)
+        Do
+            Threading.Thread.Sleep(1000)
+            Try
+                For Each box As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
+                    If Not seen.ContainsKey(box) Then seen(box) = Now
+                    If (Now - seen(box)).TotalSeconds < 20 Then Continue For
+                    Dim button = CType(box.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box), Button()).First(Function(b) b IsNot Nothing)
+                    Console.Error.WriteLine("Unanswered message box closed: " & CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)))
+                    box.BeginInvoke(New MethodInvoker(AddressOf button.PerformClick))
+                    seen.Remove(box)
+                Next
+            Catch ex As InvalidOperationException
+                ' The list of open forms changed while it was read: look again next time.
+            End Try
+        Loop
+    End Sub
+
+End Class

@@ -3,6 +3,7 @@ Imports Brirobex
 
 ' WinForms tests share the one UI thread of the process: none run in parallel.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: AnswerForgottenMessageBoxes>
 
 ''' <summary>The program's start: the login, Principal and the dashboard (issue 8).</summary>
 Public Class StartTests
