@@ -68,20 +68,9 @@ Friend Module Rec
         _pronto = True
     End Sub
 
-    ''' <summary>
-    ''' The report folder shipped beside the program. The code names each layout as the folder
-    ''' followed by "\name.frx"; where the file system keeps that backslash in the name, each layout
-    ''' is also given under that name.
-    ''' </summary>
+    ''' <summary>The report folder shipped beside the program.</summary>
     Private Function PastaRelatorios() As String
-        Dim pasta As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "Reports")
-        If Path.DirectorySeparatorChar <> "\"c Then
-            For Each f In Directory.GetFiles(pasta, "*.frx")
-                Dim nome As String = pasta & "\" & Path.GetFileName(f)
-                File.Copy(f, nome, True)
-            Next
-        End If
-        Return pasta
+        Return Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "Reports")
     End Function
 
     ''' <summary>The tests' own connections are not pooled, so they never share a session with the program's.</summary>
