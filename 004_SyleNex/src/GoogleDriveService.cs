@@ -298,6 +298,12 @@ namespace SyleNex
         {
             _errorMessage = String.Empty;
 
+            // As UploadFile: a new instance has no service until the stored token is loaded.
+            if (_credential == null || _credential.Token == null || !IsTokenValid() || _service == null)
+            {
+                if (!Authenticate()) { return -1; }
+            }
+
             var folders = String.IsNullOrEmpty(drivePath) ? new string[0] : drivePath.Split('\\');
 
             string parentId = null;

@@ -38,8 +38,8 @@ public class SyleNexCloudTests
         string created = manager.Create(new[] { temp }, docPath, "A", 1, 1, docCode, DateTime.Now, "admin");
         Assert.False(string.IsNullOrEmpty(created), manager.ErrorMessage);
 
+        // A new instance finds it with the token the first one refreshed and stored.
         var cloud = new SyleNex.SyleNex(Config(PrintMode.Cloud, server));
-        Assert.True(cloud.CloudAuthenticate(), cloud.ErrorMessage);
         Assert.Equal(1, cloud.HasSavedCopy(docCode, "N", docPath));
     }
 }
