@@ -52,6 +52,7 @@ fi
 #   smtp.brisavio.example:25                        mail (stubs/Smtp; messages in $state/mail/*.eml)
 #   updates.brisavio.example:8080                   update files (nginx, basic auth; $state/updates)
 #   ftp.brisavio.example:21                         FTP archive of signed receipts (ProFTPD; $state/ftp)
+#   ec.europa.eu:80                                 EU VAT number check, VIES (stubs/Vies)
 certs=$root/stubs/AtWebServices/certs
 at_user=999999990/1 at_password=brirobex-at                                # CONFIGURACOES.SubUserAT / SubUserATpwd
 google_client=brirobex.apps.googleusercontent.com google_secret=brirobex-drive-secret google_refresh=1//brirobex-refresh
@@ -60,7 +61,7 @@ update_build=${BRIROBEX_UPDATE_BUILD:-build: 01.01.2027-00.00}             # bui
 mkdir -p "$state/log"
 
 for h in servicos.portaldasfinancas.gov.pt freetsa.org www.googleapis.com oauth2.googleapis.com \
-         smtp.brisavio.example updates.brisavio.example ftp.brisavio.example; do
+         smtp.brisavio.example updates.brisavio.example ftp.brisavio.example ec.europa.eu; do
   grep -qE "^127\.0\.0\.1[[:space:]]+$h\$" /etc/hosts || echo "127.0.0.1 $h" >> /etc/hosts
 done
 
@@ -90,6 +91,7 @@ stand_in AtWebServices 422 "$certs" "$at_user" "$at_password"
 stand_in Tsa 8318 8318 "$root/stubs/Tsa" "$certs/ca.crt" "$state/tsa"
 stand_in GoogleDrive 8319 8319 "$state/drive" "$google_client" "$google_secret" "$google_refresh"
 stand_in Smtp 25 25 "$certs/server.crt" "$certs/server.key" "$state/mail"
+stand_in Vies 80 80
 
 # Update server: the build file and the changes file, behind basic authentication.
 mkdir -p "$state/updates/UPDATES" "$state/nginx/tmp"
@@ -160,4 +162,4 @@ CONF
   proftpd -c "$state/proftpd.conf"
 fi
 
-for port in 422 401 8318 8319 25 443 8080 21; do wait_port $port; done
+for port in 422 401 8318 8319 25 80 443 8080 21; do wait_port $port; done

@@ -784,7 +784,7 @@ Partial Public Class BrirobexDataset
                 "CodORC:s CodRecibo:s CodVND:s Cod_NC:s Export_DEV:b Export_EMP:b Export_ENC:b Export_FT:b " &
                 "Export_GRM:b Export_GT:b Export_GTO:b Export_NC:b Export_NTC:b Export_NTD:b Export_OP:b " &
                 "Export_OPM:b Export_OPMT:b Export_OPNC:b Export_ORC:b Export_VND:b Emitir:b Executing:b Pronto:b " &
-                "OPrinted:b Optimizado:b Mesmo_Destino:b SEPA:b Desconto_PP:b DescontosGlobais:b InEdit:b " &
+                "OPrinted:b Optimizado:b Mesmo_Destino:b SEPA:b EmailSEPA:b FicheiroSEPA:b Desconto_PP:b DescontosGlobais:b InEdit:b " &
                 "InvoiceStatus:s N_Linhas:i Area_Total:d AreaOptz:d Peso_Total:d Total_PC:d Total_VD:d " &
                 "AgrvEnergetico:d CstTransp:d Descontos:d PercentDescontoGlobal:d PercentDescontoPP:d " &
                 "ValorDescPP:d Valor_Base:d ValorTotal:d ValorIva:d GrandTotal:d Percent_Retencao:d " &

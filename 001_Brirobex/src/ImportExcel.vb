@@ -95,8 +95,8 @@ Public Class ImportExcel
             For Each grupo In grupos
                 Dim linhas As List(Of DataRow) = grupo.ToList()
                 Dim codEntidade As String = linhas(0)(colEntidade).ToString
-                Dim ent As DataRow = Registo(ctx, If(cliente, "SELECT Nome_Cliente AS Nome, Morada, Localidade, Cod_Postal, Cidade, Pais, NIF, Pagamento FROM CLIENTES WHERE Codigo_Manual = @Codigo",
-                                                    "SELECT Nome, Morada, Localidade, Cod_Postal, Cidade, Pais, NIF, Pagamento FROM FORNECEDORES WHERE Codigo_Manual = @Codigo"), "@Codigo", codEntidade)
+                Dim ent As DataRow = Registo(ctx, If(cliente, "SELECT Nome_Cliente AS Nome, Morada, Localidade, Cod_Postal, Cidade, Pais, NIF, (SELECT Descricao FROM COND_PAGAMENTO WHERE Codigo = c.Pagamento) AS Pagamento FROM CLIENTES c WHERE Codigo_Manual = @Codigo",
+                                                    "SELECT Nome, Morada, Localidade, Cod_Postal, Cidade, Pais, NIF, (SELECT Descricao FROM COND_PAGAMENTO WHERE Codigo = f.Pagamento) AS Pagamento FROM FORNECEDORES f WHERE Codigo_Manual = @Codigo"), "@Codigo", codEntidade)
                 If ent Is Nothing Then Throw New ApplicationException("A entidade " & codEntidade & " não existe!")
                 Dim contador As Integer = 0
                 Dim codigo As String = Model.DocumentoCbTable.GetTempNextCode2(ctx, TpDoc, True, contador)

@@ -75,7 +75,7 @@ ORDER BY p.DataCheque, p.Codigo"
                 cmd.ExecuteNonQuery()
                 For Each row As DataGridViewRow In DgvListagem.SelectedRows
                     cmd = New SqlCommand("INSERT INTO TALAO_DEPOSITO_LN (ID_CB, Pagamento, Num_Cheque, Banco, Data_Cheque, Valor) VALUES (@ID, @Pagamento, @Num_Cheque, @Banco, @Data_Cheque, @Valor); " &
-                                         "UPDATE PAGAMENTO_AUTO_CLI_CB SET Depositado = 1 WHERE Codigo = @Pagamento", cn, tr)
+                                         "UPDATE PAGAMENTO_AUTO_CLI_CB SET Depositado = 1 WHERE Codigo = @Pagamento; UPDATE TALAO_DEPOSITO_CB SET Valor = ISNULL(Valor, 0) + @Valor WHERE ID = @ID", cn, tr)
                     cmd.Parameters.Add("@ID", SqlDbType.BigInt).Value = id
                     cmd.Parameters.Add("@Pagamento", SqlDbType.VarChar, 20).Value = row.Cells("Recibo").Value
                     cmd.Parameters.Add("@Num_Cheque", SqlDbType.VarChar, 50).Value = row.Cells("Cheque").Value

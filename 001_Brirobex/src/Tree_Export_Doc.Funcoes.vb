@@ -5,9 +5,9 @@ Partial Public Class Tree_Export_Doc
 
     ''' <summary>
     ''' Creates, inside the export transaction, the header of the new document of type
-    ''' TpDocDestino from the header of CodDocSelec: same entity, addresses, terms and notes, a new
+    ''' TpDocDestino from the header of CodDocSelec: same entity, addresses, terms, notes and series, a new
     ''' number, issue date now, not issued and with zero totals (the lines come next). Returns the
-    ''' new Codigo_Auto and leaves its code in _novoDocumento; 0 or less on failure.
+    ''' new Codigo_Auto and leaves its code in _novoDocumento and in _dataExported; 0 or less on failure.
     ''' </summary>
     Private Function Exporta_Documento_CB(ByVal CodDocSelec As String, ByVal TpDocDestino As Integer) As Integer
         Dim numero As Integer = 0
@@ -20,7 +20,7 @@ Partial Public Class Tree_Export_Doc
         Const copiados As String = "Cod_Cliente, Nome_Cliente, Nome, Morada, Localidade, Cod_Postal, Cidade, Pais, NIF, Vendedor, DESC_VENDEDOR, Requisicao, " &
             "Observacoes, ObservInternas, Cod_Obra, Cond_Pagamento, Moeda, MoedaSec, Cambio, Percent_Retencao, Desconto_PP, PercentDescontoPP, DescontosGlobais, " &
             "PercentDescontoGlobal, Data_Pedido, Data_Entrega, Viatura, Local_Carga, Local_Descarga, Data_Carga, Hora_Carga, Mesmo_Destino, AddressTo_Name, " &
-            "AddressTo_Detail, AddressTo_City, AddressTo_PostalCode, AddressTo_Country, RIsencao, CodDocFor, DataDocFor, SEPA, TipoDespesa"
+            "AddressTo_Detail, AddressTo_City, AddressTo_PostalCode, AddressTo_Country, RIsencao, CodDocFor, DataDocFor, SEPA, TipoDespesa, Serie"
         Dim campoCodigo As String = GetCodeFieldByDocumentType(TpDocDestino)
         Dim campoExport As String = GetExportFieldByDocumentType(TpDocDestino)
         Dim extraCampos As String = If(campoCodigo.Length > 0, ", " & campoCodigo & ", " & campoExport, "")
@@ -44,6 +44,7 @@ Partial Public Class Tree_Export_Doc
         End If
 
         _novoDocumento = codigo
+        _dataExported.Add(codigo)
         _newCodINT = CStr(numero)
         _contadorDocumento = CStr(numero)
         _codDocAuto = CStr(id)

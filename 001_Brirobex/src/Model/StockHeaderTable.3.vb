@@ -22,8 +22,11 @@ Partial Public Class StockHeaderTable
             exception = New Exception("Erro ao ler documento para criação de Nota de Stock!")
             Return Nothing
         End If
-        If documentoCb.Tipo_Doc <> DocumentoCbTable.TipoDocumento.NotaEntradaStock And documentoCb.Tipo_Doc <> DocumentoCbTable.TipoDocumento.NotaSaidaStock And
-           documentoCb.Tipo_Doc <> DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido And documentoCb.Tipo_Doc <> DocumentoCbTable.TipoDocumento.NotaPedidoStock Then
+        ' The stock note a document makes: a customer credit note takes the goods it returns back
+        ' into stock (note of returned stock, with the damaged part apart); the stock notes make their own.
+        Dim tipoStock As Integer = If(documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaCreditoCliente, DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido, documentoCb.Tipo_Doc)
+        If tipoStock <> DocumentoCbTable.TipoDocumento.NotaEntradaStock And tipoStock <> DocumentoCbTable.TipoDocumento.NotaSaidaStock And
+           tipoStock <> DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido And tipoStock <> DocumentoCbTable.TipoDocumento.NotaPedidoStock Then
 
             exception = New Exception("Erro: O tipo de documento em causa não suporta separação!")
             Return Nothing
@@ -66,13 +69,13 @@ Partial Public Class StockHeaderTable
         End If
 
         Dim tipoStockDocumento As TiposDocumentosTable = Nothing
-        If documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaEntradaStock Then
+        If tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStock Then
             tipoStockDocumento = New TiposDocumentosTable(Me.ModelContext, DocumentoCbTable.TipoDocumento.NotaEntradaStock)
-        ElseIf documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido Then
+        ElseIf tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido Then
             tipoStockDocumento = New TiposDocumentosTable(Me.ModelContext, DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido)
-        ElseIf documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaSaidaStock Then
+        ElseIf tipoStock = DocumentoCbTable.TipoDocumento.NotaSaidaStock Then
             tipoStockDocumento = New TiposDocumentosTable(Me.ModelContext, DocumentoCbTable.TipoDocumento.NotaSaidaStock)
-        ElseIf documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaPedidoStock Then
+        ElseIf tipoStock = DocumentoCbTable.TipoDocumento.NotaPedidoStock Then
             tipoStockDocumento = New TiposDocumentosTable(Me.ModelContext, DocumentoCbTable.TipoDocumento.NotaPedidoStock)
         End If
 
@@ -86,7 +89,7 @@ Partial Public Class StockHeaderTable
         Dim newStockHeaderCode As String = Nothing
         With stockHeader
             .Init()
-            .DocTypeID = If(documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaEntradaStock, 37, If(documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido, 42, If(documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaSaidaStock, 38, 41)))
+            .DocTypeID = If(tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStock, 37, If(tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido, 42, If(tipoStock = DocumentoCbTable.TipoDocumento.NotaSaidaStock, 38, 41)))
             .Code = .GetEmissaoNextCode2(True, documentoCb.Serie, lastCode)
             .DocDate = currentDateTime
             .DocTypeCode = tipoStockDocumento.Abreviatura
@@ -119,7 +122,7 @@ Partial Public Class StockHeaderTable
         End If
 
         Dim stockHeaderDamaged As StockHeaderTable = Nothing
-        If documentoCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido Then
+        If tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido Then
             'nota de stock danificado (relativa a devolução de crédito a liquidar a fornecedores)
             If IsNothing(creditNoteStockBodyList) Then
                 exception = New Exception("Erro ao ler lista de devoluções para corpo de nota de entrada de stock devolvido!")
@@ -131,8 +134,9 @@ Partial Public Class StockHeaderTable
                 Return Nothing
             End If
 
-            stockHeaderDamaged = New StockHeaderTable(Me.ModelContext)
             If creditNoteStockBodyList.Count > 0 Then
+                ' Only a return with lines gets a damaged-stock note.
+                stockHeaderDamaged = New StockHeaderTable(Me.ModelContext)
                 Dim lastCodeDamaged As Integer = 0
                 With stockHeaderDamaged
                     .Init()
