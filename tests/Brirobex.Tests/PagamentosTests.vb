@@ -180,9 +180,15 @@ Friend Module Rec
     ''' its password in CONFIGURACOES.
     ''' </summary>
     Public Sub PreparaArquivo()
-        For Each pasta In {"D:\Temp", "\\fileserver.example\Public\Temp\XML", "\\fileserver.example\Public\Temp\PDF"}
+        For Each pasta In {"\\fileserver.example\Public\Temp\XML", "\\fileserver.example\Public\Temp\PDF"}
             Directory.CreateDirectory(pasta)
         Next
+        ' D:\Temp as start.sh prepares it: Mono's FileStream reads the backslashes as "/" and
+        ' File.Exists does not, so the folder stands under both names.
+        If Not Directory.Exists("D:\Temp") Then
+            Directory.CreateDirectory("D:/Temp")
+            Process.Start("ln", "-sfn D:/Temp ""D:\Temp""").WaitForExit()
+        End If
         Dim certificado As String = Application.StartupPath & "\506122590.pfx"
         Dim origem As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "506122590.pfx")
         If Not File.Exists(certificado) Then File.Copy(origem, certificado)

@@ -84,13 +84,17 @@ Public Class StartTests
         principal.lbluserLevel.Text = "1 - Administrador"
         principal.User_Level.Text = "1 - Administrador"
         Using boxes As New MessageBoxes()
-            Dim menu = principal.AddChildForm(Of MenuPrincipal)("Menu principal")
-            Application.DoEvents()
-
-            Assert.Same(principal, menu.MdiParent)
-            Assert.True(menu.GroupPanel5.Visible)
-            Assert.Equal("Tem " & atMinimum & " artigos que atingiram o stock minimo...", menu.LabelX14.Text)
-            menu.Close()
+            Dim child = principal.AddChildForm(Of MenuPrincipal)("Menu principal")
+            Assert.Same(principal, child.MdiParent)
+            ' Principal is not shown in tests (its Load checks the licence), so its hidden child
+            ' never loads: the same window is opened on its own.
+            child.Dispose()
+            Using menu As New MenuPrincipal
+                menu.Show()
+                Application.DoEvents()
+                Assert.True(menu.GroupPanel5.Visible)
+                Assert.Equal("Tem " & atMinimum & " artigos que atingiram o stock minimo...", menu.LabelX14.Text)
+            End Using
         End Using
     End Sub
 
