@@ -289,6 +289,9 @@ Partial Class FrmSerial
         Me.CmbPeriods.Location = New System.Drawing.Point(8, 20)
         Me.CmbPeriods.Size = New System.Drawing.Size(150, 21)
         Me.CmbPeriods.Name = "CmbPeriods"
+        Me.CmbPeriods.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbPeriods.Items.AddRange(New Object() {"", "Anual", "Plurianual"})
+        Me.CmbPeriods.SelectedIndex = 0
         '
         'DtpSerialBeginDate
         '
@@ -335,6 +338,9 @@ Partial Class FrmSerial
         Me.CmbTypes.Location = New System.Drawing.Point(8, 47)
         Me.CmbTypes.Size = New System.Drawing.Size(150, 21)
         Me.CmbTypes.Name = "CmbTypes"
+        Me.CmbTypes.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CmbTypes.Items.AddRange(New Object() {"", "Convencional", "Eletrónica"})
+        Me.CmbTypes.SelectedIndex = 0
         '
         'DgvSerialDocType2
         '

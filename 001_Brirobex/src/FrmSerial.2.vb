@@ -314,9 +314,9 @@ Partial Public Class FrmSerial
                 ' The values are positional and must follow the column order of the grid. The
                 ' active and default flags start False and are changed later by
                 ' _ApplyFormMode.
-                Me.DgvSerialDocType1.Rows.Add(0, tiposDocumentos.Codigo_Auto, tiposDocumentos.Abreviatura, 0, 0, String.Empty, False, False)
+                Me.DgvSerialDocType1.Rows.Add(0, CInt(tiposDocumentos.Codigo_Auto), tiposDocumentos.Abreviatura, 0, 0, String.Empty, False, False)
             Else
-                Me.DgvSerialDocType2.Rows.Add(0, tiposDocumentos.Codigo_Auto, tiposDocumentos.Abreviatura, 0, 0, String.Empty, False, False)
+                Me.DgvSerialDocType2.Rows.Add(0, CInt(tiposDocumentos.Codigo_Auto), tiposDocumentos.Abreviatura, 0, 0, String.Empty, False, False)
             End If
             sortValues = sortValues + 1
         Next

@@ -1,0 +1,1225 @@
+Imports System.Data.SqlClient
+Imports System.Globalization
+Imports System.IO
+Imports System.Reflection
+Imports System.Threading
+Imports System.Xml.Linq
+
+Namespace MasterData
+
+''' <summary>
+''' What the master data, system and stock screens need in a test: the program's settings and
+''' Principal's user fields as the login sets them, the database, and the screens opened as
+''' Principal opens them.
+''' </summary>
+Friend Module Md
+
+    Private _pronto As Boolean
+    Private _ultimo As Long
+    Private ReadOnly Todas As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>BRIROBEX_CONNECTION when set, else the connection string of the tests' app.config.</summary>
+    Public ReadOnly Property Ligacao As String
+        Get
+            Dim env As String = Environment.GetEnvironmentVariable("BRIROBEX_CONNECTION")
+            If Not String.IsNullOrEmpty(env) Then Return env
+            Dim config = XDocument.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
+            Return config.Descendants("connectionStrings").Elements("add").First().Attribute("connectionString").Value
+        End Get
+    End Property
+
+    Public ReadOnly Property Principal As Global.Brirobex.Principal
+        Get
+            Return Global.Brirobex.My.MyProject.Forms.Principal
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The culture of the program (pt-PT), its settings (this database, the report folder beside
+    ''' the program, Portuguese) and Principal's user fields for an administrator.
+    ''' </summary>
+    Public Sub Prepara(Optional ByVal nivel As String = "1 - Administrador")
+        Thread.CurrentThread.CurrentCulture = New CultureInfo("pt-PT")
+        Thread.CurrentThread.CurrentUICulture = New CultureInfo("pt-PT")
+        If Not _pronto Then
+            ' The program's user settings (My.Settings.Save) go to a folder of the tests' own.
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "brirobex-md", "settings"))
+            Dim s = Global.Brirobex.My.MySettings.Default
+            s("BrirobexConnectionString") = Ligacao
+            s.idioma = "pt-PT"
+            s.Reports = Path.Combine(Path.GetDirectoryName(GetType(Md).Assembly.Location), "Reports")
+            s.Utilizador = "admin"
+            Using New Janela()
+                Dim p = Principal
+            End Using
+            _pronto = True
+        End If
+        Principal.lblUser.Text = "admin"
+        Principal.lbluserLevel.Text = nivel
+        Principal.User_Level.Text = nivel
+    End Sub
+
+    ''' <summary>The tests' own connections are not pooled, so they never share a session with the program's.</summary>
+    Private Function Comando(ByVal cn As SqlConnection, ByVal sql As String, ByVal valores() As Object) As SqlCommand
+        Dim cmd As New SqlCommand(sql, cn)
+        For i As Integer = 0 To valores.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
+        Next
+        Return cmd
+    End Function
+
+    ''' <summary>Runs SQL with @p0, @p1... taking the values in order.</summary>
+    Public Function Exec(ByVal sql As String, ParamArray valores() As Object) As Integer
+        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteNonQuery()
+        End Using
+    End Function
+
+    Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
+        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
+            cn.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    Public Function Linhas(ByVal sql As String, ParamArray valores() As Object) As DataRowCollection
+        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
+            Dim dt As New DataTable
+            cn.Open()
+            dt.Load(cmd.ExecuteReader())
+            Return dt.Rows
+        End Using
+    End Function
+
+    ''' <summary>A new number of 8 digits, different each call (customer codes are numbers: the program casts them to INT).</summary>
+    Public Function Numero() As String
+        Dim n As Long = Math.Max(DateTime.Now.Ticks \ 10000 Mod 80000000L + 10000000L, _ultimo + 1)
+        _ultimo = n
+        Return n.ToString()
+    End Function
+
+    ''' <summary>A control, component or field of a form by name.</summary>
+    Public Function Ctl(Of T)(ByVal form As Object, ByVal nome As String) As T
+        Dim tipo As Type = form.GetType()
+        While tipo IsNot Nothing
+            Dim p = tipo.GetProperty(nome, Todas Or BindingFlags.DeclaredOnly)
+            If p IsNot Nothing Then Return CType(p.GetValue(form), T)
+            Dim f = tipo.GetField(nome, Todas Or BindingFlags.DeclaredOnly)
+            If f IsNot Nothing Then Return CType(f.GetValue(form), T)
+            tipo = tipo.BaseType
+        End While
+        Throw New ArgumentException(nome)
+    End Function
+
+    ''' <summary>A private method of a form, called as the program calls it.</summary>
+    Public Function Chama(ByVal form As Object, ByVal nome As String, ParamArray args() As Object) As Object
+        Return form.GetType().GetMethod(nome, Todas).Invoke(form, args)
+    End Function
+
+    ''' <summary>Lets the windows handle what is pending (timers, focus, the answers to dialogs).</summary>
+    Public Sub Espera(Optional ByVal ms As Integer = 150)
+        Dim fim As Date = Now.AddMilliseconds(ms)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While Now < fim
+    End Sub
+
+    ''' <summary>Clicks a tool strip item or a button of a form, as the user does.</summary>
+    Public Sub Clica(ByVal form As Object, ByVal nome As String)
+        Dim alvo As Object = Ctl(Of Object)(form, nome)
+        If TypeOf alvo Is ToolStripItem Then
+            CType(alvo, ToolStripItem).PerformClick()
+        ElseIf TypeOf alvo Is Button Then
+            CType(alvo, Button).PerformClick()
+        Else
+            alvo.GetType().GetMethod("OnClick", Todas).Invoke(alvo, New Object() {EventArgs.Empty})
+        End If
+        Espera()
+    End Sub
+
+    ''' <summary>Shows a screen as Principal's buttons do (AddChildForm) and lets it load.</summary>
+    Public Function Abre(Of F As Form)(ByVal form As F) As F
+        form.Show()
+        Espera(300)
+        Return form
+    End Function
+
+    Private _janelaPrincipal As DevComponents.DotNetBar.Office2007RibbonForm
+
+    ''' <summary>
+    ''' Opens a screen as an MDI child of the main window, as Principal's AddChildForm does (the
+    ''' window is of Principal's own base class: Principal itself stops at its licence check). The
+    ''' screens that derive from plain Form get their data bindings mended there.
+    ''' </summary>
+    Public Function AbreFilho(Of F As Form)(ByVal form As F) As F
+        If _janelaPrincipal Is Nothing OrElse _janelaPrincipal.IsDisposed Then
+            _janelaPrincipal = New DevComponents.DotNetBar.Office2007RibbonForm With {.IsMdiContainer = True}
+            _janelaPrincipal.Show()
+        End If
+        form.MdiParent = _janelaPrincipal
+        Return Abre(form)
+    End Function
+
+    ''' <summary>Types text into a box and leaves it, as the user does (the box's binding takes the text).</summary>
+    Public Sub Escreve(ByVal caixa As Control, ByVal texto As String)
+        Mostra(caixa)
+        If TypeOf caixa Is CheckBox Then
+            CType(caixa, CheckBox).Checked = CBool(texto)
+        ElseIf TypeOf caixa Is RadioButton Then
+            CType(caixa, RadioButton).Checked = CBool(texto)
+        Else
+            caixa.Text = texto
+        End If
+        Deixa(caixa)
+    End Sub
+
+    ''' <summary>Picks an item of a list box by its text (or, given a number, by its position) and leaves it.</summary>
+    Public Sub Escolhe(ByVal lista As ComboBox, ByVal item As Object)
+        Mostra(lista)
+        If TypeOf item Is Integer Then
+            lista.SelectedIndex = CInt(item)
+        Else
+            lista.SelectedIndex = lista.FindStringExact(CStr(item))
+        End If
+        Deixa(lista)
+    End Sub
+
+    ''' <summary>Brings the tab that holds a control to the front, as the user does before typing in it.</summary>
+    Public Sub Mostra(ByVal c As Control)
+        Dim mudou As Boolean = False
+        Dim p As Control = c
+        While p IsNot Nothing AndAlso p.Parent IsNot Nothing
+            If TypeOf p Is TabPage AndAlso TypeOf p.Parent Is TabControl AndAlso CType(p.Parent, TabControl).SelectedTab IsNot p Then
+                CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+                mudou = True
+            ElseIf TypeOf p.Parent Is DevComponents.DotNetBar.SuperTabControl Then
+                Dim separadores As Object = CType(p.Parent, DevComponents.DotNetBar.SuperTabControl).Tabs
+                For i As Integer = 0 To separadores.Count - 1
+                    If separadores(i).AttachedControl Is p AndAlso CType(p.Parent, DevComponents.DotNetBar.SuperTabControl).SelectedTabIndex <> i Then
+                        CType(p.Parent, DevComponents.DotNetBar.SuperTabControl).SelectedTabIndex = i
+                        mudou = True
+                    End If
+                Next
+            End If
+            p = p.Parent
+        End While
+        If mudou Then Espera(100)
+    End Sub
+
+    ''' <summary>Leaves a control: its Validating writes its bindings.</summary>
+    Public Sub Deixa(ByVal c As Control)
+        GetType(Control).GetMethod("OnValidating", Todas).Invoke(c, New Object() {New System.ComponentModel.CancelEventArgs()})
+        GetType(Control).GetMethod("OnValidated", Todas).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>No message box was shown (else the test fails with their texts).</summary>
+    Public Sub SemMensagens(ByVal j As Janela)
+        Assert.True(j.Mensagens.Count = 0, "Mensagens: " & String.Join(" | ", j.Mensagens))
+    End Sub
+
+    ''' <summary>Every control of a form, nested ones included.</summary>
+    Public Function Todos(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Todos(x)))
+    End Function
+
+    ''' <summary>A folder of its own for a test's files.</summary>
+    Public Function Pasta(ByVal nome As String) As String
+        Dim p As String = Path.Combine(Path.GetTempPath(), "brirobex-md", nome & "-" & Numero())
+        Directory.CreateDirectory(p)
+        Return p
+    End Function
+
+End Module
+
+''' <summary>
+''' While it lives, answers the message boxes, input boxes, file dialogs and report previews the
+''' screens open (a Windows Forms timer, so it also ticks inside their modal loops), and keeps
+''' their texts. A preview is exported to PDF with its own "Guardar PDF" button when PdfEm is set.
+''' </summary>
+Friend NotInheritable Class Janela
+    Implements IDisposable
+
+    Private ReadOnly _relogio As New System.Windows.Forms.Timer With {.Interval = 40}
+    Private ReadOnly _regras As New List(Of KeyValuePair(Of String, DialogResult))
+    Private ReadOnly _vistos As New HashSet(Of Form)
+    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+    Public ReadOnly Mensagens As New List(Of String)
+    ''' <summary>Each preview shown: its name and its rows, one line per row, cells joined by " | ".</summary>
+    Public ReadOnly Relatorios As New List(Of KeyValuePair(Of String, String))
+    ''' <summary>The answers to the input boxes, in order (an empty queue accepts what they propose).</summary>
+    Public ReadOnly Entradas As New Queue(Of String)
+    ''' <summary>The file names the file dialogs are given, in order.</summary>
+    Public ReadOnly Ficheiros As New Queue(Of String)
+    ''' <summary>The folder where each preview is saved as a PDF (its name .pdf); Nothing leaves them unsaved.</summary>
+    Public PdfEm As String
+    ''' <summary>Other modal forms: return True when handled.</summary>
+    Public Outros As Func(Of Form, Boolean)
+
+    Public Sub New(Optional ByVal resposta As String = Nothing, Optional ByVal botao As DialogResult = DialogResult.OK)
+        If resposta IsNot Nothing Then Responde(resposta, botao)
+        AddHandler _relogio.Tick, AddressOf Tick
+        _relogio.Start()
+    End Sub
+
+    ''' <summary>Message boxes whose text holds <paramref name="texto"/> get that button.</summary>
+    Public Function Responde(ByVal texto As String, ByVal botao As DialogResult) As Janela
+        _regras.Add(New KeyValuePair(Of String, DialogResult)(texto, botao))
+        Return Me
+    End Function
+
+    Public Function Viu(ByVal texto As String) As Boolean
+        Return Mensagens.Any(Function(m) m.Contains(texto))
+    End Function
+
+    ''' <summary>The rows of the last preview whose name holds <paramref name="nome"/>, or Nothing.</summary>
+    Public Function Relatorio(ByVal nome As String) As String
+        Return Relatorios.Where(Function(r) r.Key.Contains(nome)).Select(Function(r) r.Value).LastOrDefault()
+    End Function
+
+    ''' <summary>Ticks also inside the modal loops this handler itself opens (a preview's save dialog, a confirmation).</summary>
+    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Visible OrElse f.IsDisposed Then Continue For
+            Select Case f.GetType().Name
+                Case "MessageBoxForm"
+                    If _vistos.Add(f) Then Mensagens.Add(CStr(f.GetType().GetField("msgbox_text", Privado).GetValue(f)))
+                    Dim texto As String = Mensagens.Last()
+                    Dim quer As DialogResult = _regras.Where(Function(r) texto.Contains(r.Key)).Select(Function(r) r.Value).DefaultIfEmpty(DialogResult.OK).Last()
+                    Dim botoes = CType(f.GetType().GetField("buttons", Privado).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
+                    Dim botao As Button = If(botoes.FirstOrDefault(Function(x) x.DialogResult = quer), If(botoes.FirstOrDefault(Function(x) x.DialogResult = DialogResult.Yes), botoes.First()))
+                    botao.PerformClick()
+                Case "PreviewForm"
+                    If Not _vistos.Add(f) Then Continue For
+                    Relatorios.Add(New KeyValuePair(Of String, String)(f.Text, Texto(f)))
+                    If PdfEm IsNot Nothing Then
+                        Ficheiros.Enqueue(Path.Combine(PdfEm, f.Text & ".pdf"))
+                        Dim barra = Todos(f).OfType(Of ToolStrip)().First()
+                        barra.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Guardar PDF").PerformClick()
+                    End If
+                    f.Close()
+                Case "DialogForm"
+                    ' A file dialog (Open/Save): its file name box and its Open/Save button.
+                    If Not _vistos.Add(f) Then Continue For
+                    Dim caixa = Todos(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                    caixa.Text = Ficheiros.Dequeue()
+                    Todos(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
+                Case Else
+                    If _vistos.Contains(f) OrElse f Is Principal Then Continue For
+                    If Outros IsNot Nothing Then
+                        _vistos.Add(f)
+                        If Outros(f) Then Continue For
+                        _vistos.Remove(f)
+                    End If
+                    If EInputBox(f) Then
+                        _vistos.Add(f)
+                        Dim caixa = Todos(f).OfType(Of TextBox)().First()
+                        If Entradas.Count > 0 Then caixa.Text = Entradas.Dequeue()
+                        Todos(f).OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "OK").PerformClick()
+                    End If
+            End Select
+        Next
+    End Sub
+
+    ''' <summary>Interaction.InputBox's window (not one of the program's): one text box, OK and Cancel.</summary>
+    Private Shared Function EInputBox(ByVal f As Form) As Boolean
+        Dim botoes = Todos(f).OfType(Of Button)().Select(Function(b) b.Text.Replace("&", "")).ToList()
+        Return f.GetType().Assembly IsNot GetType(Global.Brirobex.Principal).Assembly AndAlso Todos(f).OfType(Of TextBox)().Count() = 1 AndAlso botoes.Contains("OK") AndAlso botoes.Contains("Cancel")
+    End Function
+
+    ''' <summary>The rows of the prepared report a preview shows, as text.</summary>
+    Private Shared Function Texto(ByVal f As Form) As String
+        Dim rep = f.GetType().GetField("report", Privado).GetValue(f)
+        Dim linhas As New List(Of String)
+        For Each pagina In CType(rep.GetType().GetField("Pages").GetValue(rep), IEnumerable)
+            For Each linha In CType(pagina.GetType().GetField("Rows").GetValue(pagina), IEnumerable)
+                linhas.Add(String.Join(" | ", CType(linha.GetType().GetField("Cells").GetValue(linha), String())))
+            Next
+        Next
+        Return String.Join(vbLf, linhas)
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        _relogio.Stop()
+        _relogio.Dispose()
+    End Sub
+End Class
+
+''' <summary>The small tables of Principal's backstage and master data ribbon: create, edit, find and delete.</summary>
+Public Class TabelasTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    Private Shared Function Fonte(ByVal frm As Form, ByVal caixa As String) As BindingSource
+        Return CType(Ctl(Of Control)(frm, caixa).DataBindings(0).DataSource, BindingSource)
+    End Function
+
+    ''' <summary>Makes the row whose column holds the value the current one, as a click on its grid row does.</summary>
+    Private Shared Sub VaiPara(ByVal bs As BindingSource, ByVal coluna As String, ByVal valor As String)
+        For i As Integer = 0 To bs.Count - 1
+            If CType(bs(i), DataRowView)(coluna).ToString() = valor Then
+                bs.Position = i
+                Espera()
+                Return
+            End If
+        Next
+        Throw New Xunit.Sdk.XunitException(valor & " não está na lista")
+    End Sub
+
+    ''' <summary>A double-click on the current row of the screen's grid (edit mode).</summary>
+    Private Shared Sub Edita(ByVal frm As Form, ByVal bs As BindingSource)
+        Dim grelha = Todos(frm).OfType(Of DataGridView)().First(Function(g) g.DataSource Is bs)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grelha, New Object() {New DataGridViewCellEventArgs(0, Math.Max(0, bs.Position))})
+        Espera()
+    End Sub
+
+    ''' <summary>
+    ''' One maintenance screen's round, as the user goes: Novo, the boxes typed, Gravar; the row
+    ''' found with the search menu (when the screen has one) or picked in the grid; a double-click,
+    ''' one box changed, Gravar; then, on the screen opened again, Apagar and Gravar. Each step is
+    ''' read back from the table; no message is shown.
+    ''' </summary>
+    Private Shared Sub Ciclo(Of F As {Form, New})(ByVal tabela As String, ByVal campos As String(,), ByVal alterar As String, ByVal novoValor As String,
+                                                 Optional ByVal procura As String = Nothing, Optional ByVal textoProcura As String = Nothing)
+        Dim chave As String = campos(0, 1)
+        Dim coluna As Func(Of F, String, String) = Function(frm, caixa) Ctl(Of Control)(frm, caixa).DataBindings(0).BindingMemberInfo.BindingField
+        Using j As New Janela, frm As New F
+            Abre(frm)
+            Dim col0 As String = coluna(frm, campos(0, 0))
+            Clica(frm, "BindingNavigatorAddNewItem")
+            For i As Integer = 0 To campos.GetLength(0) - 1
+                Escreve(Ctl(Of Control)(frm, campos(i, 0)), campos(i, 1))
+            Next
+            Clica(frm, tabela & "BindingNavigatorSaveItem")
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM " & tabela & " WHERE " & col0 & " = @p0", chave)))
+
+            Dim bs As BindingSource = Fonte(frm, campos(0, 0))
+            If procura IsNot Nothing Then
+                j.Entradas.Enqueue(textoProcura)
+                Clica(frm, procura)
+                Assert.True(bs.Count >= 1)
+            End If
+            VaiPara(bs, col0, chave)
+            Edita(frm, bs)
+            Escreve(Ctl(Of Control)(frm, alterar), novoValor)
+            Clica(frm, tabela & "BindingNavigatorSaveItem")
+            If alterar = campos(0, 0) Then chave = novoValor
+            Assert.Equal(novoValor, Valor("SELECT " & coluna(frm, alterar) & " FROM " & tabela & " WHERE " & col0 & " = @p0", chave).ToString())
+            SemMensagens(j)
+        End Using
+        Using j As New Janela, frm As New F
+            Abre(frm)
+            VaiPara(Fonte(frm, campos(0, 0)), coluna(frm, campos(0, 0)), chave)
+            Clica(frm, "BindingNavigatorDeleteItem")
+            Clica(frm, tabela & "BindingNavigatorSaveItem")
+            SemMensagens(j)
+            Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM " & tabela & " WHERE " & coluna(frm, campos(0, 0)) & " = @p0", chave)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Zonas_CriaAlteraProcuraEApaga()
+        Dim nome As String = "Zona " & Numero()
+        Ciclo(Of Global.Brirobex.Zonas)("ZONAS", {{"DescricaoTextBox", nome}}, "MercadoTextBox", "N", "DescriçãoToolStripMenuItem", nome)
+    End Sub
+
+    <Fact>
+    Public Sub Paises_CriaAlteraProcuraEApaga()
+        Dim nome As String = "País " & Numero()
+        Ciclo(Of Global.Brirobex.Paises)("PAISES", {{"NomeTextBox", nome}}, "BandeiraTextBox", "bandeira.png", "NomeToolStripMenuItem", nome)
+    End Sub
+
+    <Fact>
+    Public Sub Cores_CriaAlteraEApaga()
+        Dim nome As String = "Cor " & Numero()
+        Ciclo(Of Global.Brirobex.Cores)("CORES", {{"Desc_CorTextBox", nome}}, "Desc_CorTextBox", nome & " escura")
+    End Sub
+
+    <Fact>
+    Public Sub Categorias_CriaAlteraEApaga()
+        Dim nome As String = "Categoria " & Numero()
+        Ciclo(Of Global.Brirobex.Categorias)("CATEGORIAS", {{"DescricaoTextBox", nome}}, "DescricaoTextBox", nome & " B")
+    End Sub
+
+    <Fact>
+    Public Sub Armazens_CriaAlteraEApaga()
+        Dim codigo As String = "A" & Numero()
+        Ciclo(Of Global.Brirobex.Armazens)("ARMAZENS", {{"Cod_ArmazemTextBox", codigo}, {"DescricaoTextBox", "Armazém " & codigo}}, "DescricaoTextBox", "Armazém norte")
+    End Sub
+
+    <Fact>
+    Public Sub Cavaletes_CriaAlteraEApaga()
+        Dim codigo As String = "C" & Numero()
+        Ciclo(Of Global.Brirobex.Cavaletes)("CAVALETES", {{"Cod_CavaleteTextBox", codigo}, {"DescricaoTextBox", "Cavalete " & codigo}, {"ProfundidadeTextBox", "3"}}, "ProfundidadeTextBox", "5")
+    End Sub
+
+    <Fact>
+    Public Sub Viaturas_CriaAlteraProcuraEApaga()
+        Dim nome As String = "Carrinha " & Numero()
+        Ciclo(Of Global.Brirobex.Viaturas)("VIATURAS", {{"DescricaoTextBox", nome}}, "MatriculaMaskedTextBox", "12-AB-34", "DescriçãoToolStripMenuItem", nome)
+    End Sub
+
+    <Fact>
+    Public Sub GruposDeClientes_CriaAlteraProcuraEApaga()
+        Dim nome As String = "G" & Numero()
+        Ciclo(Of Global.Brirobex.Grupos_Clientes)("GRUPOS_CLIENTES", {{"DescricaoTextBox", nome}}, "DescricaoTextBox", nome & "X", "DescriçãoToolStripMenuItem", nome)
+    End Sub
+
+    <Fact>
+    Public Sub TiposDeRappel_CriaAlteraProcuraEApaga()
+        Dim codigo As String = "Z" & Chr(65 + CInt(Numero()) Mod 26)
+        Exec("DELETE FROM TIPO_RAPPEL WHERE Codigo = @p0", codigo)
+        Ciclo(Of Global.Brirobex.Tipos_Rappel)("TIPO_RAPPEL", {{"CodigoTextBox", codigo}, {"Limite_InfTextBox", "0"}, {"Limite_SupTextBox", "1000"}, {"DescontoTextBox", "2"}}, "DescontoTextBox", "3,00", "CódigoToolStripMenuItem", codigo)
+    End Sub
+
+    <Fact>
+    Public Sub TiposDeMoeda_CriaAlteraProcuraEApaga()
+        Dim codigo As String = "Z" & Chr(65 + CInt(Numero()) Mod 26) & Chr(65 + CInt(Numero()) \ 26 Mod 26)
+        Exec("DELETE FROM TIPO_MOEDA WHERE Codigo = @p0", codigo)
+        Ciclo(Of Global.Brirobex.Tipos_Moeda)("TIPO_MOEDA", {{"CodigoTextBox", codigo}, {"DescricaoTextBox", "Moeda " & codigo}, {"PaisTextBox", "Suíça"}, {"CambioTextBox", "1,5"}}, "CambioTextBox", "1,250000", "CódigoToolStripMenuItem", codigo)
+    End Sub
+
+    <Fact>
+    Public Sub TiposDeIva_CriaAlteraProcuraEApaga()
+        ' A new rate is saved inactive (one active rate is checked for); the row after it in the
+        ' grid is inactive too, so that the save of the deletion (which checks the row then
+        ' current) goes through.
+        Dim codigo As String = "Z" & Chr(65 + CInt(Numero()) Mod 26) & "A"
+        Dim seguinte As String = codigo.Substring(0, 2) & "B"
+        Exec("DELETE FROM TIPOS_IVA WHERE Codigo IN (@p0, @p1); INSERT INTO TIPOS_IVA (Codigo, Descricao, Taxa, Activo) VALUES (@p1, 'Taxa seguinte', 5, 0)", codigo, seguinte)
+        Ciclo(Of Global.Brirobex.Tipos_IVA)("TIPOS_IVA", {{"CodigoTextBox", codigo}, {"DescricaoTextBox", "Taxa " & codigo}, {"TaxaTextBox", "6"}, {"ActivoCheckBox", "False"}}, "TaxaTextBox", "13,00", "CódigoToolStripMenuItem", codigo)
+        Exec("DELETE FROM TIPOS_IVA WHERE Codigo = @p0", seguinte)
+    End Sub
+
+    ''' <summary>
+    ''' The round on a grid screen of a small table (TabelaSimples): Novo, the new row's cells typed,
+    ''' Gravar; one cell changed, Gravar; Apagar, Gravar. Each step is read back from the table.
+    ''' </summary>
+    Private Shared Sub CicloGrelha(Of F As {Form, New})(ByVal tabela As String, ByVal valores As String(,), ByVal alterar As String, ByVal novoValor As String)
+        Dim colChave As String = valores(0, 0), chave As String = valores(0, 1)
+        Using j As New Janela, frm As New F
+            Abre(frm)
+            Dim grelha As DataGridView = Ctl(Of DataGridView)(frm, "TabelaDataGridView")
+            Dim bs As BindingSource = Ctl(Of BindingSource)(frm, "TabelaBindingSource")
+            Clica(frm, "BindingNavigatorAddNewItem")
+            For i As Integer = 0 To valores.GetLength(0) - 1
+                grelha.Rows(bs.Position).Cells(valores(i, 0)).Value = valores(i, 1)
+            Next
+            Clica(frm, "TabelaBindingNavigatorSaveItem")
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM " & tabela & " WHERE " & colChave & " = @p0", chave)))
+
+            VaiPara(bs, colChave, chave)
+            grelha.Rows(bs.Position).Cells(alterar).Value = novoValor
+            Clica(frm, "TabelaBindingNavigatorSaveItem")
+            If alterar = colChave Then chave = novoValor
+            Assert.Equal(novoValor, Valor("SELECT " & alterar & " FROM " & tabela & " WHERE " & colChave & " = @p0", chave).ToString())
+
+            VaiPara(bs, colChave, chave)
+            Clica(frm, "BindingNavigatorDeleteItem")
+            Clica(frm, "TabelaBindingNavigatorSaveItem")
+            SemMensagens(j)
+            Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM " & tabela & " WHERE " & colChave & " = @p0", chave)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Bancos_CriaAlteraEApaga()
+        Dim nome As String = "Banco " & Numero()
+        CicloGrelha(Of Global.Brirobex.Bancos)("BANCOS", {{"Nome", nome}, {"IBAN", "PT50000201231234567890154"}}, "SWIFT", "BCOMPTPL")
+    End Sub
+
+    <Fact>
+    Public Sub Departamentos_CriaAlteraEApaga()
+        Dim nome As String = "Departamento " & Numero()
+        CicloGrelha(Of Global.Brirobex.Departamentos)("DEPARTAMENTOS", {{"Descricao", nome}}, "Descricao", nome & " B")
+    End Sub
+
+    <Fact>
+    Public Sub Obras_CriaAlteraEApaga()
+        Dim codigo As String = "OB" & Numero()
+        CicloGrelha(Of Global.Brirobex.Obras)("OBRAS", {{"Codigo", codigo}, {"Descricao", "Obra " & codigo}}, "Descricao", "Obra da escola")
+    End Sub
+
+    <Fact>
+    Public Sub CondicoesDePagamento_CriaAlteraEApaga()
+        Dim codigo As String = "Z" & Chr(65 + CInt(Numero()) Mod 26) & Chr(65 + CInt(Numero()) \ 26 Mod 26)
+        Exec("DELETE FROM COND_PAGAMENTO WHERE Codigo = @p0", codigo)
+        CicloGrelha(Of Global.Brirobex.Cond_Pagamento)("COND_PAGAMENTO", {{"Codigo", codigo}, {"Descricao", "60 dias"}}, "Descricao", "90 dias")
+    End Sub
+
+    <Fact>
+    Public Sub UnidadesDeMedida_CriaAlteraEApaga()
+        Dim nome As String = "Caixa " & Numero()
+        CicloGrelha(Of Global.Brirobex.UMedida)("UMEDIDA", {{"Descricao", nome}}, "Descricao", nome & " grande")
+    End Sub
+
+    <Fact>
+    Public Sub ModosDeCalculo_CriaAlteraEApaga()
+        Dim nome As String = "Modo " & Numero()
+        CicloGrelha(Of Global.Brirobex.Modos_Calculo)("MODO_CALCULO", {{"Descricao", nome}, {"Unid", "m2"}}, "Unid", "ml")
+    End Sub
+
+    <Fact>
+    Public Sub TiposDeDescontos_CriaAlteraEApaga()
+        Dim codigo As String = (900000 + CInt(Numero()) Mod 99999).ToString()
+        Exec("DELETE FROM TIPOS_DESCONTOS WHERE Codigo = @p0", codigo)
+        CicloGrelha(Of Global.Brirobex.Tipos_Descontos)("TIPOS_DESCONTOS", {{"Codigo", codigo}, {"Descricao", "Desconto " & codigo}}, "Descricao", "Desconto de quantidade")
+    End Sub
+
+    <Fact>
+    Public Sub InfoEmpresa_GravaOsDadosDaEmpresa()
+        Dim antes As Object = Valor("SELECT Telephone FROM EMPRESA")
+        Dim telefone As String = "21" & Numero().Substring(0, 7)
+        Try
+            Using j As New Janela, frm As New Global.Brirobex.InfoEmpresa
+                Abre(frm)
+                Escreve(Todos(frm).First(Function(c) c.Name = "TelephoneTextBox"), telefone)
+                Clica(frm, "EMPRESASaveItem")
+                Assert.Equal({"Dados da empresa gravados!"}, j.Mensagens)
+            End Using
+            Assert.Equal(telefone, Valor("SELECT Telephone FROM EMPRESA"))
+        Finally
+            Exec("UPDATE EMPRESA SET Telephone = @p0", antes)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Vendedores_CriaAlteraProcuraEApaga()
+        Dim nome As String = "Vendedor " & Numero()
+        Ciclo(Of Global.Brirobex.Vendedores)("FUNCIONARIOS", {{"NomeTextBox", nome}, {"VendedorCheckBox", "True"}, {"ActivoCheckBox", "True"}, {"Comissao_1TextBox", "2"}}, "TelefoneTextBox", "219999999", "NomeToolStripMenuItem", nome)
+    End Sub
+
+End Class
+
+''' <summary>Customers (Clientes): create, find, edit and delete, and a wrong NIF refused.</summary>
+Public Class ClientesTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    ''' <summary>A valid Portuguese NIF (mod 11 check digit) that no customer has.</summary>
+    Private Shared Function NovoNif() As String
+        Do
+            Dim corpo As String = "2" & Numero().Substring(0, 7)
+            Dim soma As Integer = 0
+            For i As Integer = 0 To 7
+                soma += CInt(corpo(i).ToString()) * (9 - i)
+            Next
+            Dim resto As Integer = soma Mod 11
+            Dim nif As String = corpo & If(resto < 2, 0, 11 - resto).ToString()
+            If CInt(Valor("SELECT COUNT(*) FROM CLIENTES WHERE REPLACE(NIF, ' ', '') = @p0", nif)) = 0 Then Return nif
+        Loop
+    End Function
+
+    ''' <summary>A customer as the screen saves one, with a numeric code.</summary>
+    Friend Shared Function NovoCliente() As String
+        Dim codigo As String = Numero()
+        Exec("INSERT INTO CLIENTES (Nome_Cliente, Nome_Firma, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email, Activo, Moeda, Zona_Cliente, Nacional, Estrangeiro, Email_Cobr_Diario, PagAtrasoBloqueiaDocs, ContratoSEPA, Pagamento, Tipo_IVA, Tipo_Cliente, RIsencaoCode, RIsencao) " &
+             "VALUES (@p0, @p0, @p1, @p2, 'Rua Um', 'Lisboa', '1000-001', 'Lisboa', 'Portugal', 'cliente@example.com', 1, 'EUR', (SELECT MIN(Codigo) FROM ZONAS), 1, 0, 0, 0, 0, 'PP', 'NOR', 1, 'M17', ' ')",
+             "Cliente " & codigo, codigo, NovoNif())
+        Return codigo
+    End Function
+
+    Private Shared Function AbreClientes() As Global.Brirobex.Clientes
+        If CInt(Valor("SELECT COUNT(*) FROM ZONAS")) = 0 Then Exec("INSERT INTO ZONAS (Descricao) VALUES ('Zona Centro')")
+        Return Abre(New Global.Brirobex.Clientes)
+    End Function
+
+    ''' <summary>Types the name in the grid's filter box over the Nome column and double-clicks the row found (edit mode).</summary>
+    Private Shared Sub Procura(ByVal frm As Global.Brirobex.Clientes, ByVal nome As String)
+        Dim grelha = frm.SuperGridControl1
+        Dim vista = Todos(grelha).OfType(Of DataGridView)().First()
+        Dim coluna As Integer = Enumerable.Range(0, vista.ColumnCount).First(Function(i) grelha.PrimaryGrid.Columns(i).Name = "Nome_Cliente")
+        Dim filtros = Todos(grelha).OfType(Of TextBox)().ToList()
+        filtros(coluna).Text = nome
+        Espera()
+        Assert.Equal(1, vista.RowCount)
+        vista.CurrentCell = vista.Rows(0).Cells(coluna)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(vista, New Object() {New DataGridViewCellEventArgs(coluna, 0)})
+        Espera()
+    End Sub
+
+    <Fact>
+    Public Sub Clientes_CriaUmCliente()
+        Dim nif As String = NovoNif()
+        Using j As New Janela, frm = AbreClientes()
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Dim codigo As String = frm.Codigo_ManualTextBox.Text
+            Escreve(frm.Nome_ClienteTextBox, "Vidraria " & codigo)
+            Escreve(frm.NacionalRadioButton, "True")
+            frm.NIFTextBox.Text = nif
+            Escreve(frm.EmailTextBox, "vidraria@example.com")
+            Escreve(frm.MoradaTextBox, "Rua da Fábrica, 1")
+            Escreve(frm.Cod_PostalMaskedTextBox, "4000-123")
+            Escreve(frm.LocalidadeTextBox, "Porto")
+            Escolhe(frm.PagamentoComboBox, "Pronto Pagamento")
+            Escolhe(frm.Tipo_IVAComboBox, "Taxa normal")
+            Escolhe(frm.Zona_ClienteComboBox, 0)
+            Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
+            Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+            SemMensagens(j)
+            Dim r = Linhas("SELECT Nome_Cliente, NIF, Email, Cod_Postal, Pais, Moeda, RIsencaoCode FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)
+            Assert.Equal(1, r.Count)
+            Assert.Equal("Vidraria " & codigo, r(0)("Nome_Cliente"))
+            Assert.Equal(nif, r(0)("NIF").ToString().Replace(" ", ""))
+            Assert.Equal("4000-123", r(0)("Cod_Postal"))
+            Assert.Equal("Portugal", r(0)("Pais"))
+            Assert.Equal("EUR", r(0)("Moeda"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Clientes_ProcuraEAlteraUmCliente()
+        Dim codigo As String = NovoCliente()
+        Using j As New Janela, frm = AbreClientes()
+            Procura(frm, "Cliente " & codigo)
+            Assert.Equal(codigo, frm.Codigo_ManualTextBox.Text)
+            Escreve(frm.TelemovelTextBox, "912345678")
+            Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+            SemMensagens(j)
+        End Using
+        Assert.Equal("912345678", Valor("SELECT Telemovel FROM CLIENTES WHERE Codigo_Manual = @p0", codigo))
+    End Sub
+
+    <Fact>
+    Public Sub Clientes_ApagaUmClienteSemDocumentos()
+        Dim codigo As String = NovoCliente()
+        Using j As New Janela("Deseja apagar o cliente", DialogResult.Yes), frm = AbreClientes()
+            Procura(frm, "Cliente " & codigo)
+            Clica(frm, "ToolStripButton2")
+            Clica(frm, "BindingNavigatorDeleteItem")
+            Assert.Equal({"Deseja apagar o cliente ?"}, j.Mensagens)
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)))
+    End Sub
+
+    <Fact>
+    Public Sub Clientes_RecusaUmNovoClienteComNifInvalido()
+        Using j As New Janela, frm = AbreClientes()
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Dim codigo As String = frm.Codigo_ManualTextBox.Text
+            Escreve(frm.Nome_ClienteTextBox, "Sem NIF " & codigo)
+            Escreve(frm.NacionalRadioButton, "True")
+            frm.NIFTextBox.Text = "12345"
+            Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+            Assert.Equal({"NIF de cliente inválido!"}, j.Mensagens)
+            Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)))
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>Suppliers (Fornecedores): create, find, edit and delete.</summary>
+Public Class FornecedoresTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    Friend Shared Function NovoFornecedor() As String
+        Dim codigo As String = Numero()
+        Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Pais, Moeda, Activo, Nacional, Estrangeiro, Pagamento, Regime_IVA, RIsencaoCode, RIsencao) " &
+             "VALUES (@p0, @p1, '509999990', 'Rua Dois', 'Braga', '4700-001', 'Portugal', 'EUR', 1, 1, 0, '30', 'NOR', 'M17', ' ')", "Fornecedor " & codigo, codigo)
+        Return codigo
+    End Function
+
+    ''' <summary>The search box of the tool bar in its "name" mode, then a double-click on the row found (edit mode).</summary>
+    Private Shared Sub Procura(ByVal frm As Global.Brirobex.Fornecedores, ByVal nome As String)
+        Clica(frm, "NomeClienteToolStripMenuItem")
+        frm.ToolStripTextBox1.Text = nome
+        Espera()
+        Assert.Equal(1, frm.FORNECEDORESBindingSource.Count)
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.FORNECEDORESDataGridView, New Object() {New DataGridViewCellEventArgs(0, 0)})
+        Espera()
+    End Sub
+
+    <Fact>
+    Public Sub Fornecedores_CriaUmFornecedor()
+        Using j As New Janela, frm = Abre(New Global.Brirobex.Fornecedores)
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Dim codigo As String = frm.Codigo_ManualTextBox.Text
+            Escreve(frm.NomeTextBox, "Vidros do Norte " & codigo)
+            Escreve(frm.NacionalRadioButton, "True")
+            frm.NIFTextBox.Text = "50" & Numero().Substring(1, 7)
+            Escreve(frm.MoradaTextBox, "Zona Industrial")
+            Escreve(frm.Cod_PostalMaskedTextBox, "4700-123")
+            Escreve(frm.LocalidadeTextBox, "Braga")
+            Escolhe(frm.PagamentoComboBox, "30 dias")
+            Escolhe(frm.Regime_IVAComboBox, "Taxa normal")
+            Escolhe(frm.RIsencaoComboBox1, frm.RIsencaoComboBox1.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
+            Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
+            SemMensagens(j)
+            Dim r = Linhas("SELECT Nome, Pagamento, Regime_IVA, Cod_Postal, RIsencaoCode FROM FORNECEDORES WHERE Codigo_Manual = @p0", codigo)
+            Assert.Equal(1, r.Count)
+            Assert.Equal("Vidros do Norte " & codigo, r(0)("Nome"))
+            Assert.Equal("30", r(0)("Pagamento"))
+            Assert.Equal("NOR", r(0)("Regime_IVA"))
+            Assert.Equal("M17", r(0)("RIsencaoCode"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Fornecedores_ProcuraEAlteraUmFornecedor()
+        Dim codigo As String = NovoFornecedor()
+        Using j As New Janela, frm = Abre(New Global.Brirobex.Fornecedores)
+            Procura(frm, "Fornecedor " & codigo)
+            Assert.Equal(codigo, frm.Codigo_ManualTextBox.Text)
+            Escreve(frm.Telefone_1TextBox, "253000000")
+            Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
+            SemMensagens(j)
+        End Using
+        Assert.Equal("253000000", Valor("SELECT Telefone_1 FROM FORNECEDORES WHERE Codigo_Manual = @p0", codigo))
+    End Sub
+
+    <Fact>
+    Public Sub Fornecedores_ApagaUmFornecedorSemDocumentos()
+        Dim codigo As String = NovoFornecedor()
+        Using j As New Janela("Deseja apagar o fornecedor", DialogResult.Yes), frm = Abre(New Global.Brirobex.Fornecedores)
+            Procura(frm, "Fornecedor " & codigo)
+            Clica(frm, "ToolStripButton2")
+            Clica(frm, "BindingNavigatorDeleteItem")
+            Assert.Equal({"Deseja apagar o fornecedor ?"}, j.Mensagens)
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM FORNECEDORES WHERE Codigo_Manual = @p0", codigo)))
+    End Sub
+
+End Class
+
+''' <summary>
+''' Products (Produtos): create, find, edit, delete, customer prices and composites, and a product
+''' without a description refused. Produtos derives from plain Form, so it is opened as Principal
+''' opens it (an MDI child of the main window) and each box is left after typing, as the user does.
+''' </summary>
+Public Class ProdutosTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    Friend Shared Function Categoria() As String
+        If CInt(Valor("SELECT COUNT(*) FROM CATEGORIAS WHERE Descricao = 'Geral'")) = 0 Then Exec("INSERT INTO CATEGORIAS (Descricao) VALUES ('Geral')")
+        Return "Geral"
+    End Function
+
+    ''' <summary>A stocked product of the category Geral, VAT NOR.</summary>
+    Friend Shared Function NovoProduto(Optional ByVal existencias As Decimal = 10D, Optional ByVal custo As Decimal = 5D) As String
+        Dim codigo As String = "P" & Numero()
+        Exec("INSERT INTO PRODUTOS (Codigo, Descricao, Categoria, IVA, Tipo, TipoInventario, Visivel, Move_Stock, Composto, CInterno, Existencias, Existen_Dispon, Existen_Min, Existen_Encom, UM_Venda, UM_Compra) " &
+             "VALUES (@p0, @p1, @p2, 'NOR', 'P', 'M', 1, 1, 0, 0, @p3, @p3, 1, 0, 1, 1)", codigo, "Vidro " & codigo, Categoria(), existencias)
+        Return codigo
+    End Function
+
+    Private Shared Function AbreProdutos() As Global.Brirobex.Produtos
+        Categoria()
+        If CInt(Valor("SELECT COUNT(*) FROM TIPOS_PRODUTOS_INVENTARIO")) = 0 Then Exec("INSERT INTO TIPOS_PRODUTOS_INVENTARIO (Codigo, Descricao) VALUES ('M', 'Mercadorias')")
+        Return AbreFilho(New Global.Brirobex.Produtos)
+    End Function
+
+    ''' <summary>The quick search of the tool bar (by description), and a double-click on the product found (edit mode).</summary>
+    Private Shared Sub Procura(ByVal frm As Global.Brirobex.Produtos, ByVal codigo As String)
+        frm.ToolStripTextBox1.Text = codigo
+        Espera()
+        Assert.True(1 = frm.PRODUTOSBindingSource.Count, "filtro " & frm.PRODUTOSBindingSource.Filter & " linhas " & frm.PRODUTOSBindingSource.Count & " tipo " & CStr(frm.CmbTiposInventario.SelectedItem))
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.PRODUTOSDataGridView, New Object() {New DataGridViewCellEventArgs(1, 0)})
+        Espera()
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_CriaUmProduto()
+        Dim codigo As String = "N" & Numero()
+        Using j As New Janela, frm = AbreProdutos()
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Escreve(frm.CodigoTextBox, codigo)
+            Escreve(frm.DescricaoTextBox, "Espelho " & codigo)
+            Escolhe(frm.CategoriaComboBox, "Geral")
+            Escreve(frm.Existen_MinTextBox, "2")
+            Clica(frm, "PRODUTOSBindingNavigatorSaveItem")
+            SemMensagens(j)
+            frm.Close()
+        End Using
+        Dim r = Linhas("SELECT Descricao, Categoria, Existen_Min FROM PRODUTOS WHERE Codigo = @p0", codigo)
+        Assert.Equal(1, r.Count)
+        Assert.Equal("Espelho " & codigo, r(0)("Descricao"))
+        Assert.Equal("Geral", r(0)("Categoria"))
+        Assert.Equal(2D, CDec(r(0)("Existen_Min")))
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_ProcuraAlteraEApagaUmProduto()
+        Dim codigo As String = NovoProduto()
+        Using j As New Janela("Deseja apagar este artigo", DialogResult.Yes), frm = AbreProdutos()
+            Procura(frm, codigo)
+            Assert.Equal(codigo, frm.CodigoTextBox.Text)
+            Escreve(frm.NotasTextBox, "Vidro temperado")
+            Clica(frm, "PRODUTOSBindingNavigatorSaveItem")
+            SemMensagens(j)
+            Assert.Equal("Vidro temperado", Valor("SELECT Notas FROM PRODUTOS WHERE Codigo = @p0", codigo))
+
+            Procura(frm, codigo)
+            Clica(frm, "ToolStripButton3")
+            Clica(frm, "btnApagarArtigo")
+            Assert.Equal({"Deseja apagar este artigo?"}, j.Mensagens)
+            frm.Close()
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM PRODUTOS WHERE Codigo = @p0", codigo)))
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_GravaPrecoDeClienteEComposto()
+        Dim codigo As String = NovoProduto()
+        Dim componente As String = NovoProduto()
+        Dim cliente As String = ClientesTests.NovoCliente()
+        Using j As New Janela("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreProdutos()
+            Procura(frm, codigo)
+            Clica(frm, "ToolStripButton3")
+
+            ' A customer's own price.
+            Clica(frm, "ToolStripButton9")
+            Escreve(frm.CodClienteTextBox, cliente)
+            Escreve(frm.PrecoTextBox1, "12,5")
+            Clica(frm, "ToolStripButton11")
+            Dim preco = Linhas("SELECT CodCliente, NomeCliente, Preco FROM PRODUTOS_CLIENTES WHERE CodProduto = @p0", codigo)
+            Assert.Equal(1, preco.Count)
+            Assert.Equal(cliente, preco(0)("CodCliente").ToString())
+            Assert.Equal("Cliente " & cliente, preco(0)("NomeCliente"))
+            Assert.Equal(12.5D, CDec(preco(0)("Preco")))
+
+            ' A component: the new row of the composites grid.
+            Clica(frm, "ToolStripButton5")
+            Dim grelha = frm.PRODUTOS_COMPOSTOSDataGridView
+            Mostra(grelha)
+            grelha.Rows(frm.PRODUTOS_COMPOSTOSBindingSource.Position).Cells("CodComposto").Value = componente
+            grelha.Rows(frm.PRODUTOS_COMPOSTOSBindingSource.Position).Cells("Quant").Value = 2
+            Clica(frm, "ToolStripButton7")
+            Assert.Equal({"Este produto não está marcado como produto composto." & vbLf & vbCr & "Deseja marcar como produto composto ?"}, j.Mensagens)
+            frm.Close()
+        End Using
+        Dim composto = Linhas("SELECT CodComposto, Quantidade FROM PRODUTOS_COMPOSTOS WHERE CodProd = @p0", codigo)
+        Assert.Equal(1, composto.Count)
+        Assert.Equal(componente, composto(0)("CodComposto"))
+        Assert.Equal(2D, CDec(composto(0)("Quantidade")))
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_CopiaUmProduto()
+        Dim codigo As String = NovoProduto()
+        Dim copia As String = "C" & Numero()
+        Using j As New Janela, frm = AbreProdutos()
+            j.Outros = Function(f)
+                           If Not TypeOf f Is Global.Brirobex.CopiarArtigo Then Return False
+                           CType(f, Global.Brirobex.CopiarArtigo).TextBoxX1.Text = copia
+                           CType(f, Global.Brirobex.CopiarArtigo).ButtonX1.PerformClick()
+                           Return True
+                       End Function
+            Procura(frm, codigo)
+            Clica(frm, "ToolStripButton3")
+            Clica(frm, "DuplicarArtigoToolStripMenuItem")
+            SemMensagens(j)
+            frm.Close()
+        End Using
+        Dim r = Linhas("SELECT Descricao, Categoria, IVA FROM PRODUTOS WHERE Codigo = @p0", copia)
+        Assert.Equal(1, r.Count)
+        Assert.Equal("Vidro " & codigo, r(0)("Descricao"))
+        Assert.Equal("Geral", r(0)("Categoria"))
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_MostraOsPrecosDoArtigo()
+        Dim codigo As String = NovoProduto()
+        Dim cliente As String = ClientesTests.NovoCliente()
+        Dim tabela As Long = CLng(Valor("INSERT INTO TBPRECOS_CB (Descricao, Activa) VALUES ('Tabela ' + @p0, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", codigo))
+        Exec("INSERT INTO TBPRECOS_LN (Id_CB, CodProduto, Preco, Visivel) VALUES (@p0, @p1, 20, 1)", tabela, codigo)
+        Exec("INSERT INTO PRODUTOS_CLIENTES (CodProduto, CodCliente, NomeCliente, Preco, Fixo) VALUES (@p0, @p1, @p2, 18, 0)", codigo, CInt(cliente), "Cliente " & cliente)
+        Using j As New Janela, frm = AbreProdutos()
+            Procura(frm, codigo)
+            Clica(frm, "ToolStripButton3")
+            Dim precos = CType(frm.DgvPrecos.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("Tipo").ToString() & " " & r("Tabela").ToString() & " " & CDec(r("Preco")).ToString("0.00")).ToList()
+            Assert.Equal({"0 Tabela " & codigo & " 20,00", "1 " & cliente & " .: Cliente " & cliente & " 18,00"}, precos)
+            SemMensagens(j)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_RecusaUmProdutoSemDescricao()
+        Dim codigo As String = "N" & Numero()
+        Using j As New Janela, frm = AbreProdutos()
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Escreve(frm.CodigoTextBox, codigo)
+            Clica(frm, "PRODUTOSBindingNavigatorSaveItem")
+            Assert.Equal({"Precisa de atribuir uma descrição ao produto!"}, j.Mensagens)
+            Clica(frm, "ToolStripButton3")
+            frm.Close()
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM PRODUTOS WHERE Codigo = @p0", codigo)))
+    End Sub
+
+End Class
+
+''' <summary>Price tables (Tabelas_Precos): the prices of a table raised by a percentage.</summary>
+Public Class TabelasDePrecosTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub TabelasDePrecos_AumentaOsPrecosDaTabelaEmPercentagem()
+        Dim codigo As String = ProdutosTests.NovoProduto()
+        Dim tabela As Long = CLng(Valor("INSERT INTO TBPRECOS_CB (Descricao, Activa) VALUES ('Tabela ' + @p0, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", codigo))
+        Dim linha As Long = CLng(Valor("INSERT INTO TBPRECOS_LN (Id_CB, CodProduto, Preco, Visivel) VALUES (@p0, @p1, 20, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", tabela, codigo))
+        Dim outra As Long = CLng(Valor("INSERT INTO TBPRECOS_CB (Descricao, Activa) VALUES ('Outra', 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)"))
+        Dim deOutra As Long = CLng(Valor("INSERT INTO TBPRECOS_LN (Id_CB, CodProduto, Preco, Visivel) VALUES (@p0, @p1, 20, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", outra, codigo))
+        Using j As New Janela("Vai aumentar os preços", DialogResult.Yes), frm = Abre(New Global.Brirobex.Tabelas_Precos)
+            Dim bs = frm.TBPRECOS_CBBindingSource
+            bs.Position = bs.Find("ID", tabela)
+            Espera()
+            j.Entradas.Enqueue("10")
+            Clica(frm, "AumentarNoPreçoToolStripMenuItem")
+            Assert.Equal({"Vai aumentar os preços da tabela Tabela " & codigo & "." & vbCrLf & "Deseja continuar ?", "Tabela de preços actualizada com sucesso!"}, j.Mensagens)
+        End Using
+        Assert.Equal(22D, CDec(Valor("SELECT Preco FROM TBPRECOS_LN WHERE ID = @p0", linha)))
+        Assert.Equal(20D, CDec(Valor("SELECT Preco FROM TBPRECOS_LN WHERE ID = @p0", deOutra)))
+    End Sub
+
+End Class
+
+''' <summary>Users (Utilizadores) and access levels.</summary>
+Public Class UtilizadoresTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub Utilizadores_DaoLoginPasswordENivelAUmFuncionario()
+        Dim nome As String = "Funcionário " & Numero()
+        Dim login As String = "u" & Numero()
+        Dim codigo As Integer = CInt(Valor("INSERT INTO FUNCIONARIOS (Nome, Activo, Vendedor) VALUES (@p0, 1, 0); SELECT CAST(SCOPE_IDENTITY() AS INT)", nome))
+        Using j As New Janela, frm = Abre(New Global.Brirobex.Utilizadores)
+            j.Entradas.Enqueue(nome)
+            Clica(frm, "NomeToolStripMenuItem")
+            Assert.Equal(1, frm.FUNCIONARIOSBindingSource.Count)
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.FUNCIONARIOSDataGridView, New Object() {New DataGridViewCellEventArgs(0, 0)})
+            Escreve(frm.ApelidoTextBox, login)
+            Escreve(frm.TextBox1, "segredo1")
+            Escreve(frm.TextBox2, "segredo1")
+            Escreve(frm.TextBox3, "1234")
+            Escreve(frm.TextBox4, "1234")
+            Escolhe(frm.ComboBox1, "2 - Operador")
+            Clica(frm, "FUNCIONARIOSBindingNavigatorSaveItem")
+            SemMensagens(j)
+        End Using
+        Dim r = Linhas("SELECT Apelido, User_Pass, Nivel FROM FUNCIONARIOS WHERE Codigo = @p0", codigo)
+        Assert.Equal(login, r(0)("Apelido"))
+        Assert.Equal(2, CInt(r(0)("Nivel")))
+        ' The login screen compares the password so kept with what the user types.
+        Assert.Equal(Global.Brirobex.Funcoes_Partilhadas.SimpleCrypt("segredo1"), r(0)("User_Pass"))
+    End Sub
+
+    <Fact>
+    Public Sub Utilizadores_RecusaPasswordsDiferentes()
+        Dim nome As String = "Funcionário " & Numero()
+        Exec("INSERT INTO FUNCIONARIOS (Nome, Activo, Vendedor) VALUES (@p0, 1, 0)", nome)
+        Using j As New Janela, frm = Abre(New Global.Brirobex.Utilizadores)
+            j.Entradas.Enqueue(nome)
+            Clica(frm, "NomeToolStripMenuItem")
+            GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.FUNCIONARIOSDataGridView, New Object() {New DataGridViewCellEventArgs(0, 0)})
+            Escreve(frm.ApelidoTextBox, "u" & Numero())
+            Escreve(frm.TextBox1, "segredo1")
+            Escreve(frm.TextBox2, "segredo2")
+            Escolhe(frm.ComboBox1, "1 - Administrador")
+            Clica(frm, "FUNCIONARIOSBindingNavigatorSaveItem")
+            Assert.Equal({"As passwords introduzidas nao coincidem."}, j.Mensagens)
+        End Using
+        Assert.True(IsDBNull(Valor("SELECT Apelido FROM FUNCIONARIOS WHERE Nome = @p0", nome)))
+    End Sub
+
+    <Fact>
+    Public Sub NivelDeConsulta_NaoPodeCriarGravarNemApagar()
+        Prepara("3 - Visualização")
+        Try
+            Using j As New Janela, frm = Abre(New Global.Brirobex.Paises)
+                Assert.False(frm.BindingNavigatorAddNewItem.Enabled)
+                Assert.False(frm.PAISESBindingNavigatorSaveItem.Enabled)
+                Assert.False(frm.BindingNavigatorDeleteItem.Enabled)
+            End Using
+            Using j As New Janela, frm = Abre(New Global.Brirobex.Clientes)
+                Assert.False(frm.BindingNavigatorAddNewItem.Enabled)
+                Assert.False(frm.CLIENTESBindingNavigatorSaveItem.Enabled)
+            End Using
+        Finally
+            Prepara()
+        End Try
+    End Sub
+
+End Class
+
+''' <summary>Settings (Configuracoes), behind the settings code asked by ConfsPass.</summary>
+Public Class ConfiguracoesTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    ''' <summary>The settings code dialog, as Principal's button shows it: the code typed and OK.</summary>
+    Private Shared Function PedeCodigo(ByVal codigo As String) As DialogResult
+        Using j As New Janela, dlg As New Global.Brirobex.ConfsPass
+            j.Outros = Function(f)
+                           If f IsNot dlg Then Return False
+                           dlg.TextBox1.Text = codigo
+                           dlg.Button2.PerformClick()
+                           Return True
+                       End Function
+            Return dlg.ShowDialog()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub Configuracoes_GravaAsConfiguracoesDepoisDoCodigo()
+        Dim antes As Object = Valor("SELECT EMAILNOTIFICAR FROM CONFIGURACOES")
+        Dim email As String = "avisos" & Numero() & "@example.com"
+        Try
+            Assert.Equal(DialogResult.OK, PedeCodigo("confs"))
+            Using j As New Janela, frm = Abre(New Global.Brirobex.Configuracoes)
+                Escreve(frm.EMAILNOTIFICARTextBox, email)
+                Escreve(frm.chkMemPrice, "True")
+                Clica(frm, "ABRVDOCSBindingNavigatorSaveItem")
+                Assert.Equal({"Alterações gravadas com sucesso."}, j.Mensagens)
+            End Using
+            Assert.Equal(email, Valor("SELECT EMAILNOTIFICAR FROM CONFIGURACOES"))
+            Assert.True(Global.Brirobex.My.MySettings.Default.MemLastPrice)
+        Finally
+            Exec("UPDATE CONFIGURACOES SET EMAILNOTIFICAR = @p0", antes)
+            Global.Brirobex.My.MySettings.Default.MemLastPrice = False
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Configuracoes_MudaOCodigoDasConfiguracoes()
+        Dim antes As Object = Valor("SELECT PASSCONFS FROM CONFIGURACOES")
+        Try
+            Using j As New Janela, frm = Abre(New Global.Brirobex.Configuracoes)
+                Escreve(frm.CheckBox5, "True")
+                Escreve(frm.TextBox7, "confs")
+                Escreve(frm.TextBox3, "novo" & Numero().Substring(0, 3))
+                Dim novo As String = frm.TextBox3.Text
+                Clica(frm, "ToolStripButton9")
+                Assert.Equal({"Alterações gravadas com sucesso!"}, j.Mensagens)
+                Assert.Equal(DialogResult.OK, PedeCodigo(novo))
+            End Using
+            Using j As New Janela
+                Assert.Equal(DialogResult.Cancel, PedeCodigoErrado())
+                Assert.Equal(3, j.Mensagens.Count)
+            End Using
+        Finally
+            Exec("UPDATE CONFIGURACOES SET PASSCONFS = @p0", antes)
+        End Try
+    End Sub
+
+    ''' <summary>The old code, refused three times: the dialog closes with Cancel.</summary>
+    Private Shared Function PedeCodigoErrado() As DialogResult
+        Using dlg As New Global.Brirobex.ConfsPass
+            Dim j As New Janela
+            j.Outros = Function(f)
+                           If f IsNot dlg Then Return False
+                           For i As Integer = 1 To 3
+                               If dlg.IsDisposed OrElse Not dlg.Visible Then Exit For
+                               dlg.TextBox1.Text = "confs"
+                               dlg.Button2.PerformClick()
+                           Next
+                           Return True
+                       End Function
+            Try
+                Return dlg.ShowDialog()
+            Finally
+                j.Dispose()
+            End Try
+        End Using
+    End Function
+
+End Class
+
+''' <summary>Document series (FrmSerial): saved, and communicated to the tax authority (part 003, to the AT stand-in).</summary>
+Public Class SeriesTests
+
+    Public Sub New()
+        Prepara()
+    End Sub
+
+    ''' <summary>A series screen as FrmSerials opens it (modal), worked by <paramref name="trabalho"/> once it has loaded.</summary>
+    Private Shared Sub Serie(ByVal id As Integer, ByVal j As Janela, ByVal trabalho As Action(Of Global.Brirobex.FrmSerial))
+        Using frm As New Global.Brirobex.FrmSerial(id)
+            ' The work runs after the answerer's tick (Mono raises no tick inside its own handler), so
+            ' that the answerer also answers the boxes the work opens.
+            j.Outros = Function(f)
+                           If f IsNot frm Then Return False
+                           frm.BeginInvoke(New Action(Sub()
+                                                          trabalho(frm)
+                                                          If Not frm.IsDisposed AndAlso frm.Visible Then frm.Close()
+                                                      End Sub))
+                           Return True
+                       End Function
+            frm.ShowDialog()
+        End Using
+    End Sub
+
+    Private Shared Function NovaSerie(ByVal codigo As String) As Integer
+        Using j As New Janela
+            Serie(0, j, Sub(frm)
+                            frm.TxtSerialCode.Text = codigo
+                            frm.TxtSerialDescription.Text = "Série de teste " & codigo
+                            ' The tax authority takes a series that starts between today and a year ahead.
+                            frm.DtpSerialBeginDate.Value = Date.Today
+                            frm.BtnSave.PerformClick()
+                        End Sub)
+            SemMensagens(j)
+        End Using
+        Return CInt(Valor("SELECT ID FROM Serial WHERE Code = @p0", codigo))
+    End Function
+
+    <Fact>
+    Public Sub Series_GravaUmaSerieComOsTiposDeDocumento()
+        Dim codigo As String = "T" & Numero().Substring(1)
+        Dim id As Integer = NovaSerie(codigo)
+        Dim r = Linhas("SELECT Description, Type, Period, IsActive FROM Serial WHERE ID = @p0", id)
+        Assert.Equal("Série de teste " & codigo, r(0)("Description"))
+        Dim ft = Linhas("SELECT Code, ATDocTypeCode, Start, Counter FROM SerialDocType WHERE SerialID = @p0 AND DocTypeCode = 'FT'", id)
+        Assert.Equal(1, ft.Count)
+        Assert.Equal("FT@" & codigo, ft(0)("Code"))
+        Assert.Equal("FT", ft(0)("ATDocTypeCode"))
+    End Sub
+
+    <Fact>
+    Public Sub Series_ComunicaASerieDasFaturasAAT()
+        Dim codigo As String = "A" & Numero().Substring(1)
+        Dim id As Integer = NovaSerie(codigo)
+        Using j As New Janela("Tem a certeza que deseja comunicar", DialogResult.Yes)
+            Serie(id, j, Sub(frm)
+                             ' The document types are split over two grids, each with its menu.
+                             For Each n As Integer In {1, 2}
+                                 Dim grelha = Ctl(Of DataGridView)(frm, "DgvSerialDocType" & n)
+                                 Dim coluna As String = "DgcSerialDocTypeDocTypeCode" & n
+                                 Dim linha = grelha.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(l) CStr(l.Cells(coluna).Value) = "FT")
+                                 If linha Is Nothing Then Continue For
+                                 grelha.ClearSelection()
+                                 grelha.CurrentCell = linha.Cells(coluna)
+                                 linha.Cells(coluna).Selected = True
+                                 Ctl(Of ToolStripItem)(frm, "MnuComunicate" & n).PerformClick()
+                                 Espera(500)
+                             Next
+                         End Sub)
+            Assert.True(j.Mensagens.Count >= 1 AndAlso j.Mensagens(0).Contains("Tem a certeza que deseja comunicar à AT a série para o tipo de documento FT(FT)?"), String.Join(" | ", j.Mensagens))
+            Assert.True(j.Viu("comunicada com sucesso"), String.Join(" | ", j.Mensagens))
+        End Using
+        Dim atcud = Valor("SELECT ATCode FROM SerialDocType WHERE SerialID = @p0 AND DocTypeCode = 'FT'", id)
+        Assert.False(String.IsNullOrWhiteSpace(CStr(atcud)))
+    End Sub
+
+End Class
+
+End Namespace

@@ -1,0 +1,55 @@
+Imports System.IO
+
+''' <summary>
+''' The master data and system screens (Principal, ribbon Master data, backstage tables, users,
+''' settings and tools).
+''' </summary>
+Public Class TabelasTests
+
+    Public Sub New()
+        Rec.Prepara()
+        Ctl(Of Object)(Rec.Principal, "User_Level").Text = "1 - Administrador"
+    End Sub
+
+    <Fact>
+    Public Sub NivelDeConsultaNaoPodeGravarNemCriar()
+        Ctl(Of Object)(Rec.Principal, "User_Level").Text = "3 - Consulta"
+        Try
+            Using frm As New Brirobex.Paises
+                Abre(frm)
+                Assert.False(Ctl(Of ToolStripItem)(frm, "BindingNavigatorAddNewItem").Enabled)
+                Assert.False(Ctl(Of ToolStripItem)(frm, "PAISESBindingNavigatorSaveItem").Enabled)
+            End Using
+        Finally
+            Ctl(Of Object)(Rec.Principal, "User_Level").Text = "1 - Administrador"
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ListagemDeCoresImprimeAsCores()
+        Dim cor As String = "Cor " & CodigoNumerico()
+        Exec("INSERT INTO CORES (Desc_Cor) VALUES (@p0)", cor)
+        Using j As New Janelas, frm As New Brirobex.Cores
+            Abre(frm)
+            Ctl(Of ToolStripItem)(frm, "ToolStripButton1").PerformClick()
+            Espera()
+            Dim texto As String = j.Relatorio("Listagem_Cores")
+            Assert.NotNull(texto)
+            Assert.Contains(cor, texto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListagemGeralDeClientesImprimeOsClientes()
+        Dim cliente As String = NovoClienteNum()
+        Using j As New Janelas, frm As New Brirobex.Clientes
+            Abre(frm)
+            Ctl(Of ToolStripMenuItem)(frm, "GeralToolStripMenuItem").PerformClick()
+            Espera()
+            Dim texto As String = j.Relatorio("ListagemClientes")
+            Assert.NotNull(texto)
+            Assert.Contains("Cliente " & cliente, texto)
+        End Using
+    End Sub
+
+End Class
