@@ -102,6 +102,9 @@ Public Class Letras
         Me.LETRAS_CBBindingSource.EndEdit()
 
         Me.LETRAS_CBTableAdapter.Update(Me.BrirobexDataset.LETRAS_CB)
+        ' The saved bill now has its database ID: the boxes and the renewals' list (kept on the old,
+        ' temporary ID under Mono) are read again from the row.
+        Me.LETRAS_CBBindingSource.ResetBindings(False)
 
         ' The grid is docked Fill over the detail fields. Hiding it shows the editor and showing
         ' it returns to the list. The renewal grid does the same inside GroupPanel1.
@@ -259,6 +262,9 @@ Public Class Letras
 
         ' Adding through the relation-bound source fills ID_CB with the current bill's key.
         Me.LETRAS_LNBindingSource.AddNew()
+        ' Mono shows the new row in the boxes before ID_CB is filled: they read it again, or saving
+        ' would write the empty box over ID_CB.
+        Me.LETRAS_LNBindingSource.ResetBindings(False)
         Me.LETRAS_LNDataGridView.Visible = False
 
     End Sub

@@ -93,7 +93,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             ' The cells are read by position, so reordering the picker's columns changes what
             ' lands here.
             TxtPagamentoDocumentoCodigo.Text = formPickLetras.LETRAS_CBDataGridView.CurrentRow.Cells(1).Value.ToString
-            DtpPagamentoDocumentoData.Text = formPickLetras.LETRAS_CBDataGridView.CurrentRow.Cells(3).Value.ToString
+            DtpPagamentoDocumentoData.Text = formPickLetras.LETRAS_CBDataGridView.CurrentRow.Cells(3).FormattedValue.ToString
             CmbPagamentoDocumentoBanco.Text = formPickLetras.BancoComboBox.Text
         End If
         TxtPagamentoDescricao.Focus()

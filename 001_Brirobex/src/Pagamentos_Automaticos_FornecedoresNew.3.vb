@@ -37,7 +37,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
         Dim form As New Letras("Pick", TxtPagamentoDocumentoCodigo.Text, TxtPagamentoEntidadeNome.Text, TxtPagamentoValor.Text)
         If form.ShowDialog = System.Windows.Forms.DialogResult.OK Then
             TxtPagamentoDocumentoCodigo.Text = form.LETRAS_CBDataGridView.CurrentRow.Cells(1).Value.ToString
-            DtpPagamentoDocumentoData.Text = form.LETRAS_CBDataGridView.CurrentRow.Cells(3).Value.ToString
+            DtpPagamentoDocumentoData.Text = form.LETRAS_CBDataGridView.CurrentRow.Cells(3).FormattedValue.ToString
             CmbPagamentoDocumentoBanco.Text = form.BancoComboBox.Text
         End If
         ' Focus moves to the description whether or not a document was picked.

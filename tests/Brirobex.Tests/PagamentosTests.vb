@@ -430,11 +430,12 @@ Public Class RecebimentosTests
     <Theory>
     <InlineData("Numerario")>
     <InlineData("Transferencia")>
+    <InlineData("Letra")>
     Public Sub ReciboPorOutroMeioDePagamento_GravaOMeio(ByVal meio As String)
         Dim cliente As String = NovoCliente()
         NovaFatura(cliente, 80D)
         Dim letra As String = "L" & NovoCodigo()
-        If meio = "Letra" Then Exec("INSERT INTO LETRAS_CB (Codigo, DataLetra, DataVencimento, Valor, Banco, Cliente) VALUES (@p0, @p1, @p2, 98.4, 'Banco Local', @p3)", letra, Date.Today, Date.Today.AddDays(60), "Cliente " & cliente)
+        If meio = "Letra" Then Exec("INSERT INTO LETRAS_CB (Codigo, DataLetra, DataVencimento, Valor, Banco, Cliente) VALUES (@p0, @p1, @p2, 98.4, 'Banco Local', @p3)", letra, Date.Today.AddDays(-3), Date.Today.AddDays(60), "Cliente " & cliente)
 
         Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
             ' The bill is picked in the bills screen opened in picker mode: choosing its row closes it with OK.
@@ -444,7 +445,7 @@ Public Class RecebimentosTests
                            Dim escolhida = picker.LETRAS_CBDataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(x) CStr(x.Cells(1).Value) = letra)
                            If escolhida Is Nothing Then Return False
                            picker.LETRAS_CBDataGridView.CurrentCell = escolhida.Cells(1)
-                           picker.DialogResult = DialogResult.OK
+                           DuploClique(picker.LETRAS_CBDataGridView, escolhida.Cells(1))
                            Return True
                        End Function
             Abre(frm)
@@ -460,18 +461,20 @@ Public Class RecebimentosTests
                     frm.RadPagamentoTipoLetra.Checked = True
                     frm.BtnPagamentoDocumento.PerformClick() : Espera()
                     Assert.Equal(letra, frm.TxtPagamentoDocumentoCodigo.Text)
+                    Assert.Equal(Date.Today.AddDays(-3), frm.DtpPagamentoDocumentoData.Value.Date)
             End Select
             PagaTudo(frm)
             frm.BtnToolbarSave.PerformClick() : Espera()
             Assert.Empty(d.Mensagens)
         End Using
 
-        Dim r = Linhas("SELECT Numerario, Transferencia, Letras, Num_Conta_Trf, Num_Cheque, Valor_Pagamento FROM PAGAMENTO_AUTO_CLI_CB WHERE Cod_Cliente = @p0", cliente).Rows.Cast(Of DataRow).Single()
+        Dim r = Linhas("SELECT Numerario, Transferencia, Letras, Num_Conta_Trf, Num_Cheque, Banco, Valor_Pagamento FROM PAGAMENTO_AUTO_CLI_CB WHERE Cod_Cliente = @p0", cliente).Rows.Cast(Of DataRow).Single()
         Assert.Equal(meio = "Numerario", CBool(r("Numerario")))
         Assert.Equal(meio = "Transferencia", CBool(r("Transferencia")))
         Assert.Equal(meio = "Letra", CBool(r("Letras")))
         If meio = "Transferencia" Then Assert.Equal("PT50000000000000000000099", r("Num_Conta_Trf"))
         If meio = "Letra" Then Assert.Equal(letra, r("Num_Cheque"))
+        If meio = "Letra" Then Assert.Equal("Banco Local", r("Banco"))
         Assert.Equal(98.4D, CDec(r("Valor_Pagamento")))
     End Sub
 
@@ -678,6 +681,19 @@ Public Class PagamentosFornecedoresTests
         Rec.Prepara()
     End Sub
 
+    ''' <summary>Runs the screen up to a new payment over every open document of the supplier.</summary>
+    Private Shared Function NovoPagamento(ByVal frm As Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew, ByVal fornecedor As String) As DataGridView
+        frm.BtnToolbarCreate.PerformClick() : Espera()
+        frm.TxtFornecedoresFind.Text = fornecedor
+        Espera()
+        Dim linha = frm.DgvFornecedores.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells("Codigo_Manual").Value) = fornecedor)
+        frm.DgvFornecedores.CurrentCell = linha.Cells("Codigo_Manual")
+        Espera()
+        frm.DgvFornecedorDocumentos.SelectAll()
+        frm.BtnToolbarCompute.PerformClick() : Espera()
+        Return frm.DgvPagamentoDocumentos
+    End Function
+
     <Fact>
     Public Sub PagamentoPorChequeDeUmaFaturaDeFornecedor_GravaEFicaNaCarteiraDeCheques()
         Dim fornecedor As String = NovoFornecedor()
@@ -686,15 +702,7 @@ Public Class PagamentosFornecedoresTests
 
         Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew
             Abre(frm)
-            frm.BtnToolbarCreate.PerformClick() : Espera()
-            frm.TxtFornecedoresFind.Text = fornecedor
-            Espera()
-            Dim linha = frm.DgvFornecedores.Rows.Cast(Of DataGridViewRow)().First(Function(x) CStr(x.Cells("Codigo_Manual").Value) = fornecedor)
-            frm.DgvFornecedores.CurrentCell = linha.Cells("Codigo_Manual")
-            Espera()
-            frm.DgvFornecedorDocumentos.SelectAll()
-            frm.BtnToolbarCompute.PerformClick() : Espera()
-            Dim linhas = frm.DgvPagamentoDocumentos
+            Dim linhas = NovoPagamento(frm, fornecedor)
             Assert.Equal(1, linhas.Rows.Count)
             frm.RadPagamentoTipoCheque.Checked = True
             frm.TxtPagamentoDocumentoCodigo.Text = cheque
@@ -718,6 +726,41 @@ Public Class PagamentosFornecedoresTests
         Dim f = Linhas("SELECT VPendente, Liquidado FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft).Rows(0)
         Assert.Equal(0D, CDec(f("VPendente")))
         Assert.True(CBool(f("Liquidado")))
+    End Sub
+
+    <Fact>
+    Public Sub PagamentoPorLetra_ALetraEscolhidaNoEcraDasLetras()
+        Dim fornecedor As String = NovoFornecedor()
+        NovaFaturaFornecedor(fornecedor, 50D)
+        Dim letra As String = "LF" & NovoCodigo()
+        Exec("INSERT INTO LETRAS_CB (Codigo, DataLetra, DataVencimento, Valor, Banco, Cliente) VALUES (@p0, @p1, @p2, 61.5, 'Banco Local', @p3)", letra, Date.Today.AddDays(-2), Date.Today.AddDays(60), "Fornecedor " & fornecedor)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew
+            d.Outros = Function(f)
+                           Dim picker = TryCast(f, Global.Brirobex.Letras)
+                           Dim escolhida = If(picker Is Nothing, Nothing, picker.LETRAS_CBDataGridView.Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(x) CStr(x.Cells(1).Value) = letra))
+                           If escolhida Is Nothing Then Return False
+                           picker.LETRAS_CBDataGridView.CurrentCell = escolhida.Cells(1)
+                           DuploClique(picker.LETRAS_CBDataGridView, escolhida.Cells(1))
+                           Return True
+                       End Function
+            Abre(frm)
+            Dim linhas = NovoPagamento(frm, fornecedor)
+            frm.RadPagamentoTipoLetra.Checked = True
+            frm.BtnPagamentoDocumento.PerformClick() : Espera()
+            Assert.Equal(letra, frm.TxtPagamentoDocumentoCodigo.Text)
+            Assert.Equal(Date.Today.AddDays(-2), frm.DtpPagamentoDocumentoData.Value.Date)
+            frm.TxtPagamentoValor.Text = "61,50"
+            EditaCelula(linhas, 0, "Pagamento", "61,50")
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+
+        Dim r = Linhas("SELECT Letras, Num_Cheque, Banco, Valor_Pagamento FROM PAGAMENTO_AUTO_FORN_CB WHERE Cod_Fornecedor = @p0", fornecedor).Rows.Cast(Of DataRow).Single()
+        Assert.True(CBool(r("Letras")))
+        Assert.Equal(letra, r("Num_Cheque"))
+        Assert.Equal("Banco Local", r("Banco"))
+        Assert.Equal(61.5D, CDec(r("Valor_Pagamento")))
     End Sub
 
 End Class
@@ -1114,7 +1157,7 @@ End Class
 
 ''' <summary>
 ''' Bills of exchange (Principal ButtonItem82, Letras "Create"): the wallet of bills and the bill
-''' printed.
+''' printed, a bill created and renewed, and the checks of a new bill.
 ''' </summary>
 Public Class LetrasTests
 
@@ -1139,6 +1182,68 @@ Public Class LetrasTests
             Assert.Contains(atual, d.Textos(1))
             Assert.Empty(d.Mensagens)
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub Letra_CriadaERenovada()
+        Dim letra As String = "L" & NovoCodigo()
+        Dim renovacao As String = letra & "R"
+        Using d As New Dialogos, frm As New Global.Brirobex.Letras("Create", letra, "Cliente das letras", "300")
+            Abre(frm)
+            frm.BindingNavigatorAddNewItem.PerformClick() : Espera()
+            frm.BancoComboBox.SelectedIndex = 0
+            frm.DataLetraDateTimePicker.Value = Date.Today
+            frm.DataVencimentoDateTimePicker.Value = Date.Today.AddDays(60)
+            frm.LETRAS_CBBindingNavigatorSaveItem.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+            Assert.True(frm.LETRAS_CBDataGridView.Visible)
+
+            ' The bill just saved, opened again from the list, is renewed and the renewal printed.
+            DuploClique(frm.LETRAS_CBDataGridView, frm.LETRAS_CBDataGridView.CurrentCell)
+            Assert.False(frm.LETRAS_CBDataGridView.Visible)
+            Assert.Equal(letra, frm.CodigoTextBox.Text)
+            frm.ToolStripButton4.PerformClick() : Espera()
+            frm.CodigoTextBox1.Text = renovacao
+            frm.DataLetraDateTimePicker1.Value = Date.Today.AddDays(60)
+            frm.DataVencimentoDateTimePicker1.Value = Date.Today.AddDays(120)
+            frm.ValorTextBox1.Text = "200"
+            frm.NumChequeTextBox.Text = "123"
+            frm.ValorChequeTextBox.Text = "100"
+            frm.BancoChequeComboBox.SelectedIndex = 0
+            frm.ToolStripButton6.PerformClick() : Espera()
+            frm.ToolStripButton7.PerformClick() : Espera()
+            Assert.Equal({"LetrasLN"}, d.Relatorios)
+            Assert.Contains(renovacao, d.Textos(0))
+            Assert.Empty(d.Mensagens)
+        End Using
+        Dim cb = Linhas("SELECT ID, Valor, Banco, Cliente, DataVencimento, Criado FROM LETRAS_CB WHERE Codigo = @p0", letra).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(300D, CDec(cb("Valor")))
+        Assert.Equal("Cliente das letras", cb("Cliente"))
+        Assert.Equal(Date.Today.AddDays(60), CDate(cb("DataVencimento")).Date)
+        Assert.StartsWith("admin : ", CStr(cb("Criado")))
+        Dim ln = Linhas("SELECT ID_CB, Valor, NumCheque, DataVencimento FROM LETRAS_LN WHERE Codigo = @p0", renovacao).Rows.Cast(Of DataRow).Single()
+        Assert.Equal(CLng(cb("ID")), CLng(ln("ID_CB")))
+        Assert.Equal(200D, CDec(ln("Valor")))
+        Assert.Equal("123", ln("NumCheque"))
+        Assert.Equal(Date.Today.AddDays(120), CDate(ln("DataVencimento")).Date)
+    End Sub
+
+    <Fact>
+    Public Sub Letra_SemBancoOuVencidaAntesDaData_NaoEGravada()
+        Dim letra As String = "L" & NovoCodigo()
+        Using d As New Dialogos, frm As New Global.Brirobex.Letras("Create", letra, "Cliente das letras", "120")
+            Abre(frm)
+            frm.BindingNavigatorAddNewItem.PerformClick() : Espera()
+            frm.BancoComboBox.SelectedIndex = -1
+            frm.LETRAS_CBBindingNavigatorSaveItem.PerformClick() : Espera()
+            frm.BancoComboBox.SelectedIndex = 0
+            frm.DataLetraDateTimePicker.Value = Date.Today
+            frm.DataVencimentoDateTimePicker.Value = Date.Today.AddDays(-1)
+            frm.LETRAS_CBBindingNavigatorSaveItem.PerformClick() : Espera()
+            Assert.Equal({"Não seleccionou nenhum banco!", "A data de vencimento não pode ser inferior à data da letra!"}, d.Mensagens)
+            Assert.False(frm.LETRAS_CBDataGridView.Visible)
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM LETRAS_CB WHERE Codigo = @p0", letra)))
     End Sub
 
 End Class
