@@ -46,7 +46,7 @@ Partial Public Class Tree_Export_Doc
         _novoDocumento = codigo
         _dataExported.Add(codigo)
         _newCodINT = CStr(numero)
-        _contadorDocumento = CStr(numero)
+        _contadorDocumento = CStr(numero + 1)
         _codDocAuto = CStr(id)
         Return CInt(id)
     End Function
