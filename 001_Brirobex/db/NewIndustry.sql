@@ -2996,14 +2996,15 @@ GO
 
 -- Stock on hand of the stock-managed products, in the SAF-T stock file's order (ComunicaStocksOLD
 -- reads columns 0-5 by position; Inventario by name); PrecoVenda is the latest price-table price.
+-- No category or unit reads as empty text: both screens pass the cells on as strings and write "Un" for an empty unit.
 CREATE VIEW VW_Stocks AS
 SELECT
-    p.TipoInventario AS Productcategory,
+    ISNULL(p.TipoInventario, '') AS Productcategory,
     p.Codigo AS ProductCode,
     p.Descricao AS ProductDescription,
     ISNULL(p.CBarras, p.Codigo) AS ProductNumberCode,
     ISNULL(p.Existencias, 0) AS ClosingStockQuantity,
-    um.Descricao AS UnitOfMeasure,
+    ISNULL(um.Descricao, '') AS UnitOfMeasure,
     ISNULL((SELECT TOP 1 tl.Preco FROM TBPRECOS_LN tl WHERE tl.CodProduto = p.Codigo ORDER BY tl.ID DESC), 0) AS PrecoVenda
 FROM PRODUTOS p
 LEFT OUTER JOIN UMedida um ON p.UM_Venda = um.Cod_UM

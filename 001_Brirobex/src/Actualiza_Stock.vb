@@ -18,6 +18,11 @@ Public Class Actualiza_Stock
         Me.Validate()
         ' Commits the cell being edited, which UpdateAll would otherwise not save.
         Me.PRODUTOSBindingSource.EndEdit()
+        ' The table's UPDATE leaves Existencias out (it is not a column of the typed table), so
+        ' each edited quantity is written with the adapter's own UpdateExistencias.
+        For Each linha As DataRow In Me.BrirobexDataset.PRODUTOS.Select("", "", DataViewRowState.ModifiedCurrent)
+            Me.PRODUTOSTableAdapter.UpdateExistencias(CInt(linha("Existencias")), linha("Codigo").ToString)
+        Next
         Me.TableAdapterManager.UpdateAll(Me.BrirobexDataset)
         PRODUTOSTableAdapter.FillbyActualizaStocks(Me.BrirobexDataset.PRODUTOS)
         BrirobexComponents.MessageBox.Show("Stock actualizado com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
