@@ -296,6 +296,35 @@ Public Class MapasTests
     End Sub
 
     <Fact>
+    Public Sub MensagemPorLerAvisadaPeloRelogioDoPrincipal_OAvisoAbreAsMensagens()
+        Exec("INSERT INTO SMSS (SmsFrom, SmsTo, Data, Assunto, SmsMgs, Visto) VALUES ('outro', 'admin', GETDATE(), @p0, 'Por ler', 0)", "Assunto " & NovoCodigo())
+        Dim porLer As Integer = CInt(Valor("SELECT COUNT(*) FROM SMSS WHERE SmsTo = 'admin' AND Visto = 0"))
+        For Each f As Form In Principal.MdiChildren.OfType(Of Global.Brirobex.Smss)().ToList()
+            f.Dispose()
+        Next
+        Dim aviso As Global.Brirobex.ToastFormSMS = Nothing
+        Principal.smsTimer.Interval = 50
+        Try
+            Dim fim As DateTime = DateTime.Now.AddSeconds(10)
+            Do While aviso Is Nothing AndAlso DateTime.Now < fim
+                Espera(50)
+                aviso = Application.OpenForms.OfType(Of Global.Brirobex.ToastFormSMS)().FirstOrDefault()
+            Loop
+        Finally
+            Principal.smsTimer.Interval = 300000
+        End Try
+        Assert.NotNull(aviso)
+        Assert.Equal("Tem " & porLer & " mensagens novas na sua caixa postal. Deseja visualizar agora?", aviso.LblMensagem.Text)
+        Chama(aviso.LblMensagem, "OnClick", EventArgs.Empty)
+        Assert.True(aviso.IsDisposed)
+        Dim mensagens = Principal.MdiChildren.OfType(Of Global.Brirobex.Smss)().Single()
+        mensagens.Dispose()
+        For Each f As Form In Application.OpenForms.OfType(Of Global.Brirobex.ToastFormSMS)().ToList()
+            f.Close()
+        Next
+    End Sub
+
+    <Fact>
     Public Sub AlteracaoDaPasswordGravaANovaEAcusaAActualErrada()
         Dim utilizador As String = "u" & NovoCodigo()
         Exec("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo, User_Pass, Sec_Code) VALUES ('Utilizador', @p0, 2, 1, @p1, @p2)", utilizador, Global.Brirobex.SimpleCrypt("velha"), Global.Brirobex.SimpleCrypt("1234"))
