@@ -18,9 +18,10 @@ Public Module VendasController
         eRawDonationNoteOther = 22   ' Guia de transporte de fornecedor (CodGT)
         eRawInvoiceAnul = 33         ' Fatura de adiantamento (CodFT)
         eRawCreditNoteOther = 34     ' Nota de crédito de adiantamento (CodNTC)
-        ' Credit types whose issue returns the goods to stock.
-        eInvoiceCredit = 34
-        eAdvancedSaleNote = 34
+        ' The credit type whose issue returns the goods to stock: only the credit note (11) asks for
+        ' the goods returned (FrmCreditNoteStock); the advance-payment credit note (34) moves no stock.
+        eInvoiceCredit = 11
+        eAdvancedSaleNote = 11
     End Enum
 
 End Module

@@ -584,6 +584,8 @@ Public Class DocumentosTests
     <InlineData("ButtonItem32", "10")>
     <InlineData("ButtonItem37", "19")>
     <InlineData("ButtonItem92", "6")>
+    <InlineData("ButtonItem40", "33")>
+    <InlineData("ButtonItem96", "34")>
     Public Sub CadaTipoDeDocumentoEmitidoComNumeroDaSerie(ByVal botao As String, ByVal tipo As String)
         Using d As New Dialogos()
             d.Responde("hora de carga", DialogResult.Yes).Responde("não existem entradas para stock", DialogResult.Yes)
@@ -676,9 +678,6 @@ Public Class DocumentosTests
             Ctl(Of CheckBox)(frm, "SEPACheckBox").Checked = True
             Dim fatura As String = Emite(frm, id)
             frm.Close()
-            ' "No file yet" is FicheiroSEPA = 0, the column's default in the program's database (the
-            ' schema here leaves it NULL: see the report).
-            Exec("UPDATE DOCUMENTO_CB SET FicheiroSEPA = 0 WHERE Codigo_Auto = @p0 AND FicheiroSEPA IS NULL", id)
             Ctl(Of Object)(Principal, "ButtonItem97").RaiseClick()
             Dim sepa = AbreFilho(Function() New Global.Brirobex.DocumentosSEPA())
             Dim grelha = Ctl(Of DataGridView)(sepa, "DataGridViewX1")
@@ -774,6 +773,65 @@ Public Class DocumentosTests
             Espera(300)
             Assert.True("Avenida Nova, 5" = CStr(Valor("SELECT Morada FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)), String.Join(" | ", d.Mensagens))
             Assert.Equal("Avenida Nova, 5", CStr(Valor("SELECT Morada FROM DOCFINAL_CB WHERE Codigo = @p0", fatura)))
+            frm.Close()
+        End Using
+    End Sub
+    <Fact>
+    Public Sub RascunhoAbertoDaListaAlteradoEGravado()
+        Using d As New Dialogos()
+            Dim cliente As String = NovoClienteDoc()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 2, "10", "0", "23"})
+            Clica(frm, "ToolStripButton3")
+            Seleciona(frm, id)
+            ' A double click on the document in the list opens it, with its customer.
+            TB(frm, "txtNomeCliente").Text = String.Empty
+            Dim grelha = Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView")
+            grelha.GetType().GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grelha, New Object() {New DataGridViewCellEventArgs(grelha.CurrentCell.ColumnIndex, grelha.CurrentCell.RowIndex)})
+            Espera(300)
+            Assert.False(Ctl(Of Panel)(frm, "Painel_DocCB").Visible)
+            Assert.Equal("Cliente " & cliente, TB(frm, "txtNomeCliente").Text)
+            Clica(frm, "ToolStripButton1")
+            TB(frm, "MoradaTextBox").Text = "Rua Nova, 7"
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Espera()
+            Dim arvore = Ctl(Of TreeView)(frm, "AdvTree1")
+            arvore.SelectedNode = arvore.Nodes(0)
+            Espera(200)
+            TB(frm, "QuantidadeTextBox").Text = "5"
+            Clica(frm, "ToolStripButton4")
+            Clica(frm, "DOCUMENTO_CBBindingNavigatorSaveItem")
+            Espera(500)
+            Dim cb = Linhas("SELECT Morada, Serie, Emitir, GrandTotal FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)
+            Assert.True("Rua Nova, 7" = CStr(cb.Rows(0)("Morada")), String.Join(" | ", d.Mensagens))
+            Assert.Equal("A", CStr(cb.Rows(0)("Serie")))
+            Assert.False(CBool(cb.Rows(0)("Emitir")))
+            Assert.Equal(50D, CDec(Valor("SELECT Preco_Total FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            Assert.Equal(61.5D, CDec(cb.Rows(0)("GrandTotal")))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The documents' other printouts from the list's menu, each with its layout: pro-forma, margins, list of documents, labels of the lines.</summary>
+    <Theory>
+    <InlineData("ComLogotipoToolStripMenuItem3")>
+    <InlineData("MargensDeDocumentoToolStripMenuItem")>
+    <InlineData("ListagemDeDocumentosToolStripMenuItem")>
+    <InlineData("EtiquetaPorLinhaToolStripMenuItem")>
+    Public Sub ImpressaoDoMenuMostraOPreview(ByVal item As String)
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 2, "10", "0", "23"})
+            Emite(frm, id)
+            Seleciona(frm, id)
+            If item.StartsWith("Etiqueta") Then
+                Dim arvore = Ctl(Of TreeView)(frm, "AdvTree1")
+                arvore.SelectedNode = arvore.Nodes(0)
+                Espera(200)
+            End If
+            Ctl(Of ToolStripMenuItem)(frm, item).PerformClick()
+            Espera(500)
+            Assert.True(d.Relatorios.Count > 0, String.Join(" | ", d.Mensagens))
             frm.Close()
         End Using
     End Sub

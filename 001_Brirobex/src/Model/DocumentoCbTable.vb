@@ -150,8 +150,8 @@ Namespace Model
         Public Property Observacoes As String
         Public Property ObservInternas As String
         Public Property SEPA As Boolean?
-        Public Property EmailSEPA As String
-        Public Property FicheiroSEPA As String
+        Public Property EmailSEPA As Boolean?
+        Public Property FicheiroSEPA As Boolean?
         Public Property CBarras As String
         Public Property Etiq_Caixa As Boolean?
         Public Property OPrinted As Boolean?
