@@ -8,4 +8,14 @@ dotnet build Brirobex.sln -nologo -v:q
 scripts/services.sh
 # the tests' saved user settings (My.Settings) from an earlier run don't carry over
 rm -rf "$HOME/.local/share/Mono development team"/Brirobex.Tests_*
-xvfb-run -a dotnet test Brirobex.sln --no-build -nologo
+# Mono's native crash handler would wait on a debugger for a backtrace: it ends the process at once instead.
+export MONO_DEBUG=no-gdb-backtrace
+log=$(mktemp)
+run_tests() { timeout 1800 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo 2>&1 | tee "$log"; }
+if ! run_tests; then
+  # Mono's System.Drawing (libgdiplus) now and then corrupts its heap and ends the test host ("double free
+  # or corruption"): that run is made once more; a failing test fails the run.
+  grep -q "Test host process crashed" "$log" || exit 1
+  echo "The test host crashed in Mono's native code: the tests run once more."
+  run_tests
+fi
