@@ -47,7 +47,7 @@ Friend Module Md
             Dim s = Global.Brirobex.My.MySettings.Default
             s("BrirobexConnectionString") = Ligacao
             s.idioma = "pt-PT"
-            s.Reports = Path.Combine(Path.GetDirectoryName(GetType(Md).Assembly.Location), "Reports")
+            s.Reports = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Md).Assembly.CodeBase).LocalPath), "Reports")
             s.Utilizador = "admin"
             Using New Janela()
                 Dim p = Principal
