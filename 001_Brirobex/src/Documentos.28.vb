@@ -76,7 +76,7 @@ Partial Public Class Documentos
 
     End Sub
 
-    Private Sub btnIsencaoIva_Click(sender As Object, e As EventArgs)
+    Private Sub btnIsencaoIva_Click(sender As Object, e As EventArgs) Handles btnRisenIva.Click
 
         If BrirobexComponents.MessageBox.Show("Vai aplicar o mesmo motivo de isenção de iva a todas as linhas do documento!" & vbNewLine & vbCr & "Deseja continuar?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
 

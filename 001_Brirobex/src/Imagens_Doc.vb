@@ -55,7 +55,7 @@ Public Class Imagens_Doc
         PictureBox1.BackgroundImageLayout = ImageLayout.Zoom
         ' This keeps the text after the last backslash. For C:\Docs\scan.png, LastIndexOf is 7, so
         ' it takes 8 characters from index 8: scan.png. With no backslash the whole path is kept.
-        Ficheiro = TextBox1.Text.Substring(TextBox1.Text.LastIndexOf("\") + 1, TextBox1.Text.Length - TextBox1.Text.LastIndexOf("\") - 1)
+        Ficheiro = Path.GetFileName(TextBox1.Text)
         Dim filePath As String = LTrim(RTrim(TextBox1.Text))
         Extension = Path.GetExtension(filePath)
         Select Case Extension

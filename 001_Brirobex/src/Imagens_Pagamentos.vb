@@ -42,7 +42,7 @@ Public Class Imagens_Pagamentos
         DroppedFiles = e.Data.GetData(DataFormats.FileDrop)
         Me.TextBox1.Text = DroppedFiles(0)
         Me.PictureBox1.BackgroundImageLayout = ImageLayout.Zoom
-        Ficheiro = Me.TextBox1.Text.Substring(Me.TextBox1.Text.LastIndexOf("\") + 1, Me.TextBox1.Text.Length - Me.TextBox1.Text.LastIndexOf("\") - 1)
+        Ficheiro = Path.GetFileName(Me.TextBox1.Text)
         caminho = LTrim(RTrim(Me.TextBox1.Text))
         Extension = Path.GetExtension(caminho)
 

@@ -40,7 +40,7 @@ Public Class Imagens_Recebimentos
         FileList = e.Data.GetData(DataFormats.FileDrop)
         TextBox1.Text = FileList(0)
         PictureBox1.BackgroundImageLayout = ImageLayout.Zoom
-        Ficheiro = TextBox1.Text.Substring(TextBox1.Text.LastIndexOf("\") + 1, TextBox1.Text.Length - TextBox1.Text.LastIndexOf("\") - 1)
+        Ficheiro = Path.GetFileName(TextBox1.Text)
         Dim Fichier As String = LTrim(RTrim(TextBox1.Text))
         Extension = System.IO.Path.GetExtension(Fichier)
         Select Case Extension

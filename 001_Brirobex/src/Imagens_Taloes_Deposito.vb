@@ -26,7 +26,7 @@ Public Class Imagens_Taloes_Deposito
         Dim fileNames() As String = e.Data.GetData(DataFormats.FileDrop)
         TextBox1.Text = fileNames(0)
         PictureBox1.BackgroundImageLayout = ImageLayout.Zoom
-        Ficheiro = TextBox1.Text.Substring(TextBox1.Text.LastIndexOf("\") + 1, TextBox1.Text.Length - TextBox1.Text.LastIndexOf("\") - 1)
+        Ficheiro = Path.GetFileName(TextBox1.Text)
 
         Dim strExt As String = LTrim(RTrim(TextBox1.Text))
         Extension = Path.GetExtension(strExt)

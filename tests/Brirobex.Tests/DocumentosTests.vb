@@ -200,7 +200,7 @@ Public Class DocumentosTests
     End Sub
 
     ''' <summary>Clicks a Principal ribbon button and returns the Documentos window it opened.</summary>
-    Private Shared Function AbreDocumentos(ByVal botao As String) As Global.Brirobex.Documentos
+    Friend Shared Function AbreDocumentos(ByVal botao As String) As Global.Brirobex.Documentos
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
             If TypeOf f Is Global.Brirobex.Documentos Then f.Close() : f.Dispose()
         Next
@@ -214,11 +214,11 @@ Public Class DocumentosTests
         Return frm
     End Function
 
-    Private Shared Function TB(ByVal frm As Object, ByVal nome As String) As TextBox
+    Friend Shared Function TB(ByVal frm As Object, ByVal nome As String) As TextBox
         Return Ctl(Of TextBox)(frm, nome)
     End Function
 
-    Private Shared Sub Clica(ByVal frm As Object, ByVal nome As String)
+    Friend Shared Sub Clica(ByVal frm As Object, ByVal nome As String)
         Ctl(Of ToolStripItem)(frm, nome).PerformClick()
         Espera(200)
     End Sub
@@ -227,7 +227,7 @@ Public Class DocumentosTests
     ''' A new document of the screen's type for a new customer, with one line per (product, qty,
     ''' price, discount, VAT) given, saved (not issued). Returns the header's Codigo_Auto.
     ''' </summary>
-    Private Shared Function NovoDocumento(ByVal frm As Global.Brirobex.Documentos, ByVal cliente As String, ParamArray linhas()() As Object) As Long
+    Friend Shared Function NovoDocumento(ByVal frm As Global.Brirobex.Documentos, ByVal cliente As String, ParamArray linhas()() As Object) As Long
         Clica(frm, "BindingNavigatorAddNewItem")
         TB(frm, "Cod_ClienteTextBox").Text = cliente
         TB(frm, "txtNomeCliente").Text = "Cliente " & cliente
@@ -254,7 +254,7 @@ Public Class DocumentosTests
     End Function
 
     ''' <summary>Issues the open document (Emitir + save) and returns its Codigo.</summary>
-    Private Shared Function Emite(ByVal frm As Global.Brirobex.Documentos, ByVal id As Long) As String
+    Friend Shared Function Emite(ByVal frm As Global.Brirobex.Documentos, ByVal id As Long) As String
         Ctl(Of CheckBox)(frm, "EmitirCheckBox").Checked = True
         Clica(frm, "DOCUMENTO_CBBindingNavigatorSaveItem")
         Espera(800)
@@ -262,7 +262,7 @@ Public Class DocumentosTests
     End Function
 
     ''' <summary>Selects a document in the list by its Codigo_Auto (the grid shows the current filter).</summary>
-    Private Shared Sub Seleciona(ByVal frm As Global.Brirobex.Documentos, ByVal id As Long)
+    Friend Shared Sub Seleciona(ByVal frm As Global.Brirobex.Documentos, ByVal id As Long)
         Clica(frm, "ToolStripButton2")
         Dim grelha = Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView")
         Dim linha = grelha.Rows.Cast(Of DataGridViewRow)().First(Function(r) CLng(r.Cells("CodigoAutoDataGridViewTextBoxColumn").Value) = id)
@@ -271,7 +271,7 @@ Public Class DocumentosTests
     End Sub
 
     ''' <summary>A customer with a numeric code, as the program's codes are (suppliers' links compare them as numbers).</summary>
-    Private Shared Function NovoClienteDoc() As String
+    Friend Shared Function NovoClienteDoc() As String
         Dim codigo As String = NovoCodigo("9").Substring(0, 9)
         Exec("INSERT INTO CLIENTES (Nome_Cliente, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email, Activo, Moeda) VALUES (@p0, @p1, '123456789', 'Rua Um', 'Lisboa', '1000-001', 'Lisboa', 'Portugal', 'cliente@example.com', 1, 'EUR')",
              "Cliente " & codigo, codigo)
@@ -279,7 +279,7 @@ Public Class DocumentosTests
         Return codigo
     End Function
 
-    Private Shared Function NovoProduto() As String
+    Friend Shared Function NovoProduto() As String
         Dim codigo As String = NovoCodigo("P")
         Exec("INSERT INTO PRODUTOS (Codigo, Descricao, Visivel, TipoInventario, Tipo, TpArtigo, IVA, Peso) VALUES (@p0, @p1, 1, 'M', 'P', 'Produto', 'NOR', 0)", codigo, "Produto " & codigo)
         Return codigo
@@ -387,7 +387,7 @@ Public Class DocumentosTests
     ''' A menu item that Principal answers with a child window (AddChildFormArgs): Principal is not
     ''' shown in tests, so its hidden child is closed and the same window is opened on its own.
     ''' </summary>
-    Private Shared Function AbreFilho(Of T As Form)(ByVal criar As Func(Of T)) As T
+    Friend Shared Function AbreFilho(Of T As Form)(ByVal criar As Func(Of T)) As T
         For Each f As Form In Principal.MdiChildren
             If TypeOf f Is T Then f.Dispose()
         Next
@@ -654,7 +654,7 @@ Public Class DocumentosTests
     End Function
 
     ''' <summary>Types a file name in Mono's save/open file dialog (its DialogForm) and confirms it.</summary>
-    Private Shared Function EscolheFicheiro(ByVal f As Form, ByVal ficheiro As String) As Boolean
+    Friend Shared Function EscolheFicheiro(ByVal f As Form, ByVal ficheiro As String) As Boolean
         If f.GetType().Name <> "DialogForm" OrElse f.Tag IsNot Nothing Then Return False
         f.Tag = "visto"
         f.BeginInvoke(New Action(Sub()

@@ -52,7 +52,7 @@ Public Class NotaCreditoTests
     End Sub
 
     ''' <summary>A customer with a numeric code (the program's codes are numbers).</summary>
-    Private Shared Function NovoCliente() As String
+    Friend Shared Function NovoCliente() As String
         Dim codigo As String = NovoCodigo("9").Substring(0, 9)
         Exec("INSERT INTO CLIENTES (Nome_Cliente, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email, Activo, Moeda, ContratoSEPA) VALUES (@p0, @p1, '123456789', 'Rua Um', 'Lisboa', '1000-001', 'Lisboa', 'Portugal', 'cliente@example.com', 1, 'EUR', 0)",
              "Cliente " & codigo, codigo)
@@ -60,7 +60,7 @@ Public Class NotaCreditoTests
     End Function
 
     ''' <summary>A product that moves stock.</summary>
-    Private Shared Function NovoProduto() As String
+    Friend Shared Function NovoProduto() As String
         Dim codigo As String = NovoCodigo("P")
         Exec("INSERT INTO PRODUTOS (Codigo, Descricao, Visivel, TipoInventario, Tipo, TpArtigo, IVA, Peso, Move_Stock, Existencias, Existen_Dispon) VALUES (@p0, @p1, 1, 'M', 'P', 'Produto', 'NOR', 0, 1, 0, 0)",
              codigo, "Produto " & codigo)
@@ -68,7 +68,7 @@ Public Class NotaCreditoTests
     End Function
 
     ''' <summary>An invoice issued through the invoices screen: one line of the product at 40 + 23% VAT.</summary>
-    Private Shared Function FaturaEmitida(ByVal cliente As String, ByVal produto As String, ByVal quantidade As Integer) As Long
+    Friend Shared Function FaturaEmitida(ByVal cliente As String, ByVal produto As String, ByVal quantidade As Integer) As Long
         Dim frm = AbreDocumentos("ButtonItem30")
         Clica(frm, "BindingNavigatorAddNewItem")
         Dim campos(,) As String = {{"Cod_ClienteTextBox", cliente}, {"txtNomeCliente", "Cliente " & cliente}, {"NomeTextBox", "Cliente " & cliente}, {"MoradaTextBox", "Rua Um"},
@@ -97,7 +97,7 @@ Public Class NotaCreditoTests
     ''' invoices screen, then OK in Tree_Export_Doc with the invoice chosen) and issues the credit
     ''' note from the credit notes screen (Editar, Emitir, Gravar). Returns its Codigo_Auto.
     ''' </summary>
-    Private Shared Function NotaDeCredito(ByVal d As Dialogos, ByVal fatura As Long, ByVal cliente As String) As Long
+    Friend Shared Function NotaDeCredito(ByVal d As Dialogos, ByVal fatura As Long, ByVal cliente As String) As Long
         Dim faturas = AbreDocumentos("ButtonItem30")
         Seleciona(faturas, fatura)
         Ctl(Of ToolStripMenuItem)(faturas, "NotasDeCréditoToolStripMenuItem").PerformClick()
@@ -162,7 +162,7 @@ Public Class NotaCreditoTests
     ''' entry note, NES, of a supplier invoice), of which the invoice's line took its 3 (an exit
     ''' note, NSS); 7 left, in the product, its supplier link and the entry. Returns the entry's ID.
     ''' </summary>
-    Private Shared Function StockDaFatura(ByVal produto As String, ByVal fatura As Long, ByVal cliente As String) As Long
+    Friend Shared Function StockDaFatura(ByVal produto As String, ByVal fatura As Long, ByVal cliente As String) As Long
         Dim fornecedor As String = NovoCodigo("8").Substring(0, 9)
         Dim idFornecedor As Long = CLng(Valor("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Pais) VALUES (@p0, @p1, '987654321', 'Portugal'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", "Fornecedor " & fornecedor, fornecedor))
         Dim idProduto As Long = CLng(Valor("SELECT Cod_Auto FROM PRODUTOS WHERE Codigo = @p0", produto))

@@ -662,7 +662,7 @@ Public Class RecebimentosTests
             ' The documents tab lists the attached files.
             Dim vistos = CType(vista.DataGridView2.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Ficheiro"))).ToList()
             Assert.Single(vistos)
-            Assert.EndsWith("comprovativo_" & id & ".pdf", vistos(0))
+            Assert.Equal("comprovativo_" & id & ".pdf", vistos(0))
         End Using
 
         Dim a = Linhas("SELECT FileType, Imagem FROM IMAGENS_RECEBIMENTOS WHERE Id_Documento = @p0", id).Rows.Cast(Of DataRow).Single()
@@ -776,7 +776,7 @@ Public Class ChequesEResumosTests
     End Sub
 
     ''' <summary>A customer receipt paid by cheque, dated today, made through the receipts screen.</summary>
-    Private Shared Function ReciboCheque(ByVal cliente As String, ByVal cheque As String) As Long
+    Friend Shared Function ReciboCheque(ByVal cliente As String, ByVal cheque As String) As Long
         Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
             Abre(frm)
             RecebimentosTests.NovoRecibo(frm, cliente)
