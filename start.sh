@@ -9,10 +9,9 @@ dotnet build 001_Brirobex/src/Brirobex.vbproj -nologo -v:q
 scripts/services.sh
 cd 001_Brirobex/src/bin/Debug/net48
 export MONO_IOMAP=all LANG=pt_PT.UTF-8
-# The receipts' archive writes to D:\Temp and files copies under \\fileserver.example\Public\Temp: Mono's
-# FileStream reads backslashes as "/" and File.Exists and Directory.Exists do not, so D:\Temp stands under
-# both names and the file server's folders under their own, in the program's folder.
-mkdir -p 'D:/Temp' '\\fileserver.example\Public\Temp\XML' '\\fileserver.example\Public\Temp\PDF'
+# The receipts' archive writes to D:\Temp: Mono's FileStream reads its backslashes as "/" and File.Exists does
+# not, so the folder stands under both names, in the program's folder.
+mkdir -p 'D:/Temp'
 ln -sfn 'D:/Temp' 'D:\Temp'
 if [ -n "${DISPLAY:-}" ]; then
   exec mono "Brirobex Industry.exe"

@@ -59,6 +59,9 @@ google_client=brirobex.apps.googleusercontent.com google_secret=brirobex-drive-s
 update_user=brirobex update_password=atualizacoes                         # CONFIGURACOES.BD_updateUserName / BD_updatePassword (clear)
 update_build=${BRIROBEX_UPDATE_BUILD:-build: 01.01.2027-00.00}             # build that the update file offers
 mkdir -p "$state/log"
+# The file server's share where the receipts' archive files copies (\\fileserver.example\Public\Temp\{XML,PDF},
+# Pagamentos_Automaticos_ClientesNew.18.vb): with MONO_IOMAP=all a UNC path is read as /fileserver.example/...
+mkdir -p /fileserver.example/Public/Temp/XML /fileserver.example/Public/Temp/PDF
 
 for h in servicos.portaldasfinancas.gov.pt freetsa.org www.googleapis.com oauth2.googleapis.com \
          smtp.brisavio.example updates.brisavio.example ftp.brisavio.example ec.europa.eu; do

@@ -173,16 +173,12 @@ Friend Module Rec
     End Function
 
     ''' <summary>
-    ''' What the receipt archive (Pagamentos_Automaticos_ClientesNew.18.vb) needs on this machine: its
-    ''' work folder "D:\Temp" and the file server's XML and PDF folders, named as the code names them
-    ''' (on this file system each is one folder of that name in the current folder), the PDF-sealing
-    ''' certificate where the code opens it (the program's folder followed by "\506122590.pfx") and
-    ''' its password in CONFIGURACOES.
+    ''' What the receipt archive (Pagamentos_Automaticos_ClientesNew.18.vb) needs on this machine beside
+    ''' the file server's folders (scripts/services.sh makes them): its work folder "D:\Temp", the
+    ''' PDF-sealing certificate where the code opens it (the program's folder followed by
+    ''' "\506122590.pfx") and its password in CONFIGURACOES.
     ''' </summary>
     Public Sub PreparaArquivo()
-        For Each pasta In {"\\fileserver.example\Public\Temp\XML", "\\fileserver.example\Public\Temp\PDF"}
-            Directory.CreateDirectory(pasta)
-        Next
         ' D:\Temp as start.sh prepares it: Mono's FileStream reads the backslashes as "/" and
         ' File.Exists does not, so the folder stands under both names.
         If Not Directory.Exists("D:\Temp") Then
