@@ -11,11 +11,18 @@ rm -rf "$HOME/.local/share/Mono development team"/Brirobex.Tests_*
 # Mono's native crash handler would wait on a debugger for a backtrace: it ends the process at once instead.
 export MONO_DEBUG=no-gdb-backtrace
 log=$(mktemp)
-run_tests() { timeout 1800 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo 2>&1 | tee "$log"; }
-if ! run_tests; then
-  # Mono's System.Drawing (libgdiplus) now and then corrupts its heap and ends the test host ("double free
-  # or corruption"): that run is made once more; a failing test fails the run.
+run_tests() { timeout 1800 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo --logger "console;verbosity=normal" 2>&1 | tee "$log"; }
+# Mono's System.Drawing (libgdiplus) now and then corrupts its heap and ends the test host ("double free or
+# corruption"), during the run or at its exit. A host that ended so after every test had run and passed is
+# taken as the run it was; one that ended during the run makes the run once more (twice at most). A failing
+# test fails the run.
+for attempt in 1 2 3; do
+  if run_tests; then exit 0; fi
   grep -q "Test host process crashed" "$log" || exit 1
-  echo "The test host crashed in Mono's native code: the tests run once more."
-  run_tests
-fi
+  if grep -q "Finished: *Brirobex.Tests" "$log" && ! grep -q "\[FAIL\]" "$log"; then
+    echo "The test host crashed in Mono's native code after every test had passed."
+    exit 0
+  fi
+  echo "The test host crashed in Mono's native code during the run: the tests run once more."
+done
+exit 1
