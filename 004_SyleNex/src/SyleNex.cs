@@ -1075,7 +1075,8 @@ namespace SyleNex
             //--------------------
             // Execute copy
             //--------------------
-            if (fileUris.Length > 1)
+            // A lone file of status "A" marks the stored original as deleted; any other is stored.
+            if (fileUris.Length > 1 || status != "A")
             {
                 var insert_header =
                 "INSERT INTO DocHeader (" +
@@ -1681,10 +1682,9 @@ namespace SyleNex
                         command.Parameters.Add(new SqlParameter("@Id", System.Data.SqlDbType.Decimal));
                         command.Parameters[0].Scale = 3;
                         command.Parameters[0].Precision = 18;
-                        // This rebuilds the composite key as a string such as "1234.007", in the
-                        // same format used at insert. If no header was found it becomes "0.000"
-                        // and matches nothing.
-                        command.Parameters[0].Value = docId.ToString() + "." + docType.ToString().PadLeft(3, '0');
+                        // This rebuilds the composite key such as 1234.007, as the insert does.
+                        // If no header was found it becomes 0.000 and matches nothing.
+                        command.Parameters[0].Value = Convert.ToDecimal(docId.ToString() + "." + docType.ToString().PadLeft(3, '0'), CultureInfo.InvariantCulture);
 
                         var reader = command.ExecuteReader();
                         if (reader.Read())

@@ -1,4 +1,5 @@
 using System;
+using System.Globalization;
 using System.IO;
 using SyleNex;
 using Xunit;
@@ -6,18 +7,25 @@ using Xunit;
 public class SyleNexTests
 {
     [Fact]
-    public void Create_OnTheServerFolder_IsThenFoundAsASavedCopy()
+    public void Create_OfALoneOriginal_IsSavedOnTheServerAndFoundByItsCodeInTheDatabase()
     {
+        CultureInfo.CurrentCulture = new CultureInfo("pt-PT");
         string server = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
         string temp = Path.Combine(server, "tmp.pdf");
         File.WriteAllText(temp, "%PDF-1.4");
-        var manager = new SyleNex.SyleNex(new DocumentManagerConfig { Mode = PrintMode.Server, AppName = "Brirobex", Username = "admin", ServerPath = server });
+        var manager = new SyleNex.SyleNex(new DocumentManagerConfig { Mode = PrintMode.ServerDatabase, AppName = "Brirobex", Username = "admin", ServerPath = server, Database = Database.Connection });
         string docPath = "01.001 - Fatura\\2026\\12";
+        // DocHeader's key is made of the id, so each run files a new document.
+        long docId = DateTime.Now.Ticks / 10000 % 10000000000;
+        string docCode = "FT T/" + docId;
 
-        Assert.Equal(0, manager.HasSavedCopy("FT A/1", "N", docPath));
-        string created = manager.Create(new[] { temp }, docPath, "A", 1, 1, "FT A/1", DateTime.Now, "admin");
+        Assert.Equal(0, manager.HasSavedCopy(docCode, "N", docPath));
+        string created = manager.Create(new[] { temp }, docPath, "T", 1, docId, docCode, DateTime.Now, "admin");
 
         Assert.False(string.IsNullOrEmpty(created), manager.ErrorMessage);
-        Assert.Equal(1, manager.HasSavedCopy("FT A/1", "N", docPath));
+        Assert.Equal(1, manager.HasSavedCopy(docCode, "N", docPath));
+        DocumentEntity found = manager.GetDocument(docCode);
+        Assert.Equal(docId, found.DocId);
+        Assert.Equal(File.ReadAllBytes(created), found.Body.DocData);
     }
 }
