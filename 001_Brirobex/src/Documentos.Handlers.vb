@@ -401,9 +401,10 @@ Partial Public Class Documentos
         If NewReg OrElse Not IsNumeric(Codigo_AutoTextBox.Text) OrElse CLng(Codigo_AutoTextBox.Text) <= 0 Then Exit Sub
         If EmitirCheckBox.Checked Or ChkExecuting.Checked Or ChkPronto.Checked Then Exit Sub
         DOCUMENTO_LNBindingSource.CancelEdit()
-        Carrega_Combo_Produtos()
         Dim row As DataRowView = CType(DOCUMENTO_LNBindingSource.AddNew(), DataRowView)
         DOCUMENTO_LNBindingSource.Position = DOCUMENTO_LNBindingSource.IndexOf(row)
+        ' The product list is reloaded on the new line: the bound box clears that line, not the saved one.
+        Carrega_Combo_Produtos()
         row("Codigo") = CLng(Codigo_AutoTextBox.Text)
         row("Linha") = AdvTree1.Nodes.Count + 1
         row("Quantidade") = 1

@@ -14,7 +14,8 @@
 //   - a BindingSource whose source is another BindingSource loses its relation member while the designer's
 //     code runs, and shows the parent rows: the relation is given back (see RestoreRelation);
 //   - ContainerControl.Validate doesn't write the focused control's bindings, and ending the edit of a row doesn't
-//     write the bindings of the row (as .NET's CurrencyManager does): Validate writes them.
+//     write the bindings of the row (as .NET's CurrencyManager does): Validate writes them, those of the row whose
+//     control was changed since the binding last showed or wrote its value.
 // They are also joined to MDI children of such a form (the main window) that derive from plain Form, whose Validate
 // can't be replaced: there a bound control of a row being edited writes its value as soon as it changes.
 using System;
@@ -37,7 +38,7 @@ namespace DevComponents.DotNetBar
         /// program's save buttons expect (Mono's ContainerControl.Validate leaves the bindings unwritten).
         /// The save buttons then end the edit of their BindingSource, which on .NET writes every binding of
         /// the row being edited (Mono's CurrencyManager.EndCurrentEdit writes none): so the bindings of a
-        /// row that is new or being edited are written here too.
+        /// row that is new or being edited, whose control was changed, are written here too.
         /// </summary>
         public new bool Validate()
         {
@@ -62,13 +63,16 @@ namespace DevComponents.DotNetBar
             {
                 if (manager.Position < 0 || manager.Position >= manager.Count) continue;
                 if (!(manager.Current is DataRowView row) || !(row.IsNew || row.IsEdit)) continue;
-                // A control that still shows what the row holds is left alone: with two boxes on one column
-                // (one of them on a tab not visited), the one the user or the code changed is the one written.
+                // As .NET's Binding, a binding is written when its control was changed: a control that still shows what
+                // its binding last gave it or took from it (else what the row holds) is left alone. With two boxes on one
+                // column, the one the user or the code changed is the one written, not the other that still shows the old value.
                 var shown = new Dictionary<Binding, string>();
                 foreach (Binding b in manager.Bindings)
                 {
                     string field = b.BindingMemberInfo.BindingField;
-                    if (b.IsBinding && row.Row.Table.Columns.Contains(field)) shown[b] = Convert.ToString(row[field]);
+                    string[] last;
+                    if (exchanged.TryGetValue(b, out last)) shown[b] = last[0];
+                    else if (b.IsBinding && row.Row.Table.Columns.Contains(field)) shown[b] = Convert.ToString(row[field]);
                 }
                 foreach (Binding b in manager.Bindings)
                 {
@@ -163,6 +167,7 @@ namespace DevComponents.DotNetBar
                 foreach (Binding b in c.DataBindings)
                 {
                     of(b.DataSource).Add(b.BindingMemberInfo.BindingField);
+                    b.Parse += Exchanged;
                     b.Parse += ParseEmpty;
                     if (!(form is Office2007Form)) WriteWhenChanged(b);
                     if ((c is CheckBox || c is RadioButton) && (b.PropertyName == "CheckState" || b.PropertyName == "Checked"))
@@ -170,7 +175,8 @@ namespace DevComponents.DotNetBar
                         b.Format += FormatCheck;
                         b.Parse += ParseCheck;
                     }
-                    else if (c is DateTimePicker && b.PropertyName == "Value")
+                    b.Format += Exchanged;
+                    if (c is DateTimePicker && b.PropertyName == "Value")
                     {
                         b.Format += FormatDate;
                     }
@@ -258,6 +264,18 @@ namespace DevComponents.DotNetBar
                 try { b.WriteValue(); }
                 catch (Exception ex) when (ex is FormatException || ex is ArgumentException || ex is InvalidCastException) { }
             }));
+        }
+
+        static readonly System.Runtime.CompilerServices.ConditionalWeakTable<Binding, string[]> exchanged =
+            new System.Runtime.CompilerServices.ConditionalWeakTable<Binding, string[]>();
+
+        /// <summary>
+        /// Keeps, as text, the value a binding last gave its control (the row's, a check box's as its state; a date the row
+        /// lacks stays empty, so that the date the picker keeps is written) or took from it (the control's).
+        /// </summary>
+        static void Exchanged(object sender, ConvertEventArgs e)
+        {
+            exchanged.GetValue((Binding)sender, key => new string[1])[0] = Convert.ToString(e.Value);
         }
 
         static void ParseEmpty(object sender, ConvertEventArgs e)

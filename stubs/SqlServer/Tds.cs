@@ -321,8 +321,10 @@ namespace SqlServerStandIn
                     }
                 case 0x6F:
                     if (len == 4) return new DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(B, start)).AddMinutes(BitConverter.ToUInt16(B, start + 2));
+                    // days, then 1/300 s taken to the nearest millisecond (.000, .003, .007), as SQL Server shows and
+                    // compares a DATETIME: a value read from a row and sent back equals the row's (see Row)
                     return new DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(B, start))
-                        .AddTicks((long)Math.Round(BitConverter.ToUInt32(B, start + 4) * (TimeSpan.TicksPerSecond / 300.0)));
+                        .AddMilliseconds((BitConverter.ToUInt32(B, start + 4) * 10L + 1) / 3);
                 case 0x28: return DateTime.MinValue.AddDays(B[start] | (B[start + 1] << 8) | (B[start + 2] << 16));
             }
             // time, datetime2, datetimeoffset: time part scaled by 10^scale, then date, then offset

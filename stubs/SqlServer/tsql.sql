@@ -236,11 +236,16 @@ BEGIN
   END LOOP;
 END $$
 ;;
+-- a time in DATETIME's steps of 1/300 s, kept to the nearest millisecond (.000, .003, .007) as SQL Server shows it:
+-- the value the stand-in takes from a DATETIME parameter, so that GETDATE() stored and sent back compares equal
+CREATE OR REPLACE FUNCTION tsql.datetime300(timestamp) RETURNS timestamp LANGUAGE sql IMMUTABLE AS
+$$ SELECT date_trunc('second', $1) + round(round((extract(microseconds FROM $1)::numeric % 1000000) * 300 / 1000000) * 10 / 3) * interval '1 millisecond' $$
+;;
 CREATE OR REPLACE FUNCTION tsql.getdate() RETURNS timestamp LANGUAGE sql VOLATILE AS
-$$ SELECT clock_timestamp()::timestamp(3) $$
+$$ SELECT tsql.datetime300(clock_timestamp()::timestamp) $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.getutcdate() RETURNS timestamp LANGUAGE sql VOLATILE AS
-$$ SELECT (clock_timestamp() AT TIME ZONE 'UTC')::timestamp(3) $$
+$$ SELECT tsql.datetime300((clock_timestamp() AT TIME ZONE 'UTC')::timestamp) $$
 ;;
 CREATE OR REPLACE FUNCTION tsql.len(text) RETURNS integer LANGUAGE sql IMMUTABLE AS $$ SELECT length(rtrim($1)) $$
 ;;

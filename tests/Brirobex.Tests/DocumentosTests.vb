@@ -323,6 +323,21 @@ Public Class DocumentosTests
     End Sub
 
 
+    ''' <summary>A new line (F6) leaves the line before it as saved: the invoice, Principal's MDI child, is issued with both products.</summary>
+    <Fact>
+    Public Sub FaturaComDuasLinhasEmitida()
+        Using d As New Dialogos()
+            Dim produtos As String() = {NovoProduto(), NovoProduto()}
+            Ctl(Of Object)(Principal, "ButtonItem30").RaiseClick()
+            Principal.ChildDocumentos.Dispose()
+            Dim frm = MasterData.Md.AbreFilho(New Global.Brirobex.Documentos)
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {produtos(0), 1, "10", "0", "23"}, New Object() {produtos(1), 2, "20", "0", "23"})
+            Assert.True(Emite(frm, id).StartsWith("FT A/"), String.Join(" | ", d.Mensagens))
+            Assert.Equal(produtos, Linhas("SELECT Cod_Prod FROM DOCUMENTO_LN WHERE Codigo = @p0 ORDER BY Linha", id).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))))
+            frm.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ImprimeComLogotipoMostraODocumento()
         Using d As New Dialogos()

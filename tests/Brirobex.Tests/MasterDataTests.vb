@@ -624,9 +624,9 @@ Public Class ClientesTests
         Return codigo
     End Function
 
-    Private Shared Function AbreClientes() As Global.Brirobex.Clientes
+    Private Shared Function AbreClientes(Optional ByVal filho As Boolean = False) As Global.Brirobex.Clientes
         If CInt(Valor("SELECT COUNT(*) FROM ZONAS")) = 0 Then Exec("INSERT INTO ZONAS (Descricao) VALUES ('Zona Centro')")
-        Return Abre(New Global.Brirobex.Clientes)
+        Return If(filho, AbreFilho(New Global.Brirobex.Clientes), Abre(New Global.Brirobex.Clientes))
     End Function
 
     ''' <summary>Types the name in the grid's filter box over the Nome column and double-clicks the row found (edit mode).</summary>
@@ -670,6 +670,32 @@ Public Class ClientesTests
             Assert.Equal("Portugal", r(0)("Pais"))
             Assert.Equal("EUR", r(0)("Moeda"))
         End Using
+    End Sub
+
+    ''' <summary>Two customers made one after the other in the screen, Principal's MDI child: both are stored, each with its name.</summary>
+    <Fact>
+    Public Sub Clientes_CriaDoisClientesNoMesmoEcra()
+        Dim codigos As New List(Of String)
+        Using j As New Janela, frm = AbreClientes(True)
+            For Each nome In {"Primeira ", "Segunda "}
+                Clica(frm, "BindingNavigatorAddNewItem")
+                codigos.Add(frm.Codigo_ManualTextBox.Text)
+                Escreve(frm.Nome_ClienteTextBox, nome & codigos.Last())
+                Escreve(frm.NacionalRadioButton, "True")
+                frm.NIFTextBox.Text = NovoNif()
+                Escreve(frm.EmailTextBox, "vidraria@example.com")
+                Escreve(frm.MoradaTextBox, "Rua da Fábrica, 1")
+                Escreve(frm.Cod_PostalMaskedTextBox, "4000-123")
+                Escreve(frm.LocalidadeTextBox, "Porto")
+                Escolhe(frm.PagamentoComboBox, "Pronto Pagamento")
+                Escolhe(frm.Tipo_IVAComboBox, "Taxa normal")
+                Escolhe(frm.Zona_ClienteComboBox, 0)
+                Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
+                Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+            Next
+            SemMensagens(j)
+        End Using
+        Assert.Equal({"Primeira " & codigos(0), "Segunda " & codigos(1)}, codigos.Select(Function(c) CStr(Valor("SELECT Nome_Cliente FROM CLIENTES WHERE Codigo_Manual = @p0", c))))
     End Sub
 
     <Fact>
@@ -760,6 +786,30 @@ Public Class FornecedoresTests
             Assert.Equal("NOR", r(0)("Regime_IVA"))
             Assert.Equal("M17", r(0)("RIsencaoCode"))
         End Using
+    End Sub
+
+    ''' <summary>Two suppliers made one after the other in the screen, Principal's MDI child: both are stored, each with its name.</summary>
+    <Fact>
+    Public Sub Fornecedores_CriaDoisFornecedoresNoMesmoEcra()
+        Dim codigos As New List(Of String)
+        Using j As New Janela, frm = AbreFilho(New Global.Brirobex.Fornecedores)
+            For Each nome In {"Primeiro ", "Segundo "}
+                Clica(frm, "BindingNavigatorAddNewItem")
+                codigos.Add(frm.Codigo_ManualTextBox.Text)
+                Escreve(frm.NomeTextBox, nome & codigos.Last())
+                Escreve(frm.NacionalRadioButton, "True")
+                frm.NIFTextBox.Text = "50" & Numero().Substring(1, 7)
+                Escreve(frm.MoradaTextBox, "Zona Industrial")
+                Escreve(frm.Cod_PostalMaskedTextBox, "4700-123")
+                Escreve(frm.LocalidadeTextBox, "Braga")
+                Escolhe(frm.PagamentoComboBox, "30 dias")
+                Escolhe(frm.Regime_IVAComboBox, "Taxa normal")
+                Escolhe(frm.RIsencaoComboBox1, frm.RIsencaoComboBox1.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
+                Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
+            Next
+            SemMensagens(j)
+        End Using
+        Assert.Equal({"Primeiro " & codigos(0), "Segundo " & codigos(1)}, codigos.Select(Function(c) CStr(Valor("SELECT Nome FROM FORNECEDORES WHERE Codigo_Manual = @p0", c))))
     End Sub
 
     <Fact>
