@@ -164,16 +164,14 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
             Dim Dados_QueryData_2 As New DataSet
             If chkContencioso.Checked Then
-                ' Overdue means Pagamento <= today. A document due exactly today meets both this
-                ' condition and the >= in the in-term query, so it shows in both grids and counts
-                ' in both sets of totals.
+                ' Overdue means Pagamento < today; a document due today is still in term.
                 Select_Por_Data_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
                 "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and " & _
-                "(Pagamento <= CONVERT(smalldatetime, '" & Date.Today & "', 105)))" & WhereExtra & "   ORDER BY Cliente asc, Emissao asc "
+                "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)))" & WhereExtra & "   ORDER BY Cliente asc, Emissao asc "
             Else
                 Select_Por_Data_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
 "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and " & _
-"(Pagamento <= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0)" & WhereExtra & "   ORDER BY Cliente asc, Emissao asc "
+"(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0)" & WhereExtra & "   ORDER BY Cliente asc, Emissao asc "
             End If
             Dim DA_QueryData_2 As SqlDataAdapter = New SqlDataAdapter(Select_Por_Data_Fora_Prazo, DB)
             DA_QueryData_2.Fill(Dados_QueryData_2, View)
@@ -333,11 +331,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
             If chkContencioso.Checked Then
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
 "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and " & _
-"(Pagamento <= CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
+"(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
             Else
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
 "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and " & _
-                "(Pagamento <= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+                "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             End If
             Dim DA_QueryRef_Por_Cliente_2 As SqlDataAdapter = New SqlDataAdapter(Select_Por_Cliente_Fora_Prazo, DB)
             DA_QueryRef_Por_Cliente_2.Fill(Dados_QueryRef_Por_Cliente_2, View)
@@ -401,11 +399,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
             If chkContencioso.Checked Then
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
             "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
-                    "(Pagamento <= CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
+                    "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
             Else
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
         "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
-            "(Pagamento <= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+            "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             End If
             Dim DA_QueryRef_Por_Vendedor_2 As SqlDataAdapter = New SqlDataAdapter(Select_Por_Cliente_Fora_Prazo, DB)
             DA_QueryRef_Por_Vendedor_2.Fill(Dados_QueryRef_Por_Vendedor_2, View)
@@ -435,7 +433,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
             Dim Dados_QueryRef_Por_Cliente_2 As New DataSet
             Dim DA_QueryRef_Por_Cliente_2 As SqlDataAdapter = New SqlDataAdapter("SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and (Pagamento <= " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and (Pagamento < " & _
 "CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 1)" & WhereExtra & "   ORDER BY Cliente asc, Emissao  asc", DB)
 
             DA_QueryRef_Por_Cliente_2.Fill(Dados_QueryRef_Por_Cliente_2, View)

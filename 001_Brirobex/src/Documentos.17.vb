@@ -655,6 +655,13 @@ Partial Public Class Documentos
 
             End Select
 
+            ' The export register's records of the lines exported so far stop counting as billed
+            ' (DocumentExportTable.DocumentBilledExportStatus), so the lines may be exported again.
+            If cn.State = ConnectionState.Open Then
+                cmd.CommandText = "UPDATE DocumentExport SET IsExportedForce = 1 WHERE SId = @CodDocumento"
+                cmd.ExecuteNonQuery()
+            End If
+
         Catch ex As Exception
             ' A failure in opening the connection or in any statement lands here. The exception
             ' itself is neither shown nor kept; only this fixed message appears.

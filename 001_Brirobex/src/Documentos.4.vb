@@ -581,7 +581,9 @@ Partial Public Class Documentos
                     .CommandType = CommandType.Text
                     .CommandText = "UPDATE DOCUMENTO_LN SET LINHA = @Linha WHERE CODIGO_AUTO = @CodAuto"
                     .Parameters.AddWithValue("@Linha", (i + 1).ToString)
-                    .Parameters.AddWithValue("@CodAuto", DOCUMENTO_LNDataGridView.Rows(i).Cells.Item("CodLinha").Value.ToString)
+                    ' The key comes from the row's record: under Mono a grid on a tab never shown (a document
+                    ' opened from the list) has rows but no cell values.
+                    .Parameters.AddWithValue("@CodAuto", CType(DOCUMENTO_LNDataGridView.Rows(i).DataBoundItem, DataRowView)("Codigo_Auto").ToString)
                     .Connection = connOrc
                 End With
 

@@ -250,14 +250,23 @@ Partial Public Class Documentos
     ''' area, pieces and line count. A draft's pending value follows its grand total.
     ''' </summary>
     Private Sub Calcula_Totais_Documento(ByVal CodigoAuto As String, ByVal CodCliente As String)
-        Dim conn As SqlConnection = Nothing
+        If Totais_Documento(Nothing, Nothing, CodigoAuto, CodCliente) AndAlso CodigoAuto = Codigo_AutoTextBox.Text Then Grava_Totais()
+    End Sub
+
+    ''' <summary>
+    ''' The work of Calcula_Totais_Documento on the connection and transaction given (Nothing: a
+    ''' connection of its own), as an export writes a new document (Tree_Export_Doc); False on failure.
+    ''' </summary>
+    Friend Shared Function Totais_Documento(ByVal conn As SqlConnection, ByVal tran As SqlTransaction, ByVal CodigoAuto As String, ByVal CodCliente As String) As Boolean
+        Dim propria As Boolean = conn Is Nothing
         Try
-            conn = New SqlConnection(My.Settings.BrirobexConnectionString)
+            If propria Then conn = New SqlConnection(My.Settings.BrirobexConnectionString)
             Dim da As New SqlDataAdapter("SELECT COUNT(*) AS N, ISNULL(SUM(Quantidade),0) AS PC, ISNULL(SUM(Peso_TL),0) AS Peso, ISNULL(SUM(Area),0) AS Area, " &
                 "ISNULL(SUM(Descontos),0) AS Descontos, ISNULL(SUM(Preco_Total),0) AS Total, ISNULL(SUM(Valor_Iva),0) AS Iva, " &
                 "(SELECT ISNULL(cb.Percent_Retencao, ISNULL((SELECT TOP 1 c.Percent_Retencao FROM CLIENTES c WHERE c.Codigo_Manual = @Cli), 0)) FROM DOCUMENTO_CB cb WHERE cb.Codigo_Auto = @Id) AS PRet, " &
                 "(SELECT ISNULL(cb.PercentDescontoPP, 0) FROM DOCUMENTO_CB cb WHERE cb.Codigo_Auto = @Id) AS PPP " &
                 "FROM DOCUMENTO_LN WHERE Codigo = @Id", conn)
+            da.SelectCommand.Transaction = tran
             da.SelectCommand.Parameters.AddWithValue("@Id", CodigoAuto)
             da.SelectCommand.Parameters.AddWithValue("@Cli", If(CodCliente, String.Empty))
             Dim t As New DataTable
@@ -277,16 +286,17 @@ Partial Public Class Documentos
                 .AddWithValue("@DPP", Math.Round(total * DocNum(r("PPP")) / 100, 2, MidpointRounding.AwayFromZero))
                 .AddWithValue("@GT", total + iva - retencao) : .AddWithValue("@Id", CodigoAuto)
             End With
-            conn.Open()
+            cmd.Transaction = tran
+            If propria Then conn.Open()
             cmd.ExecuteNonQuery()
+            Return True
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao calcular totais do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Return
+            Return False
         Finally
-            If conn IsNot Nothing Then conn.Close()
+            If propria AndAlso conn IsNot Nothing Then conn.Close()
         End Try
-        If CodigoAuto = Codigo_AutoTextBox.Text Then Grava_Totais()
-    End Sub
+    End Function
 
     ''' <summary>Puts the stored totals of the document on screen into the header boxes and its row.</summary>
     Private Sub Grava_Totais()

@@ -374,8 +374,8 @@ Partial Public Class Principal
 #Region "Gestão de Letras"
     Private Sub ButtonItem82_Click(sender As Object, e As EventArgs) Handles ButtonItem82.Click
         Escreve_Log(lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString & " @ " & Me.Text & " - Click: " + ButtonItem82.Text)
-        ' The bills window is given the single argument "Create".
-        Me.AddChildFormArgs(GetType(Letras), sender, New Object() {"Create"}, True, Nothing)
+        ' The bills window is given "Create" and its three optional arguments, empty, as Activator fills no optional parameter.
+        Me.AddChildFormArgs(GetType(Letras), sender, New Object() {"Create", "", "", ""}, True, Nothing)
     End Sub
 #End Region
 

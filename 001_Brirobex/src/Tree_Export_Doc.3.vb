@@ -129,6 +129,8 @@ Partial Public Class Tree_Export_Doc
                             _dataToExport(_documentId).ConvertAll(Of String)(Function(ByVal l As Long) l.ToString()).ToArray)
             '-- Exporta as linhas
             If Not Exporta_Linhas(_documentId, _documentoCbLinhas, CodLinha) Then Return -1
+            ' The new document's totals from its lines, as Documentos computes them.
+            If Not Documentos.Totais_Documento(_modelContext.SqlConnection, _modelContext.SqlTransaction, _codDocAuto, VerificaCodigoEntidade(_documentId)) Then Return -1
 
             If GetDocumentoCbId(_documentId) <= 0 Then Return -1
 

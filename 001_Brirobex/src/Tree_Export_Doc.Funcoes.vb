@@ -6,8 +6,9 @@ Partial Public Class Tree_Export_Doc
     ''' <summary>
     ''' Creates, inside the export transaction, the header of the new document of type
     ''' TpDocDestino from the header of CodDocSelec: same entity, addresses, terms, notes and series, a new
-    ''' number, issue date now, not issued and with zero totals (the lines come next). Returns the
-    ''' new Codigo_Auto and leaves its code in _novoDocumento and in _dataExported; 0 or less on failure.
+    ''' number, issue date now, not issued and with zero totals (Inicia_Exportacao computes them from
+    ''' the lines). Returns the new Codigo_Auto and leaves its code in _novoDocumento and in
+    ''' _dataExported; 0 or less on failure.
     ''' </summary>
     Private Function Exporta_Documento_CB(ByVal CodDocSelec As String, ByVal TpDocDestino As Integer) As Integer
         Dim numero As Integer = 0

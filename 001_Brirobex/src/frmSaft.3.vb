@@ -99,7 +99,7 @@ Partial Public Class frmSaft
         ' adapter gives the second column a numbered name, Tipo_Doc1. val_SEM_Iva carries
         ' ValorTotal and val_COM_Iva carries Total_Sem_Retencao. Documents of every InvoiceStatus
         ' are included.
-        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 1 THEN 'FT' WHEN 10 THEN 'ND' WHEN 11 THEN 'NC'  WHEN 13 THEN 'FS' WHEN 19 THEN 'TD' WHEN 33 THEN 'FT' WHEN 34 THEN 'NC' ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Valor_Retencao FROM DOCFINAL_CB WHERE (Tipo_Doc in ('1','10','11','13','19','33','34')) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105)))"
+        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 1 THEN 'FT' WHEN 10 THEN 'ND' WHEN 11 THEN 'NC'  WHEN 13 THEN 'FS' WHEN 19 THEN 'TD' WHEN 33 THEN 'FT' WHEN 34 THEN 'NC' ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Valor_Retencao,ATCUD FROM DOCFINAL_CB WHERE (Tipo_Doc in ('1','10','11','13','19','33','34')) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105)))"
 
         DataConexao = New SqlConnection(StrConex)
         DataAdapter = New SqlDataAdapter(comandoSQL, DataConexao)
@@ -121,7 +121,7 @@ Partial Public Class frmSaft
 
         ' Types 8 and 9 both map to 'GT', and types 19 and 20 both map to 'GD'. Only rows with
         ' SENTAT = 0 are loaded.
-        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 7 THEN 'GR' WHEN 8 THEN 'GT' WHEN 9 THEN 'GT' WHEN 15 THEN 'GA' WHEN 19 THEN 'GD' WHEN 20 THEN 'GD'  ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Data_Carga,Hora_Carga FROM DOCFINAL_CB WHERE (Tipo_Doc in ('7','8','9','15','19','20')) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND SENTAT = 0"
+        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 7 THEN 'GR' WHEN 8 THEN 'GT' WHEN 9 THEN 'GT' WHEN 15 THEN 'GA' WHEN 19 THEN 'GD' WHEN 20 THEN 'GD'  ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Data_Carga,Hora_Carga,ATCUD FROM DOCFINAL_CB WHERE (Tipo_Doc in ('7','8','9','15','19','20')) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND SENTAT = 0"
 
         DataConexao = New SqlConnection(StrConex)
         DataAdapter = New SqlDataAdapter(comandoSQL, DataConexao)

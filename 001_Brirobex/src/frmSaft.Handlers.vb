@@ -160,7 +160,7 @@ Partial Public Class frmSaft
                 Dim credito As Boolean = tipoNum = 11 OrElse tipoNum = 19 OrElse tipoNum = 34 OrElse tipoNum = 20
                 w.WriteStartElement(If(guias, "StockMovement", "Invoice"))
                 El(w, If(guias, "DocumentNumber", "InvoiceNo"), Texto(d("Codigo")))
-                El(w, "ATCUD", "0")
+                El(w, "ATCUD", If(Texto(d("ATCUD")) = "", "0", Texto(d("ATCUD"))))
                 w.WriteStartElement("DocumentStatus")
                 El(w, If(guias, "MovementStatus", "InvoiceStatus"), estado)
                 El(w, If(guias, "MovementStatusDate", "InvoiceStatusDate"), DataHora(d("Systemdate")))

@@ -396,6 +396,17 @@ Public Class DocumentosTests
         Return frm
     End Function
 
+    ''' <summary>Exports the selected document to an invoice (menu Factura, then OK in Tree_Export_Doc with its first document chosen).</summary>
+    Private Shared Sub ExportaParaFatura(ByVal frm As Global.Brirobex.Documentos, ByVal codigo As String)
+        Ctl(Of ToolStripMenuItem)(frm, "FacturaToolStripMenuItem").PerformClick()
+        Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", codigo))
+        Dim arvore = Ctl(Of Object)(exp, "TreeListView")
+        CType(arvore, ListView).Items(0).Selected = True
+        Ctl(Of Button)(exp, "btnOK").PerformClick()
+        Espera(500)
+        exp.Close()
+    End Sub
+
     <Fact>
     Public Sub OrcamentoConvertidoEmFatura()
         Using d As New Dialogos()
@@ -404,21 +415,99 @@ Public Class DocumentosTests
             Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 3, "10", "0", "23"})
             Dim orcamento As String = Emite(frm, id)
             Seleciona(frm, id)
-            Ctl(Of ToolStripMenuItem)(frm, "FacturaToolStripMenuItem").PerformClick()
+            ExportaParaFatura(frm, orcamento)
             Assert.Equal(12, Principal.TpDocOrigem)
             Assert.Equal(1, Principal.TpDocDestino)
-            Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", orcamento))
-            Dim arvore = Ctl(Of Object)(exp, "TreeListView")
-            CType(arvore, ListView).Items(0).Selected = True
-            Ctl(Of Button)(exp, "btnOK").PerformClick()
-            Espera(500)
-            exp.Close()
             Assert.True(d.Viu("exportado com sucesso"), String.Join(" | ", d.Mensagens))
-            Dim fatura = Linhas("SELECT Codigo_Auto, Cod_Cliente FROM DOCUMENTO_CB WHERE Tipo_Doc = 1 AND Cod_Cliente = @p0", cliente)
+            Dim fatura = Linhas("SELECT Codigo_Auto, Cod_Cliente, ValorTotal, ValorIva, GrandTotal FROM DOCUMENTO_CB WHERE Tipo_Doc = 1 AND Cod_Cliente = @p0", cliente)
             Assert.Equal(1, fatura.Rows.Count)
             Assert.Equal(3D, CDec(Valor("SELECT SUM(Quantidade) FROM DOCUMENTO_LN WHERE Codigo = @p0", fatura.Rows(0)("Codigo_Auto"))))
-
+            ' The new invoice carries the totals of its lines.
+            Assert.Equal({30D, 6.9D, 36.9D}, {CDec(fatura.Rows(0)("ValorTotal")), CDec(fatura.Rows(0)("ValorIva")), CDec(fatura.Rows(0)("GrandTotal"))})
             frm.Close()
+
+            ' Opened from the invoices' list (a window of the main one, as the program shows it),
+            ' edited and saved: its lines keep their order and no error is shown.
+            Using janela As New DevComponents.DotNetBar.Office2007RibbonForm With {.IsMdiContainer = True}
+                janela.Show()
+                Ctl(Of Object)(Principal, "ButtonItem30").RaiseClick()
+                Principal.ChildDocumentos.Dispose()
+                Dim faturas As New Global.Brirobex.Documentos With {.MdiParent = janela}
+                Abre(faturas)
+                Seleciona(faturas, CLng(fatura.Rows(0)("Codigo_Auto")))
+                Dim grelha = Ctl(Of DataGridView)(faturas, "DOCUMENTO_CBDataGridView")
+                grelha.GetType().GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grelha, New Object() {New DataGridViewCellEventArgs(grelha.CurrentCell.ColumnIndex, grelha.CurrentCell.RowIndex)})
+                Espera(300)
+                d.Mensagens.Clear()
+                Clica(faturas, "ToolStripButton1")
+                Clica(faturas, "DOCUMENTO_CBBindingNavigatorSaveItem")
+                Espera(500)
+                Assert.False(d.Viu("Erro"), String.Join(" | ", d.Mensagens))
+                Assert.Equal(1, CInt(Valor("SELECT Linha FROM DOCUMENTO_LN WHERE Codigo = @p0", fatura.Rows(0)("Codigo_Auto"))))
+                faturas.Close()
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub OrcamentoComReexportacaoPermitidaEConvertidoOutraVez()
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form)
+                           If f.Tag IsNot Nothing OrElse Not TypeOf f Is Global.Brirobex.Desbloqueia Then Return False
+                           f.Tag = "visto"
+                           Ctl(Of TextBox)(f, "TextBox1").Text = "desbloquear"
+                           f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "Button1").PerformClick()))
+                           Return True
+                       End Function
+            Dim cliente As String = NovoClienteDoc()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 2, "10", "0", "23"})
+            Dim orcamento As String = Emite(frm, id)
+            Seleciona(frm, id)
+            ExportaParaFatura(frm, orcamento)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "PermitirReexportarToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.True(d.Viu("Documento actualizado com sucesso"), String.Join(" | ", d.Mensagens))
+            Seleciona(frm, id)
+            ExportaParaFatura(frm, orcamento)
+            Assert.True(2 = CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Tipo_Doc = 1 AND Cod_Cliente = @p0", cliente)), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>The audit of today's documents (Principal's BtnAuditarDocs): how many it finds with an invalid signature.</summary>
+    Private Shared Function InvalidosHoje() As Integer
+        Ctl(Of Object)(Principal, "BtnAuditarDocs").RaiseClick()
+        Dim auditoria = AbreFilho(Function() New Global.Brirobex.FrmAuditarDocs())
+        auditoria.DtpFilterDateBegin.Value = Date.Today
+        auditoria.DtpFilterDateEnd.Value = Date.Today
+        auditoria.BtnFilter.PerformClick()
+        Espera()
+        Dim invalidos As Integer = CInt(auditoria.TxtTotalInvalid.Text)
+        auditoria.Close()
+        Return invalidos
+    End Function
+
+    <Fact>
+    Public Sub FaturaEmitidaSemAlteracoesContinuaValidaNaAuditoriaDepoisDoSaft()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Emite(frm, NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "50", "0", "23"}))
+            frm.Close()
+            Dim invalidos As Integer = InvalidosHoje()
+            Dim ficheiro As String = Path.Combine(Path.GetTempPath(), NovoCodigo("saft") & ".xml")
+            d.Outros = Function(f) Global.Brirobex.Tests.ResumosTests.AceitaFicheiro(f, ficheiro)
+            Ctl(Of Object)(Principal, "ButtonItem38").RaiseClick()
+            Dim saft = AbreFilho(Function() New Global.Brirobex.frmSaft(Ligacao))
+            Ctl(Of DateTimePicker)(saft, "DtpInicio").Value = Date.Today
+            Ctl(Of DateTimePicker)(saft, "DtpFinal").Value = Date.Today
+            Ctl(Of Button)(saft, "Button1").PerformClick()
+            Espera()
+            saft.Close()
+            Assert.True(d.Viu("Ficheiro SAF-T criado com sucesso!"), String.Join(" | ", d.Mensagens))
+            Assert.Equal(invalidos, InvalidosHoje())
+            File.Delete(ficheiro)
         End Using
     End Sub
 

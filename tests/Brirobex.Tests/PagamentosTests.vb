@@ -916,6 +916,29 @@ Public Class DebitosTests
     End Sub
 
     <Fact>
+    Public Sub ControloDeDebitosDeUmCliente_ODocumentoQueVenceHojeEstaSoDentroDoPrazo()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 100D, dias:=30)
+        Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Controlo_Deb_ClientesNEW
+            Abre(frm)
+            frm.DtpData_Inicio.Value = Date.Today.AddDays(-60)
+            frm.DtpData_Fim.Value = Date.Today
+            frm.GbConsulta.SelectedIndex = 1
+            Espera()
+            frm.FiltroDataGridView.ClearSelection()
+            frm.FiltroDataGridView.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells(0).Value) = cliente).Selected = True
+            frm.BtnOk.PerformClick() : Espera()
+            ' Due today: in term, and not overdue as well.
+            Dim prazo = CType(frm.Controlo_DEbitos_Dentro_ValidadeDataGridView.DataSource, DataTable).Rows.Cast(Of DataRow)()
+            Dim atraso = CType(frm.Controlo_DEbitos_Fora_ValidadeDataGridView.DataSource, DataTable).Rows.Cast(Of DataRow)()
+            Assert.Single(prazo, Function(r) CStr(r("Documento")) = documento)
+            Assert.DoesNotContain(atraso, Function(r) CStr(r("Documento")) = documento)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ControloDeDebitosAFornecedores_ListaEImprimeDetalhadoEResumido()
         Dim fornecedor As String = NovoFornecedor()
         Dim ft As Long = NovaFaturaFornecedor(fornecedor, 80D)
@@ -1159,6 +1182,15 @@ Public Class LetrasTests
 
     Public Sub New()
         Rec.Prepara()
+    End Sub
+
+    <Fact>
+    Public Sub BotaoDasLetrasAbreAsLetras()
+        For Each f As Form In Principal.MdiChildren.OfType(Of Global.Brirobex.Letras)().ToArray()
+            f.Dispose()
+        Next
+        Principal.ButtonItem82.RaiseClick()
+        Principal.MdiChildren.OfType(Of Global.Brirobex.Letras)().Single().Dispose()
     End Sub
 
     <Fact>

@@ -322,6 +322,8 @@ Public Class ResumosTests
         Dim cliente As String = NovoClienteNum()
         Dim produto As String = NovoProduto("Geral")
         Dim ft As String = Codigo(NovaFaturaArtigo(cliente, produto, 2D, 40D, tabela:="DOCFINAL"), "DOCFINAL")
+        Dim atcud As String = "AAAA0001-" & CodigoNumerico()
+        Exec("UPDATE DOCFINAL_CB SET ATCUD = @p0 WHERE Codigo = @p1", atcud, ft)
         Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "saft_" & CodigoNumerico() & ".xml")
         Using j As New Janelas, frm As New Brirobex.frmSaft
             j.Outros = Function(f) AceitaFicheiro(f, ficheiro)
@@ -341,6 +343,7 @@ Public Class ResumosTests
         Assert.Contains(mf.Element(ns + "TaxTable").Elements(ns + "TaxTableEntry"), Function(t) t.Element(ns + "TaxCode").Value = "NOR" AndAlso t.Element(ns + "TaxPercentage").Value = "23.00")
         Dim fatura = doc.Root.Element(ns + "SourceDocuments").Element(ns + "SalesInvoices").Elements(ns + "Invoice").Single(Function(i) i.Element(ns + "InvoiceNo").Value = ft)
         Assert.Equal("FT", fatura.Element(ns + "InvoiceType").Value)
+        Assert.Equal(atcud, fatura.Element(ns + "ATCUD").Value)
         Dim linha = fatura.Element(ns + "Line")
         Assert.Equal(produto, linha.Element(ns + "ProductCode").Value)
         Assert.Equal("80.00", linha.Element(ns + "CreditAmount").Value)

@@ -347,7 +347,8 @@ Namespace Model
 
         ''' <summary>
         ''' The stored row as sorted "column=value" lines, RSHA1 (the row signature, returned in
-        ''' rsha1) left out; Nothing when it cannot be read.
+        ''' rsha1) left out; Nothing when it cannot be read. Blank text reads as NULL, as the program
+        ''' takes them alike (the SAF-T export stores ' ' for a NULL exemption reason on signed rows).
         ''' </summary>
         Private Function StoredRowText(ByRef rsha1 As String) As String
             Dim params As New Dictionary(Of SqlParameter, Object)
@@ -362,7 +363,7 @@ Namespace Model
                 Dim v = table.Rows(0)(c)
                 If c.ColumnName.Equals("RSHA1", StringComparison.OrdinalIgnoreCase) Then
                     rsha1 = If(IsDBNull(v), Nothing, CStr(v))
-                ElseIf IsDBNull(v) Then
+                ElseIf IsDBNull(v) OrElse (TypeOf v Is String AndAlso CStr(v).Trim() = "") Then
                     parts.Add(c.ColumnName.ToLowerInvariant() & "=")
                 ElseIf TypeOf v Is Date Then
                     parts.Add(c.ColumnName.ToLowerInvariant() & "=" & CDate(v).ToString("yyyy-MM-ddTHH:mm:ss.fff", CultureInfo.InvariantCulture))

@@ -143,9 +143,12 @@ Namespace Model
             Return True
         End Function
 
-        ''' <summary>Ids of the lines of a document already exported (billed) into another document; Nothing on failure.</summary>
+        ''' <summary>
+        ''' Ids of the lines of a document already exported (billed) into another document and not
+        ''' released for export again (IsExportedForce, set by Documentos' re-export); Nothing on failure.
+        ''' </summary>
         Public Function DocumentBilledExportStatus(documentId As Long) As List(Of Long)
-            Dim list = Records(Linked & " AND ParentId IS NOT NULL AND SId = @s", "@s", documentId)
+            Dim list = Records(Linked & " AND IsExportedForce = 0 AND ParentId IS NOT NULL AND SId = @s", "@s", documentId)
             If IsNothing(list) Then Return Nothing
             Return list.Values.Where(Function(r) r.SLineId.HasValue).Select(Function(r) r.SLineId.Value).Distinct().ToList()
         End Function
