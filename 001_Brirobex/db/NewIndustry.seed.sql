@@ -122,7 +122,7 @@ INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador,
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (11, 'Nota de Crédito', 'NC', 'TNC', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (12, 'Orçamento', 'ORC', 'TORC', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (13, 'Fatura Simplificada', 'FS', 'TFS', 1, 1)
-INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (14, 'Fatura de Fornecedor', 'FTF', 'TFTF', 1, 1)
+INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (14, 'Fatura de Fornecedor', 'FAF', 'TFAF', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (15, 'Guia de Movimentação', 'GA', 'TGA', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (16, 'Guia de Remessa de Fornecedor', 'GRF', 'TGRF', 1, 1)
 INSERT INTO TIPOS_DOCUMENTOS (Codigo, Descricao, Abreviatura, TmpAbrv, Contador, NCopias) VALUES (17, 'Nota de Débito de Fornecedor', 'NDF', 'TNDF', 1, 1)

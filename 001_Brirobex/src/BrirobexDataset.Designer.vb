@@ -664,7 +664,7 @@ Partial Public Class BrirobexDataset
                 "Cidade_3:s Distrito_3:s Pais_3:s Contacto:s Data_Criacao:t Criado_por:s Pais:s Moeda:s Activo:b " &
                 "Nome_Banco:s NIB:s Morada_Banco:s Localidade_Banco:s Cod_Postal_Banco:s Distrito_Banco:s IBAN:s " &
                 "SWIFT:s Grupo_Clientes:y Pagamento:s Tipo_Rappel:s Limite_Credito:d Preco_Grossista:b " &
-                "Dias_Pagamento:h Desconto_PP:d Tipo_Cliente:y Tipo_IVA:s Serie_Facturas:s NCopias:y Nacional:b " &
+                "Dias_Pagamento:h Desconto_PP:d Tipo_Cliente:y=2 Tipo_IVA:s Serie_Facturas:s NCopias:y Nacional:b " &
                 "Estrangeiro:b Desconto_1:d Desconto_2:d Desconto_3:d ClientePP:b www:s Zona_Cliente:i NIF:s " &
                 "Tb_Precos:l SelfBillingIndicator:i RIsencao:s DescVS:d DescVD:d DescVT:d DescPC:d DescVTp:d " &
                 "Observacoes:s VEND:s Percent_Retencao:d DataSEPA:t IdSepa:s ContratoSEPA:b Mandato_SEPA:s " &
@@ -1087,7 +1087,7 @@ Partial Public Class BrirobexDataset
                 "Desperdicio:b Notas:s UM_Compra:i UM_Venda:i IVA:s Fornecedor:i Ref_Forn:s Pelicula:f " &
                 "Espessura2:f Camara:f Pelicula2:f Espessura3:f Existen_Encom:d Existen_Min:d CBarras:s " &
                 "Modificado:s TpPeca:b GrupoContab:d Move_Stock:b Prioritario:i Tipo:s Quant_Etiq_Print:i " &
-                "TpTemperado:b SubCategoria:s TpArtigo:s Visivel:b Composto:b QtCaixa:d CInterno:b " &
+                "TpTemperado:b SubCategoria:s TpArtigo:s Visivel:b Composto:b=False QtCaixa:d CInterno:b " &
                 "TipoInventario:s FichaTecnica:s HasStock:i! Existencias:d! Existen_Dispon:d! CodFornecedor:i!")
         End Sub
     End Class

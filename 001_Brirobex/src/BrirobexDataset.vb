@@ -11,7 +11,8 @@ Partial Public Class BrirobexDataset
     ''' Base of every typed table. The column text is "Name:t" items separated by blanks, where t is
     ''' s String, i Integer, l Long, h Short, y Byte, d Decimal, f Double, b Boolean, t Date,
     ''' x Byte() and g Guid. A trailing * marks the key, + an identity key (numbered by the
-    ''' database) and ! a column that is read but never written back.
+    ''' database) and ! a column that is read but never written back; =v gives the value a new row
+    ''' takes (the column's default in the schema, which an INSERT of every column would not apply).
     ''' The key is kept on the column (ExtendedProperties "Key"), not as the table's PrimaryKey,
     ''' because several Fill queries return rows without it (FillByDistinctCodigo...).
     ''' </summary>
@@ -35,6 +36,7 @@ Partial Public Class BrirobexDataset
                     End If
                 End If
                 If flags.Contains("!") Then col.ExtendedProperties("ReadOnly") = True
+                If flags.Contains("=") Then col.DefaultValue = Convert.ChangeType(flags.Substring(flags.IndexOf("="c) + 1), col.DataType, Globalization.CultureInfo.InvariantCulture)
                 Me.Columns.Add(col)
             Next
         End Sub

@@ -274,7 +274,7 @@ Partial Class FrmImpairments
         '
         'DgcClientCode
         '
-        Me.DgcClientCode.DataPropertyName = "ClientCode"
+        Me.DgcClientCode.DataPropertyName = "CustomerCode"
         Me.DgcClientCode.HeaderText = "Cliente"
         Me.DgcClientCode.Name = "DgcClientCode"
         Me.DgcClientCode.ReadOnly = True
@@ -283,7 +283,7 @@ Partial Class FrmImpairments
         'DgcClientName
         '
         Me.DgcClientName.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
-        Me.DgcClientName.DataPropertyName = "ClientName"
+        Me.DgcClientName.DataPropertyName = "CustomerName"
         Me.DgcClientName.HeaderText = "Nome"
         Me.DgcClientName.Name = "DgcClientName"
         Me.DgcClientName.ReadOnly = True

@@ -132,7 +132,8 @@ Partial Public Class FrmStock
 
                 ' DataPropertyName must match a column name in the header data source, or the
                 ' column stays empty. Hidden columns (ID, Lines, DocLineID, IDocLineID, FTLineID,
-                ' BQuantity, IsActive) are still added and bound, even though they are not shown.
+                ' BQuantity, IsActive, ProductID, IsArchived) are still added and bound, even though
+                ' they are not shown.
                 gridColumn = New DevComponents.DotNetBar.SuperGrid.GridColumn("ID")
                 gridColumn.DataPropertyName = "ID"
                 gridColumn.HeaderText = "ID"
@@ -388,6 +389,16 @@ Partial Public Class FrmStock
                 gridColumn.Width = 30
                 gridColumn.Visible = False
                 gridColumn.CellStyles.Default.Alignment = DevComponents.DotNetBar.SuperGrid.Style.Alignment.MiddleCenter
+                Me.SgcStockHeader.PrimaryGrid.Columns.Add(gridColumn)
+
+                gridColumn = New DevComponents.DotNetBar.SuperGrid.GridColumn("ProductID")
+                gridColumn.DataPropertyName = "ProductID"
+                gridColumn.Visible = False
+                Me.SgcStockHeader.PrimaryGrid.Columns.Add(gridColumn)
+
+                gridColumn = New DevComponents.DotNetBar.SuperGrid.GridColumn("IsArchived")
+                gridColumn.DataPropertyName = "IsArchived"
+                gridColumn.Visible = False
                 Me.SgcStockHeader.PrimaryGrid.Columns.Add(gridColumn)
 
             ' Detail grid columns. Columns without ReadOnly here take the grid's own ReadOnly

@@ -114,6 +114,7 @@ Partial Public Class FrmStock
         commandText += "        ELSE NULL"                               + vbNewLine
         commandText += "    END AS FTLineCode, "                               + vbNewLine
         commandText += "    sb.ProductCode,"                               + vbNewLine
+        commandText += "    sb.ProductID,"                               + vbNewLine
         ' ZQuantity is filled only for movements dated up to the literal cutoff. It then holds the
         ' largest ZQuantity recorded for the same product.
         commandText += "    CASE WHEN sb.StockDate <= '2018-01-01T23:59:59' THEN (SELECT MAX(sb2.ZQuantity) FROM StockBody sb2 GROUP BY sb2.ProductID HAVING sb2.ProductID = sb.ProductID) ELSE NULL END AS ZQuantity,"                               + vbNewLine
@@ -121,6 +122,7 @@ Partial Public Class FrmStock
         commandText += "    sb.IQuantity,"                               + vbNewLine
         commandText += "    sb.OQuantity,"                               + vbNewLine
         commandText += "    sb.Quantity,"                               + vbNewLine
+        commandText += "    CASE sb.IsArchived WHEN 1 THEN 'A' ELSE 'N' END AS IsArchived,"                               + vbNewLine
         ' IsActive 1 becomes 'N', and anything else, NULL included, becomes 'A'. CmsiNSD_Click
         ' acts only on 'N'.
         commandText += "    CASE sb.IsActive WHEN 1 THEN 'N' ELSE 'A' END AS IsActive"                               + vbNewLine

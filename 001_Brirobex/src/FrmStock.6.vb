@@ -29,13 +29,13 @@ Partial Public Class FrmStock
 
                 idNoteRequisitionSheet = CDec(code.Trim.Split(".")(0).Split(",")(0))
 
-                ' Column 1 holds the row type; only type "R" rows are archived here.
-                type = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 1).Value
+                ' Column 3 holds the row type; only type "R" rows are archived here.
+                type = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 3).Value
 
                 If Not IsNothing(type) AndAlso type.Trim.Length <> Nothing AndAlso type.Trim = "R" Then
 
-                    ' Column 19 holds the archived flag; only rows still marked "N" go on.
-                    stockBodyIsArchived = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 19).Value
+                    ' Column 28 holds the archived flag; only rows still marked "N" go on.
+                    stockBodyIsArchived = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 28).Value
 
                     If Not IsNothing(stockBodyIsArchived) AndAlso stockBodyIsArchived.Trim.Length <> Nothing AndAlso stockBodyIsArchived.Trim = "N" Then
 

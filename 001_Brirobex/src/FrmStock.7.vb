@@ -31,17 +31,17 @@ Partial Public Class FrmStock
             Exit Sub
         Dim idCode As Int64 = Convert.ToInt64(CDec(id.Trim.Split(".")(0).Split(",")(0)))
 
-        docType = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 1).Value
+        docType = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 3).Value
 
         If IsNothing(docType) OrElse docType.Trim.Length = 0 OrElse docType.Trim <> "R" Then _
             Exit Sub
 
-        Find = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 19).Value
-        ' Column 19 must be "N" and column 18 a positive number; otherwise nothing happens.
+        Find = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 28).Value
+        ' Column 28 must be "N" and column 27 a positive number; otherwise nothing happens.
         If IsNothing(Find) OrElse Find.Trim.Length = 0 OrElse Find.Trim <> "N" Then
             Exit Sub
         Else
-            productID = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 18).Value
+            productID = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 27).Value
             If IsNothing(productID) OrElse productID.Trim.Length = 0 OrElse Not IsNumeric(productID.Trim) _
                 OrElse CDec(productID) <= 0 Then Exit Sub
         End If

@@ -316,7 +316,32 @@ Public Class ListaDePrecos
 
     End Sub
     Private Sub ComLogotipoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComLogotipoToolStripMenuItem.Click
+        Imprime_Lista("ListaPrecos.frx")
     End Sub
     Private Sub SemLogotipoToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SemLogotipoToolStripMenuItem.Click
+        Imprime_Lista("ListaPrecos_SL.frx")
+    End Sub
+
+    ''' <summary>
+    ''' Prints the list the tree shows with the price tables' layouts (Tabelas_Precos): each
+    ''' transformation as a table, its lines (Descricao, Valor) as the table's lines.
+    ''' </summary>
+    Private Sub Imprime_Lista(ByVal ficheiro As String)
+        Dim RptTabelaPreco As New FastReport.Report
+        Try
+            RptTabelaPreco.Load(My.Settings.Reports.ToString & "\" & ficheiro)
+            For Iterator As Integer = 0 To RptTabelaPreco.Dictionary.Connections.Count - 1
+                RptTabelaPreco.Dictionary.Connections(Iterator).ConnectionString = My.Settings.BrirobexConnectionString
+            Next
+        Catch
+            BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End Try
+
+        CType(RptTabelaPreco.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = "SELECT CodigoCB AS ID, Descricao FROM TRANSFORM_CB ORDER BY TipoTR, Descricao"
+        CType(RptTabelaPreco.GetDataSource("ADOTable1"), FastReport.Data.TableDataSource).SelectCommand = "SELECT CodigoCB AS ID_CB, Descricao, Valor AS Preco FROM TRANSFORM_LN ORDER BY Descricao"
+
+        RptTabelaPreco.Show()
+        RptTabelaPreco.Dispose()
     End Sub
 End Class

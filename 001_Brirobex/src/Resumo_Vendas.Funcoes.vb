@@ -11,7 +11,7 @@ Partial Public Class Resumo_Vendas
         Filtro = String.Empty
         Filtro_Nome = String.Empty
         For Each linha As DataGridViewRow In FiltroDataGridView.Rows
-            If Not linha.Selected OrElse linha.IsNewRow Then Continue For
+            If Not linha.Selected OrElse linha.IsNewRow OrElse GbConsulta.Text = "Por Data" OrElse GbConsulta.Text = "By Date" Then Continue For
             Filtro &= If(Filtro.Length > 0, ",", "") & "'" & CStr(linha.Cells(0).Value).Replace("'", "''") & "'"
             Filtro_Nome &= If(Filtro_Nome.Length > 0, ", ", "") & CStr(linha.Cells(1).Value)
         Next

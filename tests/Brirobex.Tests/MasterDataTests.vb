@@ -662,13 +662,17 @@ Public Class ClientesTests
             Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
             Clica(frm, "CLIENTESBindingNavigatorSaveItem")
             SemMensagens(j)
-            Dim r = Linhas("SELECT Nome_Cliente, NIF, Email, Cod_Postal, Pais, Moeda, RIsencaoCode FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)
+            Dim r = Linhas("SELECT Nome_Cliente, NIF, Email, Cod_Postal, Pais, Moeda, RIsencaoCode, Tipo_Cliente FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)
             Assert.Equal(1, r.Count)
+            Assert.Equal(2, CInt(r(0)("Tipo_Cliente")))
             Assert.Equal("Vidraria " & codigo, r(0)("Nome_Cliente"))
             Assert.Equal(nif, r(0)("NIF").ToString().Replace(" ", ""))
             Assert.Equal("4000-123", r(0)("Cod_Postal"))
             Assert.Equal("Portugal", r(0)("Pais"))
             Assert.Equal("EUR", r(0)("Moeda"))
+            ' Opened again, the new customer's type is read without error.
+            Procura(frm, "Vidraria " & codigo)
+            SemMensagens(j)
         End Using
     End Sub
 
@@ -905,8 +909,8 @@ Public Class ProdutosTests
     End Sub
 
     <Fact>
-    Public Sub Produtos_CopiaUmProduto()
-        Dim codigo As String = NovoProduto()
+    Public Sub Produtos_CopiaUmProdutoFeitoNoEcra()
+        Dim codigo As String = "N" & Numero()
         Dim copia As String = "C" & Numero()
         Using j As New Janela, frm = AbreProdutos()
             j.Outros = Function(f)
@@ -915,8 +919,11 @@ Public Class ProdutosTests
                            CType(f, Global.Brirobex.CopiarArtigo).ButtonX1.PerformClick()
                            Return True
                        End Function
-            Procura(frm, codigo)
-            Clica(frm, "ToolStripButton3")
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Escreve(frm.CodigoTextBox, codigo)
+            Escreve(frm.DescricaoTextBox, "Vidro " & codigo)
+            Escolhe(frm.CategoriaComboBox, "Geral")
+            Clica(frm, "PRODUTOSBindingNavigatorSaveItem")
             Clica(frm, "DuplicarArtigoToolStripMenuItem")
             SemMensagens(j)
             frm.Close()

@@ -240,6 +240,37 @@ Public Class MovimentosStockTests
     End Sub
 
     <Fact>
+    Public Sub RequisicaoDeStockAbreAEncomendaEEArquivada()
+        Dim produto As String = NovoProduto("Stock", 0D, 1D)
+        Dim e = Linhas("SELECT ProductID, SupplierID, SupplierCode FROM StockBody WHERE ID = @p0", Entrada(produto, 6D)).Rows(0)
+        Dim nrs As Long = CLng(Valor("INSERT INTO StockHeader (Code, DocDate, DocTypeID, DocTypeCode, Lines, IsActive, IsDeleted, IsArchived) VALUES (@p0, GETDATE(), 39, 'NRS', 1, 1, 0, 0); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", NovoCodigo("NRS T")))
+        Dim id As Long = CLng(Valor("INSERT INTO StockBody (Code, StockHeaderID, StockHeaderCode, Type, SupplierID, SupplierCode, ProductID, ProductCode, StockDate, ZQuantity, BQuantity, IQuantity, OQuantity, Quantity, IsActive, IsDeleted, IsArchived) " &
+                                    "SELECT @p0, ID, Code, 'R', @p1, @p2, @p3, @p4, GETDATE(), 0, 0, 3, 0, 3, 1, 0, 0 FROM StockHeader WHERE ID = @p5; SELECT CAST(SCOPE_IDENTITY() AS BIGINT)",
+                                    e("ProductID") & "-R", e("SupplierID"), e("SupplierCode"), e("ProductID"), produto, nrs))
+        Dim pedido As Boolean = False
+        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStock
+            ' The restock wizard opens on the requisition's row (and is cancelled).
+            j.Outros = Function(f As Form)
+                           If TypeOf f IsNot Global.Brirobex.FrmStockAsk Then Return False
+                           pedido = True
+                           f.DialogResult = DialogResult.Cancel
+                           Return True
+                       End Function
+            Abre(frm)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "CmsiNPS").PerformClick()
+            Espera()
+            Assert.True(pedido, String.Join(" | ", j.Mensagens))
+            Ctl(Of ToolStripMenuItem)(frm, "CmsiNRSArchive").PerformClick()
+            Espera()
+            Assert.True(j.Viu("Requisição de Stock Arquivada: "), String.Join(" | ", j.Mensagens))
+        End Using
+        Dim r = Linhas("SELECT Type, IsArchived FROM StockBody WHERE ID = @p0", id).Rows(0)
+        Assert.Equal("M", CStr(r("Type")))
+        Assert.True(CBool(r("IsArchived")))
+    End Sub
+
+    <Fact>
     Public Sub NotaDeStockDanificadoRecusaMaisDoQueAsExistencias()
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Dim id As Long = Entrada(produto, 6D)

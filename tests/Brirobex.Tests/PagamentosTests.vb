@@ -491,6 +491,25 @@ Public Class RecebimentosTests
     End Sub
 
     <Fact>
+    Public Sub ReciboParcialDeUmaFatura_GravaAParteDaBaseComTresDecimais()
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 150D)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            NovoRecibo(frm, cliente)
+            frm.TxtPagamentoValor.Text = "100,00"
+            EditaCelula(frm.DgvPagamentoDocumentos, 0, "Pagamento", "100,00")
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Assert.Empty(d.Mensagens)
+        End Using
+
+        Assert.Equal(84.5D, CDec(Valor("SELECT VPendente FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft)))
+        ' 100 of 184,50 pays 150 * 100 / 184,5 = 81,3008... of the base.
+        Assert.Equal(81.301D, CDec(Valor("SELECT l.QRCode_I7 FROM PAGAMENTO_AUTO_CLI_LN l JOIN PAGAMENTO_AUTO_CLI_CB c ON c.Codigo_Auto = l.Codigo WHERE c.Cod_Cliente = @p0", cliente)))
+    End Sub
+
+    <Fact>
     Public Sub Recibo_ImprimeComESemLogotipoEAListagem()
         Dim cliente As String = NovoCliente()
         NovaFatura(cliente, 10D)
@@ -1059,6 +1078,10 @@ Public Class ImparidadesTests
             frm.TabControl1.SelectedTab = frm.TabPage2
             Espera()
             frm.BtnCreateSave.PerformClick() : Espera()
+            ' The new run's grid shows the document's customer.
+            Dim linha = frm.DgvDocuments.Rows.Cast(Of DataGridViewRow)().Single(Function(x) x.DataBoundItem IsNot Nothing AndAlso ft.Equals(CType(x.DataBoundItem, DataRowView)("IDocID")))
+            Assert.Equal(cliente, CStr(linha.Cells("DgcClientCode").Value))
+            Assert.Equal("Cliente " & cliente, CStr(linha.Cells("DgcClientName").Value))
             frm.BtnImparidades_D.PerformClick() : Espera()
             Assert.Empty(d.Mensagens)
         End Using

@@ -169,6 +169,10 @@ Public Class ResumosTests
             Assert.NotNull(texto)
             Assert.Contains(codigo, texto)
             Assert.Contains("FACTURAS", texto)
+            ' By date, the header names none of the (hidden) picker's customers.
+            Dim filtro = Ctl(Of DataGridView)(frm, "FiltroDataGridView")
+            Assert.NotEmpty(filtro.SelectedRows)
+            Assert.DoesNotContain(CStr(filtro.SelectedRows(0).Cells(1).Value), texto.Split(CChar(vbLf)))
         End Using
     End Sub
 

@@ -103,7 +103,8 @@ Public Class SistemaTests
     <Fact>
     Public Sub FicheiroPdfEntraNoDocumentoDoFornecedor()
         Dim serie As String = "T" & NovoCodigo().Substring(4)
-        Dim id As Long = CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, Emitir, InvoiceStatus) VALUES (@p0, '1', 'Fornecedor', 14, @p1, 1, 'N'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", "FAF " & serie & "/7", Date.Today))
+        ' The supplier invoice is numbered as the program numbers it: its type's abbreviation, series and number.
+        Dim id As Long = CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, Emitir, InvoiceStatus) SELECT Abreviatura + ' ' + @p0, '1', 'Fornecedor', 14, @p1, 1, 'N' FROM TIPOS_DOCUMENTOS WHERE Codigo = 14; SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", serie & "/7", Date.Today))
         Dim pasta As String = Path.Combine(Path.GetTempPath(), "faf_" & serie)
         Directory.CreateDirectory(pasta)
         Dim nome As String = "FAF" & serie & "-7.pdf"
@@ -184,6 +185,26 @@ Public Class SistemaTests
             Dim frm = PeloBotao(Of Global.Brirobex.ListaDePrecos)(Sub() Ctl(Of ToolStripItem)(tabelas, "Button1").PerformClick())
             Dim no = Ctl(Of TreeView)(frm, "TreeView2").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = tipo)
             Assert.Equal({"Lapidar " & tipo}, no.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ListaDePrecosImprimeAsTransformacoesComESemLogotipo()
+        Dim tipo As String = "TT" & NovoCodigo().Substring(5)
+        Exec("INSERT INTO Tipos_Transform (Codigo, Descricao) VALUES (@p0, 'Tipo de teste')", tipo)
+        Dim transformacao As Long = CLng(Valor("INSERT INTO Transform_CB (Descricao, TipoTR) VALUES (@p0, @p1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", "Polir " & tipo, tipo))
+        Exec("INSERT INTO Transform_LN (CodigoCB, Descricao, Valor) VALUES (@p0, @p1, 2.5)", transformacao, "Aresta " & tipo)
+        Using j As New Janela, tabelas As New Global.Brirobex.Tabelas_Precos
+            Dim frm = PeloBotao(Of Global.Brirobex.ListaDePrecos)(Sub() Ctl(Of ToolStripItem)(tabelas, "Button1").PerformClick())
+            For Each opcao As String In {"ComLogotipoToolStripMenuItem", "SemLogotipoToolStripMenuItem"}
+                Ctl(Of ToolStripMenuItem)(frm, opcao).PerformClick()
+                Espera()
+                Dim texto As String = j.Relatorio(If(opcao.StartsWith("Com"), "ListaPrecos", "ListaPrecos_SL"))
+                Assert.True(texto IsNot Nothing, String.Join(" | ", j.Mensagens))
+                Assert.Contains("Polir " & tipo, texto)
+                Assert.Contains("Aresta " & tipo, texto)
+            Next
             frm.Close()
         End Using
     End Sub
