@@ -1,5 +1,6 @@
 // Stand-in for Microsoft SQL Server: turns T-SQL into PostgreSQL. Tokens are rewritten where the dialects differ
-// (TOP, [names], dbo., ISNULL, CONVERT/CAST styles and types, DATEADD parts, FOR XML PATH, APPLY, aliases...);
+// (TOP, [names], dbo., ISNULL, CONVERT/CAST styles and types, DATEADD parts, FOR XML PATH, APPLY, aliases,
+// NULLs in ORDER BY...);
 // the meaning of =, LIKE, + and the T-SQL functions comes from the tsql schema (tsql.sql) in every database.
 // Identifiers are sent in lower case, so names match without regard to case; the spelling the client wrote is
 // kept apart (Names) and given back in the result's column names.
@@ -169,6 +170,8 @@ namespace SqlServerStandIn
 
         static readonly HashSet<string> ClauseEnd = new HashSet<string>(
             "FROM INTO WHERE GROUP HAVING ORDER UNION EXCEPT INTERSECT FOR OPTION".Split(' '));
+        static readonly HashSet<string> OrderEnd = new HashSet<string>(
+            "UNION EXCEPT INTERSECT FOR OPTION OFFSET FETCH ROWS RANGE".Split(' '));
 
         readonly List<Tok> t;
         readonly int[] match;
@@ -314,6 +317,7 @@ namespace SqlServerStandIn
             {
                 case "SELECT": return Select(i, end, o, ref limit, forXml, xmlType, top, union);
                 case "CASE": return Case(i, end, o);
+                case "ORDER": if (At(i + 1, end, "BY")) return OrderBy(i, end, o); break;
                 case "CURRENT_TIMESTAMP": o.Add("getdate()"); return i + 1;
                 case "CURRENT_USER": case "SYSTEM_USER": case "SESSION_USER": case "USER": o.Add("current_user"); return i + 1;
                 case "COLLATE": return i + 2;
@@ -412,6 +416,22 @@ namespace SqlServerStandIn
             string name = Renamed.TryGetValue(u, out var rn) ? rn : Functions.Contains(u) ? u.ToLowerInvariant() : Q(k.T);
             o.Add(name + "(" + Expr(open + 1, close) + ")");
             return close + 1;
+        }
+
+        /// <summary>ORDER BY: NULL is the smallest value in SQL Server (first ascending, last descending).</summary>
+        int OrderBy(int i, int end, Out o)
+        {
+            int j = i + 2;
+            while (j < end && !(t[j].K == TK.Word && OrderEnd.Contains(t[j].U)) && !t[j].IsOp(";")) j = Next(j);
+            var items = new List<string>();
+            foreach (var (p, q) in Split(i + 2, j))
+            {
+                bool desc = t[q - 1].Is("DESC");
+                int e = desc || t[q - 1].Is("ASC") ? q - 1 : q;
+                items.Add(Expr(p, e) + (desc ? " DESC NULLS LAST" : " NULLS FIRST"));
+            }
+            o.Add("ORDER BY " + string.Join(", ", items));
+            return j;
         }
 
         /// <summary>CASE ... END: the results as Branches gives them.</summary>

@@ -816,6 +816,23 @@ Public Class FornecedoresTests
         Assert.Equal({"Primeiro " & codigos(0), "Segundo " & codigos(1)}, codigos.Select(Function(c) CStr(Valor("SELECT Nome FROM FORNECEDORES WHERE Codigo_Manual = @p0", c))))
     End Sub
 
+    ''' <summary>A supplier without a code: a new supplier still gets the highest code plus one (NULL sorts last in DESC).</summary>
+    <Fact>
+    Public Sub Fornecedores_NovoCodigoComUmFornecedorSemCodigo()
+        Dim nome As String = "Sem codigo " & Numero()
+        Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual) VALUES (@p0, NULL)", nome)
+        Try
+            Using j As New Janela, frm = AbreFilho(New Global.Brirobex.Fornecedores)
+                Clica(frm, "BindingNavigatorAddNewItem")
+                SemMensagens(j)
+                Assert.Equal(CLng(Valor("SELECT MAX(CAST(Codigo_Manual AS INT)) FROM FORNECEDORES")) + 1, CLng(frm.Codigo_ManualTextBox.Text))
+                Clica(frm, "ToolStripButton2")
+            End Using
+        Finally
+            Exec("DELETE FROM FORNECEDORES WHERE Nome = @p0", nome)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Fornecedores_ProcuraEAlteraUmFornecedor()
         Dim codigo As String = NovoFornecedor()
