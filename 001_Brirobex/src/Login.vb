@@ -92,11 +92,18 @@ Public Class Login
         Funcoes_Partilhadas.Escreve_Log(utilizador & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - ENTRAR")
 
         Me.Hide()
+        Dim janela As Principal = Principal
         Try
-            Principal.Show()
+            janela.Show()
         Catch ex As ObjectDisposedException
             ' Principal closed itself while loading: its licence checks end the program there.
         End Try
+        ' They end it with Application.Exit, whose quit message the message boxes shown after it take in under
+        ' Mono; a quit posted now would go to the closed login, the main form: it goes to the thread instead.
+        If janela.IsDisposed Then
+            My.Application.ApplicationContext.MainForm = Nothing
+            Application.Exit()
+        End If
     End Sub
 
 End Class

@@ -45,7 +45,7 @@ Public Class CadastrosTests
     <Fact>
     Public Sub CartaTipo_AoClienteSeleccionado_PreVisualizadaComOsSeusDados()
         Dim codigo As String = ClientesTests.NovoCliente()
-        Using j As New Janela, clientes = Abre(New Global.Brirobex.Clientes)
+        Using j As New Dialogos, clientes = Abre(New Global.Brirobex.Clientes)
             FiltraCliente(clientes, "Cliente " & codigo)
             Dim carta = Filho(Of Global.Brirobex.CartaTipo)(Sub() Clica(clientes, "CartaTiposToolStripMenuItem"), Function(x) New Global.Brirobex.CartaTipo(Ctl(Of String)(x, "Filtro")))
             Assert.Equal("1 destinatário(s)", carta.LblDestinatarios.Text)
@@ -65,7 +65,7 @@ Public Class CadastrosTests
     <Fact>
     Public Sub CartaTipoFOR_AoFornecedorSeleccionado_PreVisualizadaComOsSeusDados()
         Dim codigo As String = FornecedoresTests.NovoFornecedor()
-        Using j As New Janela, fornecedores = Abre(New Global.Brirobex.Fornecedores)
+        Using j As New Dialogos, fornecedores = Abre(New Global.Brirobex.Fornecedores)
             Clica(fornecedores, "NomeClienteToolStripMenuItem")
             fornecedores.ToolStripTextBox1.Text = "Fornecedor " & codigo
             Espera()
@@ -85,7 +85,7 @@ Public Class CadastrosTests
     <Fact>
     Public Sub Contactos_DeUmCliente_GravaUmContactoNovo()
         Dim codigo As String = ClientesTests.NovoCliente()
-        Using j As New Janela, clientes = Abre(New Global.Brirobex.Clientes)
+        Using j As New Dialogos, clientes = Abre(New Global.Brirobex.Clientes)
             Dim vista = FiltraCliente(clientes, "Cliente " & codigo)
             GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(vista, New Object() {New DataGridViewCellEventArgs(vista.CurrentCell.ColumnIndex, 0)})
             Espera()
@@ -106,7 +106,7 @@ Public Class CadastrosTests
             Clica(clientes, "ToolStripButton8")
             SemMensagens(j)
         End Using
-        Dim r = Linhas("SELECT Nome, Morada, Cidade FROM CONTACTOS WHERE Entidade = @p0", "C" & codigo)
+        Dim r = Linhas("SELECT Nome, Morada, Cidade FROM CONTACTOS WHERE Entidade = @p0", "C" & codigo).Rows
         Assert.Equal(1, r.Count)
         Assert.Equal("Armazém de " & codigo, r(0)("Nome"))
         Assert.Equal("Rua Três", r(0)("Morada"))
@@ -117,7 +117,7 @@ Public Class CadastrosTests
     Public Sub PickProdutos_EscolheOComponenteDeUmComposto()
         Dim codigo As String = ProdutosTests.NovoProduto()
         Dim componente As String = ProdutosTests.NovoProduto()
-        Using j As New Janela("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreFilho(New Global.Brirobex.Produtos)
+        Using j As New Dialogos("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreFilho(New Global.Brirobex.Produtos)
             frm.ToolStripTextBox1.Text = codigo
             Espera()
             GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.PRODUTOSDataGridView, New Object() {New DataGridViewCellEventArgs(1, 0)})
@@ -148,7 +148,7 @@ Public Class CadastrosTests
     Public Sub ListaViaturas_MostraEPreVisualizaAViaturaCriada()
         Dim nome As String = "Carrinha " & Numero()
         Exec("INSERT INTO VIATURAS (Descricao, Matricula) VALUES (@p0, '12-AB-34')", nome)
-        Using j As New Janela, viaturas = Abre(New Global.Brirobex.Viaturas)
+        Using j As New Dialogos, viaturas = Abre(New Global.Brirobex.Viaturas)
             Dim lista = Filho(Of Global.Brirobex.ListaViaturas)(Sub() Clica(viaturas, "ToolStripButton3"), Function(x) New Global.Brirobex.ListaViaturas)
             Dim linhas = CType(lista.DataGridView1.DataSource, DataTable).Select("Descricao = '" & nome & "'")
             Assert.Equal("12-AB-34", linhas.Single()("Matricula"))

@@ -5,7 +5,7 @@ Namespace Documentos
 ''' <summary>
 ''' Import of documents from an Excel workbook (Documentos, menu "Importar Excel", the ImportExcel
 ''' dialog): the user opens the workbook in the dialog, sees its rows and imports them. Uses the
-''' document screens' test support of DocumentosTests.vb (Apoio, Dialogos).
+''' test support of Apoio.vb (Apoio, Dialogos).
 ''' </summary>
 <Collection("Forms")>
 Public Class ImportExcelTests
@@ -46,7 +46,7 @@ Public Class ImportExcelTests
                                linhasVistas = dlg.Dados.Rows.Count
                                f.BeginInvoke(New Action(Sub() Ctl(Of ToolStripButton)(f, "BtnImportar").PerformClick()))
                            End If
-                           Return True
+                           Return CStr(f.Tag) = "importado"
                        End Function
             Ctl(Of Object)(Principal, "ButtonItem30").RaiseClick()
             Principal.ChildDocumentos.Dispose()

@@ -41,7 +41,7 @@ Public Class MapasTests
     End Function
 
     ''' <summary>Imprimir of a period listing: the rows of its preview.</summary>
-    Private Shared Function Imprime(ByVal j As Janela, ByVal frm As Global.Brirobex.ListagemPeriodo, ByVal relatorio As String) As String
+    Private Shared Function Imprime(ByVal j As Dialogos, ByVal frm As Global.Brirobex.ListagemPeriodo, ByVal relatorio As String) As String
         frm.BtnImprimir.PerformClick()
         Espera()
         SemMensagens(j)
@@ -58,7 +58,7 @@ Public Class MapasTests
     Public Sub Top10ClientesListaEImprimeOClienteDeMaiorVenda()
         Dim cliente As String = NovoCliente()
         NovaFatura(cliente, 9000000D + CDec(cliente) / 1000D)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Top10Clientes)("ButtonItem50")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Top10Clientes)("ButtonItem50")
             Dim linhas = Filtra(frm, Date.Today.AddDays(-10), Date.Today.AddDays(-10))
             Assert.Equal(cliente, CStr(linhas(0)("Codigo")))
             Assert.StartsWith("Total : ", frm.LblTotal.Text)
@@ -68,7 +68,7 @@ Public Class MapasTests
 
     <Fact>
     Public Sub ListagemComFimAntesDoInicioAvisaENaoConsulta()
-        Using j As New Janela, frm As New Global.Brirobex.Vendas_Por_Cliente
+        Using j As New Dialogos, frm As New Global.Brirobex.Vendas_Por_Cliente
             Abre(frm)
             frm.DtpInicio.Value = Date.Today
             frm.DtpFim.Value = Date.Today.AddDays(-1)
@@ -87,7 +87,7 @@ Public Class MapasTests
         Dim dia As Integer = Dias(New Date(Date.Today.Year - 1, 6, 30))
         NovaFatura(cliente, 20000D, dias:=dia)
         NovaFatura(cliente, 10000D, dias:=dia)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Recapitulativo)("ButtonItem8")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Recapitulativo)("ButtonItem8")
             frm.BtnFiltrar.PerformClick()
             Espera(100)
             Dim linha = CType(frm.DgvListagem.DataSource, DataTable).Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("NIF")) = nif)
@@ -103,7 +103,7 @@ Public Class MapasTests
         Exec("UPDATE FORNECEDORES SET NIF = @p0 WHERE Codigo_Manual = @p1", nif, fornecedor)
         Dim ft As Long = NovaFaturaFornecedor(fornecedor, 30000D)
         Exec("UPDATE DOCUMENTO_CB SET DataDocFor = @p0 WHERE Codigo_Auto = @p1", New Date(Date.Today.Year - 1, 6, 30), ft)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.RecapitulativoFor)("ButtonItem66")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.RecapitulativoFor)("ButtonItem66")
             frm.BtnFiltrar.PerformClick()
             Espera(100)
             Dim linha = CType(frm.DgvListagem.DataSource, DataTable).Rows.Cast(Of DataRow)().Single(Function(r) CStr(r("NIF")) = nif)
@@ -116,7 +116,7 @@ Public Class MapasTests
     Public Sub ComprasDeArtigosSomaAsLinhasDoArtigo()
         Dim produto As String = NovoProduto("Compras")
         NovaFaturaArtigo(NovoFornecedor(), produto, 2D, 50D, 14)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.ComprasArtigos)("ButtonItem49")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.ComprasArtigos)("ButtonItem49")
             Dim linha = Filtra(frm, Date.Today.AddDays(-5), Date.Today, produto).Single()
             Assert.Equal(2D, CDec(linha("Quantidade")))
             Assert.Equal(100D, CDec(linha("Valor")))
@@ -129,7 +129,7 @@ Public Class MapasTests
         Dim cliente As String = NovoCliente()
         NovaFatura(cliente, 100D)
         NovaFatura(cliente, 40D, tipo:=11)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Vendas_Por_Cliente)("ButtonItem98")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Vendas_Por_Cliente)("ButtonItem98")
             Dim linha = Filtra(frm, Date.Today.AddDays(-10), Date.Today, cliente).Single()
             Assert.Equal(2, CInt(linha("Documentos")))
             Assert.Equal(73.8D, CDec(linha("Total")))
@@ -141,7 +141,7 @@ Public Class MapasTests
     Public Sub AnaliseDeClientesMostraVendasEDividaPendente()
         Dim cliente As String = NovoCliente()
         NovaFatura(cliente, 100D)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.AnaliseCliente)("ButtonItem51")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.AnaliseCliente)("ButtonItem51")
             Dim linha = Filtra(frm, Date.Today.AddDays(-10), Date.Today, cliente).Single()
             Assert.Equal(123D, CDec(linha("Vendas")))
             Assert.Equal(123D, CDec(linha("Pendente")))
@@ -154,7 +154,7 @@ Public Class MapasTests
         Dim cliente As String = NovoCliente()
         NovaFatura(cliente, 100D)
         Exec("INSERT INTO PAGAMENTO_AUTO_CLI_CB (Codigo, Cod_Cliente, Nome_Cliente, Valor_Pagamento, Data_Emissao, PaymentStatus) VALUES (@p0, @p1, 'Cliente', 23, @p2, 'N')", "RG T" & NovoCodigo(), cliente, Date.Today)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Balancete)("ButtonItem90")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Balancete)("ButtonItem90")
             Dim linha = Filtra(frm, Date.Today.AddDays(-10), Date.Today, cliente).Single()
             Assert.Equal(123D, CDec(linha("Debito")))
             Assert.Equal(23D, CDec(linha("Credito")))
@@ -168,7 +168,7 @@ Public Class MapasTests
         Dim fornecedor As String = NovoFornecedor()
         NovaFaturaFornecedor(fornecedor, 100D)
         Exec("INSERT INTO PAGAMENTO_AUTO_FORN_CB (Codigo, Cod_Fornecedor, Nome_Fornecedor, Valor_Pagamento, Data_Emissao, PaymentStatus) VALUES (@p0, @p1, 'Fornecedor', 23, @p2, 'N')", "PG T" & NovoCodigo(), fornecedor, Date.Today)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Balancete_FOR)("ButtonItem91")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Balancete_FOR)("ButtonItem91")
             Dim linha = Filtra(frm, Date.Today.AddDays(-10), Date.Today, fornecedor).Single()
             Assert.Equal(100D, CDec(linha("Saldo")))
             Assert.Contains("Fornecedor " & fornecedor, Imprime(j, frm, "Balancete_FOR"))
@@ -180,7 +180,7 @@ Public Class MapasTests
         Dim cliente As String = NovoCliente()
         Dim antiga As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", NovaFatura(cliente, 100D, dias:=20)))
         Dim nova As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", NovaFatura(cliente, 50D, dias:=2)))
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.ContaCorrente_ClientesNEW)("ButtonItem72")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.ContaCorrente_ClientesNEW)("ButtonItem72")
             frm.BtnFiltrar.PerformClick()
             Espera(100)
             Assert.True(j.Viu("Tem de indicar o cliente (código)!"))
@@ -200,7 +200,7 @@ Public Class MapasTests
         Dim fornecedor As String = NovoFornecedor()
         Dim ft As Long = NovaFaturaFornecedor(fornecedor, 100D)
         Dim documento As String = CStr(Valor("SELECT CodDocFor FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.ContaCorrente_FornecedoresNEW)("ButtonItem73")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.ContaCorrente_FornecedoresNEW)("ButtonItem73")
             Dim linha = Filtra(frm, Date.Today.AddDays(-10), Date.Today, fornecedor).Single()
             Assert.Equal(documento, CStr(linha("Documento")))
             Assert.Equal(123D, CDec(linha("Saldo")))
@@ -214,11 +214,11 @@ Public Class MapasTests
         Dim dia As Integer = 4000
         Dim ft As Long = NovaFatura(cliente, 100D, dias:=dia)
         Dim codigo As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
-        Dim pasta As String = Md.Pasta("contabilidade")
+        Dim pasta As String = Apoio.Pasta("contabilidade")
         Dim antes As Object = Valor("SELECT ContPath FROM CONFIGURACOES")
         Exec("UPDATE CONFIGURACOES SET ContPath = @p0", pasta)
         Try
-            Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Exporta_InfologiaNEW)(Sub() Clica(Ctl(Of Control)(Principal, "ButtonX22")))
+            Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Exporta_InfologiaNEW)(Sub() Clica(Ctl(Of Control)(Principal, "ButtonX22")))
                 Filtra(frm, Date.Today.AddDays(-dia), Date.Today.AddDays(-dia))
                 frm.BtnExportar.PerformClick()
                 Espera()
@@ -236,7 +236,7 @@ Public Class MapasTests
 
     <Fact>
     Public Sub MenuDasGuiasDeFornecedoresAbreODocumentoEscolhido()
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.mnuGuiasFornecedores)("ButtonItem53")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.mnuGuiasFornecedores)("ButtonItem53")
             Dim itens = Principal.ButtonItem53.SubItems.Cast(Of DevComponents.DotNetBar.BaseItem)().Where(Function(i) i.Visible AndAlso i.Enabled).Select(Function(i) i.Text).ToArray()
             Dim botoes = frm.FlowLayoutPanel1.Controls.OfType(Of Button)().ToArray()
             Assert.Equal(itens, botoes.Select(Function(b) b.Text).ToArray())
@@ -255,7 +255,7 @@ Public Class MapasTests
 
     <Fact>
     Public Sub MenuDasEncomendasOfereceOsBotoesDasEncomendas()
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.mnuEncomendas)(Sub() Chama(Principal, "EncomendasToolStripMenuItem_Click", Principal, EventArgs.Empty))
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.mnuEncomendas)(Sub() Chama(Principal, "EncomendasToolStripMenuItem_Click", Principal, EventArgs.Empty))
             Dim itens = {Principal.ButtonItem60, Principal.ButtonItem46, Principal.ButtonItem83}.Where(Function(i) i.Visible AndAlso i.Enabled).Select(Function(i) i.Text).ToArray()
             Assert.Equal(itens, frm.FlowLayoutPanel1.Controls.OfType(Of Button)().Select(Function(b) b.Text).ToArray())
         End Using
@@ -266,7 +266,7 @@ Public Class MapasTests
         Dim destino As String = "u" & NovoCodigo()
         Exec("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo) VALUES ('Destino', @p0, 2, 1)", destino)
         Dim assunto As String = "Assunto " & NovoCodigo()
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Smss)("ButtonItem25")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Smss)("ButtonItem25")
             Mostra(frm.CboPara)
             frm.CboPara.SelectedItem = destino
             frm.TxtAssunto.Text = assunto
@@ -286,7 +286,7 @@ Public Class MapasTests
     Public Sub MensagemRecebidaMostradaFicaVista()
         Dim assunto As String = "Assunto " & NovoCodigo()
         Dim id As Long = CLng(Valor("INSERT INTO SMSS (SmsFrom, SmsTo, Data, Assunto, SmsMgs, Visto) VALUES ('outro', 'admin', GETDATE(), @p0, 'Texto lido', 0); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", assunto))
-        Using j As New Janela, frm As New Global.Brirobex.Smss
+        Using j As New Dialogos, frm As New Global.Brirobex.Smss
             Abre(frm)
             Dim linha = frm.DgvRecebidas.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CLng(r.Cells("Codigo_Auto").Value) = id)
             Chama(frm.DgvRecebidas, "OnCellClick", New DataGridViewCellEventArgs(linha.Cells("Assunto").ColumnIndex, linha.Index))
@@ -330,7 +330,7 @@ Public Class MapasTests
         Exec("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo, User_Pass, Sec_Code) VALUES ('Utilizador', @p0, 2, 1, @p1, @p2)", utilizador, Global.Brirobex.SimpleCrypt("velha"), Global.Brirobex.SimpleCrypt("1234"))
         Principal.lblUser.Text = utilizador
         Try
-            Using j As New Janela, frm = PorBotao(Of Global.Brirobex.Alt_Login)(Sub() Clica(Ctl(Of Control)(Principal, "ButtonX13")))
+            Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.Alt_Login)(Sub() Clica(Ctl(Of Control)(Principal, "ButtonX13")))
                 frm.TxtActual.Text = "errada"
                 frm.TxtNova.Text = "nova"
                 frm.TxtConfirma.Text = "nova"
@@ -351,7 +351,7 @@ Public Class MapasTests
 
     <Fact>
     Public Sub EncomendasOnlineSemATabelaAvisam()
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.PedidosOnline)("ButtonItem83")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.PedidosOnline)("ButtonItem83")
             Assert.True(j.Viu("Erro ao consultar os dados!"))
         End Using
     End Sub
@@ -361,7 +361,7 @@ Public Class MapasTests
         ' The update server of this machine (scripts/services.sh); the password is kept encoded.
         Dim senha As New String("atualizacoes".Select(Function(c) ChrW(AscW(c) + 128)).ToArray())
         Exec("UPDATE CONFIGURACOES SET BD_changesFileName = 'http://updates.brisavio.example:8080/UPDATES/alteracoes.txt', BD_updateUserName = 'brirobex', BD_updatePassword = @p0", senha)
-        Using j As New Janela, frm = PorBotao(Of Global.Brirobex.VerChanges)("ButtonItem11")
+        Using j As New Dialogos, frm = PorBotao(Of Global.Brirobex.VerChanges)("ButtonItem11")
             SemMensagens(j)
             Assert.Contains("Alterações desta versão.", frm.TxtAlteracoes.Text)
         End Using
@@ -369,7 +369,7 @@ Public Class MapasTests
 
     <Fact>
     Public Sub MapaDoClienteMostraAMoradaEOEnderecoDoMapa()
-        Using j As New Janela, clientes As New Global.Brirobex.Clientes
+        Using j As New Dialogos, clientes As New Global.Brirobex.Clientes
             clientes.MoradaTextBox.Text = "Rua Um 5"
             clientes.LocalidadeTextBox.Text = "Lisboa"
             clientes.Cod_PostalMaskedTextBox.Text = "1000-001"

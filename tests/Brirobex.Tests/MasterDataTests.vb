@@ -7,345 +7,6 @@ Imports System.Xml.Linq
 
 Namespace MasterData
 
-''' <summary>
-''' What the master data, system and stock screens need in a test: the program's settings and
-''' Principal's user fields as the login sets them, the database, and the screens opened as
-''' Principal opens them.
-''' </summary>
-Friend Module Md
-
-    Private _pronto As Boolean
-    Private _ultimo As Long
-    Private ReadOnly Todas As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-
-    ''' <summary>BRIROBEX_CONNECTION when set, else the connection string of the tests' app.config.</summary>
-    Public ReadOnly Property Ligacao As String
-        Get
-            Dim env As String = Environment.GetEnvironmentVariable("BRIROBEX_CONNECTION")
-            If Not String.IsNullOrEmpty(env) Then Return env
-            Dim config = XDocument.Load(AppDomain.CurrentDomain.SetupInformation.ConfigurationFile)
-            Return config.Descendants("connectionStrings").Elements("add").First().Attribute("connectionString").Value
-        End Get
-    End Property
-
-    Public ReadOnly Property Principal As Global.Brirobex.Principal
-        Get
-            Return Global.Brirobex.My.MyProject.Forms.Principal
-        End Get
-    End Property
-
-    ''' <summary>
-    ''' The culture of the program (pt-PT), its settings (this database, the report folder beside
-    ''' the program, Portuguese) and Principal's user fields for an administrator.
-    ''' </summary>
-    Public Sub Prepara(Optional ByVal nivel As String = "1 - Administrador")
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("pt-PT")
-        Thread.CurrentThread.CurrentUICulture = New CultureInfo("pt-PT")
-        If Not _pronto Then
-            ' The program's user settings (My.Settings.Save) go to a folder of the tests' own.
-            Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(Path.GetTempPath(), "brirobex-md", "settings"))
-            Dim s = Global.Brirobex.My.MySettings.Default
-            s("BrirobexConnectionString") = Ligacao
-            s.idioma = "pt-PT"
-            s.Reports = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Md).Assembly.CodeBase).LocalPath), "Reports")
-            s.Utilizador = "admin"
-            Using New Janela()
-                Dim p = Principal
-            End Using
-            _pronto = True
-        End If
-        Principal.lblUser.Text = "admin"
-        Principal.lbluserLevel.Text = nivel
-        Principal.User_Level.Text = nivel
-    End Sub
-
-    ''' <summary>The tests' own connections are not pooled, so they never share a session with the program's.</summary>
-    Private Function Comando(ByVal cn As SqlConnection, ByVal sql As String, ByVal valores() As Object) As SqlCommand
-        Dim cmd As New SqlCommand(sql, cn)
-        For i As Integer = 0 To valores.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
-        Next
-        Return cmd
-    End Function
-
-    ''' <summary>Runs SQL with @p0, @p1... taking the values in order.</summary>
-    Public Function Exec(ByVal sql As String, ParamArray valores() As Object) As Integer
-        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
-            cn.Open()
-            Return cmd.ExecuteNonQuery()
-        End Using
-    End Function
-
-    Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Public Function Linhas(ByVal sql As String, ParamArray valores() As Object) As DataRowCollection
-        Using cn As New SqlConnection(Ligacao & ";Pooling=false"), cmd As SqlCommand = Comando(cn, sql, valores)
-            Dim dt As New DataTable
-            cn.Open()
-            dt.Load(cmd.ExecuteReader())
-            Return dt.Rows
-        End Using
-    End Function
-
-    ''' <summary>A new number of 8 digits, different each call (customer codes are numbers: the program casts them to INT).</summary>
-    Public Function Numero() As String
-        Dim n As Long = Math.Max(DateTime.Now.Ticks \ 10000 Mod 80000000L + 10000000L, _ultimo + 1)
-        _ultimo = n
-        Return n.ToString()
-    End Function
-
-    ''' <summary>A control, component or field of a form by name.</summary>
-    Public Function Ctl(Of T)(ByVal form As Object, ByVal nome As String) As T
-        Dim tipo As Type = form.GetType()
-        While tipo IsNot Nothing
-            Dim p = tipo.GetProperty(nome, Todas Or BindingFlags.DeclaredOnly)
-            If p IsNot Nothing Then Return CType(p.GetValue(form), T)
-            Dim f = tipo.GetField(nome, Todas Or BindingFlags.DeclaredOnly)
-            If f IsNot Nothing Then Return CType(f.GetValue(form), T)
-            tipo = tipo.BaseType
-        End While
-        Throw New ArgumentException(nome)
-    End Function
-
-    ''' <summary>A private method of a form, called as the program calls it.</summary>
-    Public Function Chama(ByVal form As Object, ByVal nome As String, ParamArray args() As Object) As Object
-        Return form.GetType().GetMethod(nome, Todas).Invoke(form, args)
-    End Function
-
-    ''' <summary>Lets the windows handle what is pending (timers, focus, the answers to dialogs).</summary>
-    Public Sub Espera(Optional ByVal ms As Integer = 150)
-        Dim fim As Date = Now.AddMilliseconds(ms)
-        Do
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop While Now < fim
-    End Sub
-
-    ''' <summary>Clicks a tool strip item or a button of a form, as the user does.</summary>
-    Public Sub Clica(ByVal form As Object, ByVal nome As String)
-        Dim alvo As Object = Ctl(Of Object)(form, nome)
-        If TypeOf alvo Is ToolStripItem Then
-            CType(alvo, ToolStripItem).PerformClick()
-        ElseIf TypeOf alvo Is Button Then
-            CType(alvo, Button).PerformClick()
-        Else
-            alvo.GetType().GetMethod("OnClick", Todas).Invoke(alvo, New Object() {EventArgs.Empty})
-        End If
-        Espera()
-    End Sub
-
-    ''' <summary>Shows a screen as Principal's buttons do (AddChildForm) and lets it load.</summary>
-    Public Function Abre(Of F As Form)(ByVal form As F) As F
-        form.Show()
-        Espera(300)
-        Return form
-    End Function
-
-    Private _janelaPrincipal As DevComponents.DotNetBar.Office2007RibbonForm
-
-    ''' <summary>
-    ''' Opens a screen as an MDI child of the main window, as Principal's AddChildForm does (the
-    ''' window is of Principal's own base class: Principal itself stops at its licence check). The
-    ''' screens that derive from plain Form get their data bindings mended there.
-    ''' </summary>
-    Public Function AbreFilho(Of F As Form)(ByVal form As F) As F
-        If _janelaPrincipal Is Nothing OrElse _janelaPrincipal.IsDisposed Then
-            _janelaPrincipal = New DevComponents.DotNetBar.Office2007RibbonForm With {.IsMdiContainer = True}
-            _janelaPrincipal.Show()
-        End If
-        form.MdiParent = _janelaPrincipal
-        Return Abre(form)
-    End Function
-
-    ''' <summary>Types text into a box and leaves it, as the user does (the box's binding takes the text).</summary>
-    Public Sub Escreve(ByVal caixa As Control, ByVal texto As String)
-        Mostra(caixa)
-        If TypeOf caixa Is CheckBox Then
-            CType(caixa, CheckBox).Checked = CBool(texto)
-        ElseIf TypeOf caixa Is RadioButton Then
-            CType(caixa, RadioButton).Checked = CBool(texto)
-        Else
-            caixa.Text = texto
-        End If
-        Deixa(caixa)
-    End Sub
-
-    ''' <summary>Picks an item of a list box by its text (or, given a number, by its position) and leaves it.</summary>
-    Public Sub Escolhe(ByVal lista As ComboBox, ByVal item As Object)
-        Mostra(lista)
-        If TypeOf item Is Integer Then
-            lista.SelectedIndex = CInt(item)
-        Else
-            lista.SelectedIndex = lista.FindStringExact(CStr(item))
-        End If
-        Deixa(lista)
-    End Sub
-
-    ''' <summary>Brings the tab that holds a control to the front, as the user does before typing in it.</summary>
-    Public Sub Mostra(ByVal c As Control)
-        Dim mudou As Boolean = False
-        Dim p As Control = c
-        While p IsNot Nothing AndAlso p.Parent IsNot Nothing
-            If TypeOf p Is TabPage AndAlso TypeOf p.Parent Is TabControl AndAlso CType(p.Parent, TabControl).SelectedTab IsNot p Then
-                CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
-                mudou = True
-            ElseIf TypeOf p.Parent Is DevComponents.DotNetBar.SuperTabControl Then
-                Dim separadores As Object = CType(p.Parent, DevComponents.DotNetBar.SuperTabControl).Tabs
-                For i As Integer = 0 To separadores.Count - 1
-                    If separadores(i).AttachedControl Is p AndAlso CType(p.Parent, DevComponents.DotNetBar.SuperTabControl).SelectedTabIndex <> i Then
-                        CType(p.Parent, DevComponents.DotNetBar.SuperTabControl).SelectedTabIndex = i
-                        mudou = True
-                    End If
-                Next
-            End If
-            p = p.Parent
-        End While
-        If mudou Then Espera(100)
-    End Sub
-
-    ''' <summary>Leaves a control: its Validating writes its bindings.</summary>
-    Public Sub Deixa(ByVal c As Control)
-        GetType(Control).GetMethod("OnValidating", Todas).Invoke(c, New Object() {New System.ComponentModel.CancelEventArgs()})
-        GetType(Control).GetMethod("OnValidated", Todas).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    ''' <summary>No message box was shown (else the test fails with their texts).</summary>
-    Public Sub SemMensagens(ByVal j As Janela)
-        Assert.True(j.Mensagens.Count = 0, "Mensagens: " & String.Join(" | ", j.Mensagens))
-    End Sub
-
-    ''' <summary>Every control of a form, nested ones included.</summary>
-    Public Function Todos(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Todos(x)))
-    End Function
-
-    ''' <summary>A folder of its own for a test's files.</summary>
-    Public Function Pasta(ByVal nome As String) As String
-        Dim p As String = Path.Combine(Path.GetTempPath(), "brirobex-md", nome & "-" & Numero())
-        Directory.CreateDirectory(p)
-        Return p
-    End Function
-
-End Module
-
-''' <summary>
-''' While it lives, answers the message boxes, input boxes, file dialogs and report previews the
-''' screens open (a Windows Forms timer, so it also ticks inside their modal loops), and keeps
-''' their texts. A preview is exported to PDF with its own "Guardar PDF" button when PdfEm is set.
-''' </summary>
-Friend NotInheritable Class Janela
-    Implements IDisposable
-
-    Private ReadOnly _relogio As New System.Windows.Forms.Timer With {.Interval = 40}
-    Private ReadOnly _regras As New List(Of KeyValuePair(Of String, DialogResult))
-    Private ReadOnly _vistos As New HashSet(Of Form)
-    Private Const Privado As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
-    Public ReadOnly Mensagens As New List(Of String)
-    ''' <summary>Each preview shown: its name and its rows, one line per row, cells joined by " | ".</summary>
-    Public ReadOnly Relatorios As New List(Of KeyValuePair(Of String, String))
-    ''' <summary>The answers to the input boxes, in order (an empty queue accepts what they propose).</summary>
-    Public ReadOnly Entradas As New Queue(Of String)
-    ''' <summary>The file names the file dialogs are given, in order.</summary>
-    Public ReadOnly Ficheiros As New Queue(Of String)
-    ''' <summary>The folder where each preview is saved as a PDF (its name .pdf); Nothing leaves them unsaved.</summary>
-    Public PdfEm As String
-    ''' <summary>Other modal forms: return True when handled.</summary>
-    Public Outros As Func(Of Form, Boolean)
-
-    Public Sub New(Optional ByVal resposta As String = Nothing, Optional ByVal botao As DialogResult = DialogResult.OK)
-        If resposta IsNot Nothing Then Responde(resposta, botao)
-        AddHandler _relogio.Tick, AddressOf Tick
-        _relogio.Start()
-    End Sub
-
-    ''' <summary>Message boxes whose text holds <paramref name="texto"/> get that button.</summary>
-    Public Function Responde(ByVal texto As String, ByVal botao As DialogResult) As Janela
-        _regras.Add(New KeyValuePair(Of String, DialogResult)(texto, botao))
-        Return Me
-    End Function
-
-    Public Function Viu(ByVal texto As String) As Boolean
-        Return Mensagens.Any(Function(m) m.Contains(texto))
-    End Function
-
-    ''' <summary>The rows of the last preview whose name holds <paramref name="nome"/>, or Nothing.</summary>
-    Public Function Relatorio(ByVal nome As String) As String
-        Return Relatorios.Where(Function(r) r.Key.Contains(nome)).Select(Function(r) r.Value).LastOrDefault()
-    End Function
-
-    ''' <summary>Ticks also inside the modal loops this handler itself opens (a preview's save dialog, a confirmation).</summary>
-    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible OrElse f.IsDisposed Then Continue For
-            Select Case f.GetType().Name
-                Case "MessageBoxForm"
-                    If _vistos.Add(f) Then Mensagens.Add(CStr(f.GetType().GetField("msgbox_text", Privado).GetValue(f)))
-                    Dim texto As String = Mensagens.Last()
-                    Dim quer As DialogResult = _regras.Where(Function(r) texto.Contains(r.Key)).Select(Function(r) r.Value).DefaultIfEmpty(DialogResult.OK).Last()
-                    Dim botoes = CType(f.GetType().GetField("buttons", Privado).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
-                    Dim botao As Button = If(botoes.FirstOrDefault(Function(x) x.DialogResult = quer), If(botoes.FirstOrDefault(Function(x) x.DialogResult = DialogResult.Yes), botoes.First()))
-                    botao.PerformClick()
-                Case "PreviewForm"
-                    If Not _vistos.Add(f) Then Continue For
-                    Relatorios.Add(New KeyValuePair(Of String, String)(f.Text, Texto(f)))
-                    If PdfEm IsNot Nothing Then
-                        Ficheiros.Enqueue(Path.Combine(PdfEm, f.Text & ".pdf"))
-                        Dim barra = Todos(f).OfType(Of ToolStrip)().First()
-                        barra.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Guardar PDF").PerformClick()
-                    End If
-                    f.Close()
-                Case "DialogForm"
-                    ' A file dialog (Open/Save): its file name box and its Open/Save button.
-                    If Not _vistos.Add(f) Then Continue For
-                    Dim caixa = Todos(f).OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                    caixa.Text = Ficheiros.Dequeue()
-                    Todos(f).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" OrElse b.Text.Replace("&", "") = "Open").PerformClick()
-                Case Else
-                    If _vistos.Contains(f) OrElse f Is Principal Then Continue For
-                    If Outros IsNot Nothing Then
-                        _vistos.Add(f)
-                        If Outros(f) Then Continue For
-                        _vistos.Remove(f)
-                    End If
-                    If EInputBox(f) Then
-                        _vistos.Add(f)
-                        Dim caixa = Todos(f).OfType(Of TextBox)().First()
-                        If Entradas.Count > 0 Then caixa.Text = Entradas.Dequeue()
-                        Todos(f).OfType(Of Button)().First(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "OK").PerformClick()
-                    End If
-            End Select
-        Next
-    End Sub
-
-    ''' <summary>Interaction.InputBox's window (not one of the program's): one text box, OK and Cancel.</summary>
-    Private Shared Function EInputBox(ByVal f As Form) As Boolean
-        Dim botoes = Todos(f).OfType(Of Button)().Select(Function(b) b.Text.Replace("&", "")).ToList()
-        Return f.GetType().Assembly IsNot GetType(Global.Brirobex.Principal).Assembly AndAlso Todos(f).OfType(Of TextBox)().Count() = 1 AndAlso botoes.Contains("OK") AndAlso botoes.Contains("Cancel")
-    End Function
-
-    ''' <summary>The rows of the prepared report a preview shows, as text.</summary>
-    Private Shared Function Texto(ByVal f As Form) As String
-        Dim rep = f.GetType().GetField("report", Privado).GetValue(f)
-        Dim linhas As New List(Of String)
-        For Each pagina In CType(rep.GetType().GetField("Pages").GetValue(rep), IEnumerable)
-            For Each linha In CType(pagina.GetType().GetField("Rows").GetValue(pagina), IEnumerable)
-                linhas.Add(String.Join(" | ", CType(linha.GetType().GetField("Cells").GetValue(linha), String())))
-            Next
-        Next
-        Return String.Join(vbLf, linhas)
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _relogio.Stop()
-        _relogio.Dispose()
-    End Sub
-End Class
-
 ''' <summary>The small tables of Principal's backstage and master data ribbon: create, edit, find and delete.</summary>
 Public Class TabelasTests
 
@@ -386,7 +47,7 @@ Public Class TabelasTests
                                                  Optional ByVal procura As String = Nothing, Optional ByVal textoProcura As String = Nothing)
         Dim chave As String = campos(0, 1)
         Dim coluna As Func(Of F, String, String) = Function(frm, caixa) Ctl(Of Control)(frm, caixa).DataBindings(0).BindingMemberInfo.BindingField
-        Using j As New Janela, frm As New F
+        Using j As New Dialogos, frm As New F
             Abre(frm)
             Dim col0 As String = coluna(frm, campos(0, 0))
             Clica(frm, "BindingNavigatorAddNewItem")
@@ -410,7 +71,7 @@ Public Class TabelasTests
             Assert.Equal(novoValor, Valor("SELECT " & coluna(frm, alterar) & " FROM " & tabela & " WHERE " & col0 & " = @p0", chave).ToString())
             SemMensagens(j)
         End Using
-        Using j As New Janela, frm As New F
+        Using j As New Dialogos, frm As New F
             Abre(frm)
             VaiPara(Fonte(frm, campos(0, 0)), coluna(frm, campos(0, 0)), chave)
             Clica(frm, "BindingNavigatorDeleteItem")
@@ -500,7 +161,7 @@ Public Class TabelasTests
     ''' </summary>
     Private Shared Sub CicloGrelha(Of F As {Form, New})(ByVal tabela As String, ByVal valores As String(,), ByVal alterar As String, ByVal novoValor As String)
         Dim colChave As String = valores(0, 0), chave As String = valores(0, 1)
-        Using j As New Janela, frm As New F
+        Using j As New Dialogos, frm As New F
             Abre(frm)
             Dim grelha As DataGridView = Ctl(Of DataGridView)(frm, "TabelaDataGridView")
             Dim bs As BindingSource = Ctl(Of BindingSource)(frm, "TabelaBindingSource")
@@ -574,7 +235,7 @@ Public Class TabelasTests
         Dim antes As Object = Valor("SELECT Telephone FROM EMPRESA")
         Dim telefone As String = "21" & Numero().Substring(0, 7)
         Try
-            Using j As New Janela, frm As New Global.Brirobex.InfoEmpresa
+            Using j As New Dialogos, frm As New Global.Brirobex.InfoEmpresa
                 Abre(frm)
                 Escreve(Todos(frm).First(Function(c) c.Name = "TelephoneTextBox"), telefone)
                 Clica(frm, "EMPRESASaveItem")
@@ -646,7 +307,7 @@ Public Class ClientesTests
     <Fact>
     Public Sub Clientes_CriaUmCliente()
         Dim nif As String = NovoNif()
-        Using j As New Janela, frm = AbreClientes()
+        Using j As New Dialogos, frm = AbreClientes()
             Clica(frm, "BindingNavigatorAddNewItem")
             Dim codigo As String = frm.Codigo_ManualTextBox.Text
             Escreve(frm.Nome_ClienteTextBox, "Vidraria " & codigo)
@@ -662,7 +323,7 @@ Public Class ClientesTests
             Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
             Clica(frm, "CLIENTESBindingNavigatorSaveItem")
             SemMensagens(j)
-            Dim r = Linhas("SELECT Nome_Cliente, NIF, Email, Cod_Postal, Pais, Moeda, RIsencaoCode FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)
+            Dim r = Linhas("SELECT Nome_Cliente, NIF, Email, Cod_Postal, Pais, Moeda, RIsencaoCode FROM CLIENTES WHERE Codigo_Manual = @p0", codigo).Rows
             Assert.Equal(1, r.Count)
             Assert.Equal("Vidraria " & codigo, r(0)("Nome_Cliente"))
             Assert.Equal(nif, r(0)("NIF").ToString().Replace(" ", ""))
@@ -675,7 +336,7 @@ Public Class ClientesTests
     <Fact>
     Public Sub Clientes_ProcuraEAlteraUmCliente()
         Dim codigo As String = NovoCliente()
-        Using j As New Janela, frm = AbreClientes()
+        Using j As New Dialogos, frm = AbreClientes()
             Procura(frm, "Cliente " & codigo)
             Assert.Equal(codigo, frm.Codigo_ManualTextBox.Text)
             Escreve(frm.TelemovelTextBox, "912345678")
@@ -688,7 +349,7 @@ Public Class ClientesTests
     <Fact>
     Public Sub Clientes_ApagaUmClienteSemDocumentos()
         Dim codigo As String = NovoCliente()
-        Using j As New Janela("Deseja apagar o cliente", DialogResult.Yes), frm = AbreClientes()
+        Using j As New Dialogos("Deseja apagar o cliente", DialogResult.Yes), frm = AbreClientes()
             Procura(frm, "Cliente " & codigo)
             Clica(frm, "ToolStripButton2")
             Clica(frm, "BindingNavigatorDeleteItem")
@@ -699,7 +360,7 @@ Public Class ClientesTests
 
     <Fact>
     Public Sub Clientes_RecusaUmNovoClienteComNifInvalido()
-        Using j As New Janela, frm = AbreClientes()
+        Using j As New Dialogos, frm = AbreClientes()
             Clica(frm, "BindingNavigatorAddNewItem")
             Dim codigo As String = frm.Codigo_ManualTextBox.Text
             Escreve(frm.Nome_ClienteTextBox, "Sem NIF " & codigo)
@@ -739,7 +400,7 @@ Public Class FornecedoresTests
 
     <Fact>
     Public Sub Fornecedores_CriaUmFornecedor()
-        Using j As New Janela, frm = Abre(New Global.Brirobex.Fornecedores)
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Fornecedores)
             Clica(frm, "BindingNavigatorAddNewItem")
             Dim codigo As String = frm.Codigo_ManualTextBox.Text
             Escreve(frm.NomeTextBox, "Vidros do Norte " & codigo)
@@ -753,7 +414,7 @@ Public Class FornecedoresTests
             Escolhe(frm.RIsencaoComboBox1, frm.RIsencaoComboBox1.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
             Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
             SemMensagens(j)
-            Dim r = Linhas("SELECT Nome, Pagamento, Regime_IVA, Cod_Postal, RIsencaoCode FROM FORNECEDORES WHERE Codigo_Manual = @p0", codigo)
+            Dim r = Linhas("SELECT Nome, Pagamento, Regime_IVA, Cod_Postal, RIsencaoCode FROM FORNECEDORES WHERE Codigo_Manual = @p0", codigo).Rows
             Assert.Equal(1, r.Count)
             Assert.Equal("Vidros do Norte " & codigo, r(0)("Nome"))
             Assert.Equal("30", r(0)("Pagamento"))
@@ -765,7 +426,7 @@ Public Class FornecedoresTests
     <Fact>
     Public Sub Fornecedores_ProcuraEAlteraUmFornecedor()
         Dim codigo As String = NovoFornecedor()
-        Using j As New Janela, frm = Abre(New Global.Brirobex.Fornecedores)
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Fornecedores)
             Procura(frm, "Fornecedor " & codigo)
             Assert.Equal(codigo, frm.Codigo_ManualTextBox.Text)
             Escreve(frm.Telefone_1TextBox, "253000000")
@@ -778,7 +439,7 @@ Public Class FornecedoresTests
     <Fact>
     Public Sub Fornecedores_ApagaUmFornecedorSemDocumentos()
         Dim codigo As String = NovoFornecedor()
-        Using j As New Janela("Deseja apagar o fornecedor", DialogResult.Yes), frm = Abre(New Global.Brirobex.Fornecedores)
+        Using j As New Dialogos("Deseja apagar o fornecedor", DialogResult.Yes), frm = Abre(New Global.Brirobex.Fornecedores)
             Procura(frm, "Fornecedor " & codigo)
             Clica(frm, "ToolStripButton2")
             Clica(frm, "BindingNavigatorDeleteItem")
@@ -831,7 +492,7 @@ Public Class ProdutosTests
     <Fact>
     Public Sub Produtos_CriaUmProduto()
         Dim codigo As String = "N" & Numero()
-        Using j As New Janela, frm = AbreProdutos()
+        Using j As New Dialogos, frm = AbreProdutos()
             Clica(frm, "BindingNavigatorAddNewItem")
             Escreve(frm.CodigoTextBox, codigo)
             Escreve(frm.DescricaoTextBox, "Espelho " & codigo)
@@ -841,7 +502,7 @@ Public Class ProdutosTests
             SemMensagens(j)
             frm.Close()
         End Using
-        Dim r = Linhas("SELECT Descricao, Categoria, Existen_Min FROM PRODUTOS WHERE Codigo = @p0", codigo)
+        Dim r = Linhas("SELECT Descricao, Categoria, Existen_Min FROM PRODUTOS WHERE Codigo = @p0", codigo).Rows
         Assert.Equal(1, r.Count)
         Assert.Equal("Espelho " & codigo, r(0)("Descricao"))
         Assert.Equal("Geral", r(0)("Categoria"))
@@ -851,7 +512,7 @@ Public Class ProdutosTests
     <Fact>
     Public Sub Produtos_ProcuraAlteraEApagaUmProduto()
         Dim codigo As String = NovoProduto()
-        Using j As New Janela("Deseja apagar este artigo", DialogResult.Yes), frm = AbreProdutos()
+        Using j As New Dialogos("Deseja apagar este artigo", DialogResult.Yes), frm = AbreProdutos()
             Procura(frm, codigo)
             Assert.Equal(codigo, frm.CodigoTextBox.Text)
             Escreve(frm.NotasTextBox, "Vidro temperado")
@@ -873,7 +534,7 @@ Public Class ProdutosTests
         Dim codigo As String = NovoProduto()
         Dim componente As String = NovoProduto()
         Dim cliente As String = ClientesTests.NovoCliente()
-        Using j As New Janela("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreProdutos()
+        Using j As New Dialogos("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreProdutos()
             Procura(frm, codigo)
             Clica(frm, "ToolStripButton3")
 
@@ -882,7 +543,7 @@ Public Class ProdutosTests
             Escreve(frm.CodClienteTextBox, cliente)
             Escreve(frm.PrecoTextBox1, "12,5")
             Clica(frm, "ToolStripButton11")
-            Dim preco = Linhas("SELECT CodCliente, NomeCliente, Preco FROM PRODUTOS_CLIENTES WHERE CodProduto = @p0", codigo)
+            Dim preco = Linhas("SELECT CodCliente, NomeCliente, Preco FROM PRODUTOS_CLIENTES WHERE CodProduto = @p0", codigo).Rows
             Assert.Equal(1, preco.Count)
             Assert.Equal(cliente, preco(0)("CodCliente").ToString())
             Assert.Equal("Cliente " & cliente, preco(0)("NomeCliente"))
@@ -898,7 +559,7 @@ Public Class ProdutosTests
             Assert.Equal({"Este produto não está marcado como produto composto." & vbLf & vbCr & "Deseja marcar como produto composto ?"}, j.Mensagens)
             frm.Close()
         End Using
-        Dim composto = Linhas("SELECT CodComposto, Quantidade FROM PRODUTOS_COMPOSTOS WHERE CodProd = @p0", codigo)
+        Dim composto = Linhas("SELECT CodComposto, Quantidade FROM PRODUTOS_COMPOSTOS WHERE CodProd = @p0", codigo).Rows
         Assert.Equal(1, composto.Count)
         Assert.Equal(componente, composto(0)("CodComposto"))
         Assert.Equal(2D, CDec(composto(0)("Quantidade")))
@@ -908,7 +569,7 @@ Public Class ProdutosTests
     Public Sub Produtos_CopiaUmProduto()
         Dim codigo As String = NovoProduto()
         Dim copia As String = "C" & Numero()
-        Using j As New Janela, frm = AbreProdutos()
+        Using j As New Dialogos, frm = AbreProdutos()
             j.Outros = Function(f)
                            If Not TypeOf f Is Global.Brirobex.CopiarArtigo Then Return False
                            CType(f, Global.Brirobex.CopiarArtigo).TextBoxX1.Text = copia
@@ -921,7 +582,7 @@ Public Class ProdutosTests
             SemMensagens(j)
             frm.Close()
         End Using
-        Dim r = Linhas("SELECT Descricao, Categoria, IVA FROM PRODUTOS WHERE Codigo = @p0", copia)
+        Dim r = Linhas("SELECT Descricao, Categoria, IVA FROM PRODUTOS WHERE Codigo = @p0", copia).Rows
         Assert.Equal(1, r.Count)
         Assert.Equal("Vidro " & codigo, r(0)("Descricao"))
         Assert.Equal("Geral", r(0)("Categoria"))
@@ -934,7 +595,7 @@ Public Class ProdutosTests
         Dim tabela As Long = CLng(Valor("INSERT INTO TBPRECOS_CB (Descricao, Activa) VALUES ('Tabela ' + @p0, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", codigo))
         Exec("INSERT INTO TBPRECOS_LN (Id_CB, CodProduto, Preco, Visivel) VALUES (@p0, @p1, 20, 1)", tabela, codigo)
         Exec("INSERT INTO PRODUTOS_CLIENTES (CodProduto, CodCliente, NomeCliente, Preco, Fixo) VALUES (@p0, @p1, @p2, 18, 0)", codigo, CInt(cliente), "Cliente " & cliente)
-        Using j As New Janela, frm = AbreProdutos()
+        Using j As New Dialogos, frm = AbreProdutos()
             Procura(frm, codigo)
             Clica(frm, "ToolStripButton3")
             Dim precos = CType(frm.DgvPrecos.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) r("Tipo").ToString() & " " & r("Tabela").ToString() & " " & CDec(r("Preco")).ToString("0.00")).ToList()
@@ -947,7 +608,7 @@ Public Class ProdutosTests
     <Fact>
     Public Sub Produtos_RecusaUmProdutoSemDescricao()
         Dim codigo As String = "N" & Numero()
-        Using j As New Janela, frm = AbreProdutos()
+        Using j As New Dialogos, frm = AbreProdutos()
             Clica(frm, "BindingNavigatorAddNewItem")
             Escreve(frm.CodigoTextBox, codigo)
             Clica(frm, "PRODUTOSBindingNavigatorSaveItem")
@@ -974,7 +635,7 @@ Public Class TabelasDePrecosTests
         Dim linha As Long = CLng(Valor("INSERT INTO TBPRECOS_LN (Id_CB, CodProduto, Preco, Visivel) VALUES (@p0, @p1, 20, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", tabela, codigo))
         Dim outra As Long = CLng(Valor("INSERT INTO TBPRECOS_CB (Descricao, Activa) VALUES ('Outra', 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)"))
         Dim deOutra As Long = CLng(Valor("INSERT INTO TBPRECOS_LN (Id_CB, CodProduto, Preco, Visivel) VALUES (@p0, @p1, 20, 1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", outra, codigo))
-        Using j As New Janela("Vai aumentar os preços", DialogResult.Yes), frm = Abre(New Global.Brirobex.Tabelas_Precos)
+        Using j As New Dialogos("Vai aumentar os preços", DialogResult.Yes), frm = Abre(New Global.Brirobex.Tabelas_Precos)
             Dim bs = frm.TBPRECOS_CBBindingSource
             bs.Position = bs.Find("ID", tabela)
             Espera()
@@ -1000,7 +661,7 @@ Public Class UtilizadoresTests
         Dim nome As String = "Funcionário " & Numero()
         Dim login As String = "u" & Numero()
         Dim codigo As Integer = CInt(Valor("INSERT INTO FUNCIONARIOS (Nome, Activo, Vendedor) VALUES (@p0, 1, 0); SELECT CAST(SCOPE_IDENTITY() AS INT)", nome))
-        Using j As New Janela, frm = Abre(New Global.Brirobex.Utilizadores)
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Utilizadores)
             j.Entradas.Enqueue(nome)
             Clica(frm, "NomeToolStripMenuItem")
             Assert.Equal(1, frm.FUNCIONARIOSBindingSource.Count)
@@ -1014,7 +675,7 @@ Public Class UtilizadoresTests
             Clica(frm, "FUNCIONARIOSBindingNavigatorSaveItem")
             SemMensagens(j)
         End Using
-        Dim r = Linhas("SELECT Apelido, User_Pass, Nivel FROM FUNCIONARIOS WHERE Codigo = @p0", codigo)
+        Dim r = Linhas("SELECT Apelido, User_Pass, Nivel FROM FUNCIONARIOS WHERE Codigo = @p0", codigo).Rows
         Assert.Equal(login, r(0)("Apelido"))
         Assert.Equal(2, CInt(r(0)("Nivel")))
         ' The login screen compares the password so kept with what the user types.
@@ -1025,7 +686,7 @@ Public Class UtilizadoresTests
     Public Sub Utilizadores_RecusaPasswordsDiferentes()
         Dim nome As String = "Funcionário " & Numero()
         Exec("INSERT INTO FUNCIONARIOS (Nome, Activo, Vendedor) VALUES (@p0, 1, 0)", nome)
-        Using j As New Janela, frm = Abre(New Global.Brirobex.Utilizadores)
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Utilizadores)
             j.Entradas.Enqueue(nome)
             Clica(frm, "NomeToolStripMenuItem")
             GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm.FUNCIONARIOSDataGridView, New Object() {New DataGridViewCellEventArgs(0, 0)})
@@ -1043,12 +704,12 @@ Public Class UtilizadoresTests
     Public Sub NivelDeConsulta_NaoPodeCriarGravarNemApagar()
         Prepara("3 - Visualização")
         Try
-            Using j As New Janela, frm = Abre(New Global.Brirobex.Paises)
+            Using j As New Dialogos, frm = Abre(New Global.Brirobex.Paises)
                 Assert.False(frm.BindingNavigatorAddNewItem.Enabled)
                 Assert.False(frm.PAISESBindingNavigatorSaveItem.Enabled)
                 Assert.False(frm.BindingNavigatorDeleteItem.Enabled)
             End Using
-            Using j As New Janela, frm = Abre(New Global.Brirobex.Clientes)
+            Using j As New Dialogos, frm = Abre(New Global.Brirobex.Clientes)
                 Assert.False(frm.BindingNavigatorAddNewItem.Enabled)
                 Assert.False(frm.CLIENTESBindingNavigatorSaveItem.Enabled)
             End Using
@@ -1068,7 +729,7 @@ Public Class ConfiguracoesTests
 
     ''' <summary>The settings code dialog, as Principal's button shows it: the code typed and OK.</summary>
     Private Shared Function PedeCodigo(ByVal codigo As String) As DialogResult
-        Using j As New Janela, dlg As New Global.Brirobex.ConfsPass
+        Using j As New Dialogos, dlg As New Global.Brirobex.ConfsPass
             j.Outros = Function(f)
                            If f IsNot dlg Then Return False
                            dlg.TextBox1.Text = codigo
@@ -1085,7 +746,7 @@ Public Class ConfiguracoesTests
         Dim email As String = "avisos" & Numero() & "@example.com"
         Try
             Assert.Equal(DialogResult.OK, PedeCodigo("confs"))
-            Using j As New Janela, frm = Abre(New Global.Brirobex.Configuracoes)
+            Using j As New Dialogos, frm = Abre(New Global.Brirobex.Configuracoes)
                 Escreve(frm.EMAILNOTIFICARTextBox, email)
                 Escreve(frm.chkMemPrice, "True")
                 Clica(frm, "ABRVDOCSBindingNavigatorSaveItem")
@@ -1103,7 +764,7 @@ Public Class ConfiguracoesTests
     Public Sub Configuracoes_MudaOCodigoDasConfiguracoes()
         Dim antes As Object = Valor("SELECT PASSCONFS FROM CONFIGURACOES")
         Try
-            Using j As New Janela, frm = Abre(New Global.Brirobex.Configuracoes)
+            Using j As New Dialogos, frm = Abre(New Global.Brirobex.Configuracoes)
                 Escreve(frm.CheckBox5, "True")
                 Escreve(frm.TextBox7, "confs")
                 Escreve(frm.TextBox3, "novo" & Numero().Substring(0, 3))
@@ -1112,7 +773,7 @@ Public Class ConfiguracoesTests
                 Assert.Equal({"Alterações gravadas com sucesso!"}, j.Mensagens)
                 Assert.Equal(DialogResult.OK, PedeCodigo(novo))
             End Using
-            Using j As New Janela
+            Using j As New Dialogos
                 Assert.Equal(DialogResult.Cancel, PedeCodigoErrado())
                 Assert.Equal(3, j.Mensagens.Count)
             End Using
@@ -1124,7 +785,7 @@ Public Class ConfiguracoesTests
     ''' <summary>The old code, refused three times: the dialog closes with Cancel.</summary>
     Private Shared Function PedeCodigoErrado() As DialogResult
         Using dlg As New Global.Brirobex.ConfsPass
-            Dim j As New Janela
+            Dim j As New Dialogos
             j.Outros = Function(f)
                            If f IsNot dlg Then Return False
                            For i As Integer = 1 To 3
@@ -1152,7 +813,7 @@ Public Class SeriesTests
     End Sub
 
     ''' <summary>A series screen as FrmSerials opens it (modal), worked by <paramref name="trabalho"/> once it has loaded.</summary>
-    Private Shared Sub Serie(ByVal id As Integer, ByVal j As Janela, ByVal trabalho As Action(Of Global.Brirobex.FrmSerial))
+    Private Shared Sub Serie(ByVal id As Integer, ByVal j As Dialogos, ByVal trabalho As Action(Of Global.Brirobex.FrmSerial))
         Using frm As New Global.Brirobex.FrmSerial(id)
             ' The work runs after the answerer's tick (Mono raises no tick inside its own handler), so
             ' that the answerer also answers the boxes the work opens.
@@ -1169,7 +830,7 @@ Public Class SeriesTests
     End Sub
 
     Private Shared Function NovaSerie(ByVal codigo As String) As Integer
-        Using j As New Janela
+        Using j As New Dialogos
             Serie(0, j, Sub(frm)
                             frm.TxtSerialCode.Text = codigo
                             frm.TxtSerialDescription.Text = "Série de teste " & codigo
@@ -1186,9 +847,9 @@ Public Class SeriesTests
     Public Sub Series_GravaUmaSerieComOsTiposDeDocumento()
         Dim codigo As String = "T" & Numero().Substring(1)
         Dim id As Integer = NovaSerie(codigo)
-        Dim r = Linhas("SELECT Description, Type, Period, IsActive FROM Serial WHERE ID = @p0", id)
+        Dim r = Linhas("SELECT Description, Type, Period, IsActive FROM Serial WHERE ID = @p0", id).Rows
         Assert.Equal("Série de teste " & codigo, r(0)("Description"))
-        Dim ft = Linhas("SELECT Code, ATDocTypeCode, Start, Counter FROM SerialDocType WHERE SerialID = @p0 AND DocTypeCode = 'FT'", id)
+        Dim ft = Linhas("SELECT Code, ATDocTypeCode, Start, Counter FROM SerialDocType WHERE SerialID = @p0 AND DocTypeCode = 'FT'", id).Rows
         Assert.Equal(1, ft.Count)
         Assert.Equal("FT@" & codigo, ft(0)("Code"))
         Assert.Equal("FT", ft(0)("ATDocTypeCode"))
@@ -1198,7 +859,8 @@ Public Class SeriesTests
     Public Sub Series_ComunicaASerieDasFaturasAAT()
         Dim codigo As String = "A" & Numero().Substring(1)
         Dim id As Integer = NovaSerie(codigo)
-        Using j As New Janela("Tem a certeza que deseja comunicar", DialogResult.Yes)
+        Using j As New Dialogos("Tem a certeza que deseja comunicar", DialogResult.Yes)
+            j.Responde("Confirma o registo da série", DialogResult.Yes)
             Serie(id, j, Sub(frm)
                              ' The document types are split over two grids, each with its menu.
                              For Each n As Integer In {1, 2}

@@ -5,12 +5,12 @@ Namespace MovimentosStock
 ''' <summary>
 ''' The stock screens of Principal (Master data: FrmStock; Reports: Stock_Minimo,
 ''' Stock_Encomendado, Listagem_Artigos, Actualiza_Stock, Inventario; Production: EntradaStocks;
-''' Utilities: ComunicaStocks), with Rec's support (PagamentosTests.vb) and MasterData.Janela.
+''' Utilities: ComunicaStocks), with the test support of Apoio.vb (Apoio, Dialogos).
 ''' </summary>
 Public Class MovimentosStockTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     Private Shared Function Existencias(ByVal produto As String) As Decimal
@@ -41,7 +41,7 @@ Public Class MovimentosStockTests
     <Fact>
     Public Sub StockMinimoListaOsArtigosSemExistencias()
         Dim produto As String = NovoProduto("Stock", 0D, 2D)
-        Using j As New MasterData.Janela
+        Using j As New Dialogos
             Botao("ButtonItem93")
             Dim texto As String = j.Relatorio("Stock_Minimo")
             Assert.True(texto IsNot Nothing, String.Join(" | ", j.Mensagens))
@@ -55,7 +55,7 @@ Public Class MovimentosStockTests
         Exec("UPDATE PRODUTOS SET Existen_Encom = 5 WHERE Codigo = @p0", produto)
         Dim acima As String = NovoProduto("Stock", 10D, 2D)
         Exec("UPDATE PRODUTOS SET Existen_Encom = 5 WHERE Codigo = @p0", acima)
-        Using j As New MasterData.Janela
+        Using j As New Dialogos
             Botao("ButtonItem94")
             Dim texto As String = j.Relatorio("Stock_Encomendado")
             Assert.True(texto IsNot Nothing, String.Join(" | ", j.Mensagens))
@@ -67,7 +67,7 @@ Public Class MovimentosStockTests
     <Fact>
     Public Sub ListagemDeArtigosMostraAsExistencias()
         Dim produto As String = NovoProduto("Stock", 7D, 2D)
-        Using j As New MasterData.Janela
+        Using j As New Dialogos
             Botao("ButtonItem78")
             Dim texto As String = j.Relatorio("Listagem_Artigos")
             Assert.True(texto IsNot Nothing, String.Join(" | ", j.Mensagens))
@@ -78,7 +78,7 @@ Public Class MovimentosStockTests
     <Fact>
     Public Sub ActualizaStockGravaAsExistenciasEditadas()
         Dim produto As String = NovoProduto("Stock", 3D, 1D)
-        Using j As New MasterData.Janela, frm = AbreDoPrincipal(Of Global.Brirobex.Actualiza_Stock)("ButtonItem79")
+        Using j As New Dialogos, frm = AbreDoPrincipal(Of Global.Brirobex.Actualiza_Stock)("ButtonItem79")
             Ctl(Of ToolStripMenuItem)(frm, "CódigoToolStripMenuItem").PerformClick()
             Ctl(Of ToolStripTextBox)(frm, "ToolStripTextBox1").Text = produto
             Espera()
@@ -96,7 +96,7 @@ Public Class MovimentosStockTests
     Public Sub InventarioNovoGravaOPrecoECustoMedioDeCadaArtigo()
         Dim produto As String = NovoProduto("Stock", 4D, 1D)
         Exec("INSERT INTO TBPRECOS_LN (ID_CB, CodProduto, Preco, Preco_Medio, Visivel) VALUES (1, @p0, 4, 1, 1)", produto)
-        Using j As New MasterData.Janela, frm = AbreDoPrincipal(Of Global.Brirobex.Inventario)("ButtonItem80")
+        Using j As New Dialogos, frm = AbreDoPrincipal(Of Global.Brirobex.Inventario)("ButtonItem80")
             j.Responde("Vai anular o seu inventário anterior.", DialogResult.Yes)
             Ctl(Of ToolStripButton)(frm, "ToolStripButton2").PerformClick()
             Espera()
@@ -119,7 +119,8 @@ Public Class MovimentosStockTests
     Public Sub EntradaDeStockAnuladaRetiraAsExistencias()
         Dim produto As String = NovoProduto("Stock", 10D, 1D)
         Exec("INSERT INTO LANCASTOCKS (Utilizador, Data, Quantidade, CodProduto, Artigo) VALUES ('admin', GETDATE(), 4, @p0, @p1)", produto, "Vidro " & produto)
-        Using j As New MasterData.Janela, frm = AbreDoPrincipal(Of Global.Brirobex.EntradaStocks)("ButtonItem39")
+        Using j As New Dialogos, frm = AbreDoPrincipal(Of Global.Brirobex.EntradaStocks)("ButtonItem39")
+            j.Responde("Deseja apagar a entrada de stock", DialogResult.Yes).Responde("Deseja retirar o stock desta entrada", DialogResult.Yes)
             j.Outros = Function(f As Form)
                            If TypeOf f IsNot Global.Brirobex.Delete_Pass Then Return False
                            f.BeginInvoke(New Action(Sub()
@@ -144,7 +145,7 @@ Public Class MovimentosStockTests
     Public Sub EntradasDeStockImprimemAsDoPeriodo()
         Dim produto As String = NovoProduto("Stock", 10D, 1D)
         Exec("INSERT INTO LANCASTOCKS (Utilizador, Data, Quantidade, CodProduto, Artigo) VALUES ('admin', GETDATE(), 4, @p0, @p1)", produto, "Vidro " & produto)
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.EntradaStocks
+        Using j As New Dialogos, frm As New Global.Brirobex.EntradaStocks
             Abre(frm)
             Ctl(Of ToolStripButton)(frm, "ToolStripButton1").PerformClick()
             Espera()
@@ -158,7 +159,7 @@ Public Class MovimentosStockTests
     Public Sub ComunicacaoDeStocksGeraOFicheiroXml()
         Dim produto As String = NovoProduto("Stock", 5D, 1D)
         Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "Stock_" & produto & ".xml")
-        Using j As New MasterData.Janela, frm = AbreDoPrincipal(Of Global.Brirobex.ComunicaStocksOLD)("ButtonX26")
+        Using j As New Dialogos, frm = AbreDoPrincipal(Of Global.Brirobex.ComunicaStocksOLD)("ButtonX26")
             j.Ficheiros.Enqueue(ficheiro)
             Ctl(Of ToolStripButton)(frm, "ToolStripButton2").PerformClick()
             Espera()
@@ -208,7 +209,7 @@ Public Class MovimentosStockTests
     Public Sub FrmStockListaAsEntradasDoMes()
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Dim id As Long = Entrada(produto, 6D)
-        Using j As New MasterData.Janela, frm = AbreDoPrincipal(Of Global.Brirobex.FrmStock)("BtnItemStock")
+        Using j As New Dialogos, frm = AbreDoPrincipal(Of Global.Brirobex.FrmStock)("BtnItemStock")
             Dim linha = Seleciona(frm, id)
             Dim celulas = linha.Cells.Cast(Of DataGridViewCell)().Select(Function(c) Convert.ToString(c.Value)).ToList()
             Assert.Contains("I", celulas)
@@ -221,7 +222,7 @@ Public Class MovimentosStockTests
     Public Sub FrmStockCriaNotaDeStockDanificado()
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Dim id As Long = Entrada(produto, 6D)
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStock
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStock
             Abre(frm)
             Seleciona(frm, id)
             j.Entradas.Enqueue("2")
@@ -244,7 +245,7 @@ Public Class MovimentosStockTests
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Dim id As Long = Entrada(produto, 6D)
         Exec("UPDATE PRODUTOS SET Existencias = 1 WHERE Codigo = @p0", produto)
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStock
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStock
             Abre(frm)
             Seleciona(frm, id)
             j.Entradas.Enqueue("2")
@@ -281,7 +282,7 @@ Public Class MovimentosStockTests
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Dim id As Long = Entrada(produto, 6D)
         Dim codigo As String = Saida(id, 2D)
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStockTracking(Nothing)
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStockTracking(Nothing)
             Abre(frm)
             Ctl(Of TextBox)(frm, "TxtBarCode").Text = codigo
             Ctl(Of Button)(frm, "BtnBarCode").PerformClick()
@@ -297,7 +298,7 @@ Public Class MovimentosStockTests
     Public Sub RastreioDeStockSoSegueSaidas()
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Dim id As Long = Entrada(produto, 6D)
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStockTracking(Nothing)
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStockTracking(Nothing)
             Abre(frm)
             Ctl(Of TextBox)(frm, "TxtBarCode").Text = CStr(Valor("SELECT Code FROM StockBody WHERE ID = @p0", id))
             Ctl(Of Button)(frm, "BtnBarCode").PerformClick()
@@ -310,7 +311,7 @@ Public Class MovimentosStockTests
     Public Sub StockValorizadoMostraOValorDaEntrada()
         Dim produto As String = NovoProduto("Stock", 0D, 1D)
         Entrada(produto, 6D)
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStockValued
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStockValued
             Abre(frm)
             Ctl(Of TextBox)(frm, "TxtProductCode").Text = produto
             Ctl(Of Button)(frm, "BtnRefresh").PerformClick()
@@ -325,7 +326,7 @@ Public Class MovimentosStockTests
 
     <Fact>
     Public Sub StockValorizadoSoExportaOsProdutos()
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStockValued
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStockValued
             Abre(frm)
             Ctl(Of CheckBox)(frm, "ChkProducts").Checked = False
             Ctl(Of Button)(frm, "BtnXML").PerformClick()
@@ -342,7 +343,7 @@ Public Class MovimentosStockTests
         ' The cost of what was sold is the product's average cost in its price table.
         Exec("INSERT INTO TBPRECOS_LN (ID_CB, CodProduto, Preco, Preco_Medio, Visivel) VALUES (1, @p0, 4, 2.5, 1)", produto)
         Dim fatura As String = CStr(Valor("SELECT ODocCode FROM StockBody WHERE IID = @p0", id))
-        Using j As New MasterData.Janela, frm As New Global.Brirobex.FrmStockTALNENIX
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStockTALNENIX
             Abre(frm)
             Ctl(Of Button)(frm, "BtnRefresh").PerformClick()
             Espera()

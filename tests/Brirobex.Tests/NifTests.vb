@@ -5,8 +5,7 @@ Namespace Documentos
 ''' <summary>
 ''' The check of a Portuguese NIF typed in a document (Documentos, FormVerificaNIF): the number is
 ''' checked locally and then with the EU VAT number service (VIES, its stand-in stubs/Vies), and the
-''' box shows the answer. Uses the document screens' test support of DocumentosTests.vb (Apoio,
-''' Dialogos).
+''' box shows the answer. Uses the test support of Apoio.vb (Apoio, Dialogos).
 ''' </summary>
 <Collection("Forms")>
 Public Class NifTests

@@ -6,8 +6,7 @@ Namespace Documentos
 ''' Credit notes (Tipo_Doc 11) for an issued invoice, as the user makes them: the invoice is
 ''' exported to a credit note (Documentos, "Notas de Crédito", Tree_Export_Doc) and the credit note
 ''' is issued from the credit notes screen (Principal's ButtonItem33), where FrmCreditNoteStock asks
-''' which of the goods come back to stock. Uses the document screens' test support of
-''' DocumentosTests.vb (Apoio, Dialogos).
+''' which of the goods come back to stock. Uses the test support of Apoio.vb (Apoio, Dialogos).
 ''' </summary>
 <Collection("Forms")>
 Public Class NotaCreditoTests

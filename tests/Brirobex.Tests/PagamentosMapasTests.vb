@@ -10,7 +10,7 @@ Namespace Pagamentos
 Public Class PagamentosMapasTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     ''' <summary>

@@ -5,337 +5,6 @@ Imports System.IO
 Imports System.Reflection
 Imports System.Threading
 
-''' <summary>
-''' What the receipts, payments, debts and commissions screens need in a test: the program's
-''' settings and Principal's user fields as the login sets them, the database, and an answer to
-''' each message box or dialog the screens open.
-''' </summary>
-Friend Module Rec
-
-    Private _pronto As Boolean
-
-    ''' <summary>
-    ''' The program's connection string as the tests' app.config gives it (not as a saved user
-    ''' setting may have overridden it), or BRIROBEX_CONNECTION when set.
-    ''' </summary>
-    Public ReadOnly Property Ligacao As String
-        Get
-            Dim configurada = System.Configuration.ConfigurationManager.ConnectionStrings("Brirobex.My.MySettings.BrirobexConnectionString")
-            Return If(Environment.GetEnvironmentVariable("BRIROBEX_CONNECTION"), If(configurada Is Nothing, Global.Brirobex.My.MySettings.Default.BrirobexConnectionString, configurada.ConnectionString))
-        End Get
-    End Property
-
-    ''' <summary>The program's settings (My.Settings).</summary>
-    Public ReadOnly Property Definicoes As System.Configuration.SettingsBase
-        Get
-            Return Global.Brirobex.My.MySettings.Default
-        End Get
-    End Property
-
-    ''' <summary>Principal's default instance, as the program's code reaches it.</summary>
-    Public ReadOnly Property Principal As Global.Brirobex.Principal
-        Get
-            Return Global.Brirobex.My.MyProject.Forms.Principal
-        End Get
-    End Property
-
-    ''' <summary>A control (Friend WithEvents) of a form by name.</summary>
-    Public Function Ctl(Of T)(ByVal form As Object, ByVal nome As String) As T
-        Return CType(form.GetType().GetProperty(nome, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(form), T)
-    End Function
-
-    ''' <summary>
-    ''' Once per run: the culture of the program (pt-PT), its settings (database, report folder
-    ''' beside the program) and the user fields of Principal for an administrator.
-    ''' </summary>
-    Public Sub Prepara()
-        Thread.CurrentThread.CurrentCulture = New CultureInfo("pt-PT")
-        Thread.CurrentThread.CurrentUICulture = New CultureInfo("pt-PT")
-        Dim s = Global.Brirobex.My.MySettings.Default
-        s("BrirobexConnectionString") = Ligacao
-        s.idioma = "pt-PT"
-        s.Reports = PastaRelatorios()
-        ' Principal's default instance is made anew when another test has closed it (its fields read
-        ' CONFIGURACOES and may warn).
-        Using d As New Dialogos
-            Dim p = Principal
-            p.lblUser.Text = "admin"
-            p.lbluserLevel.Text = "1 - Administrador"
-            p.User_Level.Text = "1 - Administrador"
-        End Using
-        If _pronto Then Return
-        Exec("IF NOT EXISTS (SELECT 1 FROM PRODUTOS WHERE Codigo = 'VTESTE') INSERT INTO PRODUTOS (Codigo, Descricao, Tipo, IVA) VALUES ('VTESTE', 'Vidro', 'P', 'NOR')")
-        _pronto = True
-    End Sub
-
-    ''' <summary>The report folder shipped beside the program.</summary>
-    Private Function PastaRelatorios() As String
-        Return Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "Reports")
-    End Function
-
-    ''' <summary>The tests' own connections are not pooled, so they never share a session with the program's.</summary>
-    Private ReadOnly Property LigacaoTeste As String
-        Get
-            Return Ligacao & ";Pooling=false"
-        End Get
-    End Property
-
-    Public Function Exec(ByVal sql As String, ParamArray valores() As Object) As Integer
-        Using cn As New SqlConnection(LigacaoTeste), cmd As SqlCommand = Comando(cn, sql, valores)
-            cn.Open()
-            Return cmd.ExecuteNonQuery()
-        End Using
-    End Function
-
-    Public Function Valor(ByVal sql As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(LigacaoTeste), cmd As SqlCommand = Comando(cn, sql, valores)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    Public Function Linhas(ByVal sql As String, ParamArray valores() As Object) As DataTable
-        Using cn As New SqlConnection(LigacaoTeste), cmd As SqlCommand = Comando(cn, sql, valores)
-            Dim dt As New DataTable
-            cn.Open()
-            dt.Load(cmd.ExecuteReader())
-            Return dt
-        End Using
-    End Function
-
-    ''' <summary>@p0, @p1... take the values in order.</summary>
-    Private Function Comando(ByVal cn As SqlConnection, ByVal sql As String, ByVal valores() As Object) As SqlCommand
-        Dim cmd As New SqlCommand(sql, cn)
-        For i As Integer = 0 To valores.Length - 1
-            cmd.Parameters.AddWithValue("@p" & i, If(valores(i), DBNull.Value))
-        Next
-        Return cmd
-    End Function
-
-    Private _ultimo As Long
-
-    ''' <summary>A new number of 9 digits, different each call (entity codes are numbers: the receipts list casts them to INT).</summary>
-    Public Function NovoCodigo(Optional ByVal prefixo As String = "") As String
-        Dim n As Long = Math.Max(DateTime.Now.Ticks \ 1000L Mod 900000000L + 100000000L, _ultimo + 1)
-        _ultimo = n
-        Return prefixo & n.ToString()
-    End Function
-
-    Public Function NovoCliente(Optional ByVal email As String = "cliente@example.com") As String
-        Dim codigo As String = NovoCodigo()
-        Exec("INSERT INTO CLIENTES (Nome_Cliente, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email, Activo, Moeda) VALUES (@p0, @p1, '123456789', 'Rua Um', 'Lisboa', '1000-001', 'Lisboa', 'Portugal', @p2, 1, 'EUR')",
-             "Cliente " & codigo, codigo, email)
-        Return codigo
-    End Function
-
-    ''' <summary>An issued invoice (or another customer document type) with one line at 23% VAT, still open.</summary>
-    Public Function NovaFatura(ByVal cliente As String, ByVal base As Decimal, Optional ByVal tipo As Integer = 1, Optional ByVal dias As Integer = 10) As Long
-        Dim iva As Decimal = Math.Round(base * 0.23D, 2)
-        Dim codigo As String = "FT T" & NovoCodigo() & "/1"
-        Dim id As Long = CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, DataVencimento, Emitir, InvoiceStatus, Liquidado, ValorTotal, Valor_Base, ValorIva, GrandTotal, Total_Sem_Retencao, VPendente, NIF, Pais, Moeda) " &
-                                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, 1, 'N', 0, @p6, @p6, @p7, @p8, @p8, @p8, '123456789', 'Portugal', 'EUR'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)",
-                                    codigo, cliente, "Cliente " & cliente, tipo, Date.Today.AddDays(-dias), Date.Today.AddDays(30 - dias), base, iva, base + iva))
-        Exec("INSERT INTO DOCUMENTO_LN (Codigo, Linha, Cod_Prod, TpProd, Quantidade, Descricao, UMedida, MdCalc, Preco_M2, Preco_Unit, PrecoBase, Preco_Total, Taxa_Iva, Valor_Iva, TaxCountryRegion, TaxCode) " &
-             "VALUES (@p0, 1, 'VTESTE', 'P', 1, 'Vidro', 'un', 'Quantidade', @p1, @p1, @p1, @p1, 23, @p2, 'PT', 'NOR')", id, base, iva)
-        Return id
-    End Function
-
-    ''' <summary>A value from the documents' database (NewIndustryDoc), as the program derives its connection.</summary>
-    Public Function ValorDoc(ByVal sql As String, ParamArray valores() As Object) As Object
-        Using cn As New SqlConnection(LigacaoTeste.Replace("NewIndustry", "NewIndustryDoc")), cmd As SqlCommand = Comando(cn, sql, valores)
-            cn.Open()
-            Return cmd.ExecuteScalar()
-        End Using
-    End Function
-
-    ''' <summary>A double-click on a grid cell, as the user's.</summary>
-    Public Sub DuploClique(ByVal dgv As DataGridView, ByVal celula As DataGridViewCell)
-        GetType(DataGridView).GetMethod("OnCellDoubleClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(dgv, New Object() {New DataGridViewCellEventArgs(celula.ColumnIndex, celula.RowIndex)})
-        Espera()
-    End Sub
-
-    ''' <summary>A file dropped on a window from the file manager.</summary>
-    Public Sub LargaFicheiro(ByVal form As Form, ByVal ficheiro As String)
-        Dim dados As New DataObject(DataFormats.FileDrop, New String() {ficheiro})
-        GetType(Control).GetMethod("OnDragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(form, New Object() {New DragEventArgs(dados, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)})
-    End Sub
-
-    ''' <summary>Accepts an input box (Interaction.InputBox) with the text it proposes.</summary>
-    Public Function RespondeInputBox(ByVal f As Form) As Boolean
-        Dim botao = Todos(f).OfType(Of Button)().FirstOrDefault(Function(b) b.DialogResult = DialogResult.OK OrElse b.Text.Replace("&", "") = "OK")
-        If botao Is Nothing OrElse Not Todos(f).OfType(Of TextBox)().Any() Then Return False
-        botao.PerformClick()
-        Return True
-    End Function
-
-    Public Function Todos(ByVal c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(Todos(x)))
-    End Function
-
-    ''' <summary>
-    ''' What the receipt archive (Pagamentos_Automaticos_ClientesNew.18.vb) needs on this machine beside
-    ''' the file server's folders (scripts/services.sh makes them): its work folder "D:\Temp", the
-    ''' PDF-sealing certificate where the code opens it (the program's folder followed by
-    ''' "\506122590.pfx") and its password in CONFIGURACOES.
-    ''' </summary>
-    Public Sub PreparaArquivo()
-        ' D:\Temp as start.sh prepares it: Mono's FileStream reads the backslashes as "/" and
-        ' File.Exists does not, so the folder stands under both names.
-        If Not Directory.Exists("D:\Temp") Then
-            Directory.CreateDirectory("D:/Temp")
-            Process.Start("ln", "-sfn D:/Temp ""D:\Temp""").WaitForExit()
-        End If
-        Dim certificado As String = Application.StartupPath & "\506122590.pfx"
-        Dim origem As String = Path.Combine(Path.GetDirectoryName(New Uri(GetType(Global.Brirobex.Letras).Assembly.CodeBase).LocalPath), "506122590.pfx")
-        If Not File.Exists(certificado) Then File.Copy(origem, certificado)
-        Exec("UPDATE CONFIGURACOES SET PWDCertPFX = 'brirobex' WHERE PWDCertPFX IS NULL OR PWDCertPFX = ''")
-    End Sub
-
-    Public Function NovoFornecedor() As String
-        Dim codigo As String = NovoCodigo()
-        Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais) VALUES (@p0, @p1, '987654321', 'Rua Dois', 'Porto', '4000-001', 'Porto', 'Portugal')",
-             "Fornecedor " & codigo, codigo)
-        Return codigo
-    End Function
-
-    ''' <summary>A supplier's invoice (or another supplier document type) as registered, still open.</summary>
-    Public Function NovaFaturaFornecedor(ByVal fornecedor As String, ByVal base As Decimal, Optional ByVal tipo As Integer = 14, Optional ByVal retencao As Decimal = 0D) As Long
-        Dim iva As Decimal = Math.Round(base * 0.23D, 2)
-        Dim numero As String = NovoCodigo()
-        Return CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Nome, Tipo_Doc, DataEmissao, CodDocFor, DataDocFor, DataVencimento, Emitir, InvoiceStatus, Liquidado, ValorTotal, Valor_Base, ValorIva, GrandTotal, Total_Sem_Retencao, Percent_Retencao, Valor_Retencao, VPendente, NIF, Pais, Moeda) " &
-                          "VALUES (@p0, @p1, @p2, @p2, @p3, @p4, @p5, @p4, @p6, 1, 'N', 0, @p7, @p7, @p8, @p9, @p9, @p10, @p11, @p9, '987654321', 'Portugal', 'EUR'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)",
-                          "FTF T" & numero & "/1", fornecedor, "Fornecedor " & fornecedor, tipo, Date.Today.AddDays(-5), "F" & numero, Date.Today.AddDays(25), base, iva, base + iva, If(retencao = 0D, 0D, Math.Round(retencao / base * 100D, 2)), retencao))
-    End Function
-
-    ''' <summary>Chooses a combo box item by value and commits it, as the user's pick does.</summary>
-    Public Sub Escolhe(ByVal combo As ComboBox, ByVal valor As Object)
-        combo.SelectedValue = valor
-        GetType(ComboBox).GetMethod("OnSelectionChangeCommitted", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(combo, New Object() {EventArgs.Empty})
-        Espera()
-    End Sub
-
-    ''' <summary>Lets the form's queued work (Shown, BeginInvoke, timers) run for a while.</summary>
-    Public Sub Espera(Optional ByVal ms As Integer = 300)
-        Dim fim As DateTime = DateTime.Now.AddMilliseconds(ms)
-        Do
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Loop While DateTime.Now < fim
-    End Sub
-
-    Public Sub Abre(ByVal form As Form)
-        form.Show()
-        Espera(600)
-    End Sub
-
-    ''' <summary>Ends a grid cell edit with a new value, as typing it and leaving the cell does.</summary>
-    Public Sub EditaCelula(ByVal dgv As DataGridView, ByVal linha As Integer, ByVal coluna As String, ByVal novo As Object)
-        dgv.CurrentCell = dgv.Rows(linha).Cells(coluna)
-        dgv.BeginEdit(True)
-        If dgv.EditingControl IsNot Nothing Then dgv.EditingControl.Text = Convert.ToString(novo) Else dgv.CurrentCell.Value = novo
-        dgv.NotifyCurrentCellDirty(True)
-        dgv.EndEdit()
-        Espera(50)
-    End Sub
-
-End Module
-
-''' <summary>
-''' Answers the message boxes and dialogs that open while it is alive, on the UI thread (a Windows
-''' Forms timer, so it also runs inside their modal loops), and keeps what they said.
-''' </summary>
-Friend NotInheritable Class Dialogos
-    Implements IDisposable
-
-    Private ReadOnly _relogio As New System.Windows.Forms.Timer With {.Interval = 60}
-    Private ReadOnly _regras As New List(Of KeyValuePair(Of String, DialogResult))
-    ''' <summary>Texts of the message boxes shown, in order.</summary>
-    Public ReadOnly Mensagens As New List(Of String)
-    ''' <summary>Names of the report previews shown (the layout's file name), in order.</summary>
-    Public ReadOnly Relatorios As New List(Of String)
-    ''' <summary>The text of each report preview shown (its cells, one line per row).</summary>
-    Public ReadOnly Textos As New List(Of String)
-    ''' <summary>Other forms opened modally: return True when handled.</summary>
-    Public Outros As Func(Of Form, Boolean)
-
-    Public Sub New()
-        AddHandler _relogio.Tick, AddressOf Tick
-        _relogio.Start()
-    End Sub
-
-    ''' <summary>A message box whose text holds <paramref name="texto"/> gets <paramref name="resposta"/>; others get OK, or No.</summary>
-    Public Function Responde(ByVal texto As String, ByVal resposta As DialogResult) As Dialogos
-        _regras.Add(New KeyValuePair(Of String, DialogResult)(texto, resposta))
-        Return Me
-    End Function
-
-    Public Function Viu(ByVal texto As String) As Boolean
-        Return Mensagens.Any(Function(m) m.Contains(texto))
-    End Function
-
-    Private Sub Tick(ByVal sender As Object, ByVal e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Visible Then Continue For
-            Dim tipo As String = f.GetType().Name
-            If tipo = "MessageBoxForm" Then
-                Dim texto As String = CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
-                If f.Tag Is Nothing Then
-                    f.Tag = "visto"
-                    Mensagens.Add(texto)
-                End If
-                Dim botoes = CType(f.GetType().GetField("buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), Button()).Where(Function(b) b IsNot Nothing).ToList()
-                Dim quer As DialogResult = _regras.Where(Function(r) texto.Contains(r.Key)).Select(Function(r) r.Value).DefaultIfEmpty(DialogResult.OK).First()
-                Dim botao As Button = Nothing
-                For Each alvo In {quer, DialogResult.No, DialogResult.OK, DialogResult.Cancel}
-                    botao = botoes.FirstOrDefault(Function(b) Resultado(b) = alvo)
-                    If botao IsNot Nothing Then Exit For
-                Next
-                If botao IsNot Nothing Then botao.PerformClick() Else f.Close()
-            ElseIf tipo = "PreviewForm" Then
-                Relatorios.Add(f.Text.Substring(f.Text.LastIndexOfAny({"\"c, "/"c}) + 1))
-                Textos.Add(TextoDe(f))
-                f.Close()
-            ElseIf f.Modal AndAlso Outros IsNot Nothing Then
-                Try
-                    Outros(f)
-                Catch ex As Exception
-                    Mensagens.Add("Erro no teste: " & ex.Message)
-                    f.Close()
-                End Try
-            End If
-        Next
-    End Sub
-
-    ''' <summary>What the preview window of the report stand-in shows: the cells of its prepared pages.</summary>
-    Private Shared Function TextoDe(ByVal preview As Form) As String
-        Dim linhas As New List(Of String)
-        Dim preparado = preview.GetType().GetField("report", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(preview)
-        For Each pagina In CType(preparado.GetType().GetField("Pages").GetValue(preparado), IEnumerable)
-            For Each linha In CType(pagina.GetType().GetField("Rows").GetValue(pagina), IEnumerable)
-                linhas.Add(String.Join(" | ", CType(linha.GetType().GetField("Cells").GetValue(linha), String())))
-            Next
-        Next
-        Return String.Join(vbLf, linhas)
-    End Function
-
-    ''' <summary>The answer a message box button gives (its DialogResult, or its caption).</summary>
-    Private Shared Function Resultado(ByVal b As Button) As DialogResult
-        If b.DialogResult <> DialogResult.None Then Return b.DialogResult
-        Select Case b.Text.Replace("&", "").Trim().ToLowerInvariant()
-            Case "yes", "sim" : Return DialogResult.Yes
-            Case "no", "não" : Return DialogResult.No
-            Case "ok" : Return DialogResult.OK
-            Case "cancel", "cancelar" : Return DialogResult.Cancel
-        End Select
-        Return DialogResult.None
-    End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        _relogio.Stop()
-        _relogio.Dispose()
-    End Sub
-End Class
-
 
 Namespace Pagamentos
 
@@ -345,7 +14,7 @@ Namespace Pagamentos
 Public Class RecebimentosTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     ''' <summary>Runs the screen up to a new receipt (Detail mode) over every open document of the customer.</summary>
@@ -609,7 +278,7 @@ Public Class RecebimentosTests
 
         ' The receipts screen opens the return of cheques as Principal's child (BtnToolbarCreateDevolucao).
         Using d As New Dialogos, devolucao As New Global.Brirobex.DevolucaoCheque
-            d.Outros = AddressOf Rec.RespondeInputBox
+            d.Outros = AddressOf Apoio.RespondeInputBox
             Abre(devolucao)
             devolucao.TxtFiltro.Text = "CH-DEV-1"
             devolucao.BtnFiltrar.PerformClick() : Espera()
@@ -674,7 +343,7 @@ End Class
 Public Class PagamentosFornecedoresTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     ''' <summary>Runs the screen up to a new payment over every open document of the supplier.</summary>
@@ -768,7 +437,7 @@ End Class
 Public Class ChequesEResumosTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     ''' <summary>A customer receipt paid by cheque, dated today, made through the receipts screen.</summary>
@@ -873,7 +542,7 @@ End Class
 Public Class DebitosTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     <Fact>
@@ -979,7 +648,7 @@ End Class
 Public Class RetencoesTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     <Fact>
@@ -1039,7 +708,7 @@ End Class
 Public Class ImparidadesTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     Private Shared Function Preparado(ByVal relatorio As String) As String
@@ -1094,7 +763,7 @@ End Class
 Public Class ComissoesTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     <Fact>
@@ -1128,7 +797,7 @@ Public Class ComissoesTests
             d.Responde("Selecionou apenas uma linha", DialogResult.Yes)
             Abre(frm)
             frm.BtnCommissionsPayment.PerformClick() : Espera()
-            Escolhe(frm.CmbSeller, vendedor)
+            EscolheValor(frm.CmbSeller, vendedor)
             Assert.Equal(1, frm.DgvData.Rows.Count)
             frm.DgvData.Rows(0).Selected = True
             Espera()
@@ -1142,7 +811,7 @@ Public Class ComissoesTests
         Using d As New Dialogos, frm As New Global.Brirobex.FrmSellerCommissions
             Abre(frm)
             frm.BtnCommissionsPaymentQuery.PerformClick() : Espera()
-            Escolhe(frm.CmbSeller, vendedor)
+            EscolheValor(frm.CmbSeller, vendedor)
             frm.BtnPrint.PerformClick() : Espera()
             Assert.Equal({"CommissionsPaymentQuery"}, d.Relatorios)
             Assert.Contains(CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", recibo)), d.Textos(0))
@@ -1158,7 +827,7 @@ End Class
 Public Class LetrasTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     <Fact>

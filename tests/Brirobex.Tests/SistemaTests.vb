@@ -37,7 +37,7 @@ Public Class SistemaTests
     Public Sub TicketDeAssistenciaGravaOPedidoEARespostaNaoFicaAberta()
         Dim pedido As String = "Pedido " & NovoCodigo()
         Dim assunto As Integer = CInt(Valor("SELECT ID FROM TicketSubject WHERE Code = 'GERAL'"))
-        Using j As New Janela, frm = PeloBotao(Of Global.Brirobex.FrmTicket)(Sub() Botao("BtnTicket"))
+        Using j As New Dialogos, frm = PeloBotao(Of Global.Brirobex.FrmTicket)(Sub() Botao("BtnTicket"))
             frm.BtnCreate.PerformClick()
             frm.CmbSubject.SelectedValue = assunto
             frm.RtfRequestText.Text = pedido
@@ -79,7 +79,7 @@ Public Class SistemaTests
         Dim codigo As String = "FT A" & NovoCodigo() & "/1"
         Dim id As Long = CLng(Valor("INSERT INTO DOCFINAL_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, Emitir, InvoiceStatus, ValorTotal, GrandTotal, Hash, HashControl) VALUES (@p0, '1', 'Cliente', 1, @p1, 1, 'N', 10, 12.3, 'AbCd', '1'); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", codigo, dia))
         Exec("INSERT INTO DOCFINAL_LN (Codigo, Linha, Cod_Prod, Descricao, Quantidade, Preco_Unit, Preco_Total, Taxa_Iva) VALUES (@p0, 1, 'VTESTE', 'Vidro', 1, 10, 10, 23)", id)
-        Using j As New Janela, frm = PeloBotao(Of Global.Brirobex.FrmAuditarDocs)(Sub() Botao("BtnAuditarDocs"))
+        Using j As New Dialogos, frm = PeloBotao(Of Global.Brirobex.FrmAuditarDocs)(Sub() Botao("BtnAuditarDocs"))
             frm.DtpFilterDateBegin.Value = dia
             frm.DtpFilterDateEnd.Value = dia
             frm.BtnFilter.PerformClick()
@@ -136,7 +136,7 @@ Public Class SistemaTests
 
     <Fact>
     Public Sub SobreMostraOsRelogiosEAvisaSemLicenca()
-        Using j As New Janela, frm = PeloBotao(Of Global.Brirobex.AboutBox1)(Sub() Botao("ButtonItem87"))
+        Using j As New Dialogos, frm = PeloBotao(Of Global.Brirobex.AboutBox1)(Sub() Botao("ButtonItem87"))
             Assert.True(j.Viu("Ficheiro de licença inválido!"))
             Assert.Matches("^\d\d:\d\d:\d\d$", frm.TxtLoginClockLocal.Text)
             Assert.Matches("^\d\d:\d\d:\d\d$", frm.TxtLoginClockServer.Text)
@@ -147,7 +147,7 @@ Public Class SistemaTests
     <Fact>
     Public Sub ProcurarActualizacoesSemOActualizadorAvisa()
         ' The updater (BrirobexUpdater.exe) is a program of its own, not shipped with this one.
-        Using j As New Janela
+        Using j As New Dialogos
             Botao("ButtonItem88")
             Espera()
             Assert.Equal({"Erro ao procurar actualizações!"}, j.Mensagens.ToArray())
@@ -157,7 +157,7 @@ Public Class SistemaTests
     <Fact>
     Public Sub EtiquetasDosArtigosMostramOArtigoEscolhido()
         Dim produto As String = NovoProduto("Geral")
-        Using j As New Janela, produtos As New Global.Brirobex.Produtos
+        Using j As New Dialogos, produtos As New Global.Brirobex.Produtos
             Dim frm = PeloBotao(Of Global.Brirobex.Etiquetas_Artigos)(Sub() Ctl(Of ToolStripItem)(produtos, "ToolStripButton4").PerformClick())
             Ctl(Of ToolStripTextBox)(frm, "ToolStripTextBox1").Text = produto
             Espera()
@@ -180,7 +180,7 @@ Public Class SistemaTests
         Dim tipo As String = "TT" & NovoCodigo().Substring(5)
         Exec("INSERT INTO Tipos_Transform (Codigo, Descricao) VALUES (@p0, 'Tipo de teste')", tipo)
         Exec("INSERT INTO Transform_CB (Descricao, TipoTR) VALUES (@p0, @p1)", "Lapidar " & tipo, tipo)
-        Using j As New Janela, tabelas As New Global.Brirobex.Tabelas_Precos
+        Using j As New Dialogos, tabelas As New Global.Brirobex.Tabelas_Precos
             Dim frm = PeloBotao(Of Global.Brirobex.ListaDePrecos)(Sub() Ctl(Of ToolStripItem)(tabelas, "Button1").PerformClick())
             Dim no = Ctl(Of TreeView)(frm, "TreeView2").Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = tipo)
             Assert.Equal({"Lapidar " & tipo}, no.Nodes.Cast(Of TreeNode)().Select(Function(n) n.Text).ToArray())
@@ -195,7 +195,7 @@ Public Class SistemaTests
         Dim grupo As String = CStr(Valor("SELECT MIN(Codigo) FROM GRUPOS_CLIENTES WHERE Descricao = 'Grupo vendedor'"))
         Dim cliente As String = NovoClienteNum()
         Exec("UPDATE CLIENTES SET Grupo_Clientes = @p0 WHERE Codigo_Manual = @p1", grupo, cliente)
-        Using j As New Janela, clientes As New Global.Brirobex.Clientes
+        Using j As New Dialogos, clientes As New Global.Brirobex.Clientes
             Dim frm = PeloBotao(Of Global.Brirobex.ListaClientesVendedor)(Sub() Ctl(Of ToolStripItem)(clientes, "VendedorToolStripMenuItem").PerformClick(), Function() New Global.Brirobex.ListaClientesVendedor())
             Dim grelha = Ctl(Of DataGridView)(frm, "GRUPOS_CLIENTESDataGridView")
             grelha.ClearSelection()
@@ -218,7 +218,7 @@ Public Class SistemaTests
     Public Sub DesbloquearClienteComOCodigoPassaOClienteANormal()
         Dim cliente As String = NovoClienteNum()
         Exec("UPDATE CLIENTES SET Tipo_Cliente = 4 WHERE Codigo_Manual = @p0", cliente)
-        Using j As New Janela, frm As New Global.Brirobex.Clientes
+        Using j As New Dialogos, frm As New Global.Brirobex.Clientes
             j.Outros = Function(f)
                            If Not TypeOf f Is Global.Brirobex.DBClientePass Then Return False
                            f.BeginInvoke(New Action(Sub() Digita(f, "desbloquear")))
@@ -238,7 +238,7 @@ Public Class SistemaTests
         Dim cliente As String = NovoClienteNum()
         Exec("UPDATE CLIENTES SET Tipo_Cliente = 4 WHERE Codigo_Manual = @p0", cliente)
         Dim pedidos As New List(Of String)
-        Using j As New Janela("encontra-se bloqueado", DialogResult.Yes)
+        Using j As New Dialogos("encontra-se bloqueado", DialogResult.Yes)
             j.Outros = Function(f)
                            If Not f.Modal Then Return False
                            pedidos.Add(f.GetType().Name)
@@ -287,12 +287,12 @@ Public Class SistemaTests
         For Each caso In {New KeyValuePair(Of Form, String)(New Global.Brirobex.DBClientePass, "desbloquear"),
                           New KeyValuePair(Of Form, String)(New Global.Brirobex.CreditPass("LimiteCredito", "Digite o código de segurança :"), "credito"),
                           New KeyValuePair(Of Form, String)(New Global.Brirobex.InEditPass, "editar")}
-            Using j As New Janela, frm = caso.Key
+            Using j As New Dialogos, frm = caso.Key
                 Abre(frm)
                 Digita(frm, caso.Value)
                 Assert.Equal(DialogResult.OK, frm.DialogResult)
             End Using
-            Using j As New Janela, frm = CType(Activator.CreateInstance(caso.Key.GetType()), Form)
+            Using j As New Dialogos, frm = CType(Activator.CreateInstance(caso.Key.GetType()), Form)
                 Abre(frm)
                 For i As Integer = 1 To 3
                     Digita(frm, "errado")
@@ -306,7 +306,7 @@ Public Class SistemaTests
 
     <Fact>
     Public Sub AlertasDoMenuPrincipalAbremAsListasQueRepresentam()
-        Using j As New Janela, frm As New Global.Brirobex.MenuPrincipal
+        Using j As New Dialogos, frm As New Global.Brirobex.MenuPrincipal
             Abre(frm)
             For Each f As Form In Principal.MdiChildren
                 f.Dispose()

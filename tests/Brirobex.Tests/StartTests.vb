@@ -1,10 +1,6 @@
 Imports System.Data.SqlClient
 Imports Brirobex
 
-' WinForms tests share the one UI thread of the process: none run in parallel.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
-<Assembly: AnswerForgottenMessageBoxes>
-
 ''' <summary>The program's start: the login, Principal and the dashboard (issue 8).</summary>
 Public Class StartTests
 
@@ -19,13 +15,13 @@ Public Class StartTests
 
     ''' <summary>Logs in through the login form: the message boxes it showed, and whether it stayed open.</summary>
     Private Shared Function TryLogin(user As String, password As String, Optional whileOpen As Action(Of String) = Nothing) As (Texts As List(Of String), StayedOpen As Boolean)
-        Using boxes As New MessageBoxes(whileOpen:=whileOpen), login As New Login
+        Using boxes As New Dialogos With {.Enquanto = whileOpen}, login As New Login
             login.Show()
             login.TxtUtilizador.Text = user
             login.TxtPassword.Text = password
             login.BtnEntrar.PerformClick()
             Application.DoEvents()
-            Return (boxes.Texts, login.Visible)
+            Return (boxes.Mensagens, login.Visible)
         End Using
     End Function
 
@@ -49,9 +45,76 @@ Public Class StartTests
         Assert.StartsWith("1", seen("readonly"))
         Assert.NotEqual("0", seen("online"))
         Assert.Equal("admin", Global.Brirobex.My.MySettings.Default.Utilizador)
-        ' The failed check ended the program (Application.Exit): take in its quit message so that
-        ' the next test's windows run.
-        Application.DoEvents()
+        ' The failed check ended the program (Application.Exit, and the login's own): take in their
+        ' quit messages so that the next test's windows run.
+        Espera()
+    End Sub
+
+    ''' <summary>
+    ''' The login as the start runs it, the main form of My.Application's message loop: the loop ends
+    ''' after the licence refusal (else, after 30 s, the test ends it and fails).
+    ''' </summary>
+    <Fact>
+    Public Sub Login_InTheStartsLoop_EndsTheProgramAfterTheLicenceRefusal()
+        Dim contexto As ApplicationContext = Global.Brirobex.My.MyProject.Application.ApplicationContext
+        Dim login As Login = Forms.Login
+        Dim inicio As Date = Now
+        Dim parado As Boolean = False
+        contexto.MainForm = login
+        Using boxes As New Dialogos(), relogio As New Timer With {.Interval = 100}
+            AddHandler relogio.Tick, Sub()
+                                         If login.Visible AndAlso login.TxtPassword.Text = "" Then
+                                             login.TxtUtilizador.Text = "admin"
+                                             login.TxtPassword.Text = "admin1"
+                                             login.BtnEntrar.PerformClick()
+                                         ElseIf (Now - inicio).TotalSeconds > 30 Then
+                                             parado = True
+                                             relogio.Stop()
+                                             contexto.MainForm = Nothing
+                                             Application.ExitThread()
+                                         End If
+                                     End Sub
+            relogio.Start()
+            Application.Run(contexto)
+            Assert.Contains("Ficheiro de licença inválido!", boxes.Mensagens)
+        End Using
+        Assert.False(parado, "The start still ran after the licence refusal.")
+    End Sub
+
+    ''' <summary>Runs <paramref name="trabalho"/> as a new user, with no settings saved yet (a folder of its own).</summary>
+    Private Shared Sub NovoUtilizador(ByVal trabalho As Action)
+        Dim dados As String = Environment.GetEnvironmentVariable("XDG_DATA_HOME"), config As String = Environment.GetEnvironmentVariable("XDG_CONFIG_HOME")
+        Dim pasta As String = Apoio.Pasta("utilizador")
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", pasta)
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", pasta)
+        Try
+            trabalho()
+        Finally
+            Environment.SetEnvironmentVariable("XDG_DATA_HOME", dados)
+            Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", config)
+        End Try
+    End Sub
+
+    ''' <summary>A new user's settings read the report folder that the program's config gives, where the layouts are.</summary>
+    <Fact>
+    Public Sub Settings_OfANewUser_ReadTheReportFolderOfTheConfig()
+        NovoUtilizador(Sub()
+                           Dim pasta As String = New Global.Brirobex.My.MySettings().Reports
+                           Assert.True(IO.File.Exists(IO.Path.Combine(pasta, "Stock_Minimo.frx")), pasta)
+                       End Sub)
+    End Sub
+
+    ''' <summary>The first save of a new user's settings (the login's) keeps the settings that the program has not read yet.</summary>
+    <Fact>
+    Public Sub Settings_TheFirstSaveKeepsTheSettingsNotReadYet()
+        NovoUtilizador(Sub()
+                           Dim definicoes As New Global.Brirobex.My.MySettings
+                           definicoes.Utilizador = "admin"
+                           definicoes.Save()
+                           Dim seguinte As New Global.Brirobex.My.MySettings
+                           Assert.Equal("pt-PT", seguinte.idioma)
+                           Assert.Equal("7", seguinte.Estilo)
+                       End Sub)
     End Sub
 
     <Fact>
@@ -83,7 +146,7 @@ Public Class StartTests
         principal.lblUser.Text = "admin"
         principal.lbluserLevel.Text = "1 - Administrador"
         principal.User_Level.Text = "1 - Administrador"
-        Using boxes As New MessageBoxes()
+        Using boxes As New Dialogos()
             Dim child = principal.AddChildForm(Of MenuPrincipal)("Menu principal")
             Assert.Same(principal, child.MdiParent)
             ' Principal is not shown in tests (its Load checks the licence), so its hidden child

@@ -6,7 +6,7 @@ Imports System.Reflection
 Public Class StocksTests
 
     Public Sub New()
-        Rec.Prepara()
+        Apoio.Prepara()
     End Sub
 
     ''' <summary>A pending order note (type 3, nothing exported) with one product line.</summary>
@@ -20,7 +20,7 @@ Public Class StocksTests
     Public Sub OrdensPendentesImprimeTodasAsOrdensComAsLinhas()
         Dim produto As String = NovoProduto("Geral")
         Dim ordem As String = NovaOrdem(produto, 3D)
-        Using j As New Janelas, frm As New Brirobex.OrdensPendentes
+        Using j As New Dialogos, frm As New Brirobex.OrdensPendentes
             Abre(frm)
             Ctl(Of ToolStripMenuItem)(frm, "TodasToolStripMenuItem").PerformClick()
             Espera()
@@ -39,7 +39,7 @@ Public Class StocksTests
         Dim ordem As String = NovaOrdem(produto, 3D)
         Exec("INSERT INTO DOCUMENTO_LN (Codigo, Cod_Prod, Descricao, Quantidade, Preco_M2, Preco_Total, TpProd, Export_FT) SELECT Codigo_Auto, @p1, @p2, 1, 10, 10, 'VD', 1 FROM DOCUMENTO_CB WHERE Codigo = @p0",
              ordem, faturado, "Vidro " & faturado)
-        Using j As New Janelas, frm As New Brirobex.OrdensPendentes
+        Using j As New Dialogos, frm As New Brirobex.OrdensPendentes
             Abre(frm)
             Dim grelha = Ctl(Of DataGridView)(frm, "DataGridViewX1")
             Dim linha = grelha.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Codigo").Value) = ordem)
@@ -60,7 +60,7 @@ Public Class StocksTests
         Dim produto As String = NovoProduto("Geral", 4D)
         NovaOrdem(produto, 3D)
         NovaOrdem(produto, 2D)
-        Using j As New Janelas, frm As New Brirobex.OrdensPendentes
+        Using j As New Dialogos, frm As New Brirobex.OrdensPendentes
             Abre(frm)
             Ctl(Of ToolStripMenuItem)(frm, "MapaDeNecessidadesToolStripMenuItem").PerformClick()
             Espera()
@@ -72,9 +72,9 @@ Public Class StocksTests
 
     <Fact>
     Public Sub MapaDeTrabalhosGravaUmNovoCompromisso()
-        Dim mensagem As String = "Reunião " & CodigoNumerico()
+        Dim mensagem As String = "Reunião " & Numero()
         Dim inicio As Date = Date.Today.AddHours(10)
-        Using j As New Janelas, frm As New Brirobex.Mapa_Trabalhos
+        Using j As New Dialogos, frm As New Brirobex.Mapa_Trabalhos
             j.Outros = Function(f)
                            Dim caixa = f.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(c.Controls.Cast(Of Control)())).OfType(Of TextBox)().FirstOrDefault()
                            If caixa Is Nothing Then Return False
@@ -100,10 +100,10 @@ Public Class StocksTests
     Public Sub MapaDeTrabalhosMostraAOrdemEImprimeANoVCompromisso()
         Dim produto As String = NovoProduto("Geral")
         Dim ordem As String = NovaOrdem(produto, 2D)
-        Dim entrega As Date = Date.Today.AddDays(400 + CInt(CLng(CodigoNumerico()) Mod 3000)).AddHours(10)
+        Dim entrega As Date = Date.Today.AddDays(400 + CInt(CLng(Numero()) Mod 3000)).AddHours(10)
         Exec("UPDATE DOCUMENTO_CB SET Data_Entrega = @p0 WHERE Codigo = @p1", entrega, ordem)
         Dim mensagem As String = Nothing
-        Using j As New Janelas, frm As New Brirobex.Mapa_Trabalhos
+        Using j As New Dialogos, frm As New Brirobex.Mapa_Trabalhos
             j.Outros = Function(f)
                            Dim v = TryCast(f, Brirobex.VCompromisso)
                            If v Is Nothing OrElse v.Tag IsNot Nothing Then Return v IsNot Nothing
@@ -138,7 +138,7 @@ Public Class StocksTests
         ' The line's sizes and the values the document screen writes on every line it saves.
         Exec("UPDATE DOCUMENTO_LN SET Linha = 1, Largura = 1000, Altura = 500, Area_Unit = 0.5, AreaOptz = 0, ArestaMM = 0, Peso_Unit = 0, Peso_TL = 0, QuantProduzir = 0, ValorCxDP = 0, ValorCxTP = 0, MdCalc = '2', QtCPrd = '0' WHERE Codigo = @p0", id)
         Dim numero As Integer = CInt(Valor("SELECT Contador FROM TIPOS_DOCUMENTOS WHERE Codigo = 4"))
-        Using j As New Janelas
+        Using j As New Dialogos
             Ctl(Of Object)(Principal, "ButtonItem60").RaiseClick()
             Principal.ChildDocumentos.Dispose()
             Using frm As New Brirobex.Documentos
@@ -218,8 +218,8 @@ Public Class StocksTests
     <Fact>
     Public Sub OrdemDeProducaoManualDoEcraProprioGravada()
         Dim cliente As String = NovoClienteNum()
-        Dim codigo As String = "OPM " & CodigoNumerico()
-        Using j As New Janelas, frm As New Brirobex.Ordem_Prod_Man
+        Dim codigo As String = "OPM " & Numero()
+        Using j As New Dialogos, frm As New Brirobex.Ordem_Prod_Man
             Abre(frm)
             Ctl(Of ToolStripItem)(frm, "BindingNavigatorAddNewItem").PerformClick()
             Ctl(Of TextBox)(frm, "CodigoTextBox").Text = codigo
@@ -260,10 +260,10 @@ Public Class StocksTests
     <Fact>
     Public Sub MapaDeTrabalhosOrdemArrastadaMudaAEntrega()
         Dim ordem As String = NovaOrdem(NovoProduto("Geral"), 1D)
-        Dim entrega As Date = Date.Today.AddDays(400 + CInt(CLng(CodigoNumerico()) Mod 3000)).AddHours(10)
+        Dim entrega As Date = Date.Today.AddDays(400 + CInt(CLng(Numero()) Mod 3000)).AddHours(10)
         Exec("UPDATE DOCUMENTO_CB SET Data_Entrega = @p0 WHERE Codigo = @p1", entrega, ordem)
         Dim dias As Integer
-        Using j As New Janelas, frm As New Brirobex.Mapa_Trabalhos
+        Using j As New Dialogos, frm As New Brirobex.Mapa_Trabalhos
             Abre(frm)
             Dim calendario As Object = Ctl(Of Object)(frm, "CalendarView1")
             Dim centro As Point = MostraNoMes(frm, ordem, entrega)

@@ -7,13 +7,13 @@ Imports System.IO
 Public Class TabelasTests
 
     Public Sub New()
-        Rec.Prepara()
-        Ctl(Of Object)(Rec.Principal, "User_Level").Text = "1 - Administrador"
+        Apoio.Prepara()
+        Ctl(Of Object)(Apoio.Principal, "User_Level").Text = "1 - Administrador"
     End Sub
 
     <Fact>
     Public Sub NivelDeConsultaNaoPodeGravarNemCriar()
-        Ctl(Of Object)(Rec.Principal, "User_Level").Text = "3 - Consulta"
+        Ctl(Of Object)(Apoio.Principal, "User_Level").Text = "3 - Consulta"
         Try
             Using frm As New Brirobex.Paises
                 Abre(frm)
@@ -21,15 +21,15 @@ Public Class TabelasTests
                 Assert.False(Ctl(Of ToolStripItem)(frm, "PAISESBindingNavigatorSaveItem").Enabled)
             End Using
         Finally
-            Ctl(Of Object)(Rec.Principal, "User_Level").Text = "1 - Administrador"
+            Ctl(Of Object)(Apoio.Principal, "User_Level").Text = "1 - Administrador"
         End Try
     End Sub
 
     <Fact>
     Public Sub ListagemDeCoresImprimeAsCores()
-        Dim cor As String = "Cor " & CodigoNumerico()
+        Dim cor As String = "Cor " & Numero()
         Exec("INSERT INTO CORES (Desc_Cor) VALUES (@p0)", cor)
-        Using j As New Janelas, frm As New Brirobex.Cores
+        Using j As New Dialogos, frm As New Brirobex.Cores
             Abre(frm)
             Ctl(Of ToolStripItem)(frm, "ToolStripButton1").PerformClick()
             Espera()
@@ -42,7 +42,7 @@ Public Class TabelasTests
     <Fact>
     Public Sub ListagemGeralDeClientesImprimeOsClientes()
         Dim cliente As String = NovoClienteNum()
-        Using j As New Janelas, frm As New Brirobex.Clientes
+        Using j As New Dialogos, frm As New Brirobex.Clientes
             Abre(frm)
             Ctl(Of ToolStripMenuItem)(frm, "GeralToolStripMenuItem").PerformClick()
             Espera()
