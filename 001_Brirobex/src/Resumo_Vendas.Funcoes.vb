@@ -10,8 +10,9 @@ Partial Public Class Resumo_Vendas
     Private Sub Actualiza()
         Filtro = String.Empty
         Filtro_Nome = String.Empty
+        Dim porData As Boolean = GbConsulta.Text = "Por Data" OrElse GbConsulta.Text = "By Date"
         For Each linha As DataGridViewRow In FiltroDataGridView.Rows
-            If Not linha.Selected OrElse linha.IsNewRow OrElse GbConsulta.Text = "Por Data" OrElse GbConsulta.Text = "By Date" Then Continue For
+            If porData OrElse Not linha.Selected OrElse linha.IsNewRow Then Continue For
             Filtro &= If(Filtro.Length > 0, ",", "") & "'" & CStr(linha.Cells(0).Value).Replace("'", "''") & "'"
             Filtro_Nome &= If(Filtro_Nome.Length > 0, ", ", "") & CStr(linha.Cells(1).Value)
         Next
@@ -27,7 +28,7 @@ Partial Public Class Resumo_Vendas
             BrirobexComponents.MessageBox.Show("Tem de seleccionar pelo menos 1 tipo de documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
-        If GbConsulta.Text <> "Por Data" AndAlso GbConsulta.Text <> "By Date" AndAlso Filtro.Length = 0 Then
+        If Not porData AndAlso Filtro.Length = 0 Then
             BrirobexComponents.MessageBox.Show("Tem de seleccionar pelo menos 1 registo!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If

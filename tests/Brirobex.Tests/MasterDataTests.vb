@@ -304,24 +304,30 @@ Public Class ClientesTests
         Espera()
     End Sub
 
+    ''' <summary>A new customer filled in and saved on the screen, named prefix and code: its code.</summary>
+    Private Shared Function Grava(ByVal frm As Global.Brirobex.Clientes, ByVal nome As String, ByVal nif As String) As String
+        Clica(frm, "BindingNavigatorAddNewItem")
+        Dim codigo As String = frm.Codigo_ManualTextBox.Text
+        Escreve(frm.Nome_ClienteTextBox, nome & codigo)
+        Escreve(frm.NacionalRadioButton, "True")
+        frm.NIFTextBox.Text = nif
+        Escreve(frm.EmailTextBox, "vidraria@example.com")
+        Escreve(frm.MoradaTextBox, "Rua da Fábrica, 1")
+        Escreve(frm.Cod_PostalMaskedTextBox, "4000-123")
+        Escreve(frm.LocalidadeTextBox, "Porto")
+        Escolhe(frm.PagamentoComboBox, "Pronto Pagamento")
+        Escolhe(frm.Tipo_IVAComboBox, "Taxa normal")
+        Escolhe(frm.Zona_ClienteComboBox, 0)
+        Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
+        Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+        Return codigo
+    End Function
+
     <Fact>
     Public Sub Clientes_CriaUmCliente()
         Dim nif As String = NovoNif()
         Using j As New Dialogos, frm = AbreClientes()
-            Clica(frm, "BindingNavigatorAddNewItem")
-            Dim codigo As String = frm.Codigo_ManualTextBox.Text
-            Escreve(frm.Nome_ClienteTextBox, "Vidraria " & codigo)
-            Escreve(frm.NacionalRadioButton, "True")
-            frm.NIFTextBox.Text = nif
-            Escreve(frm.EmailTextBox, "vidraria@example.com")
-            Escreve(frm.MoradaTextBox, "Rua da Fábrica, 1")
-            Escreve(frm.Cod_PostalMaskedTextBox, "4000-123")
-            Escreve(frm.LocalidadeTextBox, "Porto")
-            Escolhe(frm.PagamentoComboBox, "Pronto Pagamento")
-            Escolhe(frm.Tipo_IVAComboBox, "Taxa normal")
-            Escolhe(frm.Zona_ClienteComboBox, 0)
-            Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
-            Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+            Dim codigo As String = Grava(frm, "Vidraria ", nif)
             SemMensagens(j)
             Dim r = Linhas("SELECT Nome_Cliente, NIF, Email, Cod_Postal, Pais, Moeda, RIsencaoCode, Tipo_Cliente FROM CLIENTES WHERE Codigo_Manual = @p0", codigo).Rows
             Assert.Equal(1, r.Count)
@@ -343,20 +349,7 @@ Public Class ClientesTests
         Dim codigos As New List(Of String)
         Using j As New Dialogos, frm = AbreClientes(True)
             For Each nome In {"Primeira ", "Segunda "}
-                Clica(frm, "BindingNavigatorAddNewItem")
-                codigos.Add(frm.Codigo_ManualTextBox.Text)
-                Escreve(frm.Nome_ClienteTextBox, nome & codigos.Last())
-                Escreve(frm.NacionalRadioButton, "True")
-                frm.NIFTextBox.Text = NovoNif()
-                Escreve(frm.EmailTextBox, "vidraria@example.com")
-                Escreve(frm.MoradaTextBox, "Rua da Fábrica, 1")
-                Escreve(frm.Cod_PostalMaskedTextBox, "4000-123")
-                Escreve(frm.LocalidadeTextBox, "Porto")
-                Escolhe(frm.PagamentoComboBox, "Pronto Pagamento")
-                Escolhe(frm.Tipo_IVAComboBox, "Taxa normal")
-                Escolhe(frm.Zona_ClienteComboBox, 0)
-                Escolhe(frm.RIsencaoComboBox, frm.RIsencaoComboBox.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
-                Clica(frm, "CLIENTESBindingNavigatorSaveItem")
+                codigos.Add(Grava(frm, nome, NovoNif()))
             Next
             SemMensagens(j)
         End Using
@@ -428,21 +421,27 @@ Public Class FornecedoresTests
         Espera()
     End Sub
 
+    ''' <summary>A new supplier filled in and saved on the screen, named prefix and code: its code.</summary>
+    Private Shared Function Grava(ByVal frm As Global.Brirobex.Fornecedores, ByVal nome As String) As String
+        Clica(frm, "BindingNavigatorAddNewItem")
+        Dim codigo As String = frm.Codigo_ManualTextBox.Text
+        Escreve(frm.NomeTextBox, nome & codigo)
+        Escreve(frm.NacionalRadioButton, "True")
+        frm.NIFTextBox.Text = "50" & Numero().Substring(1, 7)
+        Escreve(frm.MoradaTextBox, "Zona Industrial")
+        Escreve(frm.Cod_PostalMaskedTextBox, "4700-123")
+        Escreve(frm.LocalidadeTextBox, "Braga")
+        Escolhe(frm.PagamentoComboBox, "30 dias")
+        Escolhe(frm.Regime_IVAComboBox, "Taxa normal")
+        Escolhe(frm.RIsencaoComboBox1, frm.RIsencaoComboBox1.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
+        Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
+        Return codigo
+    End Function
+
     <Fact>
     Public Sub Fornecedores_CriaUmFornecedor()
         Using j As New Dialogos, frm = Abre(New Global.Brirobex.Fornecedores)
-            Clica(frm, "BindingNavigatorAddNewItem")
-            Dim codigo As String = frm.Codigo_ManualTextBox.Text
-            Escreve(frm.NomeTextBox, "Vidros do Norte " & codigo)
-            Escreve(frm.NacionalRadioButton, "True")
-            frm.NIFTextBox.Text = "50" & Numero().Substring(1, 7)
-            Escreve(frm.MoradaTextBox, "Zona Industrial")
-            Escreve(frm.Cod_PostalMaskedTextBox, "4700-123")
-            Escreve(frm.LocalidadeTextBox, "Braga")
-            Escolhe(frm.PagamentoComboBox, "30 dias")
-            Escolhe(frm.Regime_IVAComboBox, "Taxa normal")
-            Escolhe(frm.RIsencaoComboBox1, frm.RIsencaoComboBox1.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
-            Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
+            Dim codigo As String = Grava(frm, "Vidros do Norte ")
             SemMensagens(j)
             Dim r = Linhas("SELECT Nome, Pagamento, Regime_IVA, Cod_Postal, RIsencaoCode FROM FORNECEDORES WHERE Codigo_Manual = @p0", codigo).Rows
             Assert.Equal(1, r.Count)
@@ -459,18 +458,7 @@ Public Class FornecedoresTests
         Dim codigos As New List(Of String)
         Using j As New Dialogos, frm = AbreFilho(New Global.Brirobex.Fornecedores)
             For Each nome In {"Primeiro ", "Segundo "}
-                Clica(frm, "BindingNavigatorAddNewItem")
-                codigos.Add(frm.Codigo_ManualTextBox.Text)
-                Escreve(frm.NomeTextBox, nome & codigos.Last())
-                Escreve(frm.NacionalRadioButton, "True")
-                frm.NIFTextBox.Text = "50" & Numero().Substring(1, 7)
-                Escreve(frm.MoradaTextBox, "Zona Industrial")
-                Escreve(frm.Cod_PostalMaskedTextBox, "4700-123")
-                Escreve(frm.LocalidadeTextBox, "Braga")
-                Escolhe(frm.PagamentoComboBox, "30 dias")
-                Escolhe(frm.Regime_IVAComboBox, "Taxa normal")
-                Escolhe(frm.RIsencaoComboBox1, frm.RIsencaoComboBox1.Items.Cast(Of DataRowView)().ToList().FindIndex(Function(i) i("Codigo").ToString() = "M17"))
-                Clica(frm, "FORNECEDORESBindingNavigatorSaveItem")
+                codigos.Add(Grava(frm, nome))
             Next
             SemMensagens(j)
         End Using
