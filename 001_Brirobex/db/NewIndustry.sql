@@ -1804,14 +1804,9 @@ CREATE TABLE ImageDocQRCode (
 )
 GO
 
--- Files attached to documents (Imagens_Doc, FrmFileToDoc); Id_Documento = DOCUMENTO_CB.Codigo_Auto.
-CREATE TABLE IMAGENS_DOCUMENTO (
-    Id              bigint IDENTITY(1,1) NOT NULL PRIMARY KEY,
-    Id_Documento    bigint NULL,
-    Imagem          image NULL,
-    Ficheiro        varchar(150) NULL,
-    FileType        varchar(10)  NULL
-)
+-- Files attached to documents (Imagens_Doc, Documentos); Id_Documento = DOCUMENTO_CB.Codigo_Auto. The same rows
+-- as NewIndustryImages' Imagens_Documento, where FrmFileToDoc files them (that database is created first).
+CREATE SYNONYM dbo.IMAGENS_DOCUMENTO FOR NewIndustryImages.dbo.Imagens_Documento
 GO
 
 -- Images of document lines; Id_Linha = DOCUMENTO_LN.Codigo_Auto.

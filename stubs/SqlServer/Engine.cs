@@ -1,7 +1,7 @@
 // Stand-in for Microsoft SQL Server: runs T-SQL batches. Control flow (IF/ELSE, BEGIN..END, WHILE), variables,
 // table variables, stored procedures (kept as T-SQL in tsql.procs and run here), transactions and BACKUP are
 // handled here; every other statement goes through Translator.cs to PostgreSQL, one PostgreSQL database per
-// SQL Server database.
+// SQL Server database (a synonym of another database's table is a postgres_fdw foreign table).
 using System;
 using System.Collections.Generic;
 using System.Diagnostics;
@@ -970,6 +970,34 @@ namespace SqlServerStandIn
                         }
                         var rtr = new Translator(rest, n => VarSql(c.Vars, n));
                         Run($"CREATE {(unique ? "UNIQUE " : "")}INDEX {Translator.Q(table + "_" + ix)} ON {Translator.Q(table)} {rtr.Expr(0, rest.Count)}");
+                        return;
+                    }
+                case "SYNONYM":
+                    {
+                        // CREATE SYNONYM name FOR db.schema.table: the other database's table, reached through postgres_fdw as
+                        // a foreign table of the same columns; its identity column is left for the other database to fill
+                        // (postgres_fdw sends DEFAULT for a generated column).
+                        string name = ObjName(t, ref i, out string spelling);
+                        string db = PgName(t[++i].T), table = ObjName(t, ref i, out _);
+                        var cs = new NpgsqlConnectionStringBuilder(PgBase);
+                        string srv = Translator.Q("db_" + db), cols;
+                        var names = new List<(string, string)>();
+                        using (var other = Open(db))
+                        {
+                            using (var cmd = new NpgsqlCommand("SELECT string_agg(quote_ident(attname) || ' ' || format_type(atttypid, atttypmod) || CASE WHEN attidentity <> '' " +
+                                "THEN ' GENERATED ALWAYS AS (NULL) STORED' WHEN attcollation NOT IN (0, 100) THEN ' COLLATE ' || attcollation::regcollation ELSE '' END, ', ' ORDER BY attnum) " +
+                                "FROM pg_attribute WHERE attrelid = to_regclass(quote_ident(@t)) AND attnum > 0 AND NOT attisdropped", other))
+                            {
+                                cmd.Parameters.AddWithValue("t", table);
+                                cols = cmd.ExecuteScalar() as string ?? throw new SqlError(208, $"Invalid object name '{t[i - 1].T}'.");
+                            }
+                            using var rd = new NpgsqlCommand($"SELECT spelling, typ FROM tsql.cols WHERE tbl OPERATOR(pg_catalog.=) {Translator.Lit(table)} AND col <> ''", other).ExecuteReader();
+                            while (rd.Read()) names.Add((rd.GetString(0), rd.IsDBNull(1) ? null : rd.GetString(1)));
+                        }
+                        Run($"CREATE EXTENSION IF NOT EXISTS postgres_fdw; CREATE SERVER IF NOT EXISTS {srv} FOREIGN DATA WRAPPER postgres_fdw OPTIONS " +
+                            $"(host {Translator.Lit(cs.Host)}, port '{cs.Port}', dbname {Translator.Lit(db)}); CREATE USER MAPPING IF NOT EXISTS FOR CURRENT_USER " +
+                            $"SERVER {srv} OPTIONS (user {Translator.Lit(cs.Username)}); CREATE FOREIGN TABLE {Translator.Q(name)} ({cols}) SERVER {srv} OPTIONS (table_name {Translator.Lit(table)})");
+                        Record(name, names, spelling);
                         return;
                     }
                 case "DATABASE": Open(t[i].T).Dispose(); return;

@@ -431,6 +431,29 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>Attaches a file to the selected document as the user does: dropped on the attach window, saved.</summary>
+    Friend Shared Sub Anexa(ByVal frm As Global.Brirobex.Documentos, ByVal d As Dialogos, ByVal ficheiro As String)
+        d.Outros = Function(f As Form)
+                       If TypeOf f Is Global.Brirobex.Imagens_Doc Then
+                           If f.Tag Is Nothing Then
+                               f.Tag = "visto"
+                               ' The user drops the file on the window and saves it (after this tick,
+                               ' so the message boxes it shows are answered).
+                               f.BeginInvoke(New Action(Sub()
+                                                            Dim largar As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {ficheiro}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
+                                                            f.GetType().GetMethod("Form1_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f, largar})
+                                                            Ctl(Of Button)(f, "Button2").PerformClick()
+                                                            f.Close()
+                                                        End Sub))
+                           End If
+                           Return True
+                       End If
+                       Return False
+                   End Function
+        Ctl(Of ToolStripMenuItem)(frm, "AnexarImagemAoDocumentoToolStripMenuItem").PerformClick()
+        Espera(300)
+    End Sub
+
     <Fact>
     Public Sub AnexoGuardadoNoDocumento()
         Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "anexo_documento.png")
@@ -438,29 +461,11 @@ Public Class DocumentosTests
             b.Save(ficheiro, System.Drawing.Imaging.ImageFormat.Png)
         End Using
         Using d As New Dialogos()
-            d.Outros = Function(f As Form)
-                           If TypeOf f Is Global.Brirobex.Imagens_Doc Then
-                               If f.Tag Is Nothing Then
-                                   f.Tag = "visto"
-                                   ' The user drops the file on the window and saves it (after this tick,
-                                   ' so the message boxes it shows are answered).
-                                   f.BeginInvoke(New Action(Sub()
-                                                                Dim largar As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {ficheiro}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)
-                                                                f.GetType().GetMethod("Form1_DragDrop", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f, New Object() {f, largar})
-                                                                Ctl(Of Button)(f, "Button2").PerformClick()
-                                                                f.Close()
-                                                            End Sub))
-                               End If
-                               Return True
-                           End If
-                           Return False
-                       End Function
             Dim frm = AbreDocumentos("ButtonItem30")
             Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
             Clica(frm, "ToolStripButton3")
             Seleciona(frm, id)
-            Ctl(Of ToolStripMenuItem)(frm, "AnexarImagemAoDocumentoToolStripMenuItem").PerformClick()
-            Espera(300)
+            Anexa(frm, d, ficheiro)
             Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM IMAGENS_DOCUMENTO WHERE Id_Documento = @p0", id)))
             frm.Close()
         End Using

@@ -101,14 +101,23 @@ Public Class SistemaTests
     End Sub
 
     <Fact>
-    Public Sub FicheiroPdfEntraNoDocumentoDoFornecedor()
+    Public Sub FicheiroPdfEntraNoDocumentoDoFornecedorEVeSeNosAnexos()
         Dim serie As String = "T" & NovoCodigo().Substring(4)
-        ' The supplier invoice is numbered as the program numbers it: its type's abbreviation, series and number.
-        Dim id As Long = CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, Emitir, InvoiceStatus) SELECT Abreviatura + ' ' + @p0, '1', 'Fornecedor', 14, @p1, 1, 'N' FROM TIPOS_DOCUMENTOS WHERE Codigo = 14; SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", serie & "/7", Date.Today))
+        ' Two supplier invoices numbered as the program numbers them: their type's abbreviation, series and number.
+        Dim ids As Long() = {7, 8}.Select(Function(n) CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, DataDocFor, Emitir, InvoiceStatus) SELECT Abreviatura + ' ' + @p0, '1', 'Fornecedor', 14, @p1, @p1, 1, 'N' FROM TIPOS_DOCUMENTOS WHERE Codigo = 14; SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", serie & "/" & n, Date.Today))).ToArray()
         Dim pasta As String = Path.Combine(Path.GetTempPath(), "faf_" & serie)
         Directory.CreateDirectory(pasta)
-        Dim nome As String = "FAF" & serie & "-7.pdf"
-        File.WriteAllBytes(Path.Combine(pasta, nome), Text.Encoding.ASCII.GetBytes("%PDF-1.4 teste " & serie))
+        Dim nomes As String() = {7, 8}.Select(Function(n) "FAF" & serie & "-" & n & ".pdf").ToArray()
+        For Each nome In nomes
+            File.WriteAllBytes(Path.Combine(pasta, nome), Text.Encoding.ASCII.GetBytes("%PDF-1.4 teste " & nome))
+        Next
+        ' The second invoice's file attached from its document first: the filing finds it there.
+        Using d As New Dialogos
+            Dim doc = Documentos.DocumentosTests.AbreDocumentos("ButtonItem52")
+            Documentos.DocumentosTests.Seleciona(doc, ids(1))
+            Documentos.DocumentosTests.Anexa(doc, d, Path.Combine(pasta, nomes(1)))
+            doc.Close()
+        End Using
         Using d As New Dialogos, frm = PeloBotao(Of Global.Brirobex.FrmFileToDoc)(Sub() Botao("BtnFileToDoc"))
             ' The folder dialog: the folder chosen.
             d.Outros = Function(f)
@@ -118,21 +127,27 @@ Public Class SistemaTests
             frm.FbdSource.SelectedPath = pasta
             frm.BtnSource.PerformClick()
             Espera()
-            Assert.Equal(1, frm.DgvData.Rows.Count)
-            Assert.Equal(id, CLng(frm.DgvData.Rows(0).Cells("DgcDocID").Value))
+            ' Each file's document, and whether it is there already.
+            Assert.Equal(New Dictionary(Of Long, Boolean) From {{ids(0), False}, {ids(1), True}},
+                         frm.DgvData.Rows.Cast(Of DataGridViewRow)().ToDictionary(Function(r) CLng(r.Cells("DgcDocID").Value), Function(r) CBool(r.Cells("DgcIsDuplicated").Value)))
             frm.ChkAllNone.Checked = True
             frm.BtnSubmit.PerformClick()
             Espera()
             Assert.Contains("Info : === Transação Concluída com Sucesso ! ===", frm.LstLog.Items.Cast(Of String)())
         End Using
-        Using cn As New SqlConnection(Ligacao.Replace("NewIndustry", "NewIndustryImages") & ";Pooling=false"), cmd As New SqlCommand("SELECT Id_Documento FROM Imagens_Documento WHERE Ficheiro = @f", cn)
-            cmd.Parameters.AddWithValue("@f", nome)
-            cn.Open()
-            Assert.Equal(id, CLng(cmd.ExecuteScalar()))
-        End Using
-        Assert.False(File.Exists(Path.Combine(pasta, nome)))
-        Assert.Single(Directory.GetDirectories(pasta, "_i_*"))
+        Assert.False(File.Exists(Path.Combine(pasta, nomes(0))))
         Directory.Delete(pasta, True)
+        ' The filed file among the first invoice's attachments, as its document shows them.
+        Using d As New Dialogos
+            Dim doc = Documentos.DocumentosTests.AbreDocumentos("ButtonItem52")
+            Documentos.DocumentosTests.Seleciona(doc, ids(0))
+            Using anexos = PeloBotao(Of Global.Brirobex.Imagens_Doc)(Sub() Ctl(Of ToolStripMenuItem)(doc, "VisualizarImagensAnexadasAoDocumentoToolStripMenuItem").PerformClick(),
+                                                                      Function() New Global.Brirobex.Imagens_Doc("Consulta", CStr(ids(0))))
+                Assert.Empty(d.Mensagens)
+                Assert.Equal(nomes(0), CStr(Ctl(Of DataGridView)(anexos, "DataGridView2").Rows(0).Cells("Ficheiro").Value))
+            End Using
+            doc.Close()
+        End Using
     End Sub
 
     <Fact>
