@@ -314,6 +314,8 @@ Public Class Corrigir_Morada
 
             ' Reached only if the first update did not throw.
             aStr = myCommand.ExecuteNonQuery
+            ' The final copy's row signature covers the address, so it is signed again, as issuing signs it.
+            Model.DocFinalCbTable.SignAgain(ConnStr, CodDoc)
 
         Catch ex As Exception
 

@@ -59,6 +59,8 @@ Public Class GuiasAT
             cn.Open()
             cmd.ExecuteNonQuery()
         End Using
+        ' The final copy's row signature covers SentAT, so it is signed again, as issuing signs it.
+        If Not Model.DocFinalCbTable.SignAgain(My.Settings.BrirobexConnectionString, codigo) Then Throw New Exception("Erro ao assinar o documento final " & codigo & "!")
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ Códigos AT - " & codigo & " => " & codigoAT)
     End Sub
 

@@ -91,6 +91,7 @@ Public Class DocumentosDialogosTests
                 Assert.True(codigoAT = CStr(Valor("SELECT ATDocCodeID FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)), String.Join(" | ", d.Mensagens))
                 Assert.True(CBool(Valor("SELECT SentAT FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
                 Assert.True(d.Viu("1 código(s) AT gravado(s)"))
+                Assert.Equal("TxtTotalValid", DocumentosTests.Auditoria(guia))
                 frm.Close()
             End Using
         Finally

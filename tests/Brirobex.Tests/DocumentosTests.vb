@@ -316,26 +316,34 @@ Public Class DocumentosTests
         End Using
     End Sub
 
-    ''' <summary>The audit of today's documents (Principal's BtnAuditarDocs): how many it finds with an invalid signature.</summary>
-    Private Shared Function InvalidosHoje() As Integer
+    ''' <summary>
+    ''' The audit of today's documents (Principal's BtnAuditarDocs): the total (TxtTotalValid,
+    ''' TxtTotalInvalid or TxtTotalUnknown) that grew with the document's row; Nothing when not audited.
+    ''' </summary>
+    Friend Shared Function Auditoria(ByVal codigo As String) As String
         Ctl(Of Object)(Principal, "BtnAuditarDocs").RaiseClick()
-        Dim auditoria = AbreFilho(Function() New Global.Brirobex.FrmAuditarDocs())
-        auditoria.DtpFilterDateBegin.Value = Date.Today
-        auditoria.DtpFilterDateEnd.Value = Date.Today
-        auditoria.BtnFilter.PerformClick()
+        Dim frm = AbreFilho(Function() New Global.Brirobex.FrmAuditarDocs())
+        Dim estado As String = Nothing
+        For Each total In {frm.TxtTotalValid, frm.TxtTotalInvalid, frm.TxtTotalUnknown}
+            AddHandler total.TextChanged, Sub()
+                                              Dim grelha = frm.DgvDocFinalCb
+                                              If total.Text <> "0" AndAlso CStr(grelha.Rows(grelha.Rows.Count - 1).Cells("DgvDocFinalCbCode").Value) = codigo Then estado = total.Name
+                                          End Sub
+        Next
+        frm.DtpFilterDateBegin.Value = Date.Today
+        frm.DtpFilterDateEnd.Value = Date.Today
+        frm.BtnFilter.PerformClick()
         Espera()
-        Dim invalidos As Integer = CInt(auditoria.TxtTotalInvalid.Text)
-        auditoria.Close()
-        Return invalidos
+        frm.Close()
+        Return estado
     End Function
 
     <Fact>
     Public Sub FaturaEmitidaSemAlteracoesContinuaValidaNaAuditoriaDepoisDoSaft()
         Using d As New Dialogos()
             Dim frm = AbreDocumentos("ButtonItem30")
-            Emite(frm, NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "50", "0", "23"}))
+            Dim fatura As String = Emite(frm, NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "50", "0", "23"}))
             frm.Close()
-            Dim invalidos As Integer = InvalidosHoje()
             Dim ficheiro As String = Path.Combine(Path.GetTempPath(), NovoCodigo("saft") & ".xml")
             d.Outros = Function(f) Global.Brirobex.Tests.ResumosTests.AceitaFicheiro(f, ficheiro)
             Ctl(Of Object)(Principal, "ButtonItem38").RaiseClick()
@@ -346,7 +354,7 @@ Public Class DocumentosTests
             Espera()
             saft.Close()
             Assert.True(d.Viu("Ficheiro SAF-T criado com sucesso!"), String.Join(" | ", d.Mensagens))
-            Assert.Equal(invalidos, InvalidosHoje())
+            Assert.Equal("TxtTotalValid", Auditoria(fatura))
             File.Delete(ficheiro)
         End Using
     End Sub
@@ -374,11 +382,12 @@ Public Class DocumentosTests
             Assert.True(0 = CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", rascunho)), String.Join(" | ", d.Mensagens))
             frm = AbreDocumentos("ButtonItem30")
             Dim emitida As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
-            Emite(frm, emitida)
+            Dim fatura As String = Emite(frm, emitida)
             Seleciona(frm, emitida)
             Clica(frm, "btnDeleteFactura")
             Espera(500)
             Assert.True("A" = CStr(Valor("SELECT InvoiceStatus FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", emitida)), String.Join(" | ", d.Mensagens))
+            Assert.Equal("TxtTotalValid", Auditoria(fatura))
             frm.Close()
         End Using
     End Sub
@@ -702,6 +711,10 @@ Public Class DocumentosTests
             Espera(300)
             Assert.True("Avenida Nova, 5" = CStr(Valor("SELECT Morada FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)), String.Join(" | ", d.Mensagens))
             Assert.Equal("Avenida Nova, 5", CStr(Valor("SELECT Morada FROM DOCFINAL_CB WHERE Codigo = @p0", fatura)))
+            Assert.Equal("TxtTotalValid", Auditoria(fatura))
+            ' The same change made by SQL alone, outside the program: the audit shows it.
+            Exec("UPDATE DOCFINAL_CB SET Morada = 'Rua Um' WHERE Codigo = @p0", fatura)
+            Assert.Equal("TxtTotalInvalid", Auditoria(fatura))
             frm.Close()
         End Using
     End Sub

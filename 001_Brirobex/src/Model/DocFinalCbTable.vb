@@ -47,6 +47,16 @@ Namespace Model
             Return SignRow()
         End Function
 
+        ''' <summary>Signs again the stored final copy of a document that the program changed by SQL after issuing it.</summary>
+        Public Shared Function SignAgain(ByVal connectionString As String, ByVal codigo As String) As Boolean
+            Dim modelContext As New ModelContext(connectionString)
+            Try
+                Return modelContext.Open() AndAlso New DocFinalCbTable(modelContext, Nothing, codigo).Sign()
+            Finally
+                modelContext.Close()
+            End Try
+        End Function
+
         ''' <summary>1 valid, 0 invalid, -1 unknown.</summary>
         Public Function VerifySignature() As Integer
             Return VerifyRowSignature()
