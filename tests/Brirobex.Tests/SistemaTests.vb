@@ -1,4 +1,3 @@
-Imports System.Data.SqlClient
 Imports System.IO
 Imports Brirobex.Tests.MasterData
 
@@ -136,6 +135,7 @@ Public Class SistemaTests
             Assert.Contains("Info : === Transação Concluída com Sucesso ! ===", frm.LstLog.Items.Cast(Of String)())
         End Using
         Assert.False(File.Exists(Path.Combine(pasta, nomes(0))))
+        Assert.Single(Directory.GetDirectories(pasta, "_i_*"))
         Directory.Delete(pasta, True)
         ' The filed file among the first invoice's attachments, as its document shows them.
         Using d As New Dialogos
