@@ -188,7 +188,7 @@ namespace SyleNex
 
                 // Example: issued 10:00 with ExpiresInSeconds 3600 stays valid until 11:00 UTC. A
                 // null lifetime counts as already expired.
-                if (token.Issued.AddSeconds(token.ExpiresInSeconds ?? 0) > DateTime.UtcNow)
+                if (token.IssuedUtc.AddSeconds(token.ExpiresInSeconds ?? 0) > DateTime.UtcNow)
                 { return 2; }   // token ok
 
                 return 1;   // expired
@@ -216,7 +216,7 @@ namespace SyleNex
             if (_credential == null || _credential.Token == null) { return false; }
             if (String.IsNullOrEmpty(_credential.Token.AccessToken)) { return false; }
 
-            return _credential.Token.Issued.AddSeconds(_credential.Token.ExpiresInSeconds ?? 0) > DateTime.UtcNow;
+            return _credential.Token.IssuedUtc.AddSeconds(_credential.Token.ExpiresInSeconds ?? 0) > DateTime.UtcNow;
         }
 
         public bool UploadFile(string filePath, string mimeType, string drivePath = null)
@@ -317,6 +317,8 @@ namespace SyleNex
                 // latest lookup.
                 if (!String.IsNullOrEmpty(_errorMessage)) { return -1; }
 
+                if (folderId == null) { return 0; }
+
                 parentId = folderId;
             }
 
@@ -325,7 +327,7 @@ namespace SyleNex
             string escapedFileName = filename.Replace("\\", "\\\\").Replace("'", "\\'");
             string query = "mimeType = 'application/pdf' and name = '" + escapedFileName + "' and trashed = false";
 
-            // When a folder along the path is not found, folderId is null and the search covers
+            // When no path is given, folderId is null and the search covers
             // the whole drive.
             if (folderId != null)
             {

@@ -41,5 +41,7 @@ public class SyleNexCloudTests
         // A new instance finds it with the token the first one refreshed and stored.
         var cloud = new SyleNex.SyleNex(Config(PrintMode.Cloud, server));
         Assert.Equal(1, cloud.HasSavedCopy(docCode, "N", docPath));
+        // Another year's folder, which Drive doesn't hold, has no copy of it.
+        Assert.Equal(0, cloud.HasSavedCopy(docCode, "N", "01.001 - Fatura\\2025\\12"));
     }
 }
