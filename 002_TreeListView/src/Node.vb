@@ -125,8 +125,7 @@ Public Class Node
         Get
             ' An 8x8 box 12 pixels left of the row and 4 down. Bounds at (40,20) give a box at
             ' (28,24). It never overlaps the row.
-            Dim BoxRect As New Rectangle(mBounds.X - 12, mBounds.Y + 4, 8, 8)
-            Return BoxRect
+            Return New Rectangle(mBounds.X - 12, mBounds.Y + 4, 8, 8)
         End Get
     End Property
     Public ReadOnly Property BoxShown() As Boolean

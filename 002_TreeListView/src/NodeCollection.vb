@@ -150,7 +150,6 @@ Public Class NodeCollection : Inherits CollectionBase
 #End Region
 
     Public Sub Sort()
-        Dim ListSorter = New comparer(mSortType)
-        InnerList.Sort(ListSorter)
+        InnerList.Sort(New comparer(mSortType))
     End Sub
 End Class

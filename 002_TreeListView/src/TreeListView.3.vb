@@ -64,13 +64,11 @@ Partial Public Class TreeListView : Inherits View
 
         If Not n.BoxShown Then NewNodeLeft = 13
 
-        Dim RowBounds As New Rectangle( _
+        Return New Rectangle( _
             NewNodeLeft + (mIndent * (n.Depth + 1)) - Me.HScroll.Value, _
             Me.HeaderHeight + 1 + LinesDrawn * Me.RowHeight - Me.VScroll.Value + 1, _
             Me.Columns(0).Width - NewNodeLeft + (mIndent * (n.Depth + 1)) - 1, _
             Me.RowHeight - 2)
-
-        Return RowBounds
 
     End Function
 
