@@ -277,7 +277,6 @@ Public Class ColumnTypeConverter
     End Function
     Public Overrides Function ConvertTo(ByVal context As ITypeDescriptorContext, ByVal culture As Globalization.CultureInfo, ByVal value As Object, ByVal destType As Type) As Object
         If (destType Is GetType(InstanceDescriptor)) AndAlso (TypeOf value Is Column) Then
-            Dim c As Column = CType(value, Column)
             Dim mi As ConstructorInfo = GetType(Column).GetConstructor(New Type() {})
             ' Points to the parameterless constructor with isComplete set to False. The
             ' designer writes New Column() and then saves each property on its own.
