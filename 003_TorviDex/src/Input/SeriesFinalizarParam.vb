@@ -149,82 +149,82 @@ Public Class SeriesFinalizarParam
 
             ' Determina a classe do documento (SI, MG, WD, PY) a partir do tipo de documento:
             If Not IsNothing(_tipoDoc) Then
-                ' Maps 0-4 to SI, 5-9 to MG, 10-22 to WD and 23-24 to PY; any other value leaves
+                ' Maps FT-NC to SI, GR-GD to MG, CM-RA to WD and RC-RG to PY; any other value leaves
                 ' ClasseDoc as Nothing while Errors stays Nothing.
                 Select Case _tipoDoc
-                    Case 0
+                    Case TipoDocEnum.FT
                         _classeDoc = ClasseDocEnum.SI
 
-                    Case 1
+                    Case TipoDocEnum.FS
                         _classeDoc = ClasseDocEnum.SI
 
-                    Case 2
+                    Case TipoDocEnum.FR
                         _classeDoc = ClasseDocEnum.SI
 
-                    Case 3
+                    Case TipoDocEnum.ND
                         _classeDoc = ClasseDocEnum.SI
 
-                    Case 4
+                    Case TipoDocEnum.NC
                         _classeDoc = ClasseDocEnum.SI
 
-                    Case 5
+                    Case TipoDocEnum.GR
                         _classeDoc = ClasseDocEnum.MG
 
-                    Case 6
+                    Case TipoDocEnum.GT
                         _classeDoc = ClasseDocEnum.MG
 
-                    Case 7
+                    Case TipoDocEnum.GA
                         _classeDoc = ClasseDocEnum.MG
 
-                    Case 8
+                    Case TipoDocEnum.GC
                         _classeDoc = ClasseDocEnum.MG
 
-                    Case 9
+                    Case TipoDocEnum.GD
                         _classeDoc = ClasseDocEnum.MG
 
-                    Case 10
+                    Case TipoDocEnum.CM
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 11
+                    Case TipoDocEnum.CC
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 12
+                    Case TipoDocEnum.FC
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 13
+                    Case TipoDocEnum.FO
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 14
+                    Case TipoDocEnum.NE
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 15
+                    Case TipoDocEnum.OU
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 16
+                    Case TipoDocEnum.[OR]
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 17
+                    Case TipoDocEnum.PF
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 18
+                    Case TipoDocEnum.RP
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 19
+                    Case TipoDocEnum.RE
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 20
+                    Case TipoDocEnum.CS
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 21
+                    Case TipoDocEnum.LD
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 22
+                    Case TipoDocEnum.RA
                         _classeDoc = ClasseDocEnum.WD
 
-                    Case 23
+                    Case TipoDocEnum.RC
                         _classeDoc = ClasseDocEnum.PY
 
-                    Case 24
+                    Case TipoDocEnum.RG
                         _classeDoc = ClasseDocEnum.PY
 
                 End Select
