@@ -165,9 +165,7 @@ Namespace Input
             ' numInicialSeq tem que ser necessariamente um inteiro
 
             Dim outInteger As Integer = 0
-            Dim boolInteger As Boolean = Integer.TryParse(strNumInicialSeq, outInteger)
-
-            If Not boolInteger Then
+            If Not Integer.TryParse(strNumInicialSeq, outInteger) Then
                 Me._errors = "o campo <NumInicialSeq> tem que ser do tipo Inteiro!"
                 Exit Sub
             End If
