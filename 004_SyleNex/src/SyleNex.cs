@@ -474,14 +474,13 @@ namespace SyleNex
                 return -1;
             }
 
-            // This is the full file path, despite the variable's name.
-            string docFilePart = Path.Combine(docFilePath, docFileName);
+            string docFileUri = Path.Combine(docFilePath, docFileName);
 
             try
             {
                 // File.Exists itself returns false rather than throwing on most errors, so a
                 // denied file can look absent and return 0.
-                if (File.Exists(docFilePart))
+                if (File.Exists(docFileUri))
                 {
                     return 1;
                 }
