@@ -108,8 +108,7 @@ Namespace Header
                 
                 ' crypt CREATED
                 '''''''''''''''''''''''''''''''''''''''''''''''''''
-                dim now as DateTime = DateTime.Now
-                dim sCreated as String = now.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ss.ff") & "Z"
+                dim sCreated as String = DateTime.Now.ToUniversalTime.ToString("yyyy-MM-ddTHH:mm:ss.ff") & "Z"
 
                 Dim ms1 As New MemoryStream 'Define ms which is a memory stream to hold things
                 Dim cs1 As New CryptoStream(ms1, sc.CreateEncryptor(sc.Key, sc.IV), CryptoStreamMode.Write) 'A new cryptostream whcih encrypts the ms crytpo stream using the sc symmetric cypher
