@@ -3,7 +3,7 @@ Imports System.Reflection
 Namespace MasterData
 
 ''' <summary>
-''' The windows the master data screens open (issue 9): the form letters to customers and to
+''' The windows the master data screens open: the form letters to customers and to
 ''' suppliers, a customer's contacts, the product picker of a composite and the small tables'
 ''' listings, each opened by its caller.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports Brirobex.Tests.MasterData
 
 ''' <summary>
 ''' The listings, current accounts, accounting export, menus, messages and tools that Principal's
-''' buttons open (issues 9, 11 and 13): each window is opened by its button and then on its own.
+''' buttons open: each window is opened by its button and then on its own.
 ''' </summary>
 Public Class MapasTests
 

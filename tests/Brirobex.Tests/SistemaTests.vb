@@ -4,7 +4,7 @@ Imports Brirobex.Tests.MasterData
 ''' <summary>
 ''' Principal's Tools and Help tabs (support tickets, document audit, files into documents, about),
 ''' the labels, price list and customer listings opened from the master data screens, the password
-''' dialogs and the dashboard's alert links (issues 9 and 13).
+''' dialogs and the dashboard's alert links.
 ''' </summary>
 Public Class SistemaTests
 

@@ -1,7 +1,7 @@
 Imports System.Data.SqlClient
 Imports Brirobex
 
-''' <summary>The program's start: the login, Principal and the dashboard (issue 8).</summary>
+''' <summary>The program's start: the login, Principal and the dashboard.</summary>
 Public Class StartTests
 
     Private Shared ReadOnly Forms As Global.Brirobex.My.MyProject.MyForms = Global.Brirobex.My.MyProject.Forms
