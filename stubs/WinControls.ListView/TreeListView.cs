@@ -188,8 +188,8 @@ namespace WinControls.ListView
 
         public new Enums.BorderStyleType BorderStyle
         {
-            get { return (Enums.BorderStyleType)(int)base.BorderStyle; }
-            set { base.BorderStyle = (System.Windows.Forms.BorderStyle)(int)value; }
+            get { return (Enums.BorderStyleType)base.BorderStyle; }
+            set { base.BorderStyle = (System.Windows.Forms.BorderStyle)value; }
         }
 
         public new void BeginUpdate() { updating++; base.BeginUpdate(); }
