@@ -240,8 +240,7 @@ Public Class DocumentosTests
     Private Shared Sub ExportaParaFatura(ByVal frm As Global.Brirobex.Documentos, ByVal codigo As String)
         Ctl(Of ToolStripMenuItem)(frm, "FacturaToolStripMenuItem").PerformClick()
         Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", codigo))
-        Dim arvore = Ctl(Of Object)(exp, "TreeListView")
-        CType(arvore, ListView).Items(0).Selected = True
+        Ctl(Of ListView)(exp, "TreeListView").Items(0).Selected = True
         Ctl(Of Button)(exp, "btnOK").PerformClick()
         Espera(500)
         exp.Close()
