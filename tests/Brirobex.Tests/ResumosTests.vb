@@ -83,7 +83,7 @@ Public Class ResumosTests
     <Fact>
     Public Sub ResumoDeComprasImprimeOResumoPorTipo()
         Dim fornecedor As String = Numero()
-        Dim ftf As Long = NovaFaturaArtigo(fornecedor, NovoProduto("Compras"), 2D, 50D, 14)
+        NovaFaturaArtigo(fornecedor, NovoProduto("Compras"), 2D, 50D, 14)
         Using j As New Dialogos, frm As New Brirobex.Resumo_Compras
             Abre(frm)
             Periodo(frm, Date.Today.AddDays(-30), Date.Today)

@@ -14,7 +14,7 @@ Public Class TreeListViewTests
         view.Columns.Add("Peça", 150)
         view.Columns.Add("Qtd", 60)
         view.SortType = TLV.SortType.Text
-        Dim b = view.Nodes(view.Nodes.Add(New TLV.Node(view, view.Nodes) With {.Text = "B"}))
+        view.Nodes.Add(New TLV.Node(view, view.Nodes) With {.Text = "B"})
         view.Nodes.Add(New TLV.Node(view, view.Nodes) With {.Text = "A"})
         Assert.Equal({"A", "B"}, view.Nodes.Cast(Of TLV.Node).Select(Function(n) n.Text).ToArray())
 
