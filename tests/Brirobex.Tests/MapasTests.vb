@@ -317,8 +317,7 @@ Public Class MapasTests
         Assert.Equal("Tem " & porLer & " mensagens novas na sua caixa postal. Deseja visualizar agora?", aviso.LblMensagem.Text)
         Chama(aviso.LblMensagem, "OnClick", EventArgs.Empty)
         Assert.True(aviso.IsDisposed)
-        Dim mensagens = Principal.MdiChildren.OfType(Of Global.Brirobex.Smss)().Single()
-        mensagens.Dispose()
+        Principal.MdiChildren.OfType(Of Global.Brirobex.Smss)().Single().Dispose()
         For Each f As Form In Application.OpenForms.OfType(Of Global.Brirobex.ToastFormSMS)().ToList()
             f.Close()
         Next
@@ -387,8 +386,7 @@ Public Class MapasTests
             f.Dispose()
         Next
         Ctl(Of Object)(Principal, "ButtonItem38").RaiseClick()
-        Dim saft = Principal.MdiChildren.OfType(Of Global.Brirobex.frmSaft)().Single()
-        saft.Dispose()
+        Principal.MdiChildren.OfType(Of Global.Brirobex.frmSaft)().Single().Dispose()
     End Sub
 
 End Class

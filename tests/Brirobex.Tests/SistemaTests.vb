@@ -21,8 +21,7 @@ Public Class SistemaTests
             If TypeOf f Is T Then f.Dispose()
         Next
         clique()
-        Dim filho = Principal.MdiChildren.OfType(Of T)().Single()
-        filho.Dispose()
+        Principal.MdiChildren.OfType(Of T)().Single().Dispose()
         Dim frm As T = If(criar Is Nothing, Activator.CreateInstance(Of T)(), criar())
         Abre(frm)
         Return frm
