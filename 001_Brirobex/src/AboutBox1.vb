@@ -44,9 +44,9 @@ Public NotInheritable Class AboutBox1
                 TxtLoginClockServer.Text = dbTime.Value.ToString("HH:mm:ss")
                 Dim internetTime As New BrirobexInternetTime()
                 If internetTime.FilterServers Then
-                    Dim utcTime = internetTime.GetUTC().ToLocalTime()
-                    If Not utcTime.Equals(DateTime.MinValue) Then
-                        TxtLoginClockInternet.Text = utcTime.ToString("HH:mm:ss")
+                    Dim localTime = internetTime.GetUTC().ToLocalTime()
+                    If Not localTime.Equals(DateTime.MinValue) Then
+                        TxtLoginClockInternet.Text = localTime.ToString("HH:mm:ss")
                     End If
                 End If
             End If
