@@ -220,7 +220,7 @@ Partial Public Class Documentos
                                 ' ISNULL turns a missing reference into an empty string, which the
                                 ' length check below rejects. Nothing means the query itself
                                 ' failed.
-                                Dim s As String = CStr(Executa_Query_Retorna_Scalar_String("SELECT TOP(1) ISNULL(REF_FORN,'') AS REF_FORN FROM PRODUTOS_FORNECEDORES WHERE CODPRODUTO = '" & Vd1.Text.Trim.Replace("'", "''") & "' AND CODFORNECEDOR = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar código de produto!", Nothing))
+                                Dim s As String = Executa_Query_Retorna_Scalar_String("SELECT TOP(1) ISNULL(REF_FORN,'') AS REF_FORN FROM PRODUTOS_FORNECEDORES WHERE CODPRODUTO = '" & Vd1.Text.Trim.Replace("'", "''") & "' AND CODFORNECEDOR = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar código de produto!", Nothing)
 
                                 If IsNothing(s) Then
 

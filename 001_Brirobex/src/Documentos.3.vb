@@ -487,7 +487,7 @@ Partial Public Class Documentos
                         ' Overdue receipts only stop the save when the customer has
                         ' PagAtrasoBloqueiaDocs set; a NULL counts as not set. Otherwise the
                         ' credit limit check is skipped too, because this ElseIf branch was taken.
-                        If CBool(Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False)) Then
+                        If Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False) Then
                             Select Case My.Settings.idioma
                                 Case "it-IT"
                                     msg = "Este cliente tem pagamentos em atraso!" & vbNewLine & "Deseja continuar com o documento?"

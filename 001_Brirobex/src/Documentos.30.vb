@@ -350,7 +350,7 @@ Partial Public Class Documentos
         WatermarkAnulado.Enabled = True
         WatermarkAnulado.Text = " "
         WatermarkAnulado.TextRotation = FastReport.WatermarkTextRotation.ForwardDiagonal
-        WatermarkAnulado.Image = DirectCast(Brirobex.Funcoes_Partilhadas.Get_Imagem_Doc(), Image)
+        WatermarkAnulado.Image = Brirobex.Funcoes_Partilhadas.Get_Imagem_Doc()
         WatermarkAnulado.ImageSize = FastReport.WatermarkImageSize.Stretch
         DirectCast(lista.Pages.Item(0), FastReport.ReportPage).Watermark = WatermarkAnulado
 

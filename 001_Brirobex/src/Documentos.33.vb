@@ -360,7 +360,7 @@ Partial Public Class Documentos
         Q2 &= "    dln.Linha" & vbNewLine
 
         ' Obter os digitos do Hash da instalação para posterior impressão nos documentos finais
-        Dim DigitosHash As String = CStr(Get_Digitos_Hash(CodDocumento))
+        Dim DigitosHash As String = Get_Digitos_Hash(CodDocumento)
 
         'Abre Formulário em Reporte selecionado
         Reporte = My.Settings.Reports.ToString + "\" + "Documento.frx"

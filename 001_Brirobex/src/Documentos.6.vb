@@ -84,7 +84,7 @@ Partial Public Class Documentos
                         ' Once overdue documents exist, this branch is taken even when the
                         ' customer's PagAtrasoBloqueiaDocs flag is off. Such a customer gets no
                         ' prompt and no credit-limit check. A NULL flag counts as off.
-                        If CBool(Brirobex.Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Me.Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False)) Then
+                        If Brirobex.Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Me.Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False) Then
                             ' Only these idioma values set msg. Any other value leaves msg holding
                             ' whatever it had before this call.
                             Select Case My.Settings.idioma
@@ -240,12 +240,12 @@ Partial Public Class Documentos
             Me.Nome_ClienteTextBox.Text = txtNomeCliente.Text
             ' The currencies are read before the save, so for types that are saved the inserted
             ' row carries them.
-            Me.MoedaTextBox.Text = CStr(Executa_Query_Retorna_Scalar_String("SELECT CurrencyCode FROM Empresa", "", "Erro ao verificar moeda principal!", ""))
-            Me.MoedaSecTextBox.Text = CStr(Executa_Query_Retorna_Scalar_String("SELECT MOEDASEC FROM CONFIGURACOES", "", "Erro ao verificar moeda secundária!", ""))
+            Me.MoedaTextBox.Text = Executa_Query_Retorna_Scalar_String("SELECT CurrencyCode FROM Empresa", "", "Erro ao verificar moeda principal!", "")
+            Me.MoedaSecTextBox.Text = Executa_Query_Retorna_Scalar_String("SELECT MOEDASEC FROM CONFIGURACOES", "", "Erro ao verificar moeda secundária!", "")
 
             ' The rate is looked up for the secondary currency held in CONFIGURACOES, the same
             ' code read into MoedaSecTextBox.
-            Me.CambioTextBox.Text = CStr(Executa_Query_Retorna_Scalar_String("select cambio from tipo_moeda where codigo = (SELECT MoedaSec FROM CONFIGURACOES)", "", "Erro ao verificar taxa de cambio de moeda secundária!", ""))
+            Me.CambioTextBox.Text = Executa_Query_Retorna_Scalar_String("select cambio from tipo_moeda where codigo = (SELECT MoedaSec FROM CONFIGURACOES)", "", "Erro ao verificar taxa de cambio de moeda secundária!", "")
 
 
             ' NewSerieVal is read from val_intnumero after the call, so it is "0" unless
