@@ -56,7 +56,7 @@ Partial Public Class Documentos
                         ' SelectedIndex 5 goes through ToString to "5" and CInt back to 5. If the
                         ' text is not "+" but no item is selected, for instance when text is typed
                         ' in by hand, SelectedIndex is -1 and -1 is sent as the month.
-                        DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                        DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' The year is CInt of the combo text. A text of digits becomes that
                         ' number, and any other text that is not "+" throws InvalidCastException
@@ -66,7 +66,7 @@ Partial Public Class Documentos
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
                         ' Both the year (from the text) and the month (from the SelectedIndex) are
                         ' passed. If either conversion fails, the same empty Catch applies.
-                        DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                        DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                     End If
                 Catch
                 End Try
@@ -91,62 +91,62 @@ Partial Public Class Documentos
                         ' already held, with no error and no log entry.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             ' From here on the codes use PesquisaCodDocMesX_For instead of
                             ' PesquisaCodDocMesX. A new type code has to be added under one group
                             ' or the other, or the month search silently does nothing for it.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' This is the same type split as the month-only Select, but with
@@ -217,61 +217,61 @@ Partial Public Class Documentos
                         ' table unchanged.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             ' These codes use the _For year-and-month query, the same split as
                             ' above.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     End If
                 Catch
@@ -293,60 +293,60 @@ Partial Public Class Documentos
                         ' or to nothing.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             ' These codes use PesquisaCodClienteMesX_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year only: the same type lists select between PesquisaCodClienteAnoX and
@@ -413,60 +413,60 @@ Partial Public Class Documentos
                         ' the query, and the empty Catch hides it.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             ' These codes use PesquisaCodClienteAnoMesX_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     End If
                 Catch
@@ -485,60 +485,60 @@ Partial Public Class Documentos
                         ' _FOR form, and an unlisted code loads nothing.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             ' These codes use PesquisaNomeClienteMesX_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year only for the name search: a non-numeric year text throws
@@ -604,60 +604,60 @@ Partial Public Class Documentos
                         ' Year and month for the name search, with the same type split.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             ' These codes use PesquisaNomeClienteAnoMesX_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     End If
                 Catch
@@ -703,60 +703,60 @@ Partial Public Class Documentos
                         ' month.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             ' These codes use FillByMesX_N_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year only for Normal status: CInt of a non-numeric year text throws, and
@@ -827,60 +827,60 @@ Partial Public Class Documentos
                             ' FillByAno_e_Mes_N and its _FOR form.
                             Select Case lblTipoDoc.Text
                                 Case "1"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "2"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "3"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "4"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "5"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "6"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "7"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "8"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "9"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "10"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "11"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "12"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "13"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "15"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "19"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "23"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "33"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "34"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 ' These codes use FillByAno_e_Mes_N_FOR.
                                 Case "14"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "16"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "17"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "18"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "20"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "21"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "22"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "24"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "25"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             End Select
                         Catch ex As Exception
                             ' Only the exception message is logged, not the type, year or month
@@ -901,60 +901,60 @@ Partial Public Class Documentos
                         ' previous rows stay.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             ' These codes use FillByMesX_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year only for all statuses: the year text must convert with CInt or the
@@ -1024,60 +1024,60 @@ Partial Public Class Documentos
                             ' codes.
                             Select Case lblTipoDoc.Text
                                 Case "1"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "2"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "3"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "4"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "5"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "6"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "7"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "8"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "9"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "10"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "11"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "12"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "13"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "15"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "19"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "23"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "33"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "34"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 ' These codes use FillByAno_e_Mes_FOR.
                                 Case "14"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "16"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "17"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "18"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "20"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "21"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "22"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "24"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "25"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             End Select
                         Catch
                         End Try
@@ -1094,60 +1094,60 @@ Partial Public Class Documentos
                         ' DOCUMENTO_CB unchanged.
                         Select Case lblTipoDoc.Text
                             Case "1"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "2"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "3"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "4"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "5"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "6"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "7"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "8"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "9"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "10"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "11"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "12"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "13"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "15"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "19"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "23"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "33"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "34"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             ' These codes use FillByMesX_A_FOR.
                             Case "14"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "16"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "17"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "18"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "20"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "21"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "22"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "24"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                             Case "25"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year only for cancelled documents: a failed year conversion is not
@@ -1217,60 +1217,60 @@ Partial Public Class Documentos
                             ' every other Select in this handler.
                             Select Case lblTipoDoc.Text
                                 Case "1"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "2"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "3"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "4"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "5"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "6"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "7"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "8"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "9"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "10"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "11"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "12"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "13"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "15"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "19"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "23"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "33"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "34"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 ' These codes use FillByAno_e_Mes_A_FOR.
                                 Case "14"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "16"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "17"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "18"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "20"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "21"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "22"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "24"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                                 Case "25"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             End Select
                         Catch
                         End Try

@@ -49,64 +49,64 @@ Partial Public Class Documentos
                                 ' it, the third month is index 3. Converting SelectedIndex to a
                                 ' string and back gives the same integer, which is -1 when no item
                                 ' is selected.
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "2"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "3"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "4"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "5"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "6"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "7"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "8"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "9"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "10"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "11"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "12"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "13"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "15"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "19"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "20"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "23"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "33"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "34"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
 
                             ' Codes 14, 16, 17, 18, 21, 22, 24 and 25 use the _FOR variant of each
                             ' query. The other listed codes use the plain variant. This split is
                             ' the same in every filtered branch of every status.
                             Case "14"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "16"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "17"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "18"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "21"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "22"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "24"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "25"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year filter only. The year comes from the combo text, not its index, so
@@ -185,67 +185,67 @@ Partial Public Class Documentos
                                     ' The argument order is type code, year, month index. The year
                                     ' is parsed from text and the month is the list position, as
                                     ' in the other branches.
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "2"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "3"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "4"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "5"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "6"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "7"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "8"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "9"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                                 Case "10"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "11"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "12"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "13"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "15"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "19"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                                 Case "20"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "23"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "33"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                                 Case "34"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
 
                                 ' This is the _FOR group for the year-and-month filter with
                                 ' "Normal" status.
                                 Case "14"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                                 Case "16"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "17"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "18"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "21"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "22"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "24"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "25"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                             End Select
                         Catch ex As System.Exception
@@ -262,63 +262,63 @@ Partial Public Class Documentos
                             Case "1"
                                 ' The month argument is the item position in cboMeses1, or -1 when
                                 ' nothing is selected.
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "2"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "3"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "4"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "5"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "6"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "7"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
                             Case "8"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "9"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "10"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "11"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "12"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "13"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "15"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "19"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "20"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
                             Case "23"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "33"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "34"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
 
                             Case "14"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "16"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "17"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "18"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "21"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "22"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "24"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "25"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
@@ -387,60 +387,60 @@ Partial Public Class Documentos
                                 Case "1"
                                     ' The argument order is type code, year, month index, the same
                                     ' as FillByAno_e_Mes_N.
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "2"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "3"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "4"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "5"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "6"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "7"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "8"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "9"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "10"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "11"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "12"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "13"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "15"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "19"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "20"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "23"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "33"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "34"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                                 Case "14"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "16"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "17"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "18"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "21"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "22"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "24"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "25"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                             End Select
                         Catch ex As System.Exception
@@ -460,64 +460,64 @@ Partial Public Class Documentos
                             Case "1"
                                 ' The month argument is the item position in cboMeses1, or -1 when
                                 ' nothing is selected.
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "2"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "3"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "4"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
                             Case "5"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "6"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "7"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "8"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "9"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "10"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "11"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "12"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "13"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "15"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "19"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "20"
 
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "23"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "33"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "34"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
 
                             ' The _FOR group with "Anulados", month only.
                             Case "14"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "16"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "17"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "18"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "21"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "22"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "24"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
                             Case "25"
-                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                Me.DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), cboMeses1.SelectedIndex)
 
 
                         End Select
@@ -593,63 +593,63 @@ Partial Public Class Documentos
                             Select Case lblTipoDoc.Text
                                 Case "1"
                                     ' The argument order is type code, year, month index.
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "2"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "3"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "4"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "5"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "6"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "7"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "8"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "9"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "10"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "11"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "12"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "13"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "15"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "19"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "20"
 
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "23"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "33"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "34"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
 
                                 ' The _FOR group with "Anulados", year and month.
                                 Case "14"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "16"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "17"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "18"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "21"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "22"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "24"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
                                 Case "25"
-                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), CType(cboMeses1.SelectedIndex.ToString, Integer))
+                                    Me.DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, CType(lblTipoDoc.Text, Integer), CType(cboAnos1.Text, Integer), cboMeses1.SelectedIndex)
 
                             End Select
                         Catch ex As System.Exception

@@ -34,10 +34,10 @@ Partial Public Class Documentos
                                 ' The month sent is the combo's SelectedIndex, not its text,
                                 ' so the order of the month list must match the month numbers
                                 ' the queries expect.
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), cboMeses1.SelectedIndex)
 
                             Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), cboMeses1.SelectedIndex)
 
                         End Select
 
@@ -60,10 +60,10 @@ Partial Public Class Documentos
                         Try
                             Select Case lblTipoDoc.Text
                                 Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
 
                                 Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             End Select
 
                         Catch ex As Exception
@@ -82,10 +82,10 @@ Partial Public Class Documentos
                         Select Case lblTipoDoc.Text
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
 
-                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), cboMeses1.SelectedIndex)
 
                             Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), cboMeses1.SelectedIndex)
 
                         End Select
 
@@ -103,10 +103,10 @@ Partial Public Class Documentos
                         Try
                             Select Case lblTipoDoc.Text
                                 Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
 
                                 Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
 
                             End Select
 
@@ -124,10 +124,10 @@ Partial Public Class Documentos
 
                         Select Case lblTipoDoc.Text
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), cboMeses1.SelectedIndex)
 
                             Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), cboMeses1.SelectedIndex)
 
                         End Select
 
@@ -145,10 +145,10 @@ Partial Public Class Documentos
                         Try
                             Select Case lblTipoDoc.Text
                                 Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
 
                                 Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString()))
+                                    DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, CInt(lblTipoDoc.Text), CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
 
                             End Select
                         Catch ex As Exception

@@ -56,9 +56,9 @@ Partial Public Class Documentos
                         Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
                             ' The month argument is the combo's position, not its text, so
                             ' reordering the items in cboMeses1 changes which month is queried.
-                            DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                            DOCUMENTO_CBTableAdapter.FillByMesX_N(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                         Case "14", "16", "17", "18", "21", "22", "24", "25"
-                            DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                            DOCUMENTO_CBTableAdapter.FillByMesX_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                     End Select
                 ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
 
@@ -77,9 +77,9 @@ Partial Public Class Documentos
                     Try
                         Select Case lblTipoDoc.Text
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_N_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     Catch
                     End Try
@@ -97,9 +97,9 @@ Partial Public Class Documentos
 
                     Select Case lblTipoDoc.Text
                         Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                            DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                            DOCUMENTO_CBTableAdapter.FillByMesX(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                         Case "14", "16", "17", "18", "21", "22", "24", "25"
-                            DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                            DOCUMENTO_CBTableAdapter.FillByMesX_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                     End Select
                 ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
 
@@ -115,9 +115,9 @@ Partial Public Class Documentos
                     Try
                         Select Case lblTipoDoc.Text
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     Catch
                     End Try
@@ -134,9 +134,9 @@ Partial Public Class Documentos
 
                     Select Case lblTipoDoc.Text
                         Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                            DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                            DOCUMENTO_CBTableAdapter.FillByMesX_A(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                         Case "14", "16", "17", "18", "21", "22", "24", "25"
-                            DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboMeses1.SelectedIndex.ToString))
+                            DOCUMENTO_CBTableAdapter.FillByMesX_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, cboMeses1.SelectedIndex)
                     End Select
                 ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
 
@@ -152,9 +152,9 @@ Partial Public Class Documentos
                     Try
                         Select Case lblTipoDoc.Text
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
-                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "21", "22", "24", "25"
-                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), CInt(cboMeses1.SelectedIndex.ToString))
+                                DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(Me.BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     Catch
                     End Try

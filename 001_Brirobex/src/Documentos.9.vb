@@ -48,11 +48,11 @@ Partial Public Class Documentos
                         ' 3 sends 3.
                         DOCUMENTO_CBTableAdapter.FillByMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                             CInt(lblTipoDoc.Text),
-                                                            CInt(cboMeses1.SelectedIndex.ToString))
+                                                            cboMeses1.SelectedIndex)
                     Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                         DOCUMENTO_CBTableAdapter.FillByMesX_FOR(BrirobexDataSet.DOCUMENTO_CB,
                                                                 CInt(lblTipoDoc.Text),
-                                                                CInt(cboMeses1.SelectedIndex.ToString))
+                                                                cboMeses1.SelectedIndex)
                 End Select
 
             ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
@@ -72,11 +72,11 @@ Partial Public Class Documentos
                     Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "23", "33", "34"
                         DOCUMENTO_CBTableAdapter.FillByAno_e_Mes(BrirobexDataSet.DOCUMENTO_CB,
                                                                  CInt(lblTipoDoc.Text), CInt(cboAnos1.Text),
-                                                                 CInt(cboMeses1.SelectedIndex.ToString))
+                                                                 cboMeses1.SelectedIndex)
                     Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                         DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB,
                                                                      CInt(lblTipoDoc.Text), CInt(cboAnos1.Text),
-                                                                     CInt(cboMeses1.SelectedIndex.ToString))
+                                                                     cboMeses1.SelectedIndex)
                 End Select
             End If
         Else
@@ -109,11 +109,11 @@ Partial Public Class Documentos
                                 ' "%12%".
                                 DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                                             "%" & txtPesquisa.Text & "%", TpDoc,
-                                                                            CInt(cboMeses1.SelectedIndex.ToString))
+                                                                            cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                                 DOCUMENTO_CBTableAdapter.PesquisaCodDocMesX_For(BrirobexDataSet.DOCUMENTO_CB,
                                                                                 "%" & txtPesquisa.Text & "%", TpDoc,
-                                                                                CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                cboMeses1.SelectedIndex)
                         End Select
 
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
@@ -134,12 +134,12 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                                                "%" & txtPesquisa.Text & "%", TpDoc,
                                                                                CInt(cboAnos1.Text),
-                                                                               CInt(cboMeses1.SelectedIndex.ToString))
+                                                                               cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                                 DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB,
                                                                                    "%" & txtPesquisa.Text & "%", TpDoc,
                                                                                    CInt(cboAnos1.Text),
-                                                                                   CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                   cboMeses1.SelectedIndex)
                         End Select
                     End If
                 Catch
@@ -158,11 +158,11 @@ Partial Public Class Documentos
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "23", "33", "34"
                                 DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                                                 "%" & txtPesquisa.Text & "%", TpDoc,
-                                                                                CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                                 DOCUMENTO_CBTableAdapter.PesquisaCodClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB,
                                                                                     "%" & txtPesquisa.Text & "%", TpDoc,
-                                                                                    CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                    cboMeses1.SelectedIndex)
 
                         End Select
 
@@ -184,12 +184,12 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                                                    "%" & txtPesquisa.Text & "%", TpDoc,
                                                                                    CInt(cboAnos1.Text),
-                                                                                   CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                   cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                                 DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB,
                                                                                        "%" & txtPesquisa.Text & "%", TpDoc,
                                                                                        CInt(cboAnos1.Text),
-                                                                                       CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                       cboMeses1.SelectedIndex)
                         End Select
                     End If
                 Catch
@@ -211,11 +211,11 @@ Partial Public Class Documentos
                             Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "23", "33", "34"
                                 DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                                                  "%" & txtPesquisa.Text & "%", TpDoc,
-                                                                                 CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                 cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                                 DOCUMENTO_CBTableAdapter.PesquisaNomeClienteMesX_FOR(BrirobexDataSet.DOCUMENTO_CB,
                                                                                      "%" & txtPesquisa.Text & "%", TpDoc,
-                                                                                     CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                     cboMeses1.SelectedIndex)
                         End Select
 
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
@@ -236,12 +236,12 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB,
                                                                                     "%" & txtPesquisa.Text & "%", TpDoc,
                                                                                     CInt(cboAnos1.Text),
-                                                                                    CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                    cboMeses1.SelectedIndex)
                             Case "14", "16", "17", "18", "20", "21", "22", "24", "25"
                                 DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB,
                                                                                         "%" & txtPesquisa.Text & "%", TpDoc,
                                                                                         CInt(cboAnos1.Text),
-                                                                                        CInt(cboMeses1.SelectedIndex.ToString))
+                                                                                        cboMeses1.SelectedIndex)
                         End Select
                     End If
                 Catch
