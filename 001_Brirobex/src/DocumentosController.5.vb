@@ -131,7 +131,7 @@ Partial Public Class DocumentosController
     ''' </summary>
     Private Function FS2FTLoad(documentoCbId As Int64, ByRef documentoCb As DocumentoCbTable, ByRef documentoLnList As Dictionary(Of String, DocumentoLnTable), ByRef documentoWorkCb As DocumentoWorkCbTable, ByRef code As String, ByRef codeNumber As Integer) As Boolean
 
-        Dim newType As DocumentoCbTable.TipoDocumento = CType(Nothing, DocumentoCbTable.TipoDocumento)
+        Dim newType As DocumentoCbTable.TipoDocumento = Nothing
 
         ' read document
 

@@ -166,8 +166,8 @@ Partial Public Class FrmSellerCommissions
         Dim statementText As String = String.Empty
         Dim statementParams As New Dictionary(Of SqlClient.SqlParameter, Object)()
         Dim success As Boolean = False
-        Dim resultObject As Object = CType(Nothing, Object)
-        Dim resultTable As DataTable = CType(Nothing, DataTable)
+        Dim resultObject As Object = Nothing
+        Dim resultTable As DataTable = Nothing
 
         'Validate Seller Selection...
         If Not IsNumeric(CmbSeller.SelectedValue) Then
