@@ -292,10 +292,10 @@ Partial Public Class Documentos
 
                     ' WriteValue pushes each picker's value into the row explicitly, whatever
                     ' update mode the binding uses.
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -376,9 +376,9 @@ Partial Public Class Documentos
                     ' converted back to a date on assignment.
                     Data_EntregaDateTimePicker.Value = Data_EntregaDateTimePicker.Value.ToString.Replace("00:00:00", IaisString)
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -444,10 +444,10 @@ Partial Public Class Documentos
                     ' Only types 3, 4, 5, 6 and 12 do this.
                     Data_EntregaDateTimePicker.Value = Data_EntregaDateTimePicker.Value.ToString.Replace("00:00:00", IaisString)
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -513,10 +513,10 @@ Partial Public Class Documentos
 
                     Data_EntregaDateTimePicker.Value = Data_EntregaDateTimePicker.Value.ToString.Replace("00:00:00", IaisString)
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
@@ -577,10 +577,10 @@ Partial Public Class Documentos
 
                     Data_EntregaDateTimePicker.Value = Data_EntregaDateTimePicker.Value.ToString.Replace("00:00:00", IaisString)
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -641,10 +641,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -704,10 +704,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -766,10 +766,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -828,10 +828,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -892,10 +892,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
@@ -960,10 +960,10 @@ Partial Public Class Documentos
 
                     Data_EntregaDateTimePicker.Value = Data_EntregaDateTimePicker.Value.ToString.Replace("00:00:00", IaisString)
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1022,10 +1022,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
@@ -1085,10 +1085,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1149,10 +1149,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1214,10 +1214,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1277,10 +1277,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1341,10 +1341,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
@@ -1402,10 +1402,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1461,10 +1461,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1519,10 +1519,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1579,10 +1579,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1640,10 +1640,10 @@ Partial Public Class Documentos
 
                     Me.Validate()
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1700,10 +1700,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
@@ -1763,10 +1763,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1830,10 +1830,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
 
@@ -1891,10 +1891,10 @@ Partial Public Class Documentos
                     Me.Validate()
 
 
-                    CType(Me.Data_PedidoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_EntregaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.DataEmissaoDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
-                    CType(Me.Data_CargaDateTimePicker.DataBindings.Item(0), Binding).WriteValue()
+                    Me.Data_PedidoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_EntregaDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.DataEmissaoDateTimePicker.DataBindings.Item(0).WriteValue()
+                    Me.Data_CargaDateTimePicker.DataBindings.Item(0).WriteValue()
 
 
                     Me.DOCUMENTO_CBBindingSource.EndEdit()
