@@ -73,7 +73,7 @@ Partial Public Class Documentos
                             ' than OK then cancels the same way as a No. The same pattern repeats
                             ' in each branch below.
                             If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                If CType(New CreditPass("LimiteCredito", "Digite o código de segurança :"), Form).ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                                If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> Windows.Forms.DialogResult.OK Then
                                     ToolStripButton3.PerformClick()
                                     Exit Sub
                                 End If
@@ -105,7 +105,7 @@ Partial Public Class Documentos
                                 Exit Sub
                             Else
                                 If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                    If CType(New CreditPass("LimiteCredito", "Digite o código de segurança :"), Form).ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                                    If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> Windows.Forms.DialogResult.OK Then
                                         ToolStripButton3.PerformClick()
                                         Exit Sub
                                     End If
@@ -127,7 +127,7 @@ Partial Public Class Documentos
                                     Exit Sub
                                 Else
                                     If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                        If CType(New CreditPass("LimiteCredito", "Digite o código de segurança :"), Form).ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                                        If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> Windows.Forms.DialogResult.OK Then
                                             ToolStripButton3.PerformClick()
                                             Exit Sub
                                         End If
@@ -143,7 +143,7 @@ Partial Public Class Documentos
                                         Exit Sub
                                     Else
                                         If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                            If CType(New CreditPass("LimiteCredito", "Digite o código de segurança :"), Form).ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                                            If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> Windows.Forms.DialogResult.OK Then
                                                 ToolStripButton3.PerformClick()
                                                 Exit Sub
                                             End If
@@ -160,7 +160,7 @@ Partial Public Class Documentos
                                         Exit Sub
                                     Else
                                         If GetOptionPWD("LimiteCredito") <> SimpleCrypt("NADA") Then
-                                            If CType(New CreditPass("LimiteCredito", "Digite o código de segurança :"), Form).ShowDialog() <> Windows.Forms.DialogResult.OK Then
+                                            If New CreditPass("LimiteCredito", "Digite o código de segurança :").ShowDialog() <> Windows.Forms.DialogResult.OK Then
                                                 Me.ToolStripButton3.PerformClick()
                                                 Exit Sub
                                             End If
