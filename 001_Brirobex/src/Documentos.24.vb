@@ -238,7 +238,7 @@ Partial Public Class Documentos
         Dim SecCode As String = String.Empty
         Dim Desb As New Desbloqueia
         If Desb.ShowDialog = Windows.Forms.DialogResult.OK Then
-            SecCode = Desb.TextBox1.Text.ToString
+            SecCode = Desb.TextBox1.Text
         Else
             SecCode = String.Empty
             Exit Sub
@@ -349,7 +349,7 @@ Partial Public Class Documentos
                 Desb.Text = "Bloquear exportações"
         End Select
         If Desb.ShowDialog = Windows.Forms.DialogResult.OK Then
-            SecCode = Desb.TextBox1.Text.ToString
+            SecCode = Desb.TextBox1.Text
         Else
             SecCode = String.Empty
             Exit Sub

@@ -237,7 +237,7 @@ Partial Public Class Documentos
         Dim Flag = String.Empty
         Dim objform As New Desbloqueia
         If objform.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Flag = objform.TextBox1.Text.ToString
+            Flag = objform.TextBox1.Text
         Else
             Flag = String.Empty
             Exit Sub
@@ -262,7 +262,7 @@ Partial Public Class Documentos
         Dim Flag = String.Empty
         Dim objform As New Desbloqueia
         If objform.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Flag = objform.TextBox1.Text.ToString
+            Flag = objform.TextBox1.Text
         Else
             Flag = String.Empty
             Exit Sub

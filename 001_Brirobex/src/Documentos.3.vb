@@ -213,7 +213,7 @@ Partial Public Class Documentos
         ElseIf NIFTextBox.Text.Length = 0 Then
             MessageBox.Show("Tem de preencher o NIF do cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
-        ElseIf String.Compare(PaísTextBox.Text.ToString.Trim, "Portugal", True) = 0 Then
+        ElseIf String.Compare(PaísTextBox.Text.Trim, "Portugal", True) = 0 Then
             ' Only Portuguese customers have the NIF length checked, and the country match ignores
             ' case and outer spaces. Val drops spaces and leading zeros, so "123 456 789" passes
             ' as nine digits while "012345678" becomes eight digits and is rejected.

@@ -346,7 +346,7 @@ Partial Public Class Documentos
 
         ' Only Portuguese NIFs go through VerificaNIF, always with country code "PT". Any other
         ' country just gets the default colour.
-        If String.Compare(PaísTextBox.Text.ToString.Trim, "Portugal", True) <> 0 Then
+        If String.Compare(PaísTextBox.Text.Trim, "Portugal", True) <> 0 Then
 
             ' Set default back
             NIFTextBox.BackColor = SystemColors.Window
