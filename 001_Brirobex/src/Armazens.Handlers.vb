@@ -4,7 +4,7 @@ Partial Public Class Armazens
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
         Dim Report As New FastReport.Report
         Try
-            Report.Load(My.Settings.Reports.ToString & "\Listagem_Armazens.frx")
+            Report.Load(My.Settings.Reports & "\Listagem_Armazens.frx")
             For i As Integer = 0 To Report.Dictionary.Connections.Count - 1
                 Report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
             Next

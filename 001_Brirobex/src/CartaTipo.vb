@@ -42,7 +42,7 @@ Public Class CartaTipo
         End If
         Dim report As New FastReport.Report
         Try
-            report.Load(My.Settings.Reports.ToString & "\" & Relatorio & ".frx")
+            report.Load(My.Settings.Reports & "\" & Relatorio & ".frx")
             For i As Integer = 0 To report.Dictionary.Connections.Count - 1
                 report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
             Next

@@ -311,7 +311,7 @@ Partial Public Class Clientes
         End Select
 
         Try
-            Relatorio.Load(My.Settings.Reports.ToString + "\ListagemClientes.frx")
+            Relatorio.Load(My.Settings.Reports + "\ListagemClientes.frx")
             For i As Integer = 0 To Relatorio.Dictionary.Connections.Count - 1
                 ' Every connection in the report file is pointed at the application's own
                 ' database, so the report reads the same data as the form.
@@ -393,7 +393,7 @@ Partial Public Class Clientes
         End If
 
         Try
-            Relatorio.Load(My.Settings.Reports.ToString + "\ListagemClientes.frx")
+            Relatorio.Load(My.Settings.Reports + "\ListagemClientes.frx")
             For i = 0 To Relatorio.Dictionary.Connections.Count - 1
                 Relatorio.Dictionary.Connections.Item(i).ConnectionString = My.Settings.BrirobexConnectionString
             Next
@@ -542,7 +542,7 @@ Partial Public Class Clientes
 
         Try
             ' Carregar o relatório
-            Relatorio.Load(My.Settings.Reports.ToString + "\Etiqueta_Clientes.frx")
+            Relatorio.Load(My.Settings.Reports + "\Etiqueta_Clientes.frx")
 
             For i = 0 To Relatorio.Dictionary.Connections.Count - 1
                 Relatorio.Dictionary.Connections.Item(i).ConnectionString = My.Settings.BrirobexConnectionString

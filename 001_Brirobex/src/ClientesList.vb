@@ -91,7 +91,7 @@ Partial Public Class Clientes
         Try
             ' Any failure while loading or rebinding is reported as a missing report file, and
             ' nothing is shown.
-            Report.Load(My.Settings.Reports.ToString & "\CVenda_Clientes.frx")
+            Report.Load(My.Settings.Reports & "\CVenda_Clientes.frx")
 
             For i As Integer = 0 To Report.Dictionary.Connections.Count - 1
                 ' Every connection in the .frx is pointed at the application's configured
@@ -348,7 +348,7 @@ Partial Public Class Clientes
         End If
 
         Try
-            report.Load(My.Settings.Reports.ToString & "\ListagemClientesTabela.frx")
+            report.Load(My.Settings.Reports & "\ListagemClientesTabela.frx")
 
             For j As Integer = 0 To report.Dictionary.Connections.Count - 1
                 report.Dictionary.Connections(j).ConnectionString = My.Settings.BrirobexConnectionString

@@ -139,7 +139,7 @@ Partial Public Class Configuracoes
             ' The path is rebuilt from the Reports setting plus the item text, so list items must
             ' hold the bare file name. With nothing selected, Item(0) throws and the same
             ' not-found message is shown.
-            _report.Load(My.Settings.Reports.ToString & "\" & ListView1.SelectedItems.Item(0).Text.ToString)
+            _report.Load(My.Settings.Reports & "\" & ListView1.SelectedItems.Item(0).Text.ToString)
             ' Every connection in the template is pointed at this installation's database,
             ' whatever connection string the file was saved with.
             For I As Integer = 0 To _report.Dictionary.Connections.Count - 1 Step 1
@@ -163,7 +163,7 @@ Partial Public Class Configuracoes
             Try
                 Dim info As String
                 Dim fileName As String
-                For Each fileName In Directory.GetFiles(My.Settings.Reports.ToString & "\")
+                For Each fileName In Directory.GetFiles(My.Settings.Reports & "\")
                     info = File.GetLastWriteTime(fileName).ToString
                     ' The item text is the name after the last backslash, e.g. "C:\Rel\A.frx"
                     ' shows as "A.frx". The double-click handler depends on this.

@@ -293,7 +293,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
                 ' Any failure here, including a bad Reports path or an unreadable file, is
                 ' reported as a missing file and ends the print with nothing shown.
-                report.Load(My.Settings.Reports.ToString & "\" & "Controlo_Debitos_Clientes.frx")
+                report.Load(My.Settings.Reports & "\" & "Controlo_Debitos_Clientes.frx")
                 ' Every connection stored in the .frx is pointed at the application's connection
                 ' string, so the report reads the database this screen uses, not the one saved in
                 ' the layout.
@@ -307,7 +307,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
         Else
             Try
-                report.Load(My.Settings.Reports.ToString & "\" & "Controlo_Debitos_Clientes_SP.frx")
+                report.Load(My.Settings.Reports & "\" & "Controlo_Debitos_Clientes_SP.frx")
                 For a = 0 To report.Dictionary.Connections.Count - 1
                     report.Dictionary.Connections(a).ConnectionString = My.Settings.BrirobexConnectionString
                 Next a

@@ -32,7 +32,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
         Try
             ' Any exception while loading the file or rewriting its connections lands in the
             ' Catch, which reports it as a missing report file.
-            report.Load(My.Settings.Reports.ToString & "\Controlo_Debitos_Clientes_C3.frx")
+            report.Load(My.Settings.Reports & "\Controlo_Debitos_Clientes_C3.frx")
             ' Every connection stored in the .frx is pointed at the application's configured
             ' database, so the report reads the same data as the screen.
             For i As Integer = 0 To report.Dictionary.Connections.Count - 1

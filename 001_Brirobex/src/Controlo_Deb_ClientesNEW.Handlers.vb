@@ -37,7 +37,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
             Exit Sub
         End If
         Try
-            report.Load(My.Settings.Reports.ToString & "\" & relatorio)
+            report.Load(My.Settings.Reports & "\" & relatorio)
             For i As Integer = 0 To report.Dictionary.Connections.Count - 1
                 report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
             Next

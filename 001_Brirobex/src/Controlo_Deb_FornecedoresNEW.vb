@@ -621,7 +621,7 @@ Public Class Controlo_Deb_FornecedoresNEW
 
         If BrirobexComponents.MessageBox.Show("Deseja imprimir o mapa detalhado?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             Try
-                report.Load(My.Settings.Reports.ToString & "\" & "Controlo_Debitos_Fornecedores.frx")
+                report.Load(My.Settings.Reports & "\" & "Controlo_Debitos_Fornecedores.frx")
                 For i As Integer = 0 To report.Dictionary.Connections.Count - 1
                     report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
                 Next
@@ -631,7 +631,7 @@ Public Class Controlo_Deb_FornecedoresNEW
             End Try
         Else
             Try
-                report.Load(My.Settings.Reports.ToString & "\" & "Controlo_Debitos_Fornecedores_SP.frx")
+                report.Load(My.Settings.Reports & "\" & "Controlo_Debitos_Fornecedores_SP.frx")
                 For i As Integer = 0 To report.Dictionary.Connections.Count - 1
                     report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
                 Next
@@ -713,7 +713,7 @@ Public Class Controlo_Deb_FornecedoresNEW
 
         If BrirobexComponents.MessageBox.Show("Deseja imprimir o mapa detalhado?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             Try
-                report.Load(My.Settings.Reports.ToString & "\" & "Controlo_Debitos_Fornecedores.frx")
+                report.Load(My.Settings.Reports & "\" & "Controlo_Debitos_Fornecedores.frx")
                 For i As Integer = 0 To report.Dictionary.Connections.Count - 1
                     report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
                 Next
@@ -723,7 +723,7 @@ Public Class Controlo_Deb_FornecedoresNEW
             End Try
         Else
             Try
-                report.Load(My.Settings.Reports.ToString & "\" & "Controlo_Debitos_Fornecedores_SP.frx")
+                report.Load(My.Settings.Reports & "\" & "Controlo_Debitos_Fornecedores_SP.frx")
                 For i As Integer = 0 To report.Dictionary.Connections.Count - 1
                     report.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString
                 Next

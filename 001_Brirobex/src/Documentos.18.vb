@@ -130,7 +130,7 @@ Partial Public Class Documentos
 
     Private Sub Vd1_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Vd1.KeyDown
         If e.KeyCode = Keys.Enter Then
-            If Vd1.Text.Trim = My.Settings.ArtigoLivre.ToString Or Vd1.Text.Trim = My.Settings.ArtigoFSE.ToString Or Vd1.Text.Trim = My.Settings.ArtigoAFT.ToString Then
+            If Vd1.Text.Trim = My.Settings.ArtigoLivre Or Vd1.Text.Trim = My.Settings.ArtigoFSE Or Vd1.Text.Trim = My.Settings.ArtigoAFT Then
                 DescricaoTextBox1.Focus()
                 DescricaoTextBox1.SelectAll()
             Else
@@ -364,7 +364,7 @@ Partial Public Class Documentos
             End Select
 #End Region
 
-            If Vd1.Text.Trim = My.Settings.ArtigoLivre.ToString Or Vd1.Text.Trim = My.Settings.ArtigoFSE.ToString Or Vd1.Text.Trim = My.Settings.ArtigoAFT.ToString Then
+            If Vd1.Text.Trim = My.Settings.ArtigoLivre Or Vd1.Text.Trim = My.Settings.ArtigoFSE Or Vd1.Text.Trim = My.Settings.ArtigoAFT Then
                 Me.DescricaoTextBox1.ReadOnly = False
             Else
                 Me.DescricaoTextBox1.ReadOnly = True

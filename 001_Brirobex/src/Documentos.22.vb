@@ -25,7 +25,7 @@ Partial Public Class Documentos
         Dim numCopias As Integer = GetNCopiasDoc(lblTipoDoc.Text)
 
         Report = New FastReport.Report
-        strNomeFile = My.Settings.Reports.ToString & "\Documento.frx"
+        strNomeFile = My.Settings.Reports & "\Documento.frx"
 
         ' These shared fields are reset on every call so values from an earlier print do not carry
         ' over.

@@ -26,7 +26,7 @@ Partial Public Class Documentos
         ' Read up front, but used only if the user confirms printing.
         Dim CopyNumber As Integer = GetNCopiasDoc(lblTipoDoc.Text)
         Report = New FastReport.Report
-        countnum = My.Settings.Reports.ToString & "\Documento.frx"
+        countnum = My.Settings.Reports & "\Documento.frx"
         ' These form-level fields are reset on each run. Nothing below reads them.
         NotPrinted = ""
         CodOrdem = ""

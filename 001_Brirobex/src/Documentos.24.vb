@@ -24,7 +24,7 @@ Partial Public Class Documentos
 
         Dim report1 As New FastReport.Report
 
-        pForm = My.Settings.Reports.ToString + "\Proforma_B.frx"
+        pForm = My.Settings.Reports + "\Proforma_B.frx"
 
         ' Form-level print state is cleared so nothing from an earlier run carries into this one.
         NotPrinted = ""
@@ -101,7 +101,7 @@ Partial Public Class Documentos
 
         Dim report1 As New FastReport.Report
 
-        pForm = My.Settings.Reports.ToString + "\Proforma_B_SL.frx"
+        pForm = My.Settings.Reports + "\Proforma_B_SL.frx"
 
         NotPrinted = ""
         CodOrdem = ""
@@ -495,7 +495,7 @@ Partial Public Class Documentos
 
         'Carrega o Report
         Try
-            Report.Load(My.Settings.Reports.ToString + "\Etiqueta_Produtos.frx")
+            Report.Load(My.Settings.Reports + "\Etiqueta_Produtos.frx")
             'Connection Strings Dinamicas (Ver Nota no Inicio do Modulo)
             For d As Integer = 0 To Report.Dictionary.Connections.Count - 1
                 Report.Dictionary.Connections(d).ConnectionString = My.Settings.BrirobexConnectionString

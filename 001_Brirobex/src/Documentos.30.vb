@@ -16,7 +16,7 @@ Partial Public Class Documentos
 
         Dim lista As Object = New FastReport.Report
 
-        Dim Reportstr As String = My.Settings.Reports.ToString() + "\Documento.frx"
+        Dim Reportstr As String = My.Settings.Reports + "\Documento.frx"
 
         strSQL = "SELECT" & vbCrLf
         strSQL += "    dcb.Codigo_Auto" & vbCrLf

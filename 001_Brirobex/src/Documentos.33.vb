@@ -363,7 +363,7 @@ Partial Public Class Documentos
         Dim DigitosHash As String = Get_Digitos_Hash(CodDocumento)
 
         'Abre Formulário em Reporte selecionado
-        Reporte = My.Settings.Reports.ToString + "\" + "Documento.frx"
+        Reporte = My.Settings.Reports + "\" + "Documento.frx"
 
         Try
             FReport.Load(Reporte)

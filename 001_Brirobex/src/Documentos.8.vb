@@ -41,7 +41,7 @@ Partial Public Class Documentos
         ' type.
         Dim copies As Integer = GetNCopiasDoc(lblTipoDoc.Text)
 
-        RepXLS = My.Settings.Reports.ToString + "\Documento.frx"
+        RepXLS = My.Settings.Reports + "\Documento.frx"
 
         ' The print state fields are reset so that values from a previous call do not carry over.
         NotPrinted = ""

@@ -542,7 +542,7 @@ Partial Public Class Documentos
                  "FROM dbo.DOCUMENTO_LN INNER JOIN dbo.PRODUTOS ON dbo.DOCUMENTO_LN.Cod_Prod = dbo.PRODUTOS.Codigo WHERE dbo.DOCUMENTO_LN.CODIGO_AUTO IN (" & String.Join(",", sCodLinhas) & ") ORDER BY dbo.DOCUMENTO_LN.Linha"
         Dim Rpt As New FastReport.Report
         Try
-            Rpt.Load(My.Settings.Reports.ToString + "\" + Ficheiro)
+            Rpt.Load(My.Settings.Reports + "\" + Ficheiro)
             For d As Integer = 0 To Rpt.Dictionary.Connections.Count - 1
                 Rpt.Dictionary.Connections(d).ConnectionString = My.Settings.BrirobexConnectionString
             Next

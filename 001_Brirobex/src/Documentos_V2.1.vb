@@ -90,7 +90,7 @@ Partial Public Class Documentos
             Try
                 ' Any exception while loading or while setting the connections is shown as a
                 ' missing report file.
-                Report.Load(My.Settings.Reports.ToString & "\StockOrcamentoMargem.frx")
+                Report.Load(My.Settings.Reports & "\StockOrcamentoMargem.frx")
 
                 ' Define Conneção por defeito
                 For i As Integer = 0 To Report.Dictionary.Connections.Count - 1
@@ -129,7 +129,7 @@ Partial Public Class Documentos
             ' define qual o report a fazer
             Report = New FastReport.Report
             Try
-                Report.Load(My.Settings.Reports.ToString & "\ListaDocumentos.frx")
+                Report.Load(My.Settings.Reports & "\ListaDocumentos.frx")
 
                 ' Define Conneção por defeito
                 For i As Integer = 0 To Report.Dictionary.Connections.Count - 1

@@ -119,7 +119,7 @@ Public Class EntradaStocks
 
         Dim report1 As New FastReport.Report()
         Try
-            report1.Load(My.Settings.Reports.ToString + "\Entrada_Stocks.frx")
+            report1.Load(My.Settings.Reports + "\Entrada_Stocks.frx")
             ' Every connection saved in the .frx is pointed at the application's database.
             For i As Integer = 0 To report1.Dictionary.Connections.Count - 1
                 report1.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString

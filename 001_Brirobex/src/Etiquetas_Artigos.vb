@@ -182,7 +182,7 @@ Public Class Etiquetas_Artigos
 
         Try
 
-            _report.Load(My.Settings.Reports.ToString + "\Etiqueta_Produtos_QR.frx")
+            _report.Load(My.Settings.Reports + "\Etiqueta_Produtos_QR.frx")
 
             For f As Integer = 0 To _report.Dictionary.Connections.Count - 1
                 ' Every connection in the report is pointed at the application's connection
@@ -255,7 +255,7 @@ Public Class Etiquetas_Artigos
 
         Try
 
-            _report.Load(My.Settings.Reports.ToString + "\Etiqueta_Produtos.frx")
+            _report.Load(My.Settings.Reports + "\Etiqueta_Produtos.frx")
 
             For f As Integer = 0 To _report.Dictionary.Connections.Count - 1
                 _report.Dictionary.Connections(f).ConnectionString = My.Settings.BrirobexConnectionString

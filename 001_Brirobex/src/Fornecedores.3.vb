@@ -552,7 +552,7 @@ Partial Public Class Fornecedores
         End Select
 
         Try
-            report.Load(My.Settings.Reports.ToString & "\ListagemFornecedores.frx")
+            report.Load(My.Settings.Reports & "\ListagemFornecedores.frx")
             ' Every connection stored in the report file is redirected to the application's
             ' database.
             For kk As Integer = 0 To report.Dictionary.Connections.Count - 1

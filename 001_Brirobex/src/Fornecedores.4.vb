@@ -81,7 +81,7 @@ Partial Public Class Fornecedores
         Try
             ' A failure loading the file or rewriting its connections shows the same "not found"
             ' message and ends the handler.
-            Reporte.Load(My.Settings.Reports.ToString & "\ListagemFornecedores.frx")
+            Reporte.Load(My.Settings.Reports & "\ListagemFornecedores.frx")
 
             ' The connection strings stored in the .frx are replaced so the report queries the
             ' database the program is using.
@@ -286,7 +286,7 @@ Partial Public Class Fornecedores
 
         'Carrega o ficheiro do report
         Try
-            Reporte.Load(My.Settings.Reports.ToString & "\Etiqueta_Fornecedores.frx")
+            Reporte.Load(My.Settings.Reports & "\Etiqueta_Fornecedores.frx")
 
             For i As Integer = 0 To Reporte.Dictionary.Connections.Count - 1
                 Reporte.Dictionary.Connections(i).ConnectionString = My.Settings.BrirobexConnectionString

@@ -853,7 +853,7 @@ Public Class FrmImpairments
         Dim report As FastReport.Report = New FastReport.Report()
 
         Try
-            report.Load(My.Settings.Reports.ToString & "\" & reportName & ".frx")
+            report.Load(My.Settings.Reports & "\" & reportName & ".frx")
             ' Every connection stored in the report is pointed at the application's database, so
             ' the report file's own connection string does not matter.
             For connectionIndex As Integer = 0 To report.Dictionary.Connections.Count - 1
