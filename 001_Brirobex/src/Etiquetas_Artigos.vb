@@ -113,7 +113,7 @@ Public Class Etiquetas_Artigos
 
         Catch ex As Exception
             ' The error is only reported; the caller carries on and fills the grid anyway.
-            MsgBox(" Erro ao inicializar quantidades de etiquetas!", MsgBoxStyle.Critical + MsgBoxStyle.Information + MsgBoxStyle.Question, Application.ProductName.ToString)
+            MsgBox(" Erro ao inicializar quantidades de etiquetas!", MsgBoxStyle.Critical + MsgBoxStyle.Information + MsgBoxStyle.Question, Application.ProductName)
 
         Finally
             conn.Close()
@@ -193,7 +193,7 @@ Public Class Etiquetas_Artigos
 
 
         Catch
-            MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName.ToString, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Exit Sub
 
@@ -264,7 +264,7 @@ Public Class Etiquetas_Artigos
 
 
         Catch
-            MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName.ToString, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Exit Sub
 
