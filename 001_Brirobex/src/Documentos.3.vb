@@ -603,12 +603,12 @@ Partial Public Class Documentos
 
             Nome_ClienteTextBox.Text = txtNomeCliente.Text
 
-            Dim strNum As Integer = 0
-            ' strNum comes back holding the numeric part of the new code, which goes to INTNUMERO
+            Dim codeNumber As Integer = 0
+            ' codeNumber comes back holding the numeric part of the new code, which goes to INTNUMERO
             ' below. The same code string is kept in CodDocFinalTemp_Codigo_Auto and
             ' CodigoTextBox2.
-            strNextCode = DocumentoCbTable.GetTempNextCode2(_modelContext, CInt(lblTipoDoc.Text), True, strNum)
-            NextRef = CStr(strNum)
+            strNextCode = DocumentoCbTable.GetTempNextCode2(_modelContext, CInt(lblTipoDoc.Text), True, codeNumber)
+            NextRef = CStr(codeNumber)
             CodDocFinalTemp_Codigo_Auto = strNextCode
             CodigoTextBox2.Text = strNextCode
             docCode = GetAbrevDocumento(lblTipoDoc.Text)
