@@ -542,7 +542,7 @@ Partial Public Class Fornecedores
     Private Function HasDocuments() As Boolean
         Dim blnHasDocuments As Boolean
         Dim myConn As SqlClient.SqlConnection = Nothing
-        Dim blnCheckClientDocumentsOk As Integer = -1
+        Dim documentCount As Integer = -1
         Dim connectionString As String = My.Settings.BrirobexConnectionString
 
         Dim strCustomerCode As String = Codigo_ManualTextBox.Text.Trim()
@@ -568,7 +568,7 @@ Partial Public Class Fornecedores
 
             myConn.Open()
 
-            blnCheckClientDocumentsOk = CInt(myComm.ExecuteScalar)
+            documentCount = CInt(myComm.ExecuteScalar)
 
 
         Catch ex As Exception
@@ -581,7 +581,7 @@ Partial Public Class Fornecedores
 
         ' The count starts at -1 and stays there when the query fails, so a failed check returns
         ' True. The fiscal fields are then locked as if documents existed.
-        If blnCheckClientDocumentsOk = 0 Then
+        If documentCount = 0 Then
             blnHasDocuments = False
         Else
             blnHasDocuments = True
