@@ -109,7 +109,7 @@ Public Class Controlo_Linhas
                     ' The header text is the code, a tab, the emission date and the client name.
                     ' The first 10 characters give the date alone only with a 10-character short
                     ' date format such as dd/MM/yyyy.
-                    row = New DevComponents.AdvTree.Node(customerRow("Codigo").ToString() + Chr(9) + "          " + customerRow("DataEmissao").ToString().Substring(0, 10).ToString() + "          " + customerRow("Nome_Cliente").ToString(), Normal)
+                    row = New DevComponents.AdvTree.Node(customerRow("Codigo").ToString() + Chr(9) + "          " + customerRow("DataEmissao").ToString().Substring(0, 10) + "          " + customerRow("Nome_Cliente").ToString(), Normal)
                     Me.AdvTree1.Nodes.Add(row)
                     Dim TotalLinhas As Integer = 0
                     Dim TotalLinhasConTransporte As Integer = 0
@@ -308,7 +308,7 @@ Public Class Controlo_Linhas
                 Dim customerRow As DataRow
                 For Each customerRow In customersAndOrders.Tables("DOCUMENTO_CB").Rows
                     Dim row As DevComponents.AdvTree.Node
-                    row = New DevComponents.AdvTree.Node(customerRow("Codigo").ToString() + Chr(9) + "          " + customerRow("DataEmissao").ToString().Substring(0, 10).ToString() + "          " + customerRow("Nome_Cliente").ToString(), Normal)
+                    row = New DevComponents.AdvTree.Node(customerRow("Codigo").ToString() + Chr(9) + "          " + customerRow("DataEmissao").ToString().Substring(0, 10) + "          " + customerRow("Nome_Cliente").ToString(), Normal)
                     Me.AdvTree1.Nodes.Add(row)
                     Dim TotalLinhas As Integer = 0
                     Dim TotalLinhasConTransporte As Integer = 0
@@ -457,7 +457,7 @@ Public Class Controlo_Linhas
                 Dim customerRow As DataRow
                 For Each customerRow In customersAndOrders.Tables("DOCUMENTO_CB").Rows
                     Dim row As DevComponents.AdvTree.Node
-                    row = New DevComponents.AdvTree.Node(customerRow("Codigo").ToString() + Chr(9) + "          " + customerRow("DataEmissao").ToString().Substring(0, 10).ToString() + "          " + customerRow("Nome_Cliente").ToString(), Normal)
+                    row = New DevComponents.AdvTree.Node(customerRow("Codigo").ToString() + Chr(9) + "          " + customerRow("DataEmissao").ToString().Substring(0, 10) + "          " + customerRow("Nome_Cliente").ToString(), Normal)
                     Me.AdvTree1.Nodes.Add(row)
                     Dim TotalLinhas As Integer = 0
                     Dim TotalLinhasConTransporte As Integer = 0

@@ -27,7 +27,7 @@ Partial Public Class Documentos
             Next
             ' This drops the trailing comma so the IN list is valid SQL. With the example above,
             ' it leaves "@Cod0,@Cod1,@Cod2".
-            If Documentos_Exportar.Substring(Documentos_Exportar.Length - 1, 1).ToString = "," Then Documentos_Exportar = Documentos_Exportar.Remove(Documentos_Exportar.Length - 1, 1)
+            If Documentos_Exportar.Substring(Documentos_Exportar.Length - 1, 1) = "," Then Documentos_Exportar = Documentos_Exportar.Remove(Documentos_Exportar.Length - 1, 1)
         End If
 
         Dim datasource As String = My.Settings.BrirobexConnectionString

@@ -436,7 +436,7 @@ Partial Public Class Documentos
                     .Cells(3, 3).value = Rw1("Codigo").ToString()
                     ' Keeps the first ten characters of the date text, e.g. "dd/mm/yyyy hh:mm:ss"
                     ' becomes "dd/mm/yyyy". The text must be at least ten characters long.
-                    .Cells(4, 3).value = Rw1("DataEmissao").ToString().Substring(0, 10).ToString()
+                    .Cells(4, 3).value = Rw1("DataEmissao").ToString().Substring(0, 10)
 
                     .Cells(1, 4).value = Rw1("Nome").ToString()
                     .Cells(2, 4).value = Rw1("Morada").ToString()

@@ -189,7 +189,7 @@ Partial Public Class Documentos
                 If Hora_CargaMaskedTextBox.Text.Trim <> ":" Then
                     ' A value ending in ":" gets "00" added so CDate can parse it. For example,
                     ' "14:" becomes "14:00".
-                    If Hora_CargaMaskedTextBox.Text.Trim.Substring(Hora_CargaMaskedTextBox.Text.Trim.Length - 1, 1).ToString = ":" Then
+                    If Hora_CargaMaskedTextBox.Text.Trim.Substring(Hora_CargaMaskedTextBox.Text.Trim.Length - 1, 1) = ":" Then
                         Hora_CargaMaskedTextBox.Text = Hora_CargaMaskedTextBox.Text & "00"
                     End If
                     Dim dt_carga As DateTime = CDate(Hora_CargaMaskedTextBox.Text)
