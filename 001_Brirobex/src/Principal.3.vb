@@ -220,7 +220,7 @@ Partial Public Class Principal
         End If
 
         'Funcao para ver se Contabilidade é Infologia
-        If CStr(GetContabilidade()) = "Infologia" Then
+        If GetContabilidade() = "Infologia" Then
             ButtonX22.Enabled = True
         Else
             ButtonX22.Enabled = False

@@ -287,7 +287,7 @@ Partial Public Class Principal
         ' Setting MdiParent requires this form to be an MDI container; otherwise Windows Forms
         ' raises ArgumentException.
         newChild.MdiParent = Me
-        CType(newChild, Form).Show()
+        newChild.Show()
 
         ' return newly created form
         Return newChild

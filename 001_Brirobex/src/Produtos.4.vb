@@ -355,7 +355,7 @@ Partial Public Class Produtos
                 ' instead.
                 Dim BlnArtigoEmUso As Boolean = True
                 ' Quotes are doubled so a code containing "'" stays inside the SQL string literal.
-                If CInt(Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM Documento_Ln dln WHERE Cod_Prod = '" & Me.CodigoTextBox.Text.Trim.Replace("'", "''") & "'", "", "Erro ao verificar utilização do código nos documentos!", 1)) = 0 Then
+                If Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM Documento_Ln dln WHERE Cod_Prod = '" & Me.CodigoTextBox.Text.Trim.Replace("'", "''") & "'", "", "Erro ao verificar utilização do código nos documentos!", 1) = 0 Then
                     BlnArtigoEmUso = False
                 End If
 
@@ -398,7 +398,7 @@ Partial Public Class Produtos
                 Me.Existen_MinTextBox.ReadOnly = False
 
                 Dim BlnArtigoEmUso As Boolean = True
-                If CInt(Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM Documento_Ln dln WHERE Cod_Prod = '" & Me.CodigoTextBox.Text.Trim.Replace("'", "''") & "'", "", "Erro ao verificar utilização do código nos documentos!", 1)) = 0 Then
+                If Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM Documento_Ln dln WHERE Cod_Prod = '" & Me.CodigoTextBox.Text.Trim.Replace("'", "''") & "'", "", "Erro ao verificar utilização do código nos documentos!", 1) = 0 Then
                     BlnArtigoEmUso = False
                 End If
 
@@ -459,7 +459,7 @@ Partial Public Class Produtos
                 Me.Existen_MinTextBox.ReadOnly = False
 
                 Dim BlnArtigoEmUso As Boolean = True
-                If CInt(Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM Documento_Ln dln WHERE Cod_Prod = '" & Me.CodigoTextBox.Text.Trim.Replace("'", "''") & "'", "", "Erro ao verificar utilização do código nos documentos!", 1)) = 0 Then
+                If Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM Documento_Ln dln WHERE Cod_Prod = '" & Me.CodigoTextBox.Text.Trim.Replace("'", "''") & "'", "", "Erro ao verificar utilização do código nos documentos!", 1) = 0 Then
                     BlnArtigoEmUso = False
                 End If
 
