@@ -42,7 +42,7 @@ Partial Public Class Produtos
             Objectconnection.Open()
             SqlCommand.ExecuteScalar()
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao actualizar artigo na tabela de preços.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao actualizar artigo na tabela de preços.", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             Objectconnection.Close()
         End Try
@@ -196,7 +196,7 @@ Partial Public Class Produtos
             Objectconnection.Open()
             count = SqlCommand.ExecuteScalar()
         Catch ex As Exception
-            MsgBox("Erro ao verificar código de produto!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao verificar código de produto!", MsgBoxStyle.Exclamation, Application.ProductName)
             count = 0
         Finally
             Objectconnection.Close()

@@ -210,13 +210,13 @@ Partial Public Class Produtos
             ' and one without is a top-level category.
             If Position > 0 Then
                 Dim resultado As String
-                resultado = path.ToString
+                resultado = path
                 resultado = resultado.Remove(0, Position)
                 PRODUTOSTableAdapter.FillBySubCategoria(BrirobexDataSet.PRODUTOS, resultado)
                 SubCatSelec = resultado
             ElseIf Position = 0 Then
                 Dim resultado As String
-                resultado = path.ToString
+                resultado = path
                 PRODUTOSTableAdapter.FillByCategoriaSemSub(BrirobexDataSet.PRODUTOS, resultado)
                 CatSelec = resultado
             End If
@@ -225,7 +225,7 @@ Partial Public Class Produtos
             ' fill already done above, so the grid ends up showing only that code.
             If Position2 > 0 Then
                 Dim resultado As String
-                resultado = path.ToString
+                resultado = path
                 resultado = resultado.Remove(0, Position)
                 Position = InStr(resultado, "\")
                 resultado = resultado.Remove(0, Position)

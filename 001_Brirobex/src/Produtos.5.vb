@@ -51,7 +51,7 @@ Partial Public Class Produtos
             myConnection.Open()
             RetVal = SQLcmd.ExecuteNonQuery
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao apagar a linha.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao apagar a linha.", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             myConnection.Close()
         End Try
@@ -107,12 +107,12 @@ Partial Public Class Produtos
             SQLquery = "select count(*) from documento_ln where cod_prod = @CodProd"
 
             SQLcmd.CommandText = SQLquery
-            SQLcmd.Parameters.AddWithValue("@CodProd", CodProd.ToString)
+            SQLcmd.Parameters.AddWithValue("@CodProd", CodProd)
             SQLcmd.Connection = myConnection
             myConnection.Open()
             myResult = SQLcmd.ExecuteScalar
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao verificar se produto já foi usado nos documentos", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao verificar se produto já foi usado nos documentos", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             myConnection.Close()
         End Try
@@ -140,7 +140,7 @@ Partial Public Class Produtos
 
             SQLquery = "select count(*) from documento_ln where cod_prod = @CodProd"
             SQLcmd.CommandText = SQLquery
-            SQLcmd.Parameters.AddWithValue("@CodProd", CodProd.ToString)
+            SQLcmd.Parameters.AddWithValue("@CodProd", CodProd)
             SQLcmd.Connection = myConnection
             myConnection.Open()
 
@@ -156,7 +156,7 @@ Partial Public Class Produtos
                 ' pointing at a product that no longer exists.
                 SQLcmd.CommandText = "DELETE FROM PRODUTOS_fornecedores WHERE CodPrdAuto = @CodPrdAuto"
                 SQLcmd.Parameters.Clear()
-                SQLcmd.Parameters.AddWithValue("@CodPrdAuto", CodProd_Auto.ToString)
+                SQLcmd.Parameters.AddWithValue("@CodPrdAuto", CodProd_Auto)
                 SQLcmd.Connection = myConnection
                 RetVal2 = SQLcmd.ExecuteNonQuery
 
@@ -171,7 +171,7 @@ Partial Public Class Produtos
                 MsgBox("Este produto já foi usado na facturação, não pode ser apagado!", MsgBoxStyle.Exclamation, Application.ProductName)
             End If
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao apagar o artigo.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao apagar o artigo.", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             myConnection.Close()
         End Try
@@ -205,18 +205,18 @@ Partial Public Class Produtos
     Private Sub btnApagarArtigo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApagarArtigo.Click
         ''VERIFICAR SE PODE SER ELIMINADO
         If (Me.CodigoTextBox.Text.Trim = "LIVRE" Or Me.CodigoTextBox.Text.Trim = "FSE" Or Me.CodigoTextBox.Text.Trim = "AFT") Then
-            MsgBox("Não é permitida a remoção do Artigo em Questão!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Não é permitida a remoção do Artigo em Questão!", MsgBoxStyle.Exclamation, Application.ProductName)
             Exit Sub
         End If
 
         Dim TipoInventario As String = Le_Tipo_Inventario(Me.CodigoTextBox.Text.Trim)
         If TipoInventario.Trim = "NULL" Then
-            MsgBox("Erro ao ler Tipo de Inventário do Artigo em Questão!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao ler Tipo de Inventário do Artigo em Questão!", MsgBoxStyle.Exclamation, Application.ProductName)
             Exit Sub
         End If
         ' Type "F" marks fixed-inventory items, which can never be deleted.
         If TipoInventario.Trim = "F" Then
-            MsgBox("Não é permitida a remoção do Artigo em Questão!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Não é permitida a remoção do Artigo em Questão!", MsgBoxStyle.Exclamation, Application.ProductName)
             Exit Sub
         Else
             If MsgBox("Deseja apagar este artigo?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Application.ProductName) = MsgBoxResult.Yes Then
@@ -272,7 +272,7 @@ Partial Public Class Produtos
             myConnection.Open()
             myData = SQLcmd.ExecuteScalar
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao verificar nome do cliente!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao verificar nome do cliente!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             myConnection.Close()
         End Try
@@ -296,7 +296,7 @@ Partial Public Class Produtos
             myConnection.Open()
             myData = SQLcmd.ExecuteScalar
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao verificar nome do fornecedor!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao verificar nome do fornecedor!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             myConnection.Close()
         End Try

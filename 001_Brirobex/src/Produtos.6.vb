@@ -310,7 +310,7 @@ Partial Public Class Produtos
         'VERIFICAMOS SE ANTES DE GRAVAR O CÓDIGO INSERIDO ESTA CORRECTO
         If Verifica_Codigo_Produto(PRODUTOS_COMPOSTOSDataGridView.Rows(PRODUTOS_COMPOSTOSDataGridView.RowCount - 1).Cells(2).Value.ToString) = 0 Then
             ' NÃO EXISTE O CÓDIGO DO PRODUTO
-            MsgBox("Código de produto composto inválido!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Código de produto composto inválido!", MsgBoxStyle.Exclamation, Application.ProductName)
             PRODUTOS_COMPOSTOSBindingSource.CancelEdit()
             Me.PRODUTOS_COMPOSTOSDataGridView.ReadOnly = True
             ' Refilling from the database discards the rejected row along with any other unsaved
@@ -383,7 +383,7 @@ Partial Public Class Produtos
             Cn.Open()
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao produto composto!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao produto composto!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Application.ProductName)
         Finally
             'FECHAMOS A LIGAÇÃO
             Cn.Close()
@@ -533,7 +533,7 @@ Partial Public Class Produtos
 
         ' A quote in the name becomes a space here, as it does in the duplicate check. "A'B" is
         ' stored and compared as "A B", so the check matches what was stored.
-        Executa_Query_Sem_Retorno_Com_OK("INSERT INTO SUBCATEGORIAS (DESCRICAO,CODE_CATEGORIA) VALUES ('" & myNewSubcat.Trim.ToString.Replace("'", " ") & "'," & myCatCode & ")", "Sub-Categoria " & myNewSubcat & " criada com sucesso.", "Erro ao criar a sub-categoria!")
+        Executa_Query_Sem_Retorno_Com_OK("INSERT INTO SUBCATEGORIAS (DESCRICAO,CODE_CATEGORIA) VALUES ('" & myNewSubcat.Trim.Replace("'", " ") & "'," & myCatCode & ")", "Sub-Categoria " & myNewSubcat & " criada com sucesso.", "Erro ao criar a sub-categoria!")
         ' Every table is reloaded before Arvore runs, so it reads data that includes the new
         ' sub-category.
         Me.TIPOS_PRODUTOS_INVENTARIOTableAdapter.Fill(Me.BrirobexDataSet.TIPOS_PRODUTOS_INVENTARIO)

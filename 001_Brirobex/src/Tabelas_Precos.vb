@@ -203,14 +203,14 @@ Public Class Tabelas_Precos
                 End If
             End With
         Catch ex As Exception
-            MsgBox("Erro ao apagar tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao apagar tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             Conn.Close()
         End Try
     End Sub
 
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
-        MsgBox("Nao pode apagar a tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+        MsgBox("Nao pode apagar a tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName)
     End Sub
 
     ''' <summary>
@@ -221,7 +221,7 @@ Public Class Tabelas_Precos
     ''' </summary>
     Private Sub TreeView1_NodeMouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseClick
         Dim FullPath As String = e.Node.FullPath
-        Me.TextBox2.Text = FullPath.ToString
+        Me.TextBox2.Text = FullPath
         Dim SubStr As String
         Dim PosI As Integer 'Posição Inicial
         Dim PosF As Integer 'Posição Final
@@ -235,7 +235,7 @@ Public Class Tabelas_Precos
                 ' choose between the category and subcategory reports.
                 SubCatSelec = "NULL"
             ElseIf PosI > 0 And PosF = 0 Then
-                SubCatSelec = FullPath.ToString
+                SubCatSelec = FullPath
                 SubCatSelec = SubCatSelec.Remove(0, PosI)
                 CatSelec = "NULL"
             End If
@@ -243,7 +243,7 @@ Public Class Tabelas_Precos
             ' A product click leaves CatSelec and SubCatSelec unchanged, so the category print
             ' still uses the last category or subcategory clicked.
             If PosF > 0 Then
-                SubStr = FullPath.ToString
+                SubStr = FullPath
                 ' For a product placed directly under a category, the second removal does nothing:
                 ' the remaining text has no "\", and Remove(0, 0) changes nothing.
                 SubStr = SubStr.Remove(0, PosI)
@@ -279,11 +279,11 @@ Public Class Tabelas_Precos
     End Sub
 
     Private Sub ApagarTabelaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ApagarTabelaToolStripMenuItem.Click
-        MsgBox("Nao pode apagar a tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+        MsgBox("Nao pode apagar a tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName)
     End Sub
 
     Private Sub DuplicarTabelaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DuplicarTabelaToolStripMenuItem.Click
-        MsgBox("Nao pode duplicar a tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+        MsgBox("Nao pode duplicar a tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName)
     End Sub
 
     ''' <summary>
@@ -370,7 +370,7 @@ Public Class Tabelas_Precos
                     .CommandText = "update TBPRECOS_LN set Preco=Preco+(Preco*@Percentagem/100) where ID_CB = @ID_CB"
                     ' Val always reads a period as the decimal mark, hence the comma replacement:
                     ' "7,5" becomes 7.5.
-                    .Parameters.AddWithValue("@Percentagem", CDec(Val(m_Percent_Increase.ToString.Replace(",", "."))))
+                    .Parameters.AddWithValue("@Percentagem", CDec(Val(m_Percent_Increase.Replace(",", "."))))
                     .Parameters.AddWithValue("@ID_CB", Me.IDTextBox.Text)
                     .Connection = Conn
                 End With
@@ -380,7 +380,7 @@ Public Class Tabelas_Precos
                 cmd.ExecuteNonQuery()
                 intError = False
             Catch ex As Exception
-                MsgBox("Erro ao actualizar tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+                MsgBox("Erro ao actualizar tabela de preços!", MsgBoxStyle.Exclamation, Application.ProductName)
                 intError = True
             Finally
                 Conn.Close()
@@ -574,7 +574,7 @@ Public Class Tabelas_Precos
                 lngNewQuoteNumber = .ExecuteNonQuery
             End With
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao apagar a linha.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao apagar a linha.", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             Conn.Close()
         End Try

@@ -29,7 +29,7 @@ Partial Public Class Tree_Export_Doc
 
         ' The code is inlined as a quoted literal, so single quotes are doubled to keep a code
         ' that contains a quote inside the literal.
-        Sql = "SELECT Export_FT FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_FT FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -64,7 +64,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_OP FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_OP FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -94,7 +94,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_OPM FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_OPM FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -124,7 +124,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_OPNC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_OPNC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -154,7 +154,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_OPMT FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_OPMT FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -190,7 +190,7 @@ Partial Public Class Tree_Export_Doc
         ' total becomes 1. Example: GRM 1, OP 1, the other four 0 gives 0+0+0+1+0 = 1, so the
         ' document is exported. GRM 1 with all five at 0 gives 0, so it is not exported. GRM 0
         ' gives 0 whatever the others hold.
-        Sql = "SELECT CASE WHEN Export_GRM = 1 THEN CAST((CAST(export_enc AS INT) + CAST(export_opmt AS INT) + CAST(export_opnc AS INT) + CAST(export_op AS INT) + CAST(export_orc AS INT)) AS BIT) ELSE Export_GRM END FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT CASE WHEN Export_GRM = 1 THEN CAST((CAST(export_enc AS INT) + CAST(export_opmt AS INT) + CAST(export_opnc AS INT) + CAST(export_op AS INT) + CAST(export_orc AS INT)) AS BIT) ELSE Export_GRM END FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -220,7 +220,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_GT FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_GT FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -250,7 +250,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_DEV FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_DEV FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -280,7 +280,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_EMP FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_EMP FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -310,7 +310,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_ENC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_ENC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -340,7 +340,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_GTO FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_GTO FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -370,7 +370,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_NTD FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_NTD FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -400,7 +400,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_NTC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_NTC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -430,7 +430,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_ORC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_ORC FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"
@@ -460,7 +460,7 @@ Partial Public Class Tree_Export_Doc
         Dim FnRes As Boolean = False
         Dim nRes As Object = Nothing
 
-        Sql = "SELECT Export_VND FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.ToString().Replace("'", "''") & "'"
+        Sql = "SELECT Export_VND FROM DOCUMENTO_CB WHERE Codigo = '" & CodDocumento.Replace("'", "''") & "'"
         nRes = _modelContext.ExecuteScalar(Sql, Params, FnRes)
         If FnRes = False Then
             REM ***Erro "ExecuteScalar()"

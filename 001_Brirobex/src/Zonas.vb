@@ -353,7 +353,7 @@ Public Class Zonas
     Private Sub ComboBox1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboBox1.SelectedIndexChanged
         ' Mercado stores only the first character of the chosen item. MercadoTextBox_TextChanged
         ' maps it back to the item that starts with that character.
-        Me.MercadoTextBox.Text = Me.ComboBox1.Text.Substring(0, 1).ToString
+        Me.MercadoTextBox.Text = Me.ComboBox1.Text.Substring(0, 1)
     End Sub
 
     Private Sub MercadoTextBox_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MercadoTextBox.TextChanged
