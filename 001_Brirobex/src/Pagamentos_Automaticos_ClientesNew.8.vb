@@ -304,12 +304,12 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
         ' newest first, so two years come back as "A B " and index 0 is the latest year.
         Dim sql As String = "SELECT DISTINCT CONVERT(VARCHAR(4), YEAR(data_emissao)) + ' ' FROM " & pagamentoAutoCliCB.TableName & " ORDER BY Convert(VARCHAR(4), Year(Data_Emissao)) + ' ' DESC FOR XML PATH('')"
 
-        Dim hasError As Boolean
-        Dim years = _modelContext.ExecuteScalar(sql, Nothing, hasError)
+        Dim success As Boolean
+        Dim years = _modelContext.ExecuteScalar(sql, Nothing, success)
 
-        ' The years list is built only when hasError comes back True; on any other result the last
+        ' The years list is built only when success comes back True; on any other result the last
         ' exception is logged and Nothing is returned, which LoadData treats as a failed load.
-        If (hasError) Then
+        If (success) Then
             ' Trim removes the trailing space, so splitting "A B " yields two elements instead of
             ' a third empty one.
             Dim yearsText As String = If(IsNothing(years), "", CStr(years).Trim())
@@ -331,11 +331,11 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
 
         Dim sql As String = "SELECT Id, Nome, Activo FROM " & bancos.TableName & " ORDER BY Nome ASC"
 
-        Dim hasError As Boolean
-        Dim dataTable As DataTable = _modelContext.ExecuteReader(sql, parameters, hasError)
-        ' As in LoadAnosFilter, rows are returned only when hasError is True; otherwise Nothing is
+        Dim success As Boolean
+        Dim dataTable As DataTable = _modelContext.ExecuteReader(sql, parameters, success)
+        ' As in LoadAnosFilter, rows are returned only when success is True; otherwise Nothing is
         ' returned.
-        If (hasError) Then
+        If (success) Then
             ' A blank bank with Id 0 is placed first so the combo can show no bank selected; the
             ' cell order follows the SELECT column order Id, Nome, Activo.
             Dim row As DataRow = dataTable.NewRow()

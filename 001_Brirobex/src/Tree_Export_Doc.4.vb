@@ -379,7 +379,7 @@ Partial Public Class Tree_Export_Doc
 
                 'Inicializa variaveis SQL
                 Dim esParameters As Dictionary(Of SqlParameter, Object) = Nothing
-                Dim esTransactionFail As Boolean = False
+                Dim esSuccess As Boolean = False
                 Dim esScalar As Object = Nothing
 
                 sSQL = String.Empty
@@ -629,9 +629,9 @@ Partial Public Class Tree_Export_Doc
                 sSQL &= ",'" & EscapeSqlText(GridLinhas.Rows(a).Cells(118).Value.ToString) & "') " & "SELECT IDENT_CURRENT('DOCUMENTO_LN')" & vbNewLine
 
                 'Execute do comando SQL
-                esScalar = _modelContext.ExecuteScalar(sSQL, esParameters, esTransactionFail)
+                esScalar = _modelContext.ExecuteScalar(sSQL, esParameters, esSuccess)
 
-                If Not esTransactionFail Then
+                If Not esSuccess Then
 
                     'Se a transacção falhou
                     _modelContext.LogException(_modelContext.LastException)
