@@ -65,7 +65,7 @@ Partial Public Class Tree_Export_Doc
     Dim oSQLParameters As Dictionary(Of SqlClient.SqlParameter, Object) = Nothing
     Dim success As Boolean = False
 
-    Dim cduscb As Object = Nothing
+    Dim codigoAutoCb As Object = Nothing
     Dim numLinhas As Object = Nothing
     Dim numLinhasExp As Object = Nothing
 
@@ -73,7 +73,7 @@ Partial Public Class Tree_Export_Doc
 
       ' Each key of _dataToExport is used as a Documento_Cb.CODIGO value.
       Dim strSQL As String = "SELECT Codigo_Auto FROM Documento_Cb WHERE CODIGO = '" & EscapeSqlLiteral(key) & "'"
-      cduscb = _modelContext.ExecuteScalar(strSQL, oSQLParameters, success)
+      codigoAutoCb = _modelContext.ExecuteScalar(strSQL, oSQLParameters, success)
       If Not success Then
         _modelContext.LogException(_modelContext.LastException)
         MessageBox.Show("Erro ao marcar documento como exportado #2!",
@@ -84,7 +84,7 @@ Partial Public Class Tree_Export_Doc
       End If
 
       ' No header with that code is treated as failure rather than skipped.
-      If IsNothing(cduscb) Then
+      If IsNothing(codigoAutoCb) Then
         MessageBox.Show("Erro ao marcar documento como exportado #3!",
                         Application.ProductName,
                         MessageBoxButtons.OK,
@@ -94,7 +94,7 @@ Partial Public Class Tree_Export_Doc
 
       ' Lines point to their header through Documento_Ln.Codigo, which holds the header's
       ' Codigo_Auto, not its document code.
-      strSQL = "SELECT COUNT(*) FROM Documento_Ln WHERE Codigo = '" & cduscb.ToString() & "'"
+      strSQL = "SELECT COUNT(*) FROM Documento_Ln WHERE Codigo = '" & codigoAutoCb.ToString() & "'"
       numLinhas = _modelContext.ExecuteScalar(strSQL, oSQLParameters, success)
       If Not success Then
         _modelContext.LogException(_modelContext.LastException)
@@ -113,7 +113,7 @@ Partial Public Class Tree_Export_Doc
         Return False
       End If
 
-      strSQL = "SELECT COUNT(*) FROM Documento_Ln WHERE Codigo = '" & cduscb.ToString() & "' AND " & fieldToBeChanged & " = '1'"
+      strSQL = "SELECT COUNT(*) FROM Documento_Ln WHERE Codigo = '" & codigoAutoCb.ToString() & "' AND " & fieldToBeChanged & " = '1'"
       numLinhasExp = _modelContext.ExecuteScalar(strSQL, oSQLParameters, success)
       If Not success Then
         _modelContext.LogException(_modelContext.LastException)
@@ -136,7 +136,7 @@ Partial Public Class Tree_Export_Doc
       ' gives 0 = 0, so it is marked exported too.
       If numLinhas = numLinhasExp Then
         ' Only set once every line of the header carries the export mark.
-        strSQL = "UPDATE Documento_Cb SET " & fieldToBeChanged & " = '1' WHERE Codigo_Auto = '" & cduscb.ToString() & "'"
+        strSQL = "UPDATE Documento_Cb SET " & fieldToBeChanged & " = '1' WHERE Codigo_Auto = '" & codigoAutoCb.ToString() & "'"
         _modelContext.ExecuteNonQuery(strSQL, oSQLParameters, success)
         If Not success Then
           _modelContext.LogException(_modelContext.LastException)

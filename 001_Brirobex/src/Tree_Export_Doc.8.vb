@@ -532,7 +532,7 @@ Partial Public Class Tree_Export_Doc
             Select Case _tpDocDestino
                 Case 1, 7, 13, 14, 16, 24
                     'Get DOCUMENTO_CB STATUS based on the code
-                    Dim lideStatus As Long = CLng(_modelContext.ExecuteScalar(sqlDocStatusTemp, Params, Success))
+                    Dim docStatus As Long = CLng(_modelContext.ExecuteScalar(sqlDocStatusTemp, Params, Success))
 
                     ' A failed query ends validation with -1 before the count is used.
                     If Not Success Then
@@ -541,14 +541,14 @@ Partial Public Class Tree_Export_Doc
                         Return -1
                     End If
 
-                    If IsNothing(lideStatus) Then
+                    If IsNothing(docStatus) Then
                         BrirobexComponents.MessageBox.Show("Erro ao verificar se o documento já foi exportado - ValidateData(não encontrado)!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Return -1
                     End If
 
                     ' A match is treated as stale form data, not as a failure. The user is told to
                     ' restart the export and the function returns 0, not -1.
-                    If lideStatus > 0 Then
+                    If docStatus > 0 Then
                         BrirobexComponents.MessageBox.Show("Os dados no formulário não estão atualizados. Por favor, reinicie o processo de exportação!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         ' In a Long function, False converts to 0, the "false" result in the
                         ' header. True would convert to -1 and read as the error code.
