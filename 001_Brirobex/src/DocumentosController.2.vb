@@ -185,31 +185,31 @@ Partial Public Class DocumentosController
             'Atualiza linhas do documento
             For Each dlntb As DocumentoLnTable In documentosLnTB.Values
                 Select Case documentosCbTB.Tipo_Doc
-                    Case eDocType.eInvoice, eDocType.eRawInvoiceAnul
+                    Case eDocType.eInvoice, eDocType.eAdvanceInvoice
                         documentosCbTB.CodFT = docFinalCbId
                         dlntb.CodFT = docFinalCbId
-                    Case eDocType.eRawCreditNote
+                    Case eDocType.eDeliveryNote
                         documentosCbTB.CodGRM = docFinalCbId
                         dlntb.CodGRM = docFinalCbId
-                    Case eDocType.eRawDonationNote, eDocType.eRawDonationNoteOther
+                    Case eDocType.eTransportNote, eDocType.eSupplierTransportNote
                         documentosCbTB.CodGT = docFinalCbId
                         dlntb.CodGT = docFinalCbId
-                    Case eDocType.eRawDebitNoteOther
+                    Case eDocType.eWorksTransportNote
                         documentosCbTB.CodGTO = docFinalCbId
                         dlntb.CodGTO = docFinalCbId
                     Case eDocType.eRawInvoiceNoteDebit
                         documentosCbTB.CodNTD = docFinalCbId
                         dlntb.CodNTD = docFinalCbId
-                    Case eDocType.eRawInvoiceNoteCredit, eDocType.eRawCreditNoteOther
+                    Case eDocType.eRawInvoiceNoteCredit, eDocType.eAdvanceCreditNote
                         documentosCbTB.CodNTC = docFinalCbId
                         dlntb.CodNTC = docFinalCbId
                     Case eDocType.eEstimative
                         documentosCbTB.CodOrc = docFinalCbId
                         dlntb.CodORC = docFinalCbId
-                    Case eDocType.eSalesOrder
+                    Case eDocType.eSimplifiedInvoice
                         documentosCbTB.CodVND = docFinalCbId
                         dlntb.CodVND = docFinalCbId
-                    Case eDocType.ePickingList, eDocType.eBudgetPass
+                    Case eDocType.eCustomerReturnNote, eDocType.eSupplierReturnNote
                         documentosCbTB.CodDEV = docFinalCbId
                         dlntb.CodDEV = docFinalCbId
                 End Select
@@ -390,25 +390,25 @@ Partial Public Class DocumentosController
         Dim stockHeaderReqTB As StockHeaderTable = Nothing
         Dim encomendaReqTB As DocumentoCbTable = Nothing
         Dim nomeficheiroTB As String = Nothing
-        ' Invoices and sales orders update existing stock notes and get back a list. Credit and
-        ' advanced-sale types create one new note from creditNoteStockBodyList. iDocCode is
+        ' Invoices and simplified invoices update existing stock notes and get back a list. The
+        ' credit note types create one new note from creditNoteStockBodyList. iDocCode is
         ' cleared first.
         If documentosCbTB.Tipo_Doc = eDocType.eInvoice Or
-            documentosCbTB.Tipo_Doc = eDocType.eSalesOrder Or
+            documentosCbTB.Tipo_Doc = eDocType.eSimplifiedInvoice Or
             documentosCbTB.Tipo_Doc = eDocType.eInvoiceCredit Or
             documentosCbTB.Tipo_Doc = eDocType.eRawInvoiceNoteCredit Or
-            documentosCbTB.Tipo_Doc = eDocType.eAdvancedSaleNote Then
+            documentosCbTB.Tipo_Doc = eDocType.eStockReturnCreditNote Then
             iDocCode = Nothing
             Dim exceptionMessage As Exception = Nothing
             stockHeaderTB = New StockHeaderTable(_modelContext, Nothing, Nothing)
             stockHeaderTB.Init()
 
             If documentosCbTB.Tipo_Doc = eDocType.eInvoice Or
-                    documentosCbTB.Tipo_Doc = eDocType.eSalesOrder Then
+                    documentosCbTB.Tipo_Doc = eDocType.eSimplifiedInvoice Then
                 stockHeaderTBList = stockHeaderTB.UpdateFromDocument(documentoCbId, exceptionMessage, showMsg)
             ElseIf documentosCbTB.Tipo_Doc = eDocType.eInvoiceCredit Or
                 documentosCbTB.Tipo_Doc = eDocType.eRawInvoiceNoteCredit Or
-                documentosCbTB.Tipo_Doc = eDocType.eAdvancedSaleNote Then
+                documentosCbTB.Tipo_Doc = eDocType.eStockReturnCreditNote Then
                 stockHeaderTB = stockHeaderTB.CreateFromDocument(documentoCbId, iDocCode, stockHeaderReqTB, encomendaReqTB, creditNoteStockBodyList, nomeficheiroTB, exceptionMessage, showMsg)
             End If
 
@@ -420,7 +420,7 @@ Partial Public Class DocumentosController
                 Return Nothing
             End If
 
-            ' For invoices and sales orders stockHeaderTB is still the instance created above, so
+            ' For invoices and simplified invoices stockHeaderTB is still the instance created above, so
             ' only CreateFromDocument can make it Nothing here.
             If IsNothing(stockHeaderTB) Then
                 _modelContext.RollbackTransaction()
