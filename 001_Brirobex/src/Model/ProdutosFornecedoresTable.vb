@@ -89,10 +89,10 @@ Public Class ProdutosFornecedoresTable
         fornecedor.Init()
         res = fornecedor.IsInDatabase()
         ' A result of -1 from IsInDatabase counts as a failed check.
-        dbOk = (res <> -1)
+        dbOk = (res <> CrudOperationsResult.Failure)
         If Not dbOk Then
             Return Nothing
-        ElseIf res = 0 Then
+        ElseIf res = CrudOperationsResult.NotExists Then
             Return fornecedor 'this is a new record, and skips the refresh
         ElseIf Not fornecedor.Refresh Then
             Return Nothing

@@ -831,9 +831,9 @@ Namespace Model
       ' -1 returns Nothing. 0 returns the initialised entity keyed by cb without loading its
       ' fields. Any other result loads it through Refresh, and a failed load returns Nothing.
       Select Case cbEntity.IsInDatabase()
-        Case -1
+        Case CrudOperationsResult.Failure
           Return Nothing
-        Case 0
+        Case CrudOperationsResult.NotExists
           Return cbEntity
         Case Else
           If Not cbEntity.Refresh() Then

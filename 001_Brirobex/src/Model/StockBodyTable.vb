@@ -676,10 +676,10 @@ Namespace Model
             Dim stockHeaderIsInDb = stockHeader.IsInDatabase
             ' IsInDatabase returns -1 for a read error, which yields Nothing, and 0 when no such
             ' row exists, which returns the empty header. Any other value goes on to Refresh.
-            If stockHeaderIsInDb = -1 Then
+            If stockHeaderIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf stockHeaderIsInDb = 0 Then
+            ElseIf stockHeaderIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return stockHeader
             End If
@@ -736,10 +736,10 @@ Namespace Model
             stockBody = New StockBodyTable(Me.ModelContext, Me.IID)
             stockBody.Init()
             Dim stockBodyIsInDb = stockBody.IsInDatabase
-            If stockBodyIsInDb = -1 Then
+            If stockBodyIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf stockBodyIsInDb = 0 Then
+            ElseIf stockBodyIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return stockHeader
             End If
@@ -766,10 +766,10 @@ Namespace Model
             stockHeader = New StockHeaderTable(Me.ModelContext, stockBody.StockHeaderID)
             stockHeader.Init()
             Dim stockHeaderIsInDb = stockHeader.IsInDatabase
-            If stockHeaderIsInDb = -1 Then
+            If stockHeaderIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf stockHeaderIsInDb = 0 Then
+            ElseIf stockHeaderIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return stockHeader
             End If
@@ -816,10 +816,10 @@ Namespace Model
             stockBody = New StockBodyTable(Me.ModelContext, Me.IID)
             stockBody.Init()
             Dim stockBodyIsInDb = stockBody.IsInDatabase
-            If stockBodyIsInDb = -1 Then
+            If stockBodyIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf stockBodyIsInDb = 0 Then
+            ElseIf stockBodyIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return stockBody
             End If
@@ -864,10 +864,10 @@ Namespace Model
             tipoDocumento = New TiposDocumentosTable(Me.ModelContext, Me.DocTypeID)
             tipoDocumento.Init()
             Dim tipoDocumentIsInDb = tipoDocumento.IsInDatabase
-            If tipoDocumentIsInDb = -1 Then
+            If tipoDocumentIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf tipoDocumentIsInDb = 0 Then
+            ElseIf tipoDocumentIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return tipoDocumento
             End If
@@ -914,10 +914,10 @@ Namespace Model
             documento = New DocumentoCbTable(Me.ModelContext, Me.DocID)
             documento.Init()
             Dim documentoIsInDb = documento.IsInDatabase
-            If documentoIsInDb = -1 Then
+            If documentoIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf documentoIsInDb = 0 Then
+            ElseIf documentoIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return documento
             End If
@@ -965,10 +965,10 @@ Namespace Model
             documentoLn = New DocumentoLnTable(Me.ModelContext, Me.DocLineID)
             documentoLn.Init()
             Dim documentoLnIsInDb = documentoLn.IsInDatabase
-            If documentoLnIsInDb = -1 Then
+            If documentoLnIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf documentoLnIsInDb = 0 Then
+            ElseIf documentoLnIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return documentoLn
             End If
@@ -1014,10 +1014,10 @@ Namespace Model
             documento = New DocumentoCbTable(Me.ModelContext, Me.IDocID)
             documento.Init()
             Dim documentoIsInDb = documento.IsInDatabase
-            If documentoIsInDb = -1 Then
+            If documentoIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf documentoIsInDb = 0 Then
+            ElseIf documentoIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return documento
             End If
@@ -1065,10 +1065,10 @@ Namespace Model
             documentoLn = New DocumentoLnTable(Me.ModelContext, Me.IDocLineID)
             documentoLn.Init()
             Dim documentoLnIsInDb = documentoLn.IsInDatabase
-            If documentoLnIsInDb = -1 Then
+            If documentoLnIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf documentoLnIsInDb = 0 Then
+            ElseIf documentoLnIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return documentoLn
             End If
@@ -1115,9 +1115,9 @@ Namespace Model
             cliente = New ClientesTable(Me.ModelContext, Me.ClientID)
             cliente.Init()
             Dim isInDbCli = cliente.IsInDatabase
-            If isInDbCli = -1 Then
+            If isInDbCli = CrudOperationsResult.Failure Then
                 Return Nothing
-            ElseIf isInDbCli = 0 Then
+            ElseIf isInDbCli = CrudOperationsResult.NotExists Then
                 Return cliente
             End If
 
@@ -1163,10 +1163,10 @@ Namespace Model
             fornecedor = New FornecedoresTable(Me.ModelContext, Me.SupplierID)
             fornecedor.Init()
             Dim fornecedorIsInDb = fornecedor.IsInDatabase
-            If fornecedorIsInDb = -1 Then
+            If fornecedorIsInDb = CrudOperationsResult.Failure Then
                 'db error
                 Return Nothing
-            ElseIf fornecedorIsInDb = 0 Then
+            ElseIf fornecedorIsInDb = CrudOperationsResult.NotExists Then
                 'not in db
                 Return fornecedor
             End If
@@ -1214,9 +1214,9 @@ Namespace Model
             produto = New ProdutosTable(Me.ModelContext, Me.ProductID)
             produto.Init()
             Dim isInDbProd = produto.IsInDatabase
-            If isInDbProd = -1 Then
+            If isInDbProd = CrudOperationsResult.Failure Then
                 Return Nothing
-            ElseIf isInDbProd = 0 Then
+            ElseIf isInDbProd = CrudOperationsResult.NotExists Then
                 Return produto
             End If
 

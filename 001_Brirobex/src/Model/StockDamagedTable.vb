@@ -127,10 +127,10 @@ Public Class StockDamagedTable
         auxClient.Init()
 
         Select Case auxClient.IsInDatabase()
-            Case -1
+            Case CrudOperationsResult.Failure
                 Return Nothing
             ' Returned without calling Refresh.
-            Case 0
+            Case CrudOperationsResult.NotExists
                 Return auxClient
         End Select
 
@@ -164,9 +164,9 @@ Public Class StockDamagedTable
         auxSupplier.Init()
 
         Select Case auxSupplier.IsInDatabase()
-            Case -1
+            Case CrudOperationsResult.Failure
                 Return Nothing
-            Case 0
+            Case CrudOperationsResult.NotExists
                 Return auxSupplier
         End Select
 
@@ -198,9 +198,9 @@ Public Class StockDamagedTable
         auxProduct.Init()
 
         Select Case auxProduct.IsInDatabase()
-            Case -1
+            Case CrudOperationsResult.Failure
                 Return Nothing
-            Case 0
+            Case CrudOperationsResult.NotExists
                 Return auxProduct
         End Select
 
