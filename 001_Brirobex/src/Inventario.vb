@@ -393,7 +393,7 @@ Public Class Inventario
                     objWriter.Write(DataGridViewX1.Rows(i).Cells(0).Value.ToString() & ";")
                     objWriter.Write(DataGridViewX1.Rows(i).Cells(1).Value.ToString() & ";")
 
-                    Dim teste As String = CStr(retiraCaracteresEspeciais(Trim(DataGridViewX1.Rows(i).Cells(2).Value.ToString())))
+                    Dim teste As String = retiraCaracteresEspeciais(Trim(DataGridViewX1.Rows(i).Cells(2).Value.ToString()))
 
                     teste = RCE2(teste)
 

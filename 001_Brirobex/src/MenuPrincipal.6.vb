@@ -114,7 +114,7 @@ Partial Public Class MenuPrincipal
         ' 1234.57. A value like "1.234,56" becomes "1.234.56", which reads as 1.234 and rounds to
         ' 1.23. DataVencimento must have at least 10 characters or Substring throws. vbLf & vbCr
         ' puts LF before CR.
-        email.MessageBody = " Exmo. Sr(a) " & Get_Nome_Cliente_Documento(CodDocumento) & "  " & vbLf & vbCr & "Vimos por este meio informar que no próximo dia " & CStr(DataVencimento.Substring(0, 10)) & " irá ser descontado da sua conta o valor de " & Math.Round(Val(Valor.Replace(",", ".")), 2, MidpointRounding.AwayFromZero).ToString() & "€ referente ao documento " & CodDocumento & vbLf & vbCr & "Para mais informações consultar documento em anexo." & vbLf & vbCr & vbLf & vbCr & "Email enviado automaticamente pelo software INOVAGLASS®"
+        email.MessageBody = " Exmo. Sr(a) " & Get_Nome_Cliente_Documento(CodDocumento) & "  " & vbLf & vbCr & "Vimos por este meio informar que no próximo dia " & DataVencimento.Substring(0, 10) & " irá ser descontado da sua conta o valor de " & Math.Round(Val(Valor.Replace(",", ".")), 2, MidpointRounding.AwayFromZero).ToString() & "€ referente ao documento " & CodDocumento & vbLf & vbCr & "Para mais informações consultar documento em anexo." & vbLf & vbCr & vbLf & vbCr & "Email enviado automaticamente pelo software INOVAGLASS®"
 
         ' The same export object is attached to every message sent below.
         email.Export = Export
