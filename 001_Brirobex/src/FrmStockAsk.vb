@@ -174,13 +174,13 @@ Public Class FrmStockAsk
 
                 End If
 
-                Dim _productCode As Long = CType(Me.DgvStockAsk.Rows(e.RowIndex).Cells("ColProductID").Value, Long)
+                Dim _productID As Long = CType(Me.DgvStockAsk.Rows(e.RowIndex).Cells("ColProductID").Value, Long)
                 Dim _quantity As Decimal = CType(Me.DgvStockAsk.Rows(e.RowIndex).Cells("ColQuantity").Value, Decimal)
                 Dim _supplier As Long = CType(Me.DgvStockAsk.Rows(e.RowIndex).Cells("ColSupplier").Value, Long)
                 Dim _price As Decimal = 0
 
                 ' Price stays 0 when the selected supplier is not in this product's list.
-                For Each supplierData As Object() In Me._productSuppliers(_productCode).Values
+                For Each supplierData As Object() In Me._productSuppliers(_productID).Values
 
                     If supplierData(2) = _supplier Then
 
