@@ -29,7 +29,7 @@ Public Class FrmStockTALNENIX
 
 #Region "Load & Closing Methods"
 
-    Private Sub FrmStockValued_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub FrmStockTALNENIX_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         If Not Me._modelContext.Open() Then
             ' Opening failed, so the context is set to Nothing so that FormClosed does not call
             ' Close() on it.
@@ -48,7 +48,7 @@ Public Class FrmStockTALNENIX
         End If
     End Sub
 
-    Private Sub FrmStockValued_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub FrmStockTALNENIX_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         ' The context is Nothing after any failed open or load, so this guard is what keeps the
         ' close path from throwing.
         If Me._modelContext IsNot Nothing Then Me._modelContext.Close()

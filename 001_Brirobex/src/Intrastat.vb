@@ -1117,7 +1117,7 @@ Public Class Intrastat
     ''' designer binding of FiltroDataGridView has rows until a mode replaces it. Setting
     ''' SelectedIndex to 0 moves it from -1 and so raises SelectedIndexChanged.
     ''' </summary>
-    Private Sub Resumo_Vendas_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Intrastat_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         Me.WindowState = FormWindowState.Normal
         Principal.Refresh()
