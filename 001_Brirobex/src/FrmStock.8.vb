@@ -121,7 +121,7 @@ Partial Public Class FrmStock
                 If IsNothing(docTypeSerialDic) Then Return Nothing
 
                 For Each docTypeSerial As Model.SerialDocTypeTable In docTypeSerialDic.Values
-                    If docTypeSerial.DocTypeID = 40 And docTypeSerial.IsActive And Not docTypeSerial.IsDeleted Then
+                    If docTypeSerial.DocTypeID = Model.DocumentoCbTable.TipoDocumento.NotaStockDanificado And docTypeSerial.IsActive And Not docTypeSerial.IsDeleted Then
                         foundSerials.Add(CStr(serial.ID), serial)
                         Exit For
                     End If
@@ -135,7 +135,7 @@ Partial Public Class FrmStock
             If IsNothing(docTypeSerialDic) Then Return Nothing
 
             For Each docTypeSerial As Model.SerialDocTypeTable In docTypeSerialDic.Values
-                If docTypeSerial.DocTypeID = 40 And docTypeSerial.IsDefault And docTypeSerial.IsActive And Not docTypeSerial.IsDeleted Then
+                If docTypeSerial.DocTypeID = Model.DocumentoCbTable.TipoDocumento.NotaStockDanificado And docTypeSerial.IsDefault And docTypeSerial.IsActive And Not docTypeSerial.IsDeleted Then
                     Return serial
                 End If
             Next

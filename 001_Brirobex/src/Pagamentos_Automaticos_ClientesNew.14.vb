@@ -357,7 +357,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                 End If
 
                 For Each docType As SerialDocTypeTable In docTypes.Values
-                    If docType.DocTypeID = 26 And _
+                    If docType.DocTypeID = DocumentoCbTable.TipoDocumento.ReciboCliente And _
                         docType.IsActive = True And _
                         docType.IsDeleted = False Then
 
@@ -382,7 +382,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             ' First priority is a serial whose doc type 26 line is itself marked default. The
             ' first such serial in enumeration order wins.
             For Each docType As SerialDocTypeTable In docTypes.Values
-                If docType.DocTypeID = 26 And _
+                If docType.DocTypeID = DocumentoCbTable.TipoDocumento.ReciboCliente And _
                     docType.IsActive = True And _
                     docType.IsDeleted = False And _
                     docType.IsDefault = True Then

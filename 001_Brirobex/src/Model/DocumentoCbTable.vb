@@ -42,9 +42,9 @@ Namespace Model
         ''' <summary>Types whose prices and VAT go into the AT QR code.</summary>
         Public Shared ReadOnly TipoDocumentosPrecos As New List(Of Integer) From {1, 3, 4, 10, 11, 12, 13, 33, 34}
         Public Shared ReadOnly TorviDexDocTypeTranslator As New Dictionary(Of TipoDocumento, TorviDex.SeriesWSProxy.TipoDocEnum) From {
-            {CType(1, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.FT}, {CType(33, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.FT},
-            {CType(13, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.FS}, {CType(10, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.ND},
-            {CType(11, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.NC}, {CType(34, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.NC},
+            {TipoDocumento.FaturaCliente, TorviDex.SeriesWSProxy.TipoDocEnum.FT}, {CType(33, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.FT},
+            {CType(13, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.FS}, {TipoDocumento.NotaDebitoCliente, TorviDex.SeriesWSProxy.TipoDocEnum.ND},
+            {TipoDocumento.NotaCreditoCliente, TorviDex.SeriesWSProxy.TipoDocEnum.NC}, {TipoDocumento.NotaCreditoAdiantamentoCliente, TorviDex.SeriesWSProxy.TipoDocEnum.NC},
             {CType(7, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.GR}, {CType(8, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.GT},
             {CType(19, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.GD}, {CType(20, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.GD},
             {CType(15, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.GA}, {CType(12, TipoDocumento), TorviDex.SeriesWSProxy.TipoDocEnum.OR},

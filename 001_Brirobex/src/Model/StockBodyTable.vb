@@ -1742,7 +1742,7 @@ Namespace Model
                 Return Nothing
             End If
 
-            If IsNothing(Not documentCb.Tipo_Doc = 11) Then
+            If IsNothing(Not documentCb.Tipo_Doc = DocumentoCbTable.TipoDocumento.NotaCreditoCliente) Then
                 Return Nothing
             End If
 

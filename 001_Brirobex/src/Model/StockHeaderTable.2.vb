@@ -144,7 +144,7 @@ Partial Public Class StockHeaderTable
 
         ' Type 37 is refused as soon as any line has stock taken out of it (OQuantity not 0). This
         ' runs before any line is touched, so a refusal changes nothing.
-        If Me.DocTypeID = 37 Then
+        If Me.DocTypeID = DocumentoCbTable.TipoDocumento.NotaEntradaStock Then
 
             For Each _lineStockBody In _linesStockBody.Values
 
@@ -165,7 +165,7 @@ Partial Public Class StockHeaderTable
         For Each _lineStockBody In _linesStockBody.Values
 
             ' Delete line's product references (where necessary):
-            If Me.DocTypeID = 38 Then
+            If Me.DocTypeID = DocumentoCbTable.TipoDocumento.NotaSaidaStock Then
 
                 ' For type 38, IID points to the entry note line the stock came from. That line
                 ' gets the exited quantity back.

@@ -89,7 +89,7 @@ Partial Public Class StockHeaderTable
         Dim newStockHeaderCode As String = Nothing
         With stockHeader
             .Init()
-            .DocTypeID = If(tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStock, 37, If(tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido, 42, If(tipoStock = DocumentoCbTable.TipoDocumento.NotaSaidaStock, 38, 41)))
+            .DocTypeID = If(tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStock, DocumentoCbTable.TipoDocumento.NotaEntradaStock, If(tipoStock = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido, DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido, If(tipoStock = DocumentoCbTable.TipoDocumento.NotaSaidaStock, DocumentoCbTable.TipoDocumento.NotaSaidaStock, DocumentoCbTable.TipoDocumento.NotaPedidoStock)))
             .Code = .GetEmissaoNextCode2(True, documentoCb.Serie, lastCode)
             .DocDate = currentDateTime
             .DocTypeCode = tipoStockDocumento.Abreviatura
@@ -979,7 +979,7 @@ Partial Public Class StockHeaderTable
                                 requestStockHeader = New StockHeaderTable(Me.ModelContext)
                                 With requestStockHeader
                                     .Init()
-                                    .DocTypeID = 39
+                                    .DocTypeID = DocumentoCbTable.TipoDocumento.NotaRequisicaoStock
                                     .Code = .GetEmissaoNextCode2(True, documentoCb.Serie, lastCodeRequest)
                                     .DocDate = currentDateTime
                                     .DocTypeCode = tipoStockDocumentoRequest.Abreviatura

@@ -47,8 +47,8 @@ Namespace Model
 
             For Each line In lines.Values
 
-                If stockHeader.DocTypeID = 42 _
-                Or stockHeader.DocTypeID = 40 Then
+                If stockHeader.DocTypeID = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido _
+                Or stockHeader.DocTypeID = DocumentoCbTable.TipoDocumento.NotaStockDanificado Then
                     ' Reloads the line by IID into a new object, so its header comes from the
                     ' stored row.
                     Dim pickingOBLine = New StockBodyTable(Me.ModelContext, line.IID, Nothing)
@@ -130,8 +130,8 @@ Namespace Model
 
             Next
 
-            If stockHeader.DocTypeID = 42 _
-                Or stockHeader.DocTypeID = 40 Then
+            If stockHeader.DocTypeID = DocumentoCbTable.TipoDocumento.NotaEntradaStockDevolvido _
+                Or stockHeader.DocTypeID = DocumentoCbTable.TipoDocumento.NotaStockDanificado Then
 
                 If iStockHeaderCode.Count > 0 Then
                     ' Only assigned when codes exist; otherwise the caller's value is left as
