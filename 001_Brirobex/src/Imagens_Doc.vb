@@ -245,7 +245,7 @@ Public Class Imagens_Doc
         Dim strSql As String
         Dim ms As New MemoryStream
         Dim picture_byte As Byte()
-        Dim noerror As Boolean = False
+        Dim hasError As Boolean = False
 
         strConnString = My.Settings.BrirobexConnectionString
         ' Tenta estabelecer a ligação
@@ -286,15 +286,15 @@ Public Class Imagens_Doc
 
             cm.ExecuteNonQuery()
         Catch ex As Exception
-            ' noerror is True when an error happened. Only while it stays False does the form
+            ' hasError is True when an error happened. Only while it stays False does the form
             ' report success and close with OK.
-            noerror = True
+            hasError = True
             MessageBox.Show("Erro ao gravar a ficheiro anexo!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
         Finally
             cn.Close()
             ms.Dispose()
-            If Not noerror Then
+            If Not hasError Then
                 MessageBox.Show("Ficheiro anexo gravado com sucesso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 DialogResult = Windows.Forms.DialogResult.OK
                 Close()
@@ -529,7 +529,7 @@ Public Class Imagens_Doc
         Dim cn As SqlConnection = Nothing
         Dim cm As SqlCommand
         Dim Ownerimage As String = String.Empty
-        Dim noerror As Boolean = False
+        Dim hasError As Boolean = False
         ' Prepara a ligação à base de dados
         strConnString = My.Settings.BrirobexConnectionString
 
@@ -551,12 +551,12 @@ Public Class Imagens_Doc
 
         Catch ex As Exception
             Messagebox.Show("Erro ao apagar o ficheiro anexado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            noerror = True
+            hasError = True
         Finally
             cn.Close()
         End Try
 
-        If noerror = False Then
+        If hasError = False Then
 
             If SuperTabControl1.SelectedTabIndex = 0 Then 'Imagens
                 ' After a delete the list is reloaded and the first image is shown again.
