@@ -54,7 +54,7 @@ Public Class FrmStockValued
         DtpBegin.Value = New Date(DtpBegin.Value.Year, DtpBegin.Value.Month, DtpBegin.Value.Day, 0, 0, 0)
         DtpEnd.Value = New Date(DtpEnd.Value.Year, DtpEnd.Value.Month, DtpEnd.Value.Day, 23, 59, 59)
 
-        Dim haveError As Boolean
+        Dim success As Boolean
 
         Dim sqlCommandText As String = String.Empty
 
@@ -420,8 +420,8 @@ Public Class FrmStockValued
             sqlParamList.Add(New SqlParameter("@ProductCode", SqlDbType.NVarChar), TxtProductCode.Text.Trim())
         End If
 
-        Dim dt As DataTable = _modelContext.ExecuteReader(sqlCommandText, sqlParamList, haveError)
-        If Not haveError Then
+        Dim dt As DataTable = _modelContext.ExecuteReader(sqlCommandText, sqlParamList, success)
+        If Not success Then
             Call _modelContext.LogException(_modelContext.LastException)
             Return False
         End If
