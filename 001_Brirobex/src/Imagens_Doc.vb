@@ -528,7 +528,6 @@ Public Class Imagens_Doc
         If MessageBox.Show(strMessage, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         Dim cn As SqlConnection = Nothing
         Dim cm As SqlCommand
-        Dim Ownerimage As String = String.Empty
         Dim hasError As Boolean = False
         ' Prepara a ligação à base de dados
         strConnString = My.Settings.BrirobexConnectionString
@@ -546,7 +545,7 @@ Public Class Imagens_Doc
 
             cn.Open()
 
-            Ownerimage = cm.ExecuteNonQuery()
+            cm.ExecuteNonQuery()
 
 
         Catch ex As Exception

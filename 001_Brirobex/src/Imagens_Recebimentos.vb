@@ -323,7 +323,6 @@ Public Class Imagens_Recebimentos
         End If
         If BrirobexComponents.MessageBox.Show(strMsg, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> DialogResult.No Then
             Dim cn As SqlClient.SqlConnection = Nothing
-            Dim rslt As String = String.Empty
             Dim erro As Boolean = False
             Dim conString As String = My.Settings.BrirobexConnectionString
             Try
@@ -337,7 +336,7 @@ Public Class Imagens_Recebimentos
                 cmd.Parameters.AddWithValue("@Valor", strValor)
                 cmd.Connection = cn
                 cn.Open()
-                rslt = cmd.ExecuteNonQuery
+                cmd.ExecuteNonQuery()
             Catch ex As Exception
                 BrirobexComponents.MessageBox.Show("Erro ao apagar o ficheiro anexado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 erro = True

@@ -295,7 +295,6 @@ Public Class Imagens_Taloes_Deposito
         Dim result As DialogResult = BrirobexComponents.MessageBox.Show(msg, Application.ProductName, MessageBoxButtons.YesNo, System.Windows.Forms.MessageBoxIcon.Question)
         If result = System.Windows.Forms.DialogResult.No Then Return
         Dim conn As SqlConnection = Nothing
-        Dim reader As String = String.Empty
         Dim Err As Boolean = False
         Dim connstring As String = My.Settings.BrirobexConnectionString
         Try
@@ -308,7 +307,7 @@ Public Class Imagens_Taloes_Deposito
             cmd.Parameters.AddWithValue("@Ficheiro", fileName)
             cmd.Connection = conn
             conn.Open()
-            reader = CStr(cmd.ExecuteNonQuery())
+            cmd.ExecuteNonQuery()
 
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao apagar o ficheiro anexado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)

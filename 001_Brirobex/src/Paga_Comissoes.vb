@@ -405,7 +405,6 @@ Public Class Paga_Comissoes
     Private Sub Marca_Comissoes_Pagas()
         Dim sqlConn As SqlConnection = Nothing
         Dim sqlComm As SqlCommand
-        Dim respose As String = String.Empty
         Dim i As Integer = 0
         Dim strConn As String
         strConn = My.Settings.BrirobexConnectionString
@@ -421,7 +420,7 @@ Public Class Paga_Comissoes
                         .Connection = sqlConn
                     End With
                     sqlConn.Open()
-                    respose = sqlComm.ExecuteNonQuery
+                    sqlComm.ExecuteNonQuery()
                 Catch caught As Exception
                     MsgBox("Erro ao marcar comissao paga!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
                 Finally
