@@ -64,7 +64,7 @@ Public Class OrdensPendentes
             End If
 
         Catch ex As Exception
-            MsgBox("Ocorreu um erro ao verificar as linhas.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Ocorreu um erro ao verificar as linhas.", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             _Sql_Connection.Close()
         End Try

@@ -212,7 +212,7 @@ Public Class Paga_Comissoes
             sqlConn.Open()
             perc = sqlComm.ExecuteScalar()
         Catch caught As Exception
-            MsgBox("Erro ao verificar tabela de comissoes do vendedor!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao verificar tabela de comissoes do vendedor!", MsgBoxStyle.Exclamation, Application.ProductName)
             perc = "0"
         Finally
             sqlConn.Close()
@@ -244,7 +244,7 @@ Public Class Paga_Comissoes
             sqlConn.Open()
             total = sqlComm.ExecuteScalar()
         Catch caught As Exception
-            MsgBox("Erro ao verificar total de vendas mensais!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao verificar total de vendas mensais!", MsgBoxStyle.Exclamation, Application.ProductName)
             total = "0"
         Finally
             sqlConn.Close()
@@ -297,7 +297,7 @@ Public Class Paga_Comissoes
             sqlConn.Open()
             tabela = sqlComm.ExecuteScalar()
         Catch caught As Exception
-            MsgBox("Erro ao verificar tabela de comissoes do vendedor!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao verificar tabela de comissoes do vendedor!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             sqlConn.Close()
         End Try
@@ -326,7 +326,7 @@ Public Class Paga_Comissoes
             sqlConn.Open()
             Codigo = CStr(sqlComm.ExecuteScalar())
         Catch caught As Exception
-            MsgBox("Erro ao verificar código do vendedor!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao verificar código do vendedor!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             sqlConn.Close()
         End Try
@@ -387,7 +387,7 @@ Public Class Paga_Comissoes
                     End With
                     respose = sqlComm.ExecuteNonQuery()
                 Catch caught As Exception
-                    MsgBox("Erro ao criar linha de pagamento!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+                    MsgBox("Erro ao criar linha de pagamento!", MsgBoxStyle.Exclamation, Application.ProductName)
                     resultado = False
                 Finally
                     sqlConn.Close()
@@ -422,7 +422,7 @@ Public Class Paga_Comissoes
                     sqlConn.Open()
                     sqlComm.ExecuteNonQuery()
                 Catch caught As Exception
-                    MsgBox("Erro ao marcar comissao paga!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+                    MsgBox("Erro ao marcar comissao paga!", MsgBoxStyle.Exclamation, Application.ProductName)
                 Finally
                     sqlConn.Close()
                 End Try
@@ -654,7 +654,7 @@ Public Class Paga_Comissoes
             End With
             response = sqlComm.ExecuteNonQuery()
         Catch caught As Exception
-            MsgBox("Erro ao apagar pagamento de comissões!", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
+            MsgBox("Erro ao apagar pagamento de comissões!", MsgBoxStyle.Exclamation, Application.ProductName)
         Finally
             sqlConn.Close()
         End Try
