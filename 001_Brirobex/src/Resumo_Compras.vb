@@ -315,7 +315,7 @@ Public Class Resumo_Compras
         Principal.Refresh()
     End Sub
 
-    Private Sub Resumo_Vendas_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Resumo_Compras_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.WindowState = FormWindowState.Maximized
 
         Principal.Refresh()

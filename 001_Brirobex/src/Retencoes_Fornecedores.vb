@@ -310,7 +310,7 @@ Public Class Retencoes_Fornecedores
     ''' enabled state before the form is shown. The supplier table is loaded only here, so suppliers
     ''' added later appear only after the form is reopened.
     ''' </summary>
-    Private Sub Resumo_Vendas_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub Retencoes_Fornecedores_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Principal.Refresh()
         GbConsulta.SelectedIndex = 0
         FORNECEDORESTableAdapter.Fill(Me.BrirobexDataSet.FORNECEDORES)
