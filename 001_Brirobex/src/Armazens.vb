@@ -139,8 +139,8 @@ Public Class Armazens
         BindingNavigatorAddNewItem.Enabled = False
         BindingNavigatorDeleteItem.Enabled = False
         ToolStripDropDownButton1.Enabled = False
-        ToolStripButton1.Enabled = False
-        ToolStripButton2.Enabled = True
+        ToolStripButton2.Enabled = False
+        ToolStripButton3.Enabled = True
     End Sub
 
     ''' <summary>
