@@ -403,7 +403,7 @@ Partial Public Class AtQrCode
         End If
 
         ' ServerDate
-        If IsNothing(documentoCb.GetDate.Value) Then
+        If Not documentoCb.GetDate.HasValue Then
             errorMessage = "Unknown Server Date"
             Return False
         End If

@@ -22,7 +22,7 @@ Partial Public Class AtQrCode
         End If
         ' Date Time
         Dim pEntityDate As System.Nullable(Of Date) = pagamentoAutoCliCb.GetDate()
-        If IsNothing(pEntityDate.Value) Then
+        If Not pEntityDate.HasValue Then
             errorMessage = "Unknown Server Date"
             Return False
         End If
