@@ -118,6 +118,7 @@ Partial Public Class AtQrCode
         Dim normalVATIncidenceTotalSum As Decimal = 0
         Dim normalVATTaxTotalSum As Decimal = 0
         Dim OutrasIncidenceTotalSum As Decimal = 0
+        Dim OutrasVATTaxTotalSum As Decimal = 0
         Dim InsularVATIncidenceTotalSum As Decimal = 0
         Dim InsularVATTaxTotalSum As Decimal = 0
 
@@ -441,9 +442,8 @@ Partial Public Class AtQrCode
 
                 'totals
                 If (tipoivaTable.Tipo = "ISE") Then
-                    ' Only ISE, RED, INT and NOR add to the sums. A line of type OUT passes
-                    ' validation but adds to no sum, so its amount is not part of the header
-                    ' comparisons. Exempt lines add base only, with no tax.
+                    ' ISE, RED, INT, NOR and OUT add to the sums. Exempt lines add base only,
+                    ' with no tax.
                     IsentoIncidenceTotalSum += documentoLn.Preco_Total
                 ElseIf (tipoivaTable.Tipo = "RED") Then
                     RedVATIncidenceTotalSum += documentoLn.Preco_Total
@@ -454,6 +454,9 @@ Partial Public Class AtQrCode
                 ElseIf (tipoivaTable.Tipo = "NOR") Then
                     normalVATIncidenceTotalSum += documentoLn.Preco_Total
                     normalVATTaxTotalSum += VATTax
+                ElseIf (tipoivaTable.Tipo = "OUT") Then
+                    OutrasIncidenceTotalSum += documentoLn.Preco_Total
+                    OutrasVATTaxTotalSum += VATTax
                 End If
 
             End If
@@ -473,7 +476,7 @@ Partial Public Class AtQrCode
                                         + ImportVATIncidenceTotalSum
             ' Exempt lines carry no tax, so they appear in the base sum but not in this one.
             Dim linesVATSum As Decimal = RedVATTaxTotalSum + IntermediateVATTaxTotalSum _
-                                        + normalVATTaxTotalSum _
+                                        + normalVATTaxTotalSum + OutrasVATTaxTotalSum _
                                         + InsularVATTaxTotalSum _
                                         + NotClassifiedVATTaxTotalSum _
                                         + ExternVATTaxTotalSum _

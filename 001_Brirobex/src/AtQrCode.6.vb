@@ -604,8 +604,8 @@ Partial Public Class AtQrCode
                     ' until the rounding below.
                     Dim TwoPlacesDecimals As Integer = 1
                     ' ISE adds only a base share, to i5. RED, INT and NOR each add a base and a
-                    ' VAT share to their own pair: i6/i7, i8/i9 and i10/i11. OUT passes the type
-                    ' check above but adds to no accumulator.
+                    ' VAT share to their own pair: i6/i7, i8/i9 and i10/i11. OUT adds to the NOR
+                    ' pair, as the receipt's QRCode_I7/I8 hold it.
                     If tipoIva.Tipo = "ISE" Then
                         ' Each line adds only the share of its value that this payment covers:
                         ' Preco_Total * VPago / Valor_Recibo. For a line total of 200, with VPago
@@ -618,7 +618,7 @@ Partial Public Class AtQrCode
                     ElseIf tipoIva.Tipo = "INT" Then
                         i8 += TwoPlacesDecimals * (((documentoLn.Preco_Total * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo))
                         i9 += TwoPlacesDecimals * (((documentoLn.Valor_Iva * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo))
-                    ElseIf tipoIva.Tipo = "NOR" Then
+                    ElseIf tipoIva.Tipo = "NOR" OrElse tipoIva.Tipo = "OUT" Then
                         i10 += TwoPlacesDecimals * (((documentoLn.Preco_Total * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo))
                         i11 += TwoPlacesDecimals * (((documentoLn.Valor_Iva * pagamentoAutoclnTable.VPago) / pagamentoAutoclnTable.Valor_Recibo))
                     End If
