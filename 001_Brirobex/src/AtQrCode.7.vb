@@ -383,7 +383,7 @@ Partial Public Class AtQrCode
             data.Q = _documentoCb.Hash.Substring(0, 1) & _documentoCb.Hash.Substring(10, 1) & _documentoCb.Hash.Substring(20, 1) & _documentoCb.Hash.Substring(30, 1)
         ElseIf Not IsNothing(_pagamentoAutoCliCb) Then
             'N
-            data.N = Math.Round(i4SumNotNormal + i6SumSupported + i8SumSupported, 2, MidpointRounding.AwayFromZero)
+            data.N = Math.Round(i4SumNotNormal + i6SumSupported + i8SumSupported, 2, MidpointRounding.AwayFromZero).ToString.Replace(",", ".")
 
             'O
             Dim total As String
