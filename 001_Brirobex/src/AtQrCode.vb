@@ -349,8 +349,12 @@ Partial Public Class AtQrCode
         qrCodeImg.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
         ' The buffer is read before the stream is disposed, so the returned array outlives the
         ' stream.
-        Dim buffer = ms.GetBuffer
+        Dim buffer = ms.ToArray
         ms.Dispose()
+        qrCodeImg.Dispose()
+        qrRenderer.Dispose()
+        qrCd.Dispose()
+        qrGenerator.Dispose()
 
         Return buffer
     End Function
@@ -401,12 +405,17 @@ Partial Public Class AtQrCode
         Dim qrRenderer = New QRCode(qrCd)
 
         Dim qrCodeImg = qrRenderer.GetGraphic(_techConfig.Size, Color.Black, Color.White, True)
-        ' A failed save only returns False. _errorMessage is left as it was, so callers cannot
-        ' tell a file error from success by the message.
+        ' A failed save returns False and puts the exception message in _errorMessage.
         Try
             qrCodeImg.Save(path)
         Catch ex As Exception
+            _errorMessage = ex.Message
             Return False
+        Finally
+            qrCodeImg.Dispose()
+            qrRenderer.Dispose()
+            qrCd.Dispose()
+            qrGenerator.Dispose()
         End Try
 
         Return True
