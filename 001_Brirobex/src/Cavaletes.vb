@@ -133,8 +133,8 @@ Public Class Cavaletes
         BindingNavigatorAddNewItem.Enabled = False
         BindingNavigatorDeleteItem.Enabled = False
         ToolStripDropDownButton1.Enabled = False
-        ToolStripButton1.Enabled = False
-        ToolStripButton2.Enabled = True
+        ToolStripButton2.Enabled = False
+        ToolStripButton3.Enabled = True
     End Sub
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
