@@ -188,7 +188,7 @@ Partial Public Class Clientes
         ' Otherwise CodigoCliente stays Nothing and the check below rolls back.
         If Codigo_ManualTextBox.Text.Trim.Length > 0 And Codigo_ManualTextBox.Text.Trim.Length <= 10 Then
             If IsNumeric(Codigo_ManualTextBox.Text.Trim) Then
-                If CInt(Codigo_ManualTextBox.Text.Trim) > 0 And CInt(Codigo_ManualTextBox.Text.Trim) <= 999999999 Then
+                If CLng(Codigo_ManualTextBox.Text.Trim) > 0 And CLng(Codigo_ManualTextBox.Text.Trim) <= 999999999 Then
                     CodigoCliente = Codigo_ManualTextBox.Text.Trim
                 End If
             End If
@@ -289,6 +289,7 @@ Partial Public Class Clientes
             NumReg = SqlCmd.ExecuteScalar
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar NIF do cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            NumReg = -1
         Finally
             SqlConn.Close()
         End Try

@@ -37,9 +37,10 @@ Partial Public Class Fornecedores
 
         Catch ex As Exception
 
-            ' When the query fails, Numero stays 0, so after this warning the function reports
-            ' that no supplier has this NIF.
+            ' When the query fails, Numero is set to -1, so after this warning the function
+            ' reports the NIF as taken and the save stops.
             MessageBox.Show("Erro ao verificar NIF do fornecedor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Numero = -1
 
         Finally
 
