@@ -382,6 +382,7 @@ Partial Public Class Clientes
                     ClientList = ClientList + "'" + CliRow.Cells("Codigo_Manual").Value.ToString.Replace("'", "''") + "'"
                 End If
             Next
+            If ClientList = "" Then ClientList = "NULL"
             Select Case clickedColumn
                 Case "NADA"
                     SQLCommand = "SELECT * FROM CLIENTES WHERE CODIGO_MANUAL = " + ClientList + " ORDER BY CODIGO_MANUAL"
@@ -537,6 +538,7 @@ Partial Public Class Clientes
                     ClientList = ClientList + "'" + CliRow.Cells("Codigo_Manual").Value.ToString.Replace("'", "''") + "'"
                 End If
             Next
+            If ClientList = "" Then ClientList = "NULL"
             SQLCommand = "SELECT * FROM CLIENTES WHERE CODIGO_MANUAL = " + ClientList
         End If
 

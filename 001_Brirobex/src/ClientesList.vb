@@ -59,6 +59,7 @@ Partial Public Class Clientes
                     myWhere = myWhere & "'" & (gxRow.Cells("Codigo_Manual").Value.ToString.Replace("'", "''")) & "'"
                 End If
             Next
+            If myWhere = "" Then myWhere = "''"
 
             myFilter = "SELECT * FROM CLIENTES WHERE CODIGO_MANUAL = " & myWhere & "ORDER BY NOME_CLIENTE"
         End If
