@@ -178,8 +178,8 @@ Partial Public Class Clientes
         If Me.Codigo_ManualTextBox.Text.Trim.Length > 0 And
            Me.Codigo_ManualTextBox.Text.Trim.Length <= 10 AndAlso
            IsNumeric(Me.Codigo_ManualTextBox.Text.Trim) AndAlso
-           (CInt(Me.Codigo_ManualTextBox.Text.Trim) > 0 And
-           CInt(Me.Codigo_ManualTextBox.Text.Trim) <= 999999999) Then
+           (CLng(Me.Codigo_ManualTextBox.Text.Trim) > 0 And
+           CLng(Me.Codigo_ManualTextBox.Text.Trim) <= 999999999) Then
             codigoManual = Me.Codigo_ManualTextBox.Text.Trim
         End If
 

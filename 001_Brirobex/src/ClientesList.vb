@@ -398,7 +398,7 @@ Partial Public Class Clientes
             ' passed on. Anything else passes Nothing to RIsencaoCodeDatabaseRead.
             If Codigo_ManualTextBox.Text.Trim().Length > 0 And Codigo_ManualTextBox.Text.Trim().Length <= 10 Then
                 If IsNumeric(Codigo_ManualTextBox.Text.Trim()) Then
-                    If CInt(Codigo_ManualTextBox.Text.Trim()) > 0 And CInt(Codigo_ManualTextBox.Text.Trim()) <= 999999999 Then
+                    If CLng(Codigo_ManualTextBox.Text.Trim()) > 0 And CLng(Codigo_ManualTextBox.Text.Trim()) <= 999999999 Then
                         codigoManual = Codigo_ManualTextBox.Text.Trim()
                     End If
                 End If
