@@ -8,8 +8,8 @@ Imports DevComponents.DotNetBar
 Public Class ComunicaStocksOLD
 
     ''' <summary>
-    ''' Reads the company tax number from EMPRESA. It returns the first column of the first row, or
-    ''' an empty string if the query throws.
+    ''' Reads the company tax number from EMPRESA. It returns the first column of the first row, and
+    ''' throws if the query fails or returns no value.
     ''' </summary>
     Private Function Get_NIF_Empresa()
         Dim Conn As SqlConnection = Nothing
@@ -27,8 +27,12 @@ Public Class ComunicaStocksOLD
                 Conn.Open()
                 dadosString = .ExecuteScalar
             End With
+            If String.IsNullOrEmpty(dadosString) Then
+                Throw New InvalidOperationException("TAXREGISTRATIONNUMBER")
+            End If
 
         Catch ex As Exception
+            Throw
 
         Finally
             Conn.Close()
@@ -53,8 +57,8 @@ Public Class ComunicaStocksOLD
         Me.SaveFileDialog1.Filter = "xml files (*.xml)|*.xml|All files (*.*)|*.*"
         If Me.SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             strFicheiro = Me.SaveFileDialog1.FileName
+            Dim wl As XmlTextWriter = Nothing
             Try
-                Dim wl As XmlTextWriter
                 wl = New XmlTextWriter(strFicheiro, Nothing)
                 wl.WriteRaw("<?xml version= ""1.0"" encoding=""UTF-8""?>")
                 wl.Formatting = Formatting.Indented
@@ -81,7 +85,7 @@ Public Class ComunicaStocksOLD
                 wl.WriteEndElement()
 
                 For i As Integer = 0 To Me.DataGridViewX1.RowCount - 1
-                    wl.WriteStartElement("ns:StockHeader")
+                    wl.WriteStartElement("ns:Stock")
                     ' Cells are read by position, so grid columns 0 to 5 must stay in this order:
                     ' category, code, description, number code, quantity and unit. This is the
                     ' same order as the CSV header.
@@ -92,7 +96,7 @@ Public Class ComunicaStocksOLD
                     Dim strCaracteresEspeciais As String = RCE2(retiraCaracteresEspeciais(Trim(Me.DataGridViewX1.Rows(i).Cells(2).Value.ToString)))
 
                     If strCaracteresEspeciais.Length > 60 Then
-                        strCaracteresEspeciais = strCaracteresEspeciais.Substring(0, 59)
+                        strCaracteresEspeciais = strCaracteresEspeciais.Substring(0, 60)
                     End If
 
                     wl.WriteElementString("ns:ProductDescription", strCaracteresEspeciais)
@@ -124,6 +128,7 @@ Public Class ComunicaStocksOLD
                 BrirobexComponents.MessageBox.Show("Erro ao gerar ficheiro de stocks.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 k = True
             Finally
+                If wl IsNot Nothing Then wl.Close()
                 If k = False Then
                     BrirobexComponents.MessageBox.Show("Ficheiro de stocks gerado com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -143,8 +148,8 @@ Public Class ComunicaStocksOLD
         Me.SaveFileDialog1.Filter = "csv files (*.csv)|*.csv|All files (*.*)|*.*"
         If Me.SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             strFicheiro = Me.SaveFileDialog1.FileName
+            Dim wl As StreamWriter = Nothing
             Try
-                Dim wl As StreamWriter
                 ' False overwrites any existing file at the chosen path.
                 wl = New StreamWriter(strFicheiro, False)
                 wl.WriteLine("ProductCategory;ProductCode;ProductDescription;ProductNumberCode;ClosingStockQuantity;UnitOfMeasure")
@@ -154,12 +159,12 @@ Public Class ComunicaStocksOLD
                     Dim strCaracteresEspeciais As String = RCE2(retiraCaracteresEspeciais(Trim(Me.DataGridViewX1.Rows(i).Cells(2).Value.ToString)))
 
                     If strCaracteresEspeciais.Length > 60 Then
-                        strCaracteresEspeciais = strCaracteresEspeciais.Substring(0, 59)
+                        strCaracteresEspeciais = strCaracteresEspeciais.Substring(0, 60)
                     End If
 
                     ' Because fields are separated by ";", embedded double quotes are doubled and
                     ' the whole field is wrapped in quotes.
-                    If strCaracteresEspeciais.IndexOf("""") > 0 Then
+                    If strCaracteresEspeciais.IndexOf("""") >= 0 Then
                         strCaracteresEspeciais = strCaracteresEspeciais.Replace("""", """""")
                         strCaracteresEspeciais = """" & strCaracteresEspeciais & """"
                     End If
@@ -186,6 +191,7 @@ Public Class ComunicaStocksOLD
                 BrirobexComponents.MessageBox.Show("Erro ao gerar ficheiro de stocks.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 k = True
             Finally
+                If wl IsNot Nothing Then wl.Close()
                 If k = False Then
                     BrirobexComponents.MessageBox.Show("Ficheiro de stocks gerado com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If

@@ -638,7 +638,7 @@ Public Class FrmStockValued
 
                     Dim strNomeArtigo As String = Funcoes_Partilhadas.RCE2(Funcoes_Partilhadas.retiraCaracteresEspeciais(Trim(DgvData.Rows(i).Cells(4).Value.ToString())))
                     If strNomeArtigo.Length > 60 Then
-                        strNomeArtigo = strNomeArtigo.Substring(0, 59)
+                        strNomeArtigo = strNomeArtigo.Substring(0, 60)
                     End If
 
                     writer.WriteElementString("ns:ProductDescription", strNomeArtigo)
@@ -783,7 +783,7 @@ Public Class FrmStockValued
 
                     Dim strNomeArtigo As String = Funcoes_Partilhadas.RCE2(Funcoes_Partilhadas.retiraCaracteresEspeciais(Trim(DgvData.Rows(i).Cells(4).Value.ToString())))
                     If strNomeArtigo.Length > 60 Then
-                        strNomeArtigo = strNomeArtigo.Substring(0, 59)
+                        strNomeArtigo = strNomeArtigo.Substring(0, 60)
                     End If
 
                     ' Embedded double quotes are doubled and the field is wrapped in quotes.

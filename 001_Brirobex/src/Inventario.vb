@@ -397,9 +397,8 @@ Public Class Inventario
 
                     teste = RCE2(teste)
 
-                    ' The description is cut to 59 characters when it is longer than 60, so a
-                    ' 61-character text becomes 59 and a 60-character one stays as it is.
-                    If teste.Length > 60 Then teste = teste.Substring(0, 59)
+                    ' The description is cut to 60 characters when it is longer.
+                    If teste.Length > 60 Then teste = teste.Substring(0, 60)
 
                     ' Quoting applies only when a double quote appears past the first character.
                     ' Inner quotes are doubled, so ab"c is written as "ab""c".
