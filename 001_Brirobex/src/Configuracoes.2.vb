@@ -11,8 +11,8 @@ Partial Public Class Configuracoes
 
     ''' <summary>
     ''' The new code is written to every row of CONFIGURACOES, because there is no WHERE clause. An
-    ''' UPDATE returns no result set, so ExecuteScalar gives Nothing. The return value carries no
-    ''' result, and the caller ignores it.
+    ''' UPDATE returns no result set, so ExecuteScalar gives Nothing. The function returns True when
+    ''' the update ran and False when it failed.
     ''' </summary>
     Private Function Actualiza_Pass_Confs(ByVal NewPass As String)
         Dim conn As SqlConnection = Nothing
@@ -30,10 +30,11 @@ Partial Public Class Configuracoes
             strConsult = cmd.ExecuteScalar()
         Catch ex As Exception
             MessageBox.Show("Erro ao actualizar o código de acesso às configurações!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
         Finally
             conn.Close()
         End Try
-        Return strConsult
+        Return True
     End Function
     ''' <summary>
     ''' Same pattern as Actualiza_Pass_Confs, writing PASSEDITDOC in every row.
@@ -54,10 +55,11 @@ Partial Public Class Configuracoes
             strConsult = cmd.ExecuteScalar()
         Catch ex As Exception
             MessageBox.Show("Erro ao actualizar o código de desbloqueio de documentos abertos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
         Finally
             conn.Close()
         End Try
-        Return strConsult
+        Return True
     End Function
     ''' <summary>
     ''' This one writes DELETEPASS.DELPASS, not a CONFIGURACOES column. Every row of DELETEPASS is
@@ -79,10 +81,11 @@ Partial Public Class Configuracoes
             strConsult = cmd.ExecuteScalar()
         Catch ex As Exception
             MessageBox.Show("Erro ao actualizar o código de desbloqueio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
         Finally
             conn.Close()
         End Try
-        Return strConsult
+        Return True
     End Function
     ''' <summary>
     ''' Same pattern, writing DESBLOQUEAR in every row of CONFIGURACOES.
@@ -103,10 +106,11 @@ Partial Public Class Configuracoes
             strConsult = cmd.ExecuteScalar()
         Catch ex As Exception
             MessageBox.Show("Erro ao actualizar o código de desbloqueio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
         Finally
             conn.Close()
         End Try
-        Return strConsult
+        Return True
     End Function
     ''' <summary>
     ''' Same pattern, writing CREDITPASS in every row of CONFIGURACOES.
@@ -127,10 +131,11 @@ Partial Public Class Configuracoes
             strConsult = cmd.ExecuteScalar()
         Catch ex As Exception
             MessageBox.Show("Erro ao actualizar o código de limite de crédito!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
         Finally
             conn.Close()
         End Try
-        Return strConsult
+        Return True
     End Function
 
     Private Sub ListView1_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles ListView1.MouseDoubleClick
@@ -295,11 +300,11 @@ Partial Public Class Configuracoes
                     conn.Open()
                     'executa o comando sql
                     strConsult = cmd.ExecuteScalar()
+                    MessageBox.Show("Gravação de documentos desbloqueada", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Catch ex As Exception
                     MessageBox.Show("Erro ao desbloquear gravação de documentos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Finally
                     conn.Close()
-                    MessageBox.Show("Gravação de documentos desbloqueada", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Try
             End If
         End If
@@ -323,11 +328,11 @@ Partial Public Class Configuracoes
                     conn.Open()
                     'executa o comando sql
                     strConsult = cmd.ExecuteScalar()
+                    MessageBox.Show("Exportação de documentos desbloqueada", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 Catch ex As Exception
                     MessageBox.Show("Erro ao desbloquear exportação de documentos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Finally
                     conn.Close()
-                    MessageBox.Show("Exportação de documentos desbloqueada", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End Try
             End If
         End If
@@ -336,7 +341,7 @@ Partial Public Class Configuracoes
     ''' <summary>
     ''' Each ticked group is checked and saved on its own, so a wrong old code in one group does not
     ''' stop the other groups from being written. no_error becomes True as soon as any old code
-    ''' fails to match, and then the success message is not shown.
+    ''' fails to match or a new code fails to save, and then the success message is not shown.
     ''' </summary>
     Private Sub ToolStripButton9_Click(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         Dim no_error As Boolean
@@ -347,7 +352,7 @@ Partial Public Class Configuracoes
             ' The new code is stored as SimpleCrypt of the typed text. The other five groups
             ' follow the same pattern.
             If SimpleCrypt(oldPass_ApagarDoc) = TextBox5.Text Then
-                Actualiza_Pass_ApagarDoc(SimpleCrypt(TextBox6.Text))
+                If Not CBool(Actualiza_Pass_ApagarDoc(SimpleCrypt(TextBox6.Text))) Then no_error = True
             Else
                 MessageBox.Show("Código antigo inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 no_error = True
@@ -357,7 +362,7 @@ Partial Public Class Configuracoes
             Dim oldPass As String
             oldPass = VerificaOldPass()
             If SimpleCrypt(oldPass) = txtoldCodigo.Text Then
-                Actualiza_Pass_Desbloqueio(SimpleCrypt(txtNewCodigo.Text))
+                If Not CBool(Actualiza_Pass_Desbloqueio(SimpleCrypt(txtNewCodigo.Text))) Then no_error = True
             Else
                 MessageBox.Show("Código antigo inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 no_error = True
@@ -367,7 +372,7 @@ Partial Public Class Configuracoes
             Dim oldPass_Credito As String
             oldPass_Credito = VerificaOldPassCredito()
             If SimpleCrypt(oldPass_Credito) = txtCodigoCredito.Text Then
-                Actualiza_Pass_Credito(SimpleCrypt(txtNewCodigoCredito.Text))
+                If Not CBool(Actualiza_Pass_Credito(SimpleCrypt(txtNewCodigoCredito.Text))) Then no_error = True
             Else
                 MessageBox.Show("Código antigo inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 no_error = True
@@ -377,7 +382,7 @@ Partial Public Class Configuracoes
             Dim oldPass_DBCliente As String
             oldPass_DBCliente = VerificaOldPassDBCliente()
             If SimpleCrypt(oldPass_DBCliente) = txtDBCliente.Text Then
-                Actualiza_Pass_DBCliente(SimpleCrypt(txtDBClienteNew.Text))
+                If Not CBool(Actualiza_Pass_DBCliente(SimpleCrypt(txtDBClienteNew.Text))) Then no_error = True
             Else
                 MessageBox.Show("Código antigo inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 no_error = True
@@ -387,7 +392,7 @@ Partial Public Class Configuracoes
             Dim oldPass_Confs As String
             oldPass_Confs = VerificaOldPassConfs()
             If SimpleCrypt(oldPass_Confs) = TextBox7.Text Then
-                Actualiza_Pass_Confs(SimpleCrypt(TextBox3.Text))
+                If Not CBool(Actualiza_Pass_Confs(SimpleCrypt(TextBox3.Text))) Then no_error = True
             Else
                 MessageBox.Show("Código antigo inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 no_error = True
@@ -397,7 +402,7 @@ Partial Public Class Configuracoes
             Dim oldPass_EditDoc As String
             oldPass_EditDoc = VerificaOldPassDocEdit()
             If SimpleCrypt(oldPass_EditDoc) = TextBox22.Text Then
-                Actualiza_Pass_EditDoc(SimpleCrypt(TextBox21.Text))
+                If Not CBool(Actualiza_Pass_EditDoc(SimpleCrypt(TextBox21.Text))) Then no_error = True
             Else
                 MessageBox.Show("Código antigo inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 no_error = True
@@ -516,7 +521,9 @@ Partial Public Class Configuracoes
             ' Image.FromFile keeps the file open for as long as the image lives.
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 With PictureBox1
+                    Dim oldImage As Image = .Image
                     .Image = Image.FromFile(OpenFileDialog1.FileName)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     .SizeMode = PictureBoxSizeMode.Zoom
                 End With
             End If
@@ -532,7 +539,9 @@ Partial Public Class Configuracoes
             .FilterIndex = 1
             If OpenFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
                 With PictureBox2
+                    Dim oldImage As Image = .Image
                     .Image = Image.FromFile(OpenFileDialog1.FileName)
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     .SizeMode = PictureBoxSizeMode.Zoom
                 End With
             End If
@@ -550,19 +559,21 @@ Partial Public Class Configuracoes
         ' Concatenating with "" turns a Nothing company into an empty string, so the parameter
         ' always carries a value.
         comm.Parameters.AddWithValue("@Empresa", Funcoes_Partilhadas.Verifica_Empresa() & "")
-        ' Any failure here, including an empty picture box, ends silently with no message.
+        ' An empty picture box writes nothing; any other failure shows a warning message.
+        If PictureBox1.Image Is Nothing Then Exit Sub
         Try
             ' RawFormat keeps the encoding the picture was loaded with, so a PNG file is stored as
             ' PNG bytes.
             PictureBox1.Image.Save(imagen, PictureBox1.Image.RawFormat)
-            Dim data As Byte() = imagen.GetBuffer()
+            Dim data As Byte() = imagen.ToArray()
             imagen.Close()
             ' The parameter is typed SqlDbType.Image so the bytes are sent as binary whatever
             ' their length.
             comm.Parameters.Add(New SqlParameter("@Imagem", SqlDbType.Image)).Value = data
             conn.Open()
             comm.ExecuteNonQuery()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Erro ao gravar a imagem do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             conn.Close()
             imagen.Dispose()
@@ -576,14 +587,16 @@ Partial Public Class Configuracoes
         Dim comm As SqlCommand = New SqlCommand(str, conn)
         ' The same Nothing-to-empty rule applies as for the document image.
         comm.Parameters.AddWithValue("@Empresa", Funcoes_Partilhadas.Verifica_Empresa() & "")
+        If PictureBox2.Image Is Nothing Then Exit Sub
         Try
             PictureBox2.Image.Save(imagen, PictureBox2.Image.RawFormat)
-            Dim data As Byte() = imagen.GetBuffer()
+            Dim data As Byte() = imagen.ToArray()
             imagen.Close()
             comm.Parameters.Add(New SqlParameter("@Imagem", SqlDbType.Image)).Value = data
             conn.Open()
             comm.ExecuteNonQuery()
-        Catch
+        Catch ex As Exception
+            MessageBox.Show("Erro ao gravar o logotipo!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             conn.Close()
             imagen.Dispose()

@@ -47,10 +47,11 @@ Partial Public Class Configuracoes
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             MessageBox.Show("Erro ao actualizar o código de desbloqueio de clientes!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return False
         Finally
             If conn IsNot Nothing Then conn.Close()
         End Try
-        Return String.Empty
+        Return True
     End Function
 
 End Class
