@@ -109,13 +109,17 @@ Partial Public Class Configuracoes
         Dim cnImageReader As New SqlConnection(My.Settings.BrirobexConnectionString)
         Dim cmdImageReader As New SqlCommand("SELECT ImagemDoc FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)
         cmdImageReader.Parameters.AddWithValue("@empresa", Convert.ToString(Funcoes_Partilhadas.Verifica_Empresa()))
+        Dim outByte() As Byte = Nothing
         cnImageReader.Open()
-        Dim drImageReader As SqlDataReader = cmdImageReader.ExecuteReader()
-        drImageReader.Read()
-        Dim outByte(CInt(drImageReader.GetBytes(colImagem, 0, Nothing, 0, Integer.MaxValue) - 1)) As Byte
-        drImageReader.GetBytes(colImagem, 0, outByte, 0, outByte.Length)
-        drImageReader.Close()
-        cnImageReader.Close()
+        Try
+            Using drImageReader As SqlDataReader = cmdImageReader.ExecuteReader()
+                If Not drImageReader.Read() OrElse drImageReader.IsDBNull(colImagem) Then Return
+                ReDim outByte(CInt(drImageReader.GetBytes(colImagem, 0, Nothing, 0, Integer.MaxValue) - 1))
+                drImageReader.GetBytes(colImagem, 0, outByte, 0, outByte.Length)
+            End Using
+        Finally
+            cnImageReader.Close()
+        End Try
         Dim oFile As New FileStream("C:\Brirobex\Brirobex-ImagemEmpresa-ImagemDoc.dat", FileMode.Create, FileAccess.Write)
         oFile.Write(outByte, 0, outByte.Length)
         oFile.Close()
@@ -126,13 +130,17 @@ Partial Public Class Configuracoes
         Dim cnImageReader As New SqlConnection(My.Settings.BrirobexConnectionString)
         Dim cmdImageReader As New SqlCommand("SELECT Logotipo FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)
         cmdImageReader.Parameters.AddWithValue("@empresa", Convert.ToString(Funcoes_Partilhadas.Verifica_Empresa()))
+        Dim outByte() As Byte = Nothing
         cnImageReader.Open()
-        Dim drImageReader As SqlDataReader = cmdImageReader.ExecuteReader()
-        drImageReader.Read()
-        Dim outByte(CInt(drImageReader.GetBytes(colImagem, 0, Nothing, 0, Integer.MaxValue) - 1)) As Byte
-        drImageReader.GetBytes(colImagem, 0, outByte, 0, outByte.Length)
-        drImageReader.Close()
-        cnImageReader.Close()
+        Try
+            Using drImageReader As SqlDataReader = cmdImageReader.ExecuteReader()
+                If Not drImageReader.Read() OrElse drImageReader.IsDBNull(colImagem) Then Return
+                ReDim outByte(CInt(drImageReader.GetBytes(colImagem, 0, Nothing, 0, Integer.MaxValue) - 1))
+                drImageReader.GetBytes(colImagem, 0, outByte, 0, outByte.Length)
+            End Using
+        Finally
+            cnImageReader.Close()
+        End Try
         Dim oFile As New FileStream("C:\Brirobex\Brirobex-ImagemEmpresa-Logotipo.dat", FileMode.Create, FileAccess.Write)
         oFile.Write(outByte, 0, outByte.Length)
         oFile.Close()
