@@ -7,7 +7,7 @@ Public Class ConfsPass
     Private _baseform As Documentos
     Public Shadows Property BaseForm() As Documentos
         Get
-            Return My.Forms.Documentos
+            Return If(_baseform, My.Forms.Documentos)
         End Get
         Set(value As Documentos)
             _baseform = value
@@ -16,7 +16,7 @@ Public Class ConfsPass
 
     Public Function SimpleCrypt(ByVal Text As String) As String
         Dim b As String, a As Integer
-        b = ""
+        b = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
         For a = 1 To Len(Text)
             If (Asc(Mid$(Text, a, 1))) < 128 Then
                 b = Asc(Mid$(Text, a, 1)) + 128
@@ -58,7 +58,7 @@ Public Class ConfsPass
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar senha de acesso às configurações!", System.Windows.Forms.Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Exclamation)
         Finally
-            cn.Close()
+            If cn IsNot Nothing Then cn.Close()
         End Try
 
         Return retorno
@@ -78,7 +78,7 @@ Public Class ConfsPass
     Private Sub TextBox1_KeyPress(sender As Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
             Button2.PerformClick()
-            Me.Close()
+            If Me.DialogResult <> System.Windows.Forms.DialogResult.None Then Me.Close()
         End If
     End Sub
 

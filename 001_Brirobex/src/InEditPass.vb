@@ -13,7 +13,7 @@ Public Class InEditPass
 
     Public Function SimpleCrypt(ByVal Text As String) As String
         Dim Pos As Integer = 0
-        Dim S As String = ""
+        Dim S As String = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
         For Pos = 1 To Len(Text)
             If Asc(Mid(Text, Pos, 1)) < 128 Then
                 S = Asc(Mid(Text, Pos, 1)) + 128
@@ -54,7 +54,7 @@ Public Class InEditPass
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar senha para desbloqueio de documento aberto!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
-            cn.Close()
+            If cn IsNot Nothing Then cn.Close()
 
         End Try
 
@@ -64,7 +64,7 @@ Public Class InEditPass
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = Convert.ToChar(Keys.Enter) Then
             Button2.PerformClick()
-            Me.Close()
+            If Me.DialogResult <> System.Windows.Forms.DialogResult.None Then Me.Close()
         End If
     End Sub
 
