@@ -32,7 +32,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
     ''' <summary>
     ''' Rebuilds the picker grid for the chosen mode. The checks run in order, and the litigation
-    ''' check at the end sets the final visibility and width of the picker for every mode.
+    ''' check at the end sets the final visibility and width of the picker for every mode but date.
     ''' </summary>
     Private Sub GbConsulta_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles GbConsulta.SelectedIndexChanged
 
@@ -129,7 +129,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
             chkContencioso.Enabled = False
             GroupBox2.Visible = False
             Me.Width = 738
-        Else
+        ElseIf Not (GbConsulta.Text = "Por Data" Or GbConsulta.Text = "By Date") Then
             GroupBox2.Visible = True
             Me.Width = 1024
 
@@ -223,7 +223,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
         End If
 
-        If NomeToolStripMenuItem.Text = "" Then
+        If ToolStripTextBox1.Text = "" Then
 
             If GbConsulta.Text = "Por Cliente" Or GbConsulta.Text = "By Customer" Then
 
