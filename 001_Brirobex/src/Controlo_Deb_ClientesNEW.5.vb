@@ -13,7 +13,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
         Dim Codigo_Manual As String = String.Empty
         Dim linha_selecionada As Integer = 0
         ' Counts the selected rows and keeps the first cell of the last selected one. With no row
-        ' selected the count stays 0, the check below passes and Codigo_Manual stays String.Empty.
+        ' selected the count stays 0 and the check below stops before the report is loaded.
         For i As Integer = 0 To FiltroDataGridView.RowCount - 1
             If FiltroDataGridView.Rows(i).Selected = True Then
                 linha_selecionada += 1
@@ -21,9 +21,9 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 Codigo_Manual = FiltroDataGridView.Rows(i).Cells(0).Value.ToString
             End If
         Next
-        'Se a linha seleccionada for superior à 1 - Não é possível
-        If linha_selecionada > 1 Then
-            ' Leaves before the report is loaded, so nothing is shown when more than one customer
+        'Se a linha seleccionada for diferente de 1 - Não é possível
+        If linha_selecionada <> 1 Then
+            ' Leaves before the report is loaded, so nothing is shown unless exactly one customer
             ' is selected.
             BrirobexComponents.MessageBox.Show("Seleccione apenas 1 cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub

@@ -18,7 +18,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
     End Sub
 
     ''' <summary>
-    ''' As CAvisoToolStripMenuItem_Click: refreshes the query, allows at most one selected customer,
+    ''' As CAvisoToolStripMenuItem_Click: refreshes the query, requires exactly one selected customer,
     ''' loads the reminder layout, sets its queries and headings for the kind of query chosen and
     ''' shows it.
     ''' </summary>
@@ -32,7 +32,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 Codigo_Manual = FiltroDataGridView.Rows(i).Cells(0).Value.ToString
             End If
         Next
-        If linha_selecionada > 1 Then
+        If linha_selecionada <> 1 Then
             BrirobexComponents.MessageBox.Show("Seleccione apenas 1 cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
