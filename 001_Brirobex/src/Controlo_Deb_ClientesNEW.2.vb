@@ -210,6 +210,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 End If
             Next
 
+            If Contador = 0 Then
+                BrirobexComponents.MessageBox.Show("Filtro de clientes vazio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
+
             Dim Dados_QueryRef_Por_Cliente As New DataSet
             If chkContencioso.Checked Then
 
@@ -367,6 +372,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     End If
                 End If
             Next
+
+            If Filtro = "" Then
+                BrirobexComponents.MessageBox.Show("Filtro de vendedores vazio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
+            End If
 
             Dim Dados_QueryRef_Por_Vendedor As New DataSet
             If chkContencioso.Checked Then

@@ -175,6 +175,11 @@ Public Class Controlo_Deb_FornecedoresNEW
                 End If
             Next
 
+            If c = 0 Then
+                BrirobexComponents.MessageBox.Show("Filtro de fornecedores vazio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Exit Sub
+            End If
+
             Dim oDs As New DataSet
 
             ' With exactly one supplier, the credit line comes from that supplier's newest
@@ -232,7 +237,7 @@ Public Class Controlo_Deb_FornecedoresNEW
                                                "Emissao,Pagamento,Credito,Debito,Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias,'' as Contencioso FROM " & DataSource_Debitos & _
                                                " WHERE" & _
                                                " (Emissao >= CONVERT(smalldatetime, '" & Data_Ini_Depois_Filtro & "', 105)) and " & _
-                                               "(Emissao < CONVERT(smalldatetime, '" & Data_Fim_Depois_Filtro & "', 105)) and " & _
+                                               "(Emissao <= CONVERT(smalldatetime, '" & Data_Fim_Depois_Filtro & "', 105)) and " & _
                                                "(Cod_Fornecedor IN (" & Filtro & "))and" & _
                                                " (Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105))" & _
                                                "  ORDER BY Fornecedor asc, Emissao asc"
@@ -581,7 +586,7 @@ Public Class Controlo_Deb_FornecedoresNEW
             End If
         End If
 
-        If NomeToolStripMenuItem.Text = "" Then
+        If ToolStripTextBox1.Text = "" Then
             If GbConsulta.Text = "Por Fornecedor" Then
                 oDs = New DataSet
                 Dim SDA As New SqlClient.SqlDataAdapter("SELECT Codigo_Manual as Codigo, Nome FROM Fornecedores", sqlConnection1)

@@ -362,8 +362,8 @@ Public Class Resumo_Compras
     ''' <summary>
     ''' Reloads the supplier list on every keystroke. A name search matches the text anywhere in
     ''' Nome, and a code search matches it as a prefix of Codigo_Manual. The text is sent as a
-    ''' parameter, so quotes in it need no escaping. Empty text matches every row with a non-null
-    ''' value. Replacing the DataSource drops any supplier selection made before.
+    ''' parameter, so quotes in it need no escaping. Empty text reloads the whole list. Replacing
+    ''' the DataSource drops any supplier selection made before.
     ''' </summary>
     Private Sub ToolStripTextBox1_TextChanged(sender As Object, e As EventArgs) Handles ToolStripTextBox1.TextChanged
         Dim db As String = My.Settings.BrirobexConnectionString
@@ -396,7 +396,7 @@ Public Class Resumo_Compras
                 FiltroDataGridView.DataSource = ds.Tables("FORNECEDORES")
             End If
         End If
-        If NomeToolStripMenuItem.Text = "" Then
+        If ToolStripTextBox1.Text = "" Then
             If GbConsulta.Text = "Por Fornecedor" Then
                 Dim da As SqlDataAdapter = Nothing
                 Dim ds As New DataSet

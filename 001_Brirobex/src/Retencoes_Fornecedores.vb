@@ -354,7 +354,7 @@ Public Class Retencoes_Fornecedores
             End If
         End If
 
-        If NomeToolStripMenuItem.Text = "" Then
+        If ToolStripTextBox1.Text = "" Then
             If GbConsulta.Text = "Por Fornecedor" Or GbConsulta.Text = "By Supplier" Then
                 FORNECEDORESBindingSource.Filter = Nothing
             End If
