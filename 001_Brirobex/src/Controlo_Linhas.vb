@@ -24,6 +24,7 @@ Public Class Controlo_Linhas
 
             'Estilos
             Call Me.AdvTree1.Nodes.Clear()
+            LimparEstilos()
             ' Lets the cleared tree repaint and the wait cursor show before the queries run.
             System.Windows.Forms.Application.DoEvents()
             AdvTree1.MultiSelect = False
@@ -65,6 +66,7 @@ Public Class Controlo_Linhas
             BoldYellow.Font = New System.Drawing.Font(Me.AdvTree1.Font.FontFamily, 9.5, FontStyle.Bold)
             BoldYellow.Name = "BoldYellowStyle"
             AdvTree1.Styles.Add(BoldYellow)
+            EstilosCriados.AddRange({NormalBoldRed, NormalRed, Normal, BoldGreen, NormalGreen, BoldYellow})
 
             'Preech dados
             Try
@@ -73,17 +75,18 @@ Public Class Controlo_Linhas
                 ' it starts closed.
                 Dim ST As String = My.Settings.BrirobexConnectionString
                 Dim sqlConnection1 As System.Data.SqlClient.SqlConnection = New System.Data.SqlClient.SqlConnection(ST)
-                ' Both bounds are inclusive, and the end bound is moved one day on. A document
-                ' emitted at any time on the end day is therefore included. Picking day D to day D
-                ' gives the window from midnight of D to midnight after D.
-                Dim sqlDaCustomers As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_CB where Tipo_Doc = 3 and DataEmissao BETWEEN CONVERT(SMALLDATETIME, @DataInicio) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim))  order by intnumero", sqlConnection1)
+                ' The start bound is inclusive, and the end bound is moved one day on and is
+                ' exclusive. A document emitted at any time on the end day is therefore included.
+                ' Picking day D to day D gives the window from midnight of D up to, but not
+                ' including, midnight after D.
+                Dim sqlDaCustomers As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_CB where Tipo_Doc = 3 and DataEmissao >= CONVERT(SMALLDATETIME, @DataInicio) AND DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim))  order by intnumero", sqlConnection1)
                 ' Value.Date drops the picker's time of day, so the window always starts at
                 ' midnight.
                 sqlDaCustomers.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpData_Inicio.Value.Date)
                 sqlDaCustomers.SelectCommand.Parameters.AddWithValue("@DataFim", DtpData_Fim.Value.Date)
                 ' The lines query must keep exactly the same Tipo_Doc and date filter as the
                 ' header query. Otherwise a line could arrive without its header.
-                Dim sqlDaOrders As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_LN where Codigo in (SELECT Codigo_auto FROM dbo.DOCUMENTO_CB where Tipo_Doc = 3 and DataEmissao BETWEEN CONVERT(SMALLDATETIME, @DataInicio) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim)))", sqlConnection1)
+                Dim sqlDaOrders As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_LN where Codigo in (SELECT Codigo_auto FROM dbo.DOCUMENTO_CB where Tipo_Doc = 3 and DataEmissao >= CONVERT(SMALLDATETIME, @DataInicio) AND DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim)))", sqlConnection1)
                 sqlDaOrders.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpData_Inicio.Value.Date)
                 sqlDaOrders.SelectCommand.Parameters.AddWithValue("@DataFim", DtpData_Fim.Value.Date)
                 Dim customersAndOrders As DataSet = New DataSet()
@@ -170,7 +173,11 @@ Public Class Controlo_Linhas
                             ' Without a shipment guide, and not yet invoiced, the line's own CodFT
                             ' decides.
                             If Not Continuar = True Then
-                                row2.Cells.Add(New DevComponents.AdvTree.Cell(MyRow("CodFT").ToString()))
+                                If MyRow("CodGT").ToString() = "" Then
+                                    row2.Cells.Add(New DevComponents.AdvTree.Cell(MyRow("CodFT").ToString()))
+                                Else
+                                    row2.Cells(row2.Cells.Count - 1).Text = MyRow("CodFT").ToString()
+                                End If
                                 If Not MyRow("CodFT").ToString() = "" Then
                                     row2.Style = NormalGreen
                                     TotalLinhasConTransporte += 1
@@ -240,6 +247,7 @@ Public Class Controlo_Linhas
 
             'Estilos
             Call Me.AdvTree1.Nodes.Clear()
+            LimparEstilos()
             System.Windows.Forms.Application.DoEvents()
             AdvTree1.MultiSelect = False
             AdvTree1.DragDropEnabled = False
@@ -279,18 +287,19 @@ Public Class Controlo_Linhas
             BoldYellow.Font = New System.Drawing.Font(Me.AdvTree1.Font.FontFamily, 9.5, FontStyle.Bold)
             BoldYellow.Name = "BoldYellowStyle"
             AdvTree1.Styles.Add(BoldYellow)
+            EstilosCriados.AddRange({NormalBoldRed, NormalRed, Normal, BoldGreen, NormalGreen, BoldYellow})
 
             'Preech dados
             Try
 
                 Dim ST As String = My.Settings.BrirobexConnectionString
                 Dim sqlConnection1 As System.Data.SqlClient.SqlConnection = New System.Data.SqlClient.SqlConnection(ST)
-                ' Same inclusive window as the production orders query, and the lines query below
+                ' Same window as the production orders query, and the lines query below
                 ' must keep the same filter.
-                Dim sqlDaCustomers As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_CB where Tipo_Doc in ('8','9') and DataEmissao BETWEEN CONVERT(SMALLDATETIME, @DataInicio) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim))  order by intnumero", sqlConnection1)
+                Dim sqlDaCustomers As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_CB where Tipo_Doc in ('8','9') and DataEmissao >= CONVERT(SMALLDATETIME, @DataInicio) AND DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim))  order by intnumero", sqlConnection1)
                 sqlDaCustomers.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpData_Inicio.Value.Date)
                 sqlDaCustomers.SelectCommand.Parameters.AddWithValue("@DataFim", DtpData_Fim.Value.Date)
-                Dim sqlDaOrders As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_LN where Codigo in (SELECT Codigo_auto FROM dbo.DOCUMENTO_CB where Tipo_Doc in ('8','9') and DataEmissao BETWEEN CONVERT(SMALLDATETIME, @DataInicio) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim)))", sqlConnection1)
+                Dim sqlDaOrders As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_LN where Codigo in (SELECT Codigo_auto FROM dbo.DOCUMENTO_CB where Tipo_Doc in ('8','9') and DataEmissao >= CONVERT(SMALLDATETIME, @DataInicio) AND DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim)))", sqlConnection1)
                 sqlDaOrders.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpData_Inicio.Value.Date)
                 sqlDaOrders.SelectCommand.Parameters.AddWithValue("@DataFim", DtpData_Fim.Value.Date)
                 Dim customersAndOrders As DataSet = New DataSet()
@@ -389,6 +398,7 @@ Public Class Controlo_Linhas
 
             'Estilos
             Call Me.AdvTree1.Nodes.Clear()
+            LimparEstilos()
             System.Windows.Forms.Application.DoEvents()
             AdvTree1.MultiSelect = False
             AdvTree1.DragDropEnabled = False
@@ -428,18 +438,19 @@ Public Class Controlo_Linhas
             BoldYellow.Font = New System.Drawing.Font(Me.AdvTree1.Font.FontFamily, 9.5, FontStyle.Bold)
             BoldYellow.Name = "BoldYellowStyle"
             AdvTree1.Styles.Add(BoldYellow)
+            EstilosCriados.AddRange({NormalBoldRed, NormalRed, Normal, BoldGreen, NormalGreen, BoldYellow})
 
             'Preech dados
             Try
 
                 Dim ST As String = My.Settings.BrirobexConnectionString
                 Dim sqlConnection1 As System.Data.SqlClient.SqlConnection = New System.Data.SqlClient.SqlConnection(ST)
-                ' Same inclusive window, and the lines query below must keep the same Tipo_Doc 7
+                ' Same window, and the lines query below must keep the same Tipo_Doc 7
                 ' filter.
-                Dim sqlDaCustomers As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_CB where Tipo_Doc = 7 and DataEmissao BETWEEN CONVERT(SMALLDATETIME, @DataInicio) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim))  order by intnumero", sqlConnection1)
+                Dim sqlDaCustomers As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_CB where Tipo_Doc = 7 and DataEmissao >= CONVERT(SMALLDATETIME, @DataInicio) AND DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim))  order by intnumero", sqlConnection1)
                 sqlDaCustomers.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpData_Inicio.Value.Date)
                 sqlDaCustomers.SelectCommand.Parameters.AddWithValue("@DataFim", DtpData_Fim.Value.Date)
-                Dim sqlDaOrders As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_LN where Codigo in (SELECT Codigo_auto FROM dbo.DOCUMENTO_CB where Tipo_Doc = 7 and DataEmissao BETWEEN CONVERT(SMALLDATETIME, @DataInicio) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim)))", sqlConnection1)
+                Dim sqlDaOrders As New System.Data.SqlClient.SqlDataAdapter("SELECT * FROM dbo.DOCUMENTO_LN where Codigo in (SELECT Codigo_auto FROM dbo.DOCUMENTO_CB where Tipo_Doc = 7 and DataEmissao >= CONVERT(SMALLDATETIME, @DataInicio) AND DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, @DataFim)))", sqlConnection1)
                 sqlDaOrders.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpData_Inicio.Value.Date)
                 sqlDaOrders.SelectCommand.Parameters.AddWithValue("@DataFim", DtpData_Fim.Value.Date)
                 Dim customersAndOrders As DataSet = New DataSet()
@@ -527,6 +538,17 @@ Public Class Controlo_Linhas
 
     End Sub
 
+    ' Styles added to AdvTree1 by the last filter, removed again before the next one.
+    Private EstilosCriados As New System.Collections.Generic.List(Of DevComponents.DotNetBar.ElementStyle)
+
+    Private Sub LimparEstilos()
+        For Each estilo As DevComponents.DotNetBar.ElementStyle In EstilosCriados
+            AdvTree1.Styles.Remove(estilo)
+            If estilo.Font IsNot Nothing Then estilo.Font.Dispose()
+        Next
+        EstilosCriados.Clear()
+    End Sub
+
     ''' <summary>
     ''' Looks for a line in a Tipo_Doc 8 document that matches the given line on LARGURA, ALTURA,
     ''' TpProd, CODOP and CodGT, and returns that line's CODFT. CodLinha is the Codigo_Auto of the
@@ -562,9 +584,9 @@ Public Class Controlo_Linhas
 
             cn.Open()
             ' ExecuteScalar returns the first column of the first row. With several matches only
-            ' one is used, and no ORDER BY fixes which. With no match it returns Nothing, which
-            ' the caller's = "" test treats as empty.
-            strRet = cmd.ExecuteScalar()
+            ' one is used, and no ORDER BY fixes which. With no match or a NULL invoice code the
+            ' result is an empty string.
+            strRet = Convert.ToString(cmd.ExecuteScalar())
 
         Catch ex As Exception
 
@@ -613,8 +635,8 @@ Public Class Controlo_Linhas
             End With
 
             cn.Open()
-            ' First row only. No match gives Nothing, which reads as empty in the caller.
-            strRet = cmd.ExecuteScalar()
+            ' First row only. No match or a NULL invoice code gives an empty string.
+            strRet = Convert.ToString(cmd.ExecuteScalar())
 
         Catch ex As Exception
 

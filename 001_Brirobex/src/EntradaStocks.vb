@@ -17,12 +17,12 @@ Public Class EntradaStocks
 #End Region
     Private Sub BtnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnOk.Click
         Dim ds As New DataSet
-        ' End bound is the day after DtpData_Fim, so receipts at any time on the end date are
-        ' included. Style 105 reads dd-mm-yyyy, so the pickers' Short text must come out day-first
-        ' under the current culture.
+        ' End bound is the day after DtpData_Fim and is exclusive, so receipts at any time on the
+        ' end date are included. Style 105 reads dd-mm-yyyy, so the pickers' Short text must come
+        ' out day-first under the current culture.
         strSQL = "SELECT  Utilizador, Data, Quantidade, CodProduto, Artigo as Produto,id " & _
                  " FROM LANCASTOCKS" & _
-                 " WHERE    (dbo.LANCASTOCKS.Data BETWEEN CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) " & _
+                 " WHERE    (dbo.LANCASTOCKS.Data >= CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND dbo.LANCASTOCKS.Data < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) " & _
                  "ORDER BY LANCASTOCKS.DATA"
 
         Dim da As SqlDataAdapter = New SqlDataAdapter(strSQL, cn)
@@ -60,7 +60,7 @@ Public Class EntradaStocks
         If Me.ToolStripTextBox1.Text = "" Then
             strSQL = "SELECT  Utilizador, Data, Quantidade, CodProduto, Artigo as Produto,id " & _
                      " FROM LANCASTOCKS" & _
-                     " WHERE    (dbo.LANCASTOCKS.Data BETWEEN CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) " & _
+                     " WHERE    (dbo.LANCASTOCKS.Data >= CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND dbo.LANCASTOCKS.Data < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) " & _
                      "ORDER BY LANCASTOCKS.DATA"
 
             Dim da As SqlDataAdapter = New SqlDataAdapter(strSQL, cn)
@@ -77,7 +77,7 @@ Public Class EntradaStocks
             If CódigoToolStripMenuItem.Checked = True Then
                 strSQL = "SELECT  Utilizador, Data, Quantidade, CodProduto, Artigo as Produto,id " & _
                          " FROM LANCASTOCKS" & _
-                         " WHERE    (dbo.LANCASTOCKS.Data BETWEEN CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) AND CODPRODUTO LIKE '%' + @Pesquisa + '%' " & _
+                         " WHERE    (dbo.LANCASTOCKS.Data >= CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND dbo.LANCASTOCKS.Data < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) AND CODPRODUTO LIKE '%' + @Pesquisa + '%' " & _
                          "ORDER BY LANCASTOCKS.DATA"
 
                 Dim da As SqlDataAdapter = New SqlDataAdapter(strSQL, cn)
@@ -94,7 +94,7 @@ Public Class EntradaStocks
             Else
                 strSQL = "SELECT  Utilizador, Data, Quantidade, CodProduto, Artigo as Produto,id " & _
                          " FROM LANCASTOCKS" & _
-                         " WHERE    (dbo.LANCASTOCKS.Data BETWEEN CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) AND ARTIGO LIKE '%' + @Pesquisa + '%' " & _
+                         " WHERE    (dbo.LANCASTOCKS.Data >= CONVERT(SMALLDATETIME, '" & Me.DtpData_Inicio.Text & "', 105) AND dbo.LANCASTOCKS.Data < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & Me.DtpData_Fim.Text & "', 105))) AND ARTIGO LIKE '%' + @Pesquisa + '%' " & _
                          "ORDER BY LANCASTOCKS.DATA"
 
                 Dim da As SqlDataAdapter = New SqlDataAdapter(strSQL, cn)

@@ -141,16 +141,18 @@ namespace DevComponents.AdvTree
 
     public class Cell
     {
-        public Cell(string text) { Text = text; }
-        public Cell(string text, ElementStyle style) { Text = text; }
-        public string Text { get; }
+        string text;
+        internal Node Owner;
+        public Cell(string text) { this.text = text; }
+        public Cell(string text, ElementStyle style) { this.text = text; }
+        public string Text { get => text; set { text = value; Owner?.Refresh(); } }
     }
 
     public class CellCollection : Collection<Cell>
     {
         readonly Node node;
         internal CellCollection(Node node) { this.node = node; }
-        protected override void InsertItem(int index, Cell item) { base.InsertItem(index, item); node.Refresh(); }
+        protected override void InsertItem(int index, Cell item) { item.Owner = node; base.InsertItem(index, item); node.Refresh(); }
     }
 
     public class ColumnHeader
