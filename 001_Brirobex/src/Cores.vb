@@ -51,8 +51,8 @@ Public Class Cores
         CORESDataGridView.Focus()
     End Sub
     ''' <summary>
-    ''' The level 3 lock is reapplied on clicks, hover and reload because save and cancel enable
-    ''' these buttons for every level.
+    ''' The level 3 lock is reapplied on clicks, hover and reload because save enables these
+    ''' buttons for every level.
     ''' </summary>
     Private Sub CORESDataGridView_CellClick(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles CORESDataGridView.CellClick
         If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -155,8 +155,8 @@ Public Class Cores
             Case 3
                 CORESBindingSource.CancelEdit()
                 CORESDataGridView.Visible = True
-                BindingNavigatorAddNewItem.Enabled = True
-                BindingNavigatorDeleteItem.Enabled = True
+                BindingNavigatorAddNewItem.Enabled = False
+                BindingNavigatorDeleteItem.Enabled = False
                 CORESBindingNavigatorSaveItem.Enabled = False
                 ToolStripButton1.Enabled = True
                 ToolStripDropDownButton1.Enabled = True

@@ -61,8 +61,8 @@ Partial Public Class Produtos
                 Me.MenuStrip2.Enabled = True
                 EditReg = False
                 Me.PRODUTOSBindingSource.CancelEdit()
-                Me.BindingNavigatorAddNewItem.Enabled = True
-                btnApagarArtigo.Enabled = True
+                Me.BindingNavigatorAddNewItem.Enabled = False
+                btnApagarArtigo.Enabled = False
                 Me.PRODUTOSBindingNavigatorSaveItem.Enabled = False
                 Me.ToolStripButton1.Enabled = True
                 Me.ToolStripDropDownButton1.Enabled = True
