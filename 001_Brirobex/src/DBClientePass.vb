@@ -13,7 +13,7 @@ Public Class DBClientePass
 
     Public Property BaseForm() As Documentos
         Get
-            Return My.Forms.Documentos
+            Return _baseform
         End Get
 
         Set(ByVal value As Documentos)
@@ -23,7 +23,7 @@ Public Class DBClientePass
 
     Public Function SimpleCrypt(ByVal Text As String) As String
 
-        Dim buf As String = ""
+        Dim buf As String = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
         Dim i As Integer
 
         'encrypt
@@ -63,7 +63,7 @@ Public Class DBClientePass
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar senha de desbloquear cliente!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
         Finally
-            conn.Close()
+            If conn IsNot Nothing Then conn.Close()
         End Try
         Return Result
     End Function
@@ -78,7 +78,7 @@ Public Class DBClientePass
     Private Sub TextBox1_KeyPress(sender As System.Object, e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = Convert.ToChar(13) Then
             Button2.PerformClick()
-            Me.Close()
+            If Me.DialogResult <> System.Windows.Forms.DialogResult.None Then Me.Close()
         End If
     End Sub
 
@@ -89,7 +89,7 @@ Public Class DBClientePass
         enc_pass = SimpleCrypt(Me.TextBox1.Text)
 
         If i < 3 Then
-            If enc_pass = Me.DELPASSTextBox.Text Then
+            If enc_pass = Me.DELPASSTextBox.Text AndAlso Me.DELPASSTextBox.Text <> String.Empty Then
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
             Else
