@@ -7,7 +7,7 @@ Public Class Delete_Pass
 
     Property BaseForm As Documentos
         Get
-            Return Documentos
+            Return _baseform
         End Get
         Set(ByVal value As Documentos)
             _baseform = value
@@ -18,7 +18,7 @@ Public Class Delete_Pass
     Public Function SimpleCrypt(Text As String) As String
         Dim Length, Cont As Integer
         Dim Ch As String
-        Ch = ""
+        Ch = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
         Length = Len(Text)
         For Cont = 1 To Length
             If Asc(Mid(Text, Cont, 1)) < 128 Then
@@ -51,7 +51,7 @@ Public Class Delete_Pass
     Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         If e.KeyChar = Microsoft.VisualBasic.Chr(13) Then
             Button2.PerformClick()
-            Me.Close()
+            If Me.DialogResult <> System.Windows.Forms.DialogResult.None Then Me.Close()
         End If
     End Sub
 
