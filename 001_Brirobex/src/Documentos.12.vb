@@ -146,13 +146,14 @@ Partial Public Class Documentos
                 ' reaches the confirmation.
                 If SelectedRows = 0 Or SelectedRows > 1 Then
                     MessageBox.Show("Seleccione apenas uma linha.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    InEditUnlock()
                     Exit Sub
                 Else
                     ' Answering No releases the lock in the Else at the end and leaves. Yes moves
                     ' on to the per-type checks.
                     If MessageBox.Show("Tem a certeza que deseja anular o documento seleccionado?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         ' The type code is compared as text, so "01" matches no Case. Codes
-                        ' without a Case do nothing here. Most branches follow one order: payment
+                        ' without a Case only release the lock here. Most branches follow one order: payment
                         ' checks where present, then the export check, then the password dialog,
                         ' then Anula_Documento or Apaga_Ordem, then the log line and InEditUnlock.
                         Select Case lblTipoDoc.Text
@@ -234,6 +235,7 @@ Partial Public Class Documentos
                                 End If
 
                             Case "2"
+                                InEditUnlock()
 
                             ' OPA has no payment checks. Only its export check stands before the
                             ' password.
@@ -323,6 +325,7 @@ Partial Public Class Documentos
                             Case "5" 'OPNC
                                 Dim CodExportado As Integer = Verifica_OPNC_Exportada(CodigoTextBox2.Text)
                                 If CodExportado > 0 Then
+                                    InEditUnlock()
 
                                     Select Case My.Settings.idioma
                                         Case "de-DE"
@@ -977,6 +980,7 @@ Partial Public Class Documentos
                                 If oDeletePass.ShowDialog = Windows.Forms.DialogResult.OK Then
                                     If EmitirCheckBox.Checked Then
                                         Anula_Documento(CodigoTextBox2.Text) 'ISTO ANULA A FACTURA NA LINHA DE DOCUMENTO
+                                        Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Documento Anulado " & CodigoTextBox2.Text)
                                     Else
                                         For Each Linha_legacy As DataRow In (dsFaturas.Tables("DOCUMENTO_LN").Rows)
                                         Next
@@ -1282,6 +1286,8 @@ Partial Public Class Documentos
                                 End If
                                 oDeletePass.Dispose()
                                 InEditUnlock()
+                            Case Else
+                                InEditUnlock()
                         End Select
                     Else
                         ' Answering No to the confirmation releases the lock taken by InEditCheck
@@ -1303,6 +1309,7 @@ Partial Public Class Documentos
                     Case "pt-PT"
                         msg = "Não tem permissões para realizar esta operação!"
                 End Select
+                InEditUnlock()
                 MessageBox.Show(msg, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Select
     End Sub
