@@ -33,6 +33,7 @@ Partial Public Class Documentos
         ' The catch in the Normal year-and-month branch uses the same user, date, time and
         ' form-caption format.
         Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Refresh Documentos")
+        DOCUMENTO_CBBindingSource.RemoveFilter()
         ' Any non-empty text counts as a search, including text made only of spaces. Those spaces
         ' end up inside the pattern, for example "% %".
         If txtPesquisa.Text <> "" Then
@@ -40,9 +41,8 @@ Partial Public Class Documentos
             ' item is checked, each one's query runs in turn, in the order written. This branch
             ' always uses the _For queries and never looks at lblTipoDoc.Text.
             If FacturaFornecedorToolStripMenuItem.Checked Then
-                ' The empty Catch drops every failure in this branch without logging it, whether
-                ' it is a bad year text or a query error. The grid then shows whatever it held
-                ' before.
+                ' The Catch logs and reports every failure in this branch, whether it is a bad
+                ' year text or a query error. The grid then shows whatever it held before.
                 Try
                     ' The four branches cover every combination of "+" and a chosen value in the
                     ' two combos. A "+" in both means no date restriction.
@@ -60,22 +60,23 @@ Partial Public Class Documentos
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' The year is CInt of the combo text. A text of digits becomes that
                         ' number, and any other text that is not "+" throws InvalidCastException
-                        ' before the query runs. The empty Catch below discards it and the grid
+                        ' before the query runs. The Catch below logs and reports it, and the grid
                         ' keeps its earlier rows.
                         DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text))
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
                         ' Both the year (from the text) and the month (from the SelectedIndex) are
-                        ' passed. If either conversion fails, the same empty Catch applies.
+                        ' passed. If either conversion fails, the same Catch applies.
                         DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                     End If
-                Catch
+                Catch ex As Exception
+                    Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & ex.Message)
+                    MsgBox(ex.Message)
                 End Try
             End If
             ' In the document-code search, the type dispatch only happens when a year or month is
             ' chosen. Without either, one query serves all types.
             If CódigoDaFacturaToolStripMenuItem1.Checked Then
-                ' As with the supplier-invoice branch, failures here are swallowed without a log
-                ' entry.
+                ' As with the supplier-invoice branch, failures here are logged and reported.
                 Try
                     If cboAnos1.Text = "+" And cboMeses1.Text = "+" Then
                         ' With no year and no month, the same PesquisaCodDoc query runs for every
@@ -274,14 +275,16 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.PesquisaCodDocAnoMesX_For(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     End If
-                Catch
+                Catch ex As Exception
+                    Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & ex.Message)
+                    MsgBox(ex.Message)
                 End Try
             End If
             ' The customer-code search follows the same pattern as the document-code search. There
             ' is one query with no type dispatch when both combos are "+", and a type split once a
             ' year or month is set.
             If CódigoClienteToolStripMenuItem1.Checked Then
-                ' Conversion and query failures here are swallowed without logging.
+                ' Conversion and query failures here are logged and reported.
                 Try
                     If cboAnos1.Text = "+" And cboMeses1.Text = "+" Then
                         ' PesquisaCodCliente runs for every type when neither year nor month is
@@ -410,7 +413,7 @@ Partial Public Class Documentos
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
                         ' Year and month for the customer code: an invalid year text throws before
-                        ' the query, and the empty Catch hides it.
+                        ' the query, and the Catch logs and reports it.
                         Select Case lblTipoDoc.Text
                             Case "1"
                                 DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
@@ -469,13 +472,15 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.PesquisaCodClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     End If
-                Catch
+                Catch ex As Exception
+                    Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & ex.Message)
+                    MsgBox(ex.Message)
                 End Try
             End If
             ' The customer-name search has the same structure and the same type lists as the
             ' customer-code search.
             If NomeClienteToolStripMenuItem1.Checked Then
-                ' Failures in the name search are also dropped silently.
+                ' Failures in the name search are also logged and reported.
                 Try
                     If cboAnos1.Text = "+" And cboMeses1.Text = "+" Then
                         ' PesquisaNomeCliente runs for every type when both combos are "+".
@@ -542,7 +547,7 @@ Partial Public Class Documentos
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text = "+" Then
                         ' Year only for the name search: a non-numeric year text throws
-                        ' InvalidCastException, which is caught without a message.
+                        ' InvalidCastException, which is caught, logged and reported.
                         Select Case lblTipoDoc.Text
                             Case "1"
                                 DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoX(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text))
@@ -660,7 +665,9 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.PesquisaNomeClienteAnoMesX_FOR(BrirobexDataSet.DOCUMENTO_CB, "%" & txtPesquisa.Text & "%", TpDoc, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                         End Select
                     End If
-                Catch
+                Catch ex As Exception
+                    Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & ex.Message)
+                    MsgBox(ex.Message)
                 End Try
             End If
             If DataDeEmissaoToolStripMenuItem1.Checked Then
@@ -672,12 +679,13 @@ Partial Public Class Documentos
                 ' The empty Catch covers an invalid filter expression built from the typed text.
                 Try
                     ' This sets a row filter on the rows already loaded rather than querying the
-                    ' database. The expression puts the typed text inside single quotes. A quote
-                    ' in the text, or a wildcard character in the middle of it, makes the
+                    ' database. The expression puts the typed text inside single quotes, with any
+                    ' quote in the text doubled. A wildcard character in the middle of it makes the
                     ' expression invalid and throws, and the empty Catch below swallows that.
-                    ' Tipo_Doc is compared as text against TpDoc. This handler never resets the
-                    ' filter, so it stays on DOCUMENTO_CBBindingSource after the handler returns.
-                    DOCUMENTO_CBBindingSource.Filter = "Requisicao like '%" & txtPesquisa.Text & "%' and Tipo_Doc = '" & TpDoc & "'"
+                    ' Tipo_Doc is compared as text against TpDoc. The filter stays on
+                    ' DOCUMENTO_CBBindingSource after the handler returns, until the next refresh
+                    ' removes it.
+                    DOCUMENTO_CBBindingSource.Filter = "Requisicao like '%" & txtPesquisa.Text.Replace("'", "''") & "%' and Tipo_Doc = '" & TpDoc & "'"
                 Catch
                 End Try
             End If
@@ -819,7 +827,7 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.FillByAnoX_N_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text))
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
-                        ' This is the only fill branch that logs its failure. The exception
+                        ' This fill branch logs its failure. The exception
                         ' message is written in the same format as the refresh log line, and the
                         ' handler then goes on to the row index and export update.
                         Try
@@ -1017,8 +1025,8 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.FillByAnoX_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text))
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
-                        ' Unlike the Normal branch, this Catch is empty. A failure with both year
-                        ' and month set leaves no log entry.
+                        ' As in the Normal branch, this Catch logs a failure with both year and
+                        ' month set.
                         Try
                             ' Year and month for all statuses: FillByAno_e_Mes serves the plain
                             ' codes.
@@ -1079,13 +1087,14 @@ Partial Public Class Documentos
                                 Case "25"
                                     DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             End Select
-                        Catch
+                        Catch ex As Exception
+                            Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & ex.Message)
                         End Try
                     End If
                 ' "Anulados" and "Deleted" use the _A queries.
                 Case "Anulados", "Deleted"
                     ' The exception handling is the same as for the other statuses. Only the
-                    ' year-and-month branch is guarded, and its Catch is empty.
+                    ' year-and-month branch is guarded, and its Catch logs the failure.
                     If cboAnos1.Text = "+" And cboMeses1.Text = "+" Then
                         ' FillByTipoDoc_A runs for every type code when both combos are "+".
                         DOCUMENTO_CBTableAdapter.FillByTipoDoc_A(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text)
@@ -1210,8 +1219,7 @@ Partial Public Class Documentos
                                 DOCUMENTO_CBTableAdapter.FillByAnoX_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text))
                         End Select
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
-                        ' Failures with both year and month set are swallowed here without
-                        ' logging.
+                        ' Failures with both year and month set are logged here.
                         Try
                             ' Year and month for cancelled documents, with the same type lists as
                             ' every other Select in this handler.
@@ -1272,7 +1280,8 @@ Partial Public Class Documentos
                                 Case "25"
                                     DOCUMENTO_CBTableAdapter.FillByAno_e_Mes_A_FOR(BrirobexDataSet.DOCUMENTO_CB, lblTipoDoc.Text, CInt(cboAnos1.Text), cboMeses1.SelectedIndex)
                             End Select
-                        Catch
+                        Catch ex As Exception
+                            Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & ex.Message)
                         End Try
                     End If
             End Select
