@@ -181,7 +181,9 @@ Partial Public Class Documentos
                 ToolStripButton5.PerformClick()
                 Return
             End If
-            Dim g As New Model.ProdutosTable(_modelContext, Nothing, Vd1.Text.Trim())
+            ' With descriptions shown, the product code is the selected value, not the text.
+            Dim codProd As String = If(My.Settings.VDescricaoProd, CStr(Vd1.SelectedValue).Trim(), Vd1.Text.Trim())
+            Dim g As New Model.ProdutosTable(_modelContext, Nothing, codProd)
             If Not g.Refresh() Then
                 BrirobexComponents.MessageBox.Show("erro ao obter produto!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 ToolStripButton5.PerformClick()
@@ -200,14 +202,14 @@ Partial Public Class Documentos
                     ' Free-article codes and products with TipoInventario "F" need no supplier
                     ' link.
                     If IsNothing(Vd1.SelectedItem) OrElse Not (Vd1.SelectedItem.ToString.Trim = My.Settings.ArtigoLivre Or Vd1.SelectedItem.ToString.Trim = My.Settings.ArtigoFSE Or Vd1.SelectedItem.ToString.Trim = My.Settings.ArtigoAFT) Then
-                        If Vd1.Text.Trim <> My.Settings.ArtigoLivre AndAlso Vd1.Text.Trim <> My.Settings.ArtigoFSE AndAlso Vd1.Text.Trim <> My.Settings.ArtigoAFT AndAlso g.TipoInventario <> "F" Then
+                        If codProd <> My.Settings.ArtigoLivre AndAlso codProd <> My.Settings.ArtigoFSE AndAlso codProd <> My.Settings.ArtigoAFT AndAlso g.TipoInventario <> "F" Then
 
 
                             ' The last argument, -1, is what comes back when the query fails, so
                             ' -1 means error and stops here. More than one link for the same
                             ' product and supplier is also rejected, because the reference to show
                             ' would be ambiguous.
-                            Dim c As Integer = CInt(Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM PRODUTOS_FORNECEDORES WHERE CODPRODUTO = '" & Vd1.Text.Trim.Replace("'", "''") & "' AND CODFORNECEDOR = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar código de produto (contagem)!", -1))
+                            Dim c As Integer = CInt(Executa_Query_Retorna_Scalar_Integer("SELECT COUNT(*) FROM PRODUTOS_FORNECEDORES WHERE CODPRODUTO = '" & codProd.Replace("'", "''") & "' AND CODFORNECEDOR = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar código de produto (contagem)!", -1))
 
                             If c = -1 Then
                                 ToolStripButton5.PerformClick()
@@ -220,7 +222,7 @@ Partial Public Class Documentos
                                 ' ISNULL turns a missing reference into an empty string, which the
                                 ' length check below rejects. Nothing means the query itself
                                 ' failed.
-                                Dim s As String = Executa_Query_Retorna_Scalar_String("SELECT TOP(1) ISNULL(REF_FORN,'') AS REF_FORN FROM PRODUTOS_FORNECEDORES WHERE CODPRODUTO = '" & Vd1.Text.Trim.Replace("'", "''") & "' AND CODFORNECEDOR = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar código de produto!", Nothing)
+                                Dim s As String = Executa_Query_Retorna_Scalar_String("SELECT TOP(1) ISNULL(REF_FORN,'') AS REF_FORN FROM PRODUTOS_FORNECEDORES WHERE CODPRODUTO = '" & codProd.Replace("'", "''") & "' AND CODFORNECEDOR = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar código de produto!", Nothing)
 
                                 If IsNothing(s) Then
 
@@ -342,7 +344,7 @@ Partial Public Class Documentos
                                     ToolStripButton5.PerformClick()
                                     Return
                                 End Try
-                                Vd1.Text = g.Codigo
+                                If Not My.Settings.VDescricaoProd Then Vd1.Text = g.Codigo
                                 Try
                                     cboRefForn.SelectedValue = RefForn
                                 Catch ex As Exception
@@ -364,7 +366,7 @@ Partial Public Class Documentos
             End Select
 #End Region
 
-            If Vd1.Text.Trim = My.Settings.ArtigoLivre Or Vd1.Text.Trim = My.Settings.ArtigoFSE Or Vd1.Text.Trim = My.Settings.ArtigoAFT Then
+            If codProd = My.Settings.ArtigoLivre Or codProd = My.Settings.ArtigoFSE Or codProd = My.Settings.ArtigoAFT Then
                 Me.DescricaoTextBox1.ReadOnly = False
             Else
                 Me.DescricaoTextBox1.ReadOnly = True

@@ -133,7 +133,7 @@ Partial Public Class Documentos
         LinhaAct = Codigo_AutoTextBox2.Text
         Qnt = QuantidadeTextBox.Text
         CodCliente = Cod_ClienteTextBox.Text
-        Vd1Tag = Vd1.Text
+        Vd1Tag = If(My.Settings.VDescricaoProd, Convert.ToString(Vd1.SelectedValue), Vd1.Text)
         SCodLinhaActualIsencao = RIsencaoComboBox.SelectedItem
         LCodLinhaActualIsencao = RIsencaoCodeFromRIsencaoComboBox()
 
