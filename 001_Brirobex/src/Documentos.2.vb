@@ -29,6 +29,7 @@ Partial Public Class Documentos
                 Sql_S = "SELECT DISTINCT YEAR(DATADOCFOR) FROM DOCUMENTO_CB WHERE TIPO_DOC = @TipoDoc ORDER BY YEAR(DATADOCFOR)"
         End Select
 
+        If String.IsNullOrEmpty(Sql_S) Then Exit Sub
 
         Dim cmd As New SqlDataAdapter(Sql_S, Ligacao)
         cmd.SelectCommand.Parameters.AddWithValue("@TipoDoc", If(TipoDoc, String.Empty))
@@ -58,9 +59,11 @@ Partial Public Class Documentos
         AdvTree1.MultiSelect = True
         AdvTree1.DragDropEnabled = False
 
-        ' Five named styles are registered on the tree on every call. The rows below use
-        ' LinhaStyle for every cell.
-        Dim LinhaStyle As New ElementStyle()
+        ' Five named styles are registered on the tree on the first call and reused afterwards.
+        ' The rows below use LinhaStyle for every cell.
+        Dim LinhaStyle As ElementStyle = ObterEstilo("LinhaStyle")
+        If LinhaStyle Is Nothing Then
+        LinhaStyle = New ElementStyle()
         LinhaStyle.TextColor = Color.Black
         LinhaStyle.Font = New Font(AdvTree1.Font.FontFamily, 9.5)
         LinhaStyle.Name = "LinhaStyle"
@@ -89,6 +92,7 @@ Partial Public Class Documentos
         TrabalhosStyle.Font = New Font(AdvTree1.Font.FontFamily, 9)
         TrabalhosStyle.Name = "TrabalhosStyle"
         AdvTree1.Styles.Add(TrabalhosStyle)
+        End If
 
         ' The lines shown belong to the code GetCodigoAutoDocumento returns for CodigoTextBox2.
         ' That code is also written to CodigoTextBox1.
@@ -96,6 +100,7 @@ Partial Public Class Documentos
         Dim Novo_Codigo As String = GetCodigoAutoDocumento(Codigo)
         CodigoTextBox1.Text = Novo_Codigo
 
+        AdvTree1.BeginUpdate()
         Try
 
             Dim Str As String = My.Settings.BrirobexConnectionString
@@ -109,8 +114,6 @@ Partial Public Class Documentos
             ' Nodes are cleared only after Fill succeeds, so a failed query leaves the previous
             ' lines in place.
             AdvTree1.Nodes.Clear()
-
-            AdvTree1.BeginUpdate()
 
             ' One top-level node per line. The cell order must match the tree's columns: Imagem,
             ' Descricao, Quantidade, four prices shown with €, then Codigo_Auto, Cod_Prod and
@@ -144,14 +147,22 @@ Partial Public Class Documentos
 
             Next
 
+        Catch ex As Exception
+            MessageBox.Show("Erro ao carregar linhas do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+        Finally
             AdvTree1.EndUpdate()
-
-        Catch
         End Try
 
-        ' Always returns 0. Errors while loading are swallowed without a message.
+        ' Always returns 0. Errors while loading are reported with a message.
         Return 0
 
+    End Function
+
+    Private Function ObterEstilo(ByVal Nome As String) As ElementStyle
+        For Each s As ElementStyle In AdvTree1.Styles
+            If s.Name = Nome Then Return s
+        Next
+        Return Nothing
     End Function
 
     ''' <summary>
@@ -301,7 +312,8 @@ Partial Public Class Documentos
 
     ''' <summary>
     ''' The NIF is compared with spaces stripped on both sides, so "123 456 789" finds a client
-    ''' stored as "123456789". No match gives Nothing. An error, including a Nothing NIF, gives 1.
+    ''' stored as "123456789". No match gives Nothing. An error, including a Nothing NIF, gives an
+    ''' empty string.
     ''' With several matches the first row SQL Server returns wins.
     ''' </summary>
     Private Function Get_Codigo_Cliente(ByVal Nif_Cli As String)
@@ -326,7 +338,7 @@ Partial Public Class Documentos
         Catch ex As Exception
 
             MessageBox.Show("Erro ao verificar codigo de cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            ID = 1
+            ID = String.Empty
 
         Finally
             con.Close()
@@ -377,6 +389,7 @@ Partial Public Class Documentos
     Private Sub Criar_Novo_Cliente()
 
         Dim Novo_Codigo As String = Gerar_Novo_Codigo_Cliente.ToString()
+        If String.IsNullOrEmpty(Novo_Codigo) Then Exit Sub
 
         Dim Con As SqlConnection = Nothing
         Dim Cmd As SqlCommand
@@ -507,7 +520,7 @@ Partial Public Class Documentos
     End Function
 
     ''' <summary>
-    ''' Returns the next free numeric client code as text.
+    ''' Returns the next free numeric client code as text, or an empty string on error.
     ''' </summary>
     Private Function Gerar_Novo_Codigo_Cliente()
 
@@ -553,6 +566,7 @@ Partial Public Class Documentos
 
         Catch ex As Exception
             MessageBox.Show("Erro ao gerar código do cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Codigo = String.Empty
         Finally
             Con.Close()
         End Try
