@@ -56,7 +56,7 @@ Partial Public Class Documentos
                     ElseIf cboAnos1.Text <> "+" And cboMeses1.Text <> "+" Then
 
                         ' Only the year-and-month queries are wrapped, so a failure there
-                        ' leaves the grid as it was and the export refresh still runs.
+                        ' empties the grid, is shown to the user, and the export refresh still runs.
                         Try
                             Select Case lblTipoDoc.Text
                                 Case "1", "2", "3", "4", "5", "6", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "23", "33", "34"
@@ -67,7 +67,8 @@ Partial Public Class Documentos
                             End Select
 
                         Catch ex As Exception
-
+                            BrirobexDataSet.DOCUMENTO_CB.Clear()
+                            System.Windows.Forms.MessageBox.Show(ex.Message)
                         End Try
 
                     End If
@@ -111,7 +112,8 @@ Partial Public Class Documentos
                             End Select
 
                         Catch ex As Exception
-
+                            BrirobexDataSet.DOCUMENTO_CB.Clear()
+                            System.Windows.Forms.MessageBox.Show(ex.Message)
                         End Try
 
                     End If
@@ -152,7 +154,8 @@ Partial Public Class Documentos
 
                             End Select
                         Catch ex As Exception
-
+                            BrirobexDataSet.DOCUMENTO_CB.Clear()
+                            System.Windows.Forms.MessageBox.Show(ex.Message)
                         End Try
                     End If
 
