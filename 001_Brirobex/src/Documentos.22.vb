@@ -24,6 +24,8 @@ Partial Public Class Documentos
         ' if the user chooses to print.
         Dim numCopias As Integer = GetNCopiasDoc(lblTipoDoc.Text)
 
+        ' The report of the previous print is released before a new one takes its place.
+        Report.Dispose()
         Report = New FastReport.Report
         strNomeFile = My.Settings.Reports & "\Documento.frx"
 
