@@ -25,6 +25,7 @@ Partial Public Class Documentos
         Dim countnum As String = String.Empty
         ' Read up front, but used only if the user confirms printing.
         Dim CopyNumber As Integer = GetNCopiasDoc(lblTipoDoc.Text)
+        If Report IsNot Nothing Then Report.Dispose()
         Report = New FastReport.Report
         countnum = My.Settings.Reports & "\Documento.frx"
         ' These form-level fields are reset on each run. Nothing below reads them.
