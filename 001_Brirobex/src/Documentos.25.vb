@@ -106,8 +106,8 @@ Partial Public Class Documentos
     End Sub
 
     ''' <summary>
-    ''' Always returns 0, and exceptions are caught here. Callers cannot tell whether either update
-    ''' took effect.
+    ''' Returns 0 when the updates ran, or 1 after showing the error when an exception is caught
+    ''' here.
     ''' </summary>
     Private Function Marcar_Doc_Contencioso(ByVal CodDocumento As String)
 
@@ -139,6 +139,8 @@ Partial Public Class Documentos
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return 1
         Finally
             dbConnection.Close()
         End Try
@@ -148,7 +150,7 @@ Carregado:
 
     ''' <summary>
     ''' Mirror of Marcar_Doc_Contencioso that sets the flag back to 0. It has the same type "1"
-    ''' receipt rule and the same fixed return value.
+    ''' receipt rule and the same return values.
     ''' </summary>
     Private Function DESMarcar_Doc_Contencioso(ByVal CodDocumento As String)
 
@@ -175,6 +177,8 @@ Carregado:
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return 1
         Finally
             dbConnection.Close()
         End Try
@@ -189,8 +193,9 @@ Carregado:
             ' attempted.
             If New Delete_Pass().ShowDialog = Windows.Forms.DialogResult.OK Then
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Marcar documento em contencioso " & CodigoTextBox2.Text)
-                Marcar_Doc_Contencioso(CodigoTextBox2.Text)
-                MessageBox.Show("Documento " & CodigoTextBox2.Text & " marcado como contencioso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If Marcar_Doc_Contencioso(CodigoTextBox2.Text) = 0 Then
+                    MessageBox.Show("Documento " & CodigoTextBox2.Text & " marcado como contencioso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
             End If
         End If
     End Sub
@@ -198,8 +203,9 @@ Carregado:
         If MessageBox.Show("Vai desmarcar o documento " & CodigoTextBox2.Text & " do contencioso." & Chr(10) & Chr(13) & "Deseja continuar ?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             If New Delete_Pass().ShowDialog = Windows.Forms.DialogResult.OK Then
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Desmarcar documento em contencioso " & CodigoTextBox2.Text)
-                DESMarcar_Doc_Contencioso(CodigoTextBox2.Text)
-                MessageBox.Show("Documento " & CodigoTextBox2.Text & " desmarcado do contencioso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                If DESMarcar_Doc_Contencioso(CodigoTextBox2.Text) = 0 Then
+                    MessageBox.Show("Documento " & CodigoTextBox2.Text & " desmarcado do contencioso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                End If
             End If
         End If
     End Sub
