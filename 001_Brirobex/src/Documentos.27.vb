@@ -145,7 +145,9 @@ Partial Public Class Documentos
 
 
             UMedidaTextBox.Text = Get_UMedida(Me.MdCalcComboBox.SelectedValue.ToString)
-        Catch : End Try
+        Catch ex As Exception
+            BrirobexComponents.MessageBox.Show("Erro ao verificar preço base!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
     End Sub
 
     Private Sub Verifica_Preco_Base_PManual(ByVal PrecoM2 As String)
