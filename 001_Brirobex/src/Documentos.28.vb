@@ -109,6 +109,10 @@ Partial Public Class Documentos
             End If
             Form.Dispose()
 
+            If CodIsencao = "" AndAlso Result = "" Then
+                Exit Sub
+            End If
+
             Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Atribuir isenção de iva a todas as linhas : " + CodigoTextBox2.Text)
 
             ' The lines are updated first, then the totals are recalculated from them, then the
