@@ -23,9 +23,10 @@ Partial Public Class Documentos
             sqlCmd.ExecuteNonQuery()
             ' The connection stays open because the returned reader reads through it. The query
             ' text runs twice, once by ExecuteNonQuery and again here.
-            sqlDr = sqlCmd.ExecuteReader()
+            sqlDr = sqlCmd.ExecuteReader(Data.CommandBehavior.CloseConnection)
             sqlCmd.Dispose()
         Catch ex As Exception
+            oSqlCnn.Close()
             MessageBox.Show(ex.Message)
         End Try
 
@@ -207,6 +208,7 @@ Partial Public Class Documentos
             iRes = Cmd.ExecuteScalar
 
         Catch ex As Exception
+            iRes = 0
             BrirobexComponents.MessageBox.Show("Erro ao verificar ficheiros anexados ao documento!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
         Finally
             Conn.Close()
@@ -279,7 +281,7 @@ Partial Public Class Documentos
         If New Delete_Pass().ShowDialog = Windows.Forms.DialogResult.OK Then
             ' The log entry is written before the update runs.
             Escreve_log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Marcar documento como reclamado " & CodigoTextBox2.Text)
-            Marcar_Doc_Reclamado(CodigoTextBox2.Text)
+            If Marcar_Doc_Reclamado(CodigoTextBox2.Text) <> 0 Then Exit Sub
             BrirobexComponents.MessageBox.Show("Documento " & CodigoTextBox2.Text & " marcado como reclamado!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
         End If
 
@@ -293,7 +295,7 @@ Partial Public Class Documentos
         If result = Windows.Forms.DialogResult.No Then Exit Sub
         If New Delete_Pass().ShowDialog = Windows.Forms.DialogResult.OK Then
             Escreve_log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Desmarcar documento como reclamado " & CodigoTextBox2.Text)
-            DesMarcar_Doc_Reclamado(CodigoTextBox2.Text)
+            If DesMarcar_Doc_Reclamado(CodigoTextBox2.Text) <> 0 Then Exit Sub
             BrirobexComponents.MessageBox.Show("Documento " & CodigoTextBox2.Text & " desmarcado como reclamado!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
         End If
     End Sub
@@ -317,6 +319,8 @@ Partial Public Class Documentos
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show("Erro ao marcar documento como reclamado!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+            Return -1
         Finally
             Conn.Close()
         End Try
@@ -345,6 +349,8 @@ Partial Public Class Documentos
             cmd.ExecuteNonQuery()
 
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show("Erro ao desmarcar documento como reclamado!", Application.ProductName, Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
+            Return -1
         Finally
             Conn.Close()
         End Try
