@@ -106,7 +106,7 @@ Partial Public Class Documentos
                     For Each row As DataRow In dt.Rows
                         ' A line with no product code stops the whole save, not just the check for
                         ' that line.
-                        If String.IsNullOrWhiteSpace(row("Cod_Prod")) Then
+                        If IsDBNull(row("Cod_Prod")) OrElse String.IsNullOrWhiteSpace(row("Cod_Prod")) Then
                             Escreve_Log(String.Concat(My.Forms.Principal.lblUser.Text, " : ", DateAndTime.Now.ToShortDateString, " - ", DateAndTime.Now.ToLongTimeString, " @ ", Me.Text, " - Ocorreu um erro ao verificar Imparidades / Depreciações de produto no Documento (produto sem código) ", CodigoTextBox2.Text, " (", Codigo_AutoTextBox.Text, ")!"))
                             MessageBox.Show("Ocorreu um erro ao verificar Imparidades / Depreciações de produto no Documento (produto sem código)!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
                             Exit Sub
@@ -194,10 +194,9 @@ Partial Public Class Documentos
                     End If
                     Dim dt_carga As DateTime = CDate(Hora_CargaMaskedTextBox.Text)
                     Dim dt_now As DateTime = DateTime.Now
-                    ' And binds tighter than Or, so this warns only when the load time is earlier
-                    ' than now and the load date is today or earlier. A past date with a later
-                    ' clock time, such as 18:00 yesterday checked at 10:00, gives no warning.
-                    If dt_carga.TimeOfDay < dt_now.TimeOfDay And Data_CargaDateTimePicker.Value = Date.Today Or dt_carga.TimeOfDay < dt_now.TimeOfDay And Data_CargaDateTimePicker.Value < Date.Today Then
+                    ' This warns when the load date is before today, whatever its clock time, or
+                    ' when the load date is today and the load time is earlier than now.
+                    If (dt_carga.TimeOfDay < dt_now.TimeOfDay And Data_CargaDateTimePicker.Value = Date.Today) Or Data_CargaDateTimePicker.Value < Date.Today Then
                         If MessageBox.Show("A hora de carga já foi ultrapassada!" & vbNewLine & "Se comunicar o documento, este não vai adquirir código AT." & vbNewLine & "É considerado como uma carga já efectada e está apenas a comunicar o documento atrasado." & vbNewLine & "Deseja continuar?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then
                             Exit Sub
                         End If
@@ -2123,6 +2122,7 @@ Partial Public Class Documentos
                     ' match. Only the listed supplier types are checked here.
                     If Verifica_Doc_Fornecedor(CodDocForTextBox.Text, Cod_ClienteTextBox.Text, lblTipoDoc.Text, DataDocForDateTimePicker.Text) > 1 Then
                         MessageBox.Show("Este documento já foi lançado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                        Set_Gravacao_Curso_False()
                         Exit Sub
                     End If
             End Select
@@ -2246,17 +2246,22 @@ Partial Public Class Documentos
                 Dim myDoc As New DocumentoCbTable(_modelContext, docId, Nothing)
                 If Not myDoc.Refresh Then
                     MessageBox.Show("Erro ao ler documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    Set_Gravacao_Curso_False()
                     Exit Sub
                 End If
                 ' The stock form is modal; its StockBodyList is read only after it closes.
                 Dim frm As New FrmCreditNoteStock(myDoc)
                 frm.ShowDialog(Me)
                 dic = frm.StockBodyList
-                If IsNothing(dic) Then Exit Sub
+                If IsNothing(dic) Then
+                    Set_Gravacao_Curso_False()
+                    Exit Sub
+                End If
                 ' An empty list is allowed only after the user confirms there are no stock
                 ' entries.
                 If dic.Count = 0 Then
                     If MessageBox.Show("Confirma que não existem entradas para stock!" & ControlChars.NewLine & "Deseja prosseguir com a emissão do documento?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
+                        Set_Gravacao_Curso_False()
                         Exit Sub
                     End If
                 End If
