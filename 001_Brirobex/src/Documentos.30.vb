@@ -338,6 +338,7 @@ Partial Public Class Documentos
                 Case "pt-PT"
                     MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Select
+            lista.Dispose()
             Exit Sub
         End Try
 
@@ -396,6 +397,9 @@ Partial Public Class Documentos
             _exporterEmail.Address = linha1
             _exporterEmail.SendEmail(lista)
         Next
+
+        exportimg.Dispose()
+        lista.Dispose()
 
     End Sub
 
