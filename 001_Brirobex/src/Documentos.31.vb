@@ -286,7 +286,7 @@ Partial Public Class Documentos
 
         ' Fields are filled from the stored record only on an exact single match. GetClienteByNIF
         ' uses TOP(1), so for clients that means any match.
-        If ds.Tables(TableName).Rows.Count = 1 Then
+        If ds.Tables.Contains(TableName) AndAlso ds.Tables(TableName).Rows.Count = 1 Then
 
             For Each rowN As DataRow In ds.Tables(TableName).Rows
                 If IsCliente Then
@@ -511,7 +511,7 @@ Partial Public Class Documentos
         End If
 
         ' Obter estado de edição da fatura
-        sqlcmdtext = "SELECT InEdit, InEditUser, InEditDev, InEditDateTime, ISNULL(DATEDIFF(second, InEditDateTime, GETDATE()), 0) AS inEditDateTimeDiff FROM Documento_Cb WHERE Codigo_Auto = @Id"
+        sqlcmdtext = "SELECT InEdit, InEditUser, InEditDev, InEditDateTime, ISNULL(DATEDIFF(second, InEditDateTime, GETDATE()), 0) AS inEditDateTimeDiff FROM Documento_Cb WITH (UPDLOCK, HOLDLOCK) WHERE Codigo_Auto = @Id"
 
         sqlcmdparams = New Dictionary(Of SqlParameter, Object)
         sqlcmdparams.Add(New SqlParameter("@Id", SqlDbType.BigInt), vId)
