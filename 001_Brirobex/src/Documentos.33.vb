@@ -457,10 +457,10 @@ Partial Public Class Documentos
         End Try
 
         Dim emailAddress As String = ""
-        ' Types outside both lists, including 35 and 36, get no lookup and leave the address
+        ' Types outside both lists get no lookup and leave the address
         ' empty. The user must then type one in the dialog.
         Select Case CInt(TipoDoc)
-            Case 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 19, 26, 28, 30, 32, 33, 34
+            Case 1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 11, 12, 13, 19, 26, 28, 30, 32, 33, 34, 35, 36
                 emailAddress = CStr(Get_Cliente_EMAILNOTIFICAR(CodDocumento))
             Case 14, 15, 16, 17, 18, 20, 21, 22, 23, 24, 25, 27, 31
                 emailAddress = CStr(Get_Fornecedor_EMAILNOTIFICAR(CodDocumento))
@@ -529,12 +529,22 @@ Partial Public Class Documentos
                 'Envia Email - Erro Envio Documento por Email
                 Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Erro ao Enviar Documento por Email - Endereço de Email Vazio.")
                 BrirobexComponents.MessageBox.Show("Endereço de Email Vazio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                anexo.Dispose()
+                Try
+                    File.Delete(filename)
+                Catch
+                End Try
                 Exit Sub
             End If
             If Not ValidateEmail(toAddress) Then
                 'Envia Email - Erro Envio Documento por Email
                 Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Erro ao Enviar Documento por Email - Endereço de Email inválido.")
                 BrirobexComponents.MessageBox.Show("Endereço de Email inválido!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                anexo.Dispose()
+                Try
+                    File.Delete(filename)
+                Catch
+                End Try
                 Exit Sub
             End If
             ' Create the email.
@@ -586,6 +596,11 @@ Partial Public Class Documentos
                 ' Unlike the address checks above, a failed send is recorded and the loop
                 ' continues with the next address.
                 BrirobexComponents.MessageBox.Show("Erro ao enviar email para (" & toAddress & ")!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Finally
+                ' O anexo é partilhado entre mensagens e é libertado depois do ciclo
+                mensagemEmail.Attachments.Clear()
+                mensagemEmail.Dispose()
+                sMail.Dispose()
             End Try
         Next
 
