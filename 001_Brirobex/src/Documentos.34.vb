@@ -419,7 +419,7 @@ Partial Public Class Documentos
                         ' This is the Gregorian leap rule: divisible by 4 and not by 100, or
                         ' divisible by 400. For example, 2024 and 2000 give 29 days, while 1900
                         ' and 2023 give 28.
-                        If (CInt(cboAnos1.Text) Mod 4 = 0) And ((CInt(cboAnos1.Text) Mod 100 <> 0) Or (CInt(cboAnos1.Text) Mod 400 = 0)) Then
+                        If (endYear Mod 4 = 0) And ((endYear Mod 100 <> 0) Or (endYear Mod 400 = 0)) Then
                             endDay = 29
                         Else
                             endDay = 28
