@@ -103,6 +103,11 @@ Partial Public Class Documentos
             lineQtds.Add(line.Quantidade.Value)
         Next
 
+        If listProd.Count = 0 Then
+            CmbExecutingIDocCode.Visible = False
+            Return
+        End If
+
         Dim inProds As String = String.Join(",", listProd.ToArray())
         inProds = inProds.Trim()
 
