@@ -358,12 +358,12 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_FT = False
                 ' The code field can hold several codes joined by ", ". With "A1, B2, C3" and
-                ' Codigo "B2", the first Replace gives "A1, C3". With just "B2", the second
-                ' Replace leaves "", which the next line turns into Nothing.
-                If documentLineId = 0 Then documentoSource.CodFT = documentoSource.CodFT.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
+                ' Codigo "B2", the removal gives "A1, C3". With just "B2", the removal leaves "",
+                ' which the next line turns into Nothing.
+                If documentLineId = 0 Then documentoSource.CodFT = RemoveExportCode(documentoSource.CodFT, documento.Codigo)
                 ' A blank or whitespace-only leftover is stored as Nothing rather than as an empty
                 ' string.
-                documentoSource.CodFT = If(documentoSource.CodFT.Trim.Length > 0, documentoSource.CodFT, Nothing)
+                documentoSource.CodFT = If(String.IsNullOrWhiteSpace(documentoSource.CodFT), Nothing, documentoSource.CodFT)
                 If documentoSource.Save("Export_FT", "CodFT") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -372,8 +372,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OP = False
                 ' Same removal as for the invoice pair, applied to CodOP.
-                If documentLineId = 0 Then documentoSource.CodOP = documentoSource.CodOP.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodOP = If(documentoSource.CodOP.Trim.Length > 0, documentoSource.CodOP, Nothing)
+                If documentLineId = 0 Then documentoSource.CodOP = RemoveExportCode(documentoSource.CodOP, documento.Codigo)
+                documentoSource.CodOP = If(String.IsNullOrWhiteSpace(documentoSource.CodOP), Nothing, documentoSource.CodOP)
                 If documentoSource.Save("Export_OP", "CodOP") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -382,8 +382,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OPM = False
                 ' Same removal as for the invoice pair, applied to CodOPM.
-                If documentLineId = 0 Then documentoSource.CodOPM = documentoSource.CodOPM.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodOPM = If(documentoSource.CodOPM.Trim.Length > 0, documentoSource.CodOPM, Nothing)
+                If documentLineId = 0 Then documentoSource.CodOPM = RemoveExportCode(documentoSource.CodOPM, documento.Codigo)
+                documentoSource.CodOPM = If(String.IsNullOrWhiteSpace(documentoSource.CodOPM), Nothing, documentoSource.CodOPM)
                 If documentoSource.Save("Export_OPM", "CodOPM") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -392,8 +392,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OPNC = False
                 ' Same removal as for the invoice pair, applied to CodOPNC.
-                If documentLineId = 0 Then documentoSource.CodOPNC = documentoSource.CodOPNC.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodOPNC = If(documentoSource.CodOPNC.Trim.Length > 0, documentoSource.CodOPNC, Nothing)
+                If documentLineId = 0 Then documentoSource.CodOPNC = RemoveExportCode(documentoSource.CodOPNC, documento.Codigo)
+                documentoSource.CodOPNC = If(String.IsNullOrWhiteSpace(documentoSource.CodOPNC), Nothing, documentoSource.CodOPNC)
                 If documentoSource.Save("Export_OPNC", "CodOPNC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -402,8 +402,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OPMT = False
                 ' Same removal as for the invoice pair, applied to CodOPMT.
-                If documentLineId = 0 Then documentoSource.CodOPMT = documentoSource.CodOPMT.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodOPMT = If(documentoSource.CodOPMT.Trim.Length > 0, documentoSource.CodOPMT, Nothing)
+                If documentLineId = 0 Then documentoSource.CodOPMT = RemoveExportCode(documentoSource.CodOPMT, documento.Codigo)
+                documentoSource.CodOPMT = If(String.IsNullOrWhiteSpace(documentoSource.CodOPMT), Nothing, documentoSource.CodOPMT)
                 If documentoSource.Save("Export_OPMT", "CodOPMT") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -412,8 +412,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_GRM = False
                 ' Same removal as for the invoice pair, applied to CodGRM.
-                If documentLineId = 0 Then documentoSource.CodGRM = documentoSource.CodGRM.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodGRM = If(documentoSource.CodGRM.Trim.Length > 0, documentoSource.CodGRM, Nothing)
+                If documentLineId = 0 Then documentoSource.CodGRM = RemoveExportCode(documentoSource.CodGRM, documento.Codigo)
+                documentoSource.CodGRM = If(String.IsNullOrWhiteSpace(documentoSource.CodGRM), Nothing, documentoSource.CodGRM)
                 If documentoSource.Save("Export_GRM", "CodGRM") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -422,8 +422,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_GT = False
                 ' Same removal as for the invoice pair, applied to CodGT.
-                If documentLineId = 0 Then documentoSource.CodGT = documentoSource.CodGT.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodGT = If(documentoSource.CodGT.Trim.Length > 0, documentoSource.CodGT, Nothing)
+                If documentLineId = 0 Then documentoSource.CodGT = RemoveExportCode(documentoSource.CodGT, documento.Codigo)
+                documentoSource.CodGT = If(String.IsNullOrWhiteSpace(documentoSource.CodGT), Nothing, documentoSource.CodGT)
                 If documentoSource.Save("Export_GT", "CodGT") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -432,8 +432,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_GTO = False
                 ' Same removal as for the invoice pair, applied to CodGTO.
-                If documentLineId = 0 Then documentoSource.CodGTO = documentoSource.CodGTO.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodGTO = If(documentoSource.CodGTO.Trim.Length > 0, documentoSource.CodGTO, Nothing)
+                If documentLineId = 0 Then documentoSource.CodGTO = RemoveExportCode(documentoSource.CodGTO, documento.Codigo)
+                documentoSource.CodGTO = If(String.IsNullOrWhiteSpace(documentoSource.CodGTO), Nothing, documentoSource.CodGTO)
                 If documentoSource.Save("Export_GTO", "CodGTO") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -442,18 +442,18 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_NTD = False
                 ' Same removal as for the invoice pair, applied to CodNTD.
-                If documentLineId = 0 Then documentoSource.CodNTD = documentoSource.CodNTD.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodNTD = If(documentoSource.CodNTD.Trim.Length > 0, documentoSource.CodNTD, Nothing)
+                If documentLineId = 0 Then documentoSource.CodNTD = RemoveExportCode(documentoSource.CodNTD, documento.Codigo)
+                documentoSource.CodNTD = If(String.IsNullOrWhiteSpace(documentoSource.CodNTD), Nothing, documentoSource.CodNTD)
                 If documentoSource.Save("Export_NTD", "CodNTD") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
                 End If
-            Case "Export_NTC"
+            Case "Export_NTC", "Export_NTCA"
                 ' Update document export state
                 documentoSource.Export_NTC = False
                 ' Same removal as for the invoice pair, applied to CodNTC.
-                If documentLineId = 0 Then documentoSource.CodNTC = documentoSource.CodNTC.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodNTC = If(documentoSource.CodNTC.Trim.Length > 0, documentoSource.CodNTC, Nothing)
+                If documentLineId = 0 Then documentoSource.CodNTC = RemoveExportCode(documentoSource.CodNTC, documento.Codigo)
+                documentoSource.CodNTC = If(String.IsNullOrWhiteSpace(documentoSource.CodNTC), Nothing, documentoSource.CodNTC)
                 If documentoSource.Save("Export_NTC", "CodNTC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -462,8 +462,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_ORC = False
                 ' Same removal as for the invoice pair, applied to the ORC code field.
-                If documentLineId = 0 Then documentoSource.CodOrc = documentoSource.CodOrc.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodOrc = If(documentoSource.CodOrc.Trim.Length > 0, documentoSource.CodOrc, Nothing)
+                If documentLineId = 0 Then documentoSource.CodOrc = RemoveExportCode(documentoSource.CodOrc, documento.Codigo)
+                documentoSource.CodOrc = If(String.IsNullOrWhiteSpace(documentoSource.CodOrc), Nothing, documentoSource.CodOrc)
                 If documentoSource.Save("Export_ORC", "CodORC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -472,8 +472,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_VND = False
                 ' Same removal as for the invoice pair, applied to CodVND.
-                If documentLineId = 0 Then documentoSource.CodVND = documentoSource.CodVND.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodVND = If(documentoSource.CodVND.Trim.Length > 0, documentoSource.CodVND, Nothing)
+                If documentLineId = 0 Then documentoSource.CodVND = RemoveExportCode(documentoSource.CodVND, documento.Codigo)
+                documentoSource.CodVND = If(String.IsNullOrWhiteSpace(documentoSource.CodVND), Nothing, documentoSource.CodVND)
                 If documentoSource.Save("Export_VND", "CodVND") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -482,8 +482,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_DEV = False
                 ' Same removal as for the invoice pair, applied to CodDEV.
-                If documentLineId = 0 Then documentoSource.CodDEV = documentoSource.CodDEV.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodDEV = If(documentoSource.CodDEV.Trim.Length > 0, documentoSource.CodDEV, Nothing)
+                If documentLineId = 0 Then documentoSource.CodDEV = RemoveExportCode(documentoSource.CodDEV, documento.Codigo)
+                documentoSource.CodDEV = If(String.IsNullOrWhiteSpace(documentoSource.CodDEV), Nothing, documentoSource.CodDEV)
                 If documentoSource.Save("Export_DEV", "CodDEV") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -492,8 +492,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_EMP = False
                 ' Same removal as for the invoice pair, applied to CodEMP.
-                If documentLineId = 0 Then documentoSource.CodEMP = documentoSource.CodEMP.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodEMP = If(documentoSource.CodEMP.Trim.Length > 0, documentoSource.CodEMP, Nothing)
+                If documentLineId = 0 Then documentoSource.CodEMP = RemoveExportCode(documentoSource.CodEMP, documento.Codigo)
+                documentoSource.CodEMP = If(String.IsNullOrWhiteSpace(documentoSource.CodEMP), Nothing, documentoSource.CodEMP)
                 If documentoSource.Save("Export_EMP", "CodEMP") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -502,8 +502,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_ENC = False
                 ' Same removal as for the invoice pair, applied to CodENC.
-                If documentLineId = 0 Then documentoSource.CodENC = documentoSource.CodENC.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.CodENC = If(documentoSource.CodENC.Trim.Length > 0, documentoSource.CodENC, Nothing)
+                If documentLineId = 0 Then documentoSource.CodENC = RemoveExportCode(documentoSource.CodENC, documento.Codigo)
+                documentoSource.CodENC = If(String.IsNullOrWhiteSpace(documentoSource.CodENC), Nothing, documentoSource.CodENC)
                 If documentoSource.Save("Export_ENC", "CodENC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                     Return False
@@ -512,8 +512,8 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_NC = False
                 ' Same removal as for the invoice pair, applied to Cod_NC.
-                If documentLineId = 0 Then documentoSource.Cod_NC = documentoSource.Cod_NC.Replace(", " & documento.Codigo, "").Replace(documento.Codigo, "")
-                documentoSource.Cod_NC = If(documentoSource.Cod_NC.Trim.Length > 0, documentoSource.Cod_NC, Nothing)
+                If documentLineId = 0 Then documentoSource.Cod_NC = RemoveExportCode(documentoSource.Cod_NC, documento.Codigo)
+                documentoSource.Cod_NC = If(String.IsNullOrWhiteSpace(documentoSource.Cod_NC), Nothing, documentoSource.Cod_NC)
                 ' Only this pair also names BLOQUEIA_EXPORTACOES in the save. This method never
                 ' assigns that field, so the value written is whatever Refresh loaded.
                 If documentoSource.Save("Export_NC", "Cod_NC", "BLOQUEIA_EXPORTACOES") = False Then
@@ -526,6 +526,15 @@ Partial Public Class Documentos
         ' that the code belonged to another document.
         Return True
 
+    End Function
+
+    Private Shared Function RemoveExportCode(ByVal codes As String, ByVal codigo As String) As String
+        If codes Is Nothing Then Return Nothing
+        Dim parts As New System.Collections.Generic.List(Of String)
+        For Each part As String In codes.Split(","c)
+            If part.Trim() <> codigo Then parts.Add(part.Trim())
+        Next
+        Return String.Join(", ", parts.ToArray())
     End Function
 
 End Class
