@@ -34,8 +34,8 @@ Partial Public Class Documentos
         Dim SCodLinhaActualIsencao As Object
 
         ' OrElse keeps empty text from reaching the Double conversion. Text that is not a number
-        ' throws outside any Try.
-        If QuantidadeTextBox.Text.Length = 0 OrElse CType(QuantidadeTextBox.Text, Double) = 0 Then
+        ' is rejected the same way.
+        If QuantidadeTextBox.Text.Length = 0 OrElse Not IsNumeric(QuantidadeTextBox.Text) OrElse CType(QuantidadeTextBox.Text, Double) = 0 Then
             ' If idioma matches none of these cases, msg keeps whatever the field held before.
             Select Case My.Settings.idioma
 
@@ -152,7 +152,7 @@ Partial Public Class Documentos
                 Cria_Descricao_da_Linha(LinhaAct)
             End If
 
-            Actualiza_CodBarras_Linha(UltCodOrcLinha, Vd1Tag)
+            Actualiza_CodBarras_Linha(If(NovoPedido = True, UltCodOrcLinha, LinhaAct), Vd1Tag)
 
             If NovoPedido = True Then
                 UltNLinha = UltCodOrcLinha
@@ -201,12 +201,12 @@ Partial Public Class Documentos
 
         DisableTXTs()
 
-        ' Only a newly inserted line updates the origin code. The flag is then cleared, so the
-        ' next save of this line counts as an edit.
-        If NovoPedido = True Then
+        ' Only a newly inserted line that was stored updates the origin code. The flag is then
+        ' cleared, so the next save of this line counts as an edit.
+        If NovoPedido = True AndAlso ErroAtribuiRef = False Then
             Actualiza_CodOrigem(CodigoTextBox2.Text, Codigo_AutoTextBox.Text)
         End If
-        NovoPedido = False
+        If ErroAtribuiRef = False Then NovoPedido = False
 
         'FOCUS na linha guardada....
         '--------------------------------------------------------------------------------------
