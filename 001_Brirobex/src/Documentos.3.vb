@@ -482,10 +482,10 @@ Partial Public Class Documentos
                                 End If
                             End If
                         End If
-                    ElseIf recibosAtraso > 0 Then
+                    ElseIf recibosAtraso > 0 AndAlso CBool(Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False)) Then
                         ' Overdue receipts only stop the save when the customer has
                         ' PagAtrasoBloqueiaDocs set; a NULL counts as not set. Otherwise the
-                        ' credit limit check is skipped too, because this ElseIf branch was taken.
+                        ' credit limit check below still runs.
                         If Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False) Then
                             Select Case My.Settings.idioma
                                 Case "it-IT"
@@ -498,6 +498,8 @@ Partial Public Class Documentos
                                     msg = "Este cliente tem pagamentos em atraso!" & vbNewLine & "Deseja continuar com o documento?"
                                 Case "es-ES"
                                     msg = "Este cliente tem pagamentos em atraso!" & vbNewLine & "Quiere seguir con el documento?"
+                                Case Else
+                                    msg = "Este cliente tem pagamentos em atraso!" & vbNewLine & "Deseja continuar com o documento?"
                             End Select
                             If MessageBox.Show(msg, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = Windows.Forms.DialogResult.No Then
                                 ToolStripButton3.PerformClick()

@@ -80,13 +80,13 @@ Partial Public Class Documentos
                             End If
 
                         End If
-                    ElseIf n_faturas_anteriores_vencidas > 0 Then
-                        ' Once overdue documents exist, this branch is taken even when the
-                        ' customer's PagAtrasoBloqueiaDocs flag is off. Such a customer gets no
-                        ' prompt and no credit-limit check. A NULL flag counts as off.
+                    ElseIf n_faturas_anteriores_vencidas > 0 AndAlso CBool(Brirobex.Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Me.Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False)) Then
+                        ' This branch is taken only when overdue documents exist and the
+                        ' customer's PagAtrasoBloqueiaDocs flag is on. Otherwise the credit-limit
+                        ' check below still runs. A NULL flag counts as off.
                         If Brirobex.Funcoes_Partilhadas.Executa_Query_Retorna_Scalar_Boolean("SELECT CAST(ISNULL(PagAtrasoBloqueiaDocs, 0) AS BIT) FROM Clientes WHERE Codigo_Manual = '" & Me.Cod_ClienteTextBox.Text.Replace("'", "''") & "'", "", "Erro ao verificar bloqueio encomendas de cliente com recibos em atraso!", False) Then
-                            ' Only these idioma values set msg. Any other value leaves msg holding
-                            ' whatever it had before this call.
+                            ' Each idioma value sets msg. Any value not listed gets the Portuguese
+                            ' text.
                             Select Case My.Settings.idioma
                                 Case "it-IT"
                                     msg = "Este cliente tem pagamentos em atraso!" & ControlChars.CrLf & "Deseja continuar com o documento?"
@@ -98,6 +98,8 @@ Partial Public Class Documentos
                                     msg = "Este cliente tem pagamentos em atraso!" & ControlChars.CrLf & "Deseja continuar com o documento?"
                                 Case "es-ES"
                                     msg = "Este cliente tem pagamentos em atraso!" & ControlChars.CrLf & "Quiere seguir con el documento?"
+                                Case Else
+                                    msg = "Este cliente tem pagamentos em atraso!" & ControlChars.CrLf & "Deseja continuar com o documento?"
                             End Select
 
                             If MessageBox.Show(msg, Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation) = Windows.Forms.DialogResult.No Then
@@ -2037,8 +2039,7 @@ Partial Public Class Documentos
                     If CInt(Verifica_Recibos_Atrasados(Me.Cod_ClienteTextBox.Text)) > 0 Then
                         Dim cust_msg As String = String.Empty
 
-                        ' Any other idioma value, es-ES included, leaves cust_msg empty, and the
-                        ' toast is still shown.
+                        ' Any other idioma value, es-ES included, gets the Portuguese text.
                         Select Case My.Settings.idioma
                             Case "de-DE"
                                 cust_msg = "Atenção, este cliente tem recibos em atraso!"
@@ -2047,6 +2048,8 @@ Partial Public Class Documentos
                             Case "en-EN"
                                 cust_msg = "Warning, this customer has overdue bills!"
                             Case "pt-PT"
+                                cust_msg = "Atenção, este cliente tem recibos em atraso!"
+                            Case Else
                                 cust_msg = "Atenção, este cliente tem recibos em atraso!"
 
                         End Select
