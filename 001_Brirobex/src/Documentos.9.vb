@@ -31,6 +31,7 @@ Partial Public Class Documentos
         ' An empty box only reselects the rows by period. No search-field menu item is consulted
         ' here.
         If txtPesquisa.Text = "" Then
+            DOCUMENTO_CBBindingSource.Filter = "Tipo_Doc = '" & TpDoc & "'"
             ' "+" in a year or month combo means no restriction on that part of the date. The four
             ' branches cover every combination of year and month being set or not.
             If cboAnos1.Text = "+" And cboMeses1.Text = "+" Then
@@ -264,10 +265,10 @@ Partial Public Class Documentos
             End If
 
 
-            ' The export list is refreshed only after a non-empty search. Clearing the box does
-            ' not reach this call.
-            DocumentExportListDataTableUpdate(False)
         End If
+        ' The export list is refreshed after every change of the box, including when it is
+        ' cleared.
+        DocumentExportListDataTableUpdate(False)
     End Sub
 
 End Class
