@@ -40,14 +40,15 @@ Partial Public Class DocumentosController
         fs2ftConversion = False
         ' This server date becomes the emission date, the fallback completion and due dates, a
         ' hash input and the Criado stamp, so every stored timestamp agrees.
-        dataEntrada = _modelContext.GetDate().Value
-        If IsNothing(dataEntrada) Then
+        Dim dataServidor As Date? = _modelContext.GetDate()
+        If Not dataServidor.HasValue Then
             MessageBox.Show("Erro ao obter data do servidor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            Return False
+            Return Nothing
         ElseIf IsNothing(dataEntrada) Then
             MessageBox.Show("Erro ao obter hora do servidor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return Nothing
         End If
+        dataEntrada = dataServidor.Value
 
         ' The internet time check runs before any transaction opens, so a failure here has nothing
         ' to roll back.
@@ -497,13 +498,13 @@ Partial Public Class DocumentosController
                     If Not IsNumeric(part) Then
                         _modelContext.RollbackTransaction()
                         MessageBox.Show("A série de documento para emissão do documento não contém um código AT válido (não numérico)!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        Return -1
+                        Return Nothing
                     End If
                     Dim partInt As Integer = 0
                     If Not Integer.TryParse(part, partInt) Or Not documentNumber.Equals(partInt) Then
                         _modelContext.RollbackTransaction()
                         MessageBox.Show("A série de documento para emissão do documento não contém um código AT válido (atcudNumber)!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                        Return -1
+                        Return Nothing
                     End If
                 End If
             End If
