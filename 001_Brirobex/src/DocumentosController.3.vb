@@ -85,17 +85,19 @@ Partial Public Class DocumentosController
         ' clientDate comes from the local clock and serverDate from the server, so the caller gets
         ' both.
         clientDate = Date.Now
-        serverDate = documentoCB.GetDate().Value
-        If IsNothing(serverDate) Then
+        Dim serverDateValue As DateTime? = documentoCB.GetDate()
+        If Not serverDateValue.HasValue Then
             MessageBox.Show("Erro ao obter data do servidor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
+        serverDate = serverDateValue.Value
 
-        lastDataEmissao = documentoCB.GetLastDataEmissao().Value
-        If IsNothing(lastDataEmissao) Then
+        Dim lastDataEmissaoValue As DateTime? = documentoCB.GetLastDataEmissao()
+        If Not lastDataEmissaoValue.HasValue Then
             MessageBox.Show("Erro ao obter data do último documento do servidor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Return False
         End If
+        lastDataEmissao = lastDataEmissaoValue.Value
 
         'if previewMode= false ==> definitivoMode = true
         code = documentoCB.GetEmissaoNextCode2(Not previewMode, codeNumber)
