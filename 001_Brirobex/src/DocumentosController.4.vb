@@ -396,7 +396,8 @@ Partial Public Class DocumentosController
                 MessageBox.Show("Erro ao calcular preço dos produtos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return -1
 
-            ElseIf ((servicoTotal >= 100 Or produtoTotal >= 1000) Or (documentoCb.Total_Sem_Retencao >= 1000)) AndAlso (Not previewMode And StrComp(empresa.Country, "PT", CompareMethod.Text) = 0) Then
+            ElseIf ((servicoTotal > 100 Or produtoTotal > 1000) Or (documentoCb.Total_Sem_Retencao >= 1000)) AndAlso (Not previewMode And StrComp(empresa.Country, "PT", CompareMethod.Text) = 0) Then
+                MessageBox.Show("Erro: as Facturas Simplificadas têm um limite máximo de 100€ para serviços e 1000€ para produtos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return -1
 
             ElseIf ((servicoTotal > 100 Or produtoTotal > 1000) Or (documentoCb.Total_Sem_Retencao >= 1000)) AndAlso StrComp(empresa.Country, "PT", CompareMethod.Text) = 0 Then
