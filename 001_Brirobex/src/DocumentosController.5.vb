@@ -66,14 +66,14 @@ Partial Public Class DocumentosController
 
         ' The save order is work header, then lines, then document header. A failure at any step
         ' rolls back the earlier saves too.
-        documentoWorkCb.CodDocumento = newCode
-        If documentoWorkCb.Save("CodDocumento") = False Then
-            _modelContext.RollbackTransaction()
-            BrirobexComponents.MessageBox.Show("Erro ao gravar cabeçalho de trabalho do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-            Return Nothing
-        End If
-
         Try
+
+            documentoWorkCb.CodDocumento = newCode
+            If documentoWorkCb.Save("CodDocumento") = False Then
+                _modelContext.RollbackTransaction()
+                BrirobexComponents.MessageBox.Show("Erro ao gravar cabeçalho de trabalho do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Return Nothing
+            End If
 
             ' Every loaded line gets the new code in CodFT. Validation has already matched their
             ' count to N_Linhas.
