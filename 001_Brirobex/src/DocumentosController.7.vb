@@ -522,9 +522,9 @@ Partial Public Class DocumentosController
                     Case "Export_FT"
                         docOrigem.Export_FT = False
                         ' Strips this document's code from the comma-separated list of linked
-                        ' codes. The ", " form is tried first so the separator goes with it. For
+                        ' codes. Whole entries are compared, so the separator goes with it. For
                         ' example, "FT 1, FT 2" minus "FT 2" gives "FT 1".
-                        docOrigem.CodFT = (If(IsNothing(docOrigem.CodFT), "", docOrigem.CodFT)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodFT = RemoverCodigoLista(docOrigem.CodFT, documentoCb.Codigo)
                         ' A list left empty or blank is stored as Nothing rather than as
                         ' whitespace, so "FT 2" minus "FT 2" saves Nothing.
                         docOrigem.CodFT = If(docOrigem.CodFT.Trim.Length > 0, docOrigem.CodFT, Nothing)
@@ -535,7 +535,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_OP"
                         docOrigem.Export_OP = False
-                        docOrigem.CodOP = (If(IsNothing(docOrigem.CodOP), "", docOrigem.CodOP)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodOP = RemoverCodigoLista(docOrigem.CodOP, documentoCb.Codigo)
                         docOrigem.CodOP = If(docOrigem.CodOP.Trim.Length > 0, docOrigem.CodOP, Nothing)
                         If docOrigem.Save({"Export_OP", "CodOP"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -544,7 +544,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_OPM"
                         docOrigem.Export_OPM = False
-                        docOrigem.CodOPM = (If(IsNothing(docOrigem.CodOPM), "", docOrigem.CodOPM)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodOPM = RemoverCodigoLista(docOrigem.CodOPM, documentoCb.Codigo)
                         docOrigem.CodOPM = If(docOrigem.CodOPM.Trim.Length > 0, docOrigem.CodOPM, Nothing)
                         If docOrigem.Save({"Export_OPM", "CodOPM"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -553,7 +553,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_OPNC"
                         docOrigem.Export_OPNC = False
-                        docOrigem.CodOPNC = (If(IsNothing(docOrigem.CodOPNC), "", docOrigem.CodOPNC)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodOPNC = RemoverCodigoLista(docOrigem.CodOPNC, documentoCb.Codigo)
                         docOrigem.CodOPNC = If(docOrigem.CodOPNC.Trim.Length > 0, docOrigem.CodOPNC, Nothing)
                         If docOrigem.Save({"Export_OPNC", "CodOPNC"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -562,7 +562,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_OPMT"
                         docOrigem.Export_OPMT = False
-                        docOrigem.CodOPMT = (If(IsNothing(docOrigem.CodOPMT), "", docOrigem.CodOPMT)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodOPMT = RemoverCodigoLista(docOrigem.CodOPMT, documentoCb.Codigo)
                         docOrigem.CodOPMT = If(docOrigem.CodOPMT.Trim.Length > 0, docOrigem.CodOPMT, Nothing)
                         If docOrigem.Save({"Export_OPMT", "CodOPMT"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -571,7 +571,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_GRM"
                         docOrigem.Export_GRM = False
-                        docOrigem.CodGRM = (If(IsNothing(docOrigem.CodGRM), "", docOrigem.CodGRM)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodGRM = RemoverCodigoLista(docOrigem.CodGRM, documentoCb.Codigo)
                         docOrigem.CodGRM = If(docOrigem.CodGRM.Trim.Length > 0, docOrigem.CodGRM, Nothing)
                         If docOrigem.Save({"Export_GRM", "CodGRM"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -580,7 +580,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_GT"
                         docOrigem.Export_GT = False
-                        docOrigem.CodGT = (If(IsNothing(docOrigem.CodGT), "", docOrigem.CodGT)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodGT = RemoverCodigoLista(docOrigem.CodGT, documentoCb.Codigo)
                         docOrigem.CodGT = If(docOrigem.CodGT.Trim.Length > 0, docOrigem.CodGT, Nothing)
                         If docOrigem.Save({"Export_GT", "CodGT"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -589,7 +589,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_GTO"
                         docOrigem.Export_GTO = False
-                        docOrigem.CodGTO = (If(IsNothing(docOrigem.CodGTO), "", docOrigem.CodGTO)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodGTO = RemoverCodigoLista(docOrigem.CodGTO, documentoCb.Codigo)
                         docOrigem.CodGTO = If(docOrigem.CodGTO.Trim.Length > 0, docOrigem.CodGTO, Nothing)
                         If docOrigem.Save({"Export_GTO", "CodGTO"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -598,7 +598,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_NTD"
                         docOrigem.Export_NTD = False
-                        docOrigem.CodNTD = (If(IsNothing(docOrigem.CodNTD), "", docOrigem.CodNTD)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodNTD = RemoverCodigoLista(docOrigem.CodNTD, documentoCb.Codigo)
                         docOrigem.CodNTD = If(docOrigem.CodNTD.Trim.Length > 0, docOrigem.CodNTD, Nothing)
                         If docOrigem.Save({"Export_NTD", "CodNTD"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -607,7 +607,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_NTC"
                         docOrigem.Export_NTC = False
-                        docOrigem.CodNTC = (If(IsNothing(docOrigem.CodNTC), "", docOrigem.CodNTC)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodNTC = RemoverCodigoLista(docOrigem.CodNTC, documentoCb.Codigo)
                         docOrigem.CodNTC = If(docOrigem.CodNTC.Trim.Length > 0, docOrigem.CodNTC, Nothing)
                         If docOrigem.Save({"Export_NTC", "CodNTC"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -616,7 +616,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_ORC"
                         docOrigem.Export_ORC = False
-                        docOrigem.CodOrc = (If(IsNothing(docOrigem.CodOrc), "", docOrigem.CodOrc)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodOrc = RemoverCodigoLista(docOrigem.CodOrc, documentoCb.Codigo)
                         docOrigem.CodOrc = If(docOrigem.CodOrc.Trim.Length > 0, docOrigem.CodOrc, Nothing)
                         If docOrigem.Save({"Export_ORC", "CodORC"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -625,7 +625,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_VND"
                         docOrigem.Export_VND = False
-                        docOrigem.CodVND = (If(IsNothing(docOrigem.CodVND), "", docOrigem.CodVND)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodVND = RemoverCodigoLista(docOrigem.CodVND, documentoCb.Codigo)
                         docOrigem.CodVND = If(docOrigem.CodVND.Trim.Length > 0, docOrigem.CodVND, Nothing)
                         If docOrigem.Save({"Export_VND", "CodVND"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -634,7 +634,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_DEV"
                         docOrigem.Export_DEV = False
-                        docOrigem.CodDEV = (If(IsNothing(docOrigem.CodDEV), "", docOrigem.CodDEV)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodDEV = RemoverCodigoLista(docOrigem.CodDEV, documentoCb.Codigo)
                         docOrigem.CodDEV = If(docOrigem.CodDEV.Trim.Length > 0, docOrigem.CodDEV, Nothing)
                         If docOrigem.Save({"Export_DEV", "CodDEV"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -643,7 +643,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_EMP"
                         docOrigem.Export_EMP = False
-                        docOrigem.CodEMP = (If(IsNothing(docOrigem.CodEMP), "", docOrigem.CodEMP)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodEMP = RemoverCodigoLista(docOrigem.CodEMP, documentoCb.Codigo)
                         docOrigem.CodEMP = If(docOrigem.CodEMP.Trim.Length > 0, docOrigem.CodEMP, Nothing)
                         If docOrigem.Save({"Export_EMP", "CodEMP"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -652,7 +652,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_ENC"
                         docOrigem.Export_ENC = False
-                        docOrigem.CodENC = (If(IsNothing(docOrigem.CodENC), "", docOrigem.CodENC)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.CodENC = RemoverCodigoLista(docOrigem.CodENC, documentoCb.Codigo)
                         docOrigem.CodENC = If(docOrigem.CodENC.Trim.Length > 0, docOrigem.CodENC, Nothing)
                         If docOrigem.Save({"Export_ENC", "CodENC"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -661,7 +661,7 @@ Partial Public Class DocumentosController
 
                     Case "Export_NC"
                         docOrigem.Export_NC = False
-                        docOrigem.Cod_NC = (If(IsNothing(docOrigem.Cod_NC), "", docOrigem.Cod_NC)).Replace(", " & documentoCb.Codigo, "").Replace(documentoCb.Codigo, "")
+                        docOrigem.Cod_NC = RemoverCodigoLista(docOrigem.Cod_NC, documentoCb.Codigo)
                         docOrigem.Cod_NC = If(docOrigem.Cod_NC.Trim.Length > 0, docOrigem.Cod_NC, Nothing)
                         If docOrigem.Save({"Export_NC", "Cod_NC"}) = False Then
                             errorMessage = "Erro ao gravar estado de exportação do documento de origem!"
@@ -699,6 +699,11 @@ Partial Public Class DocumentosController
 
         Return True
 
+    End Function
+
+    ' Removes whole entries equal to codigo from a ", "-separated list of codes.
+    Private Shared Function RemoverCodigoLista(ByVal lista As String, ByVal codigo As String) As String
+        Return String.Join(", ", (If(IsNothing(lista), "", lista)).Split({", "}, StringSplitOptions.None).Where(Function(c) c.Trim() <> codigo))
     End Function
 
 
