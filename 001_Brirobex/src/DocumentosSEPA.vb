@@ -31,7 +31,7 @@ Public Class DocumentosSEPA
                 Me.DataGridViewX1.Rows(hit.RowIndex).Selected = True
                 ' Setting CurrentCell makes CurrentRow the clicked row. The menu handler reads
                 ' CurrentRow to pick the document.
-                Me.DataGridViewX1.CurrentCell = Me.DataGridViewX1.Rows(hit.RowIndex).Cells(hit.ColumnIndex)
+                Me.DataGridViewX1.CurrentCell = Me.DataGridViewX1.Rows(hit.RowIndex).Cells(Math.Max(hit.ColumnIndex, 0))
             Catch
             End Try
         End If
@@ -324,6 +324,7 @@ Public Class DocumentosSEPA
             ' Caso exception retorna mensagem
             BrirobexComponents.MessageBox.Show("Erro ao verificar IBAN do Cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             DataScalar = False
+            Throw
         Finally
             ' Fecha ligação
             cn.Close()
@@ -401,6 +402,7 @@ Public Class DocumentosSEPA
             ' Caso exception retorna mensagem
             BrirobexComponents.MessageBox.Show("Erro ao verificar IBAN!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             DataScalar = False
+            Throw
         Finally
             ' Fecha ligação
             cn.Close()
@@ -673,11 +675,12 @@ Public Class DocumentosSEPA
             Dim strFD As String
             strFD = sfdFD.FileName
 
+            Dim xmlWrite As System.Xml.XmlTextWriter = Nothing
             Try
 
                 ' With Nothing as the encoding, XmlTextWriter writes UTF-8, which matches the
                 ' declaration written by hand below.
-                Dim xmlWrite As New System.Xml.XmlTextWriter(strFD, Nothing)
+                xmlWrite = New System.Xml.XmlTextWriter(strFD, Nothing)
                 ' The declaration and the Document root are written raw, so the writer does not
                 ' track them as open elements. The matching "</Document>" is also written raw at
                 ' the very end, after every WriteEndElement.
@@ -725,11 +728,10 @@ Public Class DocumentosSEPA
 
                 Dim CtrlSum As String = Get_Total_Documento(CodDoc)
                 ' The total passes through Decimal to get exactly two decimals with a dot. For
-                ' example, "1234.5" becomes "1234,5", CDec reads that as 1234.5 when the current
-                ' culture uses a comma as decimal separator, "{0:f2}" gives "1234,50", and the
-                ' last Replace yields "1234.50". An empty or non-numeric total makes CDec throw,
-                ' and the outer Catch reports it.
-                CtrlSum = String.Format("{0:f2}", CDec(CtrlSum.Replace(".", ","))).ToString.Replace(",", ".")
+                ' example, "1234,5" becomes "1234.5", which is read with the invariant culture as
+                ' 1234.5, and "{0:f2}" gives "1234.50" whatever the current culture. An empty or
+                ' non-numeric total makes the parse throw, and the outer Catch reports it.
+                CtrlSum = String.Format(Globalization.CultureInfo.InvariantCulture, "{0:f2}", Decimal.Parse(CtrlSum.Replace(",", "."), Globalization.CultureInfo.InvariantCulture))
 
                 xmlWrite.WriteElementString("CtrlSum", CtrlSum)
 
@@ -855,6 +857,7 @@ Public Class DocumentosSEPA
                 Marca_Ficheiro_SEPA_Gerado(CodDoc)
 
             Catch ex As Exception
+                If xmlWrite IsNot Nothing Then xmlWrite.Close()
                 BrirobexComponents.MessageBox.Show(ex.Message)
 
             End Try
