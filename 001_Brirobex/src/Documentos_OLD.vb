@@ -51,7 +51,7 @@ Partial Public Class Documentos
             For Each serialTable_ As Model.SerialTable In serialTables.Values
                 If String.IsNullOrWhiteSpace(code) Then
                     Dim now As Date? = serialTable_.GetDate
-                    If IsNothing(now.Value) Then
+                    If Not now.HasValue Then
                         Return False
                     End If
 
