@@ -162,8 +162,9 @@ Public Class EntradaStocks
                 Else
                     Apaga_Entrada(Me.DataGridViewX1.CurrentRow.Cells("id").Value.ToString)
                 End If
-                Pass.Dispose()
+                ToolStripTextBox1_TextChanged(Me, EventArgs.Empty)
             End If
+            Pass.Dispose()
         End If
     End Sub
 
