@@ -81,6 +81,7 @@ Partial Public Class Clientes
             Valido = Verifica_Novo_Codigo(newCode)
 
             While Valido
+                newCode = CLng(newCode) + 1
                 Valido = Verifica_Novo_Codigo(newCode)
             End While
         Catch ex As Exception
@@ -151,8 +152,8 @@ Partial Public Class Clientes
     End Function
 
     ''' <summary>
-    ''' Returns True when the code is already used by a client. If the query fails, Existe stays 0
-    ''' and the code is reported as free.
+    ''' Returns True when the code is already used by a client. If the query fails, the code is
+    ''' reported as taken.
     ''' </summary>
     Private Function Verifica_Novo_Codigo(ByVal Codigo As String)
         Dim Existe As Integer = 0
@@ -173,6 +174,7 @@ Partial Public Class Clientes
 
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar código do cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Existe = -1
         Finally
             conn.Close()
         End Try

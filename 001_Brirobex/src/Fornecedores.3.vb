@@ -144,7 +144,7 @@ Partial Public Class Fornecedores
         ' The code must be 1 to 10 characters, numeric and between 1 and 999999999. Any other
         ' value leaves CODIGO_MANUAL as Nothing. This runs after the row update, so a bad code
         ' rolls back the update already sent.
-        If (Codigo_ManualTextBox.Text.Trim.Length > 0 And Codigo_ManualTextBox.Text.Trim.Length <= 10) AndAlso IsNumeric(Codigo_ManualTextBox.Text.Trim) AndAlso (CInt(Codigo_ManualTextBox.Text.Trim) > 0 And CInt(Codigo_ManualTextBox.Text.Trim) <= 999999999) Then
+        If (Codigo_ManualTextBox.Text.Trim.Length > 0 And Codigo_ManualTextBox.Text.Trim.Length <= 10) AndAlso IsNumeric(Codigo_ManualTextBox.Text.Trim) AndAlso (CLng(Codigo_ManualTextBox.Text.Trim) > 0 And CLng(Codigo_ManualTextBox.Text.Trim) <= 999999999) Then
             CODIGO_MANUAL = Codigo_ManualTextBox.Text.Trim
         End If
         ' Nothing is not numeric, so an out-of-range code lands here.
@@ -262,6 +262,7 @@ Partial Public Class Fornecedores
                 Encontrado = Verifica_Novo_Codigo(myString)
 
                 While (Encontrado = True)
+                    myString = CLng(myString) + 1
                     Encontrado = Verifica_Novo_Codigo(myString)
                 End While
             End With
@@ -291,10 +292,11 @@ Partial Public Class Fornecedores
             End With
         Catch ex As Exception
             MessageBox.Show("Erro ao verificar código do fornecedor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return True
         Finally
             sqlconn.Close()
         End Try
-        ' If the query throws, myCount stays 0 and the code is reported as free.
+        ' If the query throws, the code is reported as taken.
         If myCount = 0 Then
             Return False
         Else

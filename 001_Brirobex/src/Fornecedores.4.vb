@@ -447,7 +447,7 @@ Partial Public Class Fornecedores
             ' and 999999999. Otherwise strCustomerCode stays Nothing.
             If Codigo_ManualTextBox.Text.Trim.Length > 0 And Codigo_ManualTextBox.Text.Trim.Length <= 10 Then
                 If IsNumeric(Codigo_ManualTextBox.Text.Trim) Then
-                    If CInt(Codigo_ManualTextBox.Text.Trim) > 0 And CInt(Codigo_ManualTextBox.Text.Trim) <= 999999999 Then
+                    If CLng(Codigo_ManualTextBox.Text.Trim) > 0 And CLng(Codigo_ManualTextBox.Text.Trim) <= 999999999 Then
                         strCustomerCode = Codigo_ManualTextBox.Text.Trim()
                     End If
                 End If
@@ -796,7 +796,7 @@ Partial Public Class Fornecedores
             ' A valid code in the form takes precedence over the codigoManual argument. The
             ' argument is used only when the field fails these checks.
             If IsNumeric(Codigo_ManualTextBox.Text.Trim) Then
-                If CInt(Codigo_ManualTextBox.Text.Trim) > 0 And CInt(Codigo_ManualTextBox.Text.Trim) <= 999999999 Then
+                If CLng(Codigo_ManualTextBox.Text.Trim) > 0 And CLng(Codigo_ManualTextBox.Text.Trim) <= 999999999 Then
                     codigoManual = Codigo_ManualTextBox.Text.Trim
                 End If
             End If
