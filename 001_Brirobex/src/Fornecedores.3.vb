@@ -543,7 +543,7 @@ Partial Public Class Fornecedores
         Dim Str As String = String.Empty
         Dim report As New Report
 
-        ' "NADA" and "0" sort by code, and "1" sorts by name. Any other value leaves Str empty.
+        ' "1" sorts by name; "NADA", "0" and any other column sort by code.
         Select Case clickedColumn
             Case "NADA"
                 Str = "SELECT * FROM FORNECEDORES ORDER BY CODIGO_MANUAL"
@@ -551,6 +551,8 @@ Partial Public Class Fornecedores
                 Str = "SELECT * FROM FORNECEDORES ORDER BY CODIGO_MANUAL"
             Case "1"
                 Str = "SELECT * FROM FORNECEDORES ORDER BY NOME"
+            Case Else
+                Str = "SELECT * FROM FORNECEDORES ORDER BY CODIGO_MANUAL"
         End Select
 
         Try

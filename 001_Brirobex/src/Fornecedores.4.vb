@@ -53,12 +53,15 @@ Partial Public Class Fornecedores
                 Case "1"
                     'Ordenado por nome
                     Text_Select = "SELECT * FROM FORNECEDORES WHERE CODIGO_MANUAL IN (" & codigosCliente & ") ORDER BY NOME"
+                Case Else
+                    Text_Select = "SELECT * FROM FORNECEDORES WHERE CODIGO_MANUAL IN (" & codigosCliente & ") ORDER BY CODIGO_MANUAL"
             End Select
 
         Else
 
             'Trabalho com um registo apenas, tenho de concatenar "
             'Necessário enquanto só permitir gerar relatório de um registo
+            codigosCliente = "''"
             For Datarow = 0 To totalRowCount - 1
                 If FORNECEDORESDataGridView.Rows(Datarow).Selected Then
                     ' At most one row is selected on this path, so this runs no more than once.
@@ -74,6 +77,8 @@ Partial Public Class Fornecedores
                 Case "1"
                     'Ordenado por nome
                     Text_Select = "SELECT * FROM FORNECEDORES WHERE CODIGO_MANUAL = " & codigosCliente & " ORDER BY NOME"
+                Case Else
+                    Text_Select = "SELECT * FROM FORNECEDORES WHERE CODIGO_MANUAL = " & codigosCliente & " ORDER BY CODIGO_MANUAL"
             End Select
         End If
 
@@ -274,6 +279,7 @@ Partial Public Class Fornecedores
         Else
             'Trabalho com um registo apenas, tenho de concatenar "
             'Necessário enquanto só permitir gerar relatório de um registo
+            codigosFornecedor = "''"
             For Datarow = 0 To totalRowCount - 1
                 If FORNECEDORESDataGridView.Rows(Datarow).Selected Then
                     codigosFornecedor = "'" & FORNECEDORESDataGridView.Rows(Datarow).Cells("CodigoManual").Value.ToString & "'"
@@ -342,6 +348,7 @@ Partial Public Class Fornecedores
 
         Else
 
+            codigosFornecedor = "''"
             For Datarow = 0 To totalRowCount - 1
                 If FORNECEDORESDataGridView.Rows(Datarow).Selected Then
                     codigosFornecedor = "'" & FORNECEDORESDataGridView.Rows(Datarow).Cells("CodigoManual").Value.ToString & "'"
@@ -405,9 +412,9 @@ Partial Public Class Fornecedores
         End If
 
         ' Val reads only up to the first character that is not part of a number and takes "." as
-        ' the decimal point, so "100,5" gives 100 and stays, while "150,00" gives 150 and is
-        ' capped.
-        If Val(Percent_RetencaoTextBox.Text) > 100 Then
+        ' the decimal point, so the comma is turned into a point first: "100,5" gives 100.5 and
+        ' "150,00" gives 150, and both are capped.
+        If Val(Percent_RetencaoTextBox.Text.Replace(",", ".")) > 100 Then
 
             Percent_RetencaoTextBox.Text = "100"
             Percent_RetencaoTextBox.SelectAll()
