@@ -49,11 +49,13 @@ Public Class FrmAuditarDocs
 
         If IsNothing(_docFinalCbList) Then
             BrirobexComponents.MessageBox.Show("Erro ao obter documentos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            PgbLoad.Visible = False
             Return
         End If
 
         If _docFinalCbList.Count = 0 Then
             BrirobexComponents.MessageBox.Show("Não existem documentos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            PgbLoad.Visible = False
             Return
         End If
 
@@ -68,6 +70,7 @@ Public Class FrmAuditarDocs
             ' A document with no lines stops the whole run; rows already added stay in the grids.
             If IsNothing(docFinalLnList) Then
                 BrirobexComponents.MessageBox.Show("Não existem linhas para o documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                PgbLoad.Visible = False
                 Return
             End If
 
