@@ -53,7 +53,7 @@ Partial Public Class FrmCreditNoteStock
                 cellO.Value = DBNull.Value
             ElseIf CDec(valueO.ToString.Replace(".", ",")) > CDec(value.ToString.Replace(".", ",")) Then
                 cellO.Value = DBNull.Value
-            ElseIf IsNumeric(valueR) AndAlso CDec(valueR.ToString.Replace(".", ",")) > valueO Then
+            ElseIf IsNumeric(valueR) AndAlso CDec(valueR.ToString.Replace(".", ",")) > CDec(valueO.ToString.Replace(".", ",")) Then
                 cellO.Value = DBNull.Value
             End If
 
