@@ -133,7 +133,7 @@ Partial Public Class FrmCreditNoteStock
                     qty = DgvStock.Rows(r).Cells("DgcDocLineQuantity").Value
 
                     ' SOMA IQUANTITY
-                    If Not IsDBNull(DgvStock.Rows(r).Cells("DgcIQuantity2").Value) And Not IsNothing(DgvStock.Rows(r).Cells("DgcIQuantity2").Value) Then
+                    If IsNumeric(DgvStock.Rows(r).Cells("DgcIQuantity2").Value) Then
                         stockBodyIQty = CDec(DgvStock.Rows(r).Cells("DgcIQuantity2").Value.ToString.Replace(".", ","))
                     Else
                         ' A row with no IQuantity2 starts its line's sum at 0.
@@ -141,7 +141,7 @@ Partial Public Class FrmCreditNoteStock
                     End If
                 Else
 
-                    If Not IsDBNull(DgvStock.Rows(r).Cells("DgcIQuantity2").Value) And Not IsNothing(DgvStock.Rows(r).Cells("DgcIQuantity2").Value) Then
+                    If IsNumeric(DgvStock.Rows(r).Cells("DgcIQuantity2").Value) Then
                         stockBodyIQty = stockBodyIQty + CDec(DgvStock.Rows(r).Cells("DgcIQuantity2").Value.ToString.Replace(".", ","))
                     End If
                 End If
