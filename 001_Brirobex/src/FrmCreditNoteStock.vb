@@ -89,7 +89,7 @@ Partial Public Class FrmCreditNoteStock
                 row2 = dataTable.Rows.Item(rowIdx)
                 ' This runs before the spacer rows are added, so the comparisons only see rows
                 ' that came from the query.
-                If row1.Item("DocLineID") = row2.Item("DocLineID") Then
+                If Object.Equals(row1.Item("DocLineID"), row2.Item("DocLineID")) Then
                     row2.Item("DocLineCode2") = DBNull.Value
                     row2.Item("ProductCode2") = DBNull.Value
                     row2.Item("DocLineQuantity2") = DBNull.Value
@@ -99,7 +99,7 @@ Partial Public Class FrmCreditNoteStock
                     row2.Item("InvDocLineCode2") = DBNull.Value
                     row2.Item("InvDocLineQuantity2") = DBNull.Value
                 End If
-                If row1.Item("ODocLineID") = row2.Item("ODocLineID") Then
+                If Object.Equals(row1.Item("ODocLineID"), row2.Item("ODocLineID")) Then
                     row2.Item("ODocCode2") = DBNull.Value
                     row2.Item("ODocLineCode2") = DBNull.Value
                     row2.Item("ODocLineQuantity2") = DBNull.Value
