@@ -42,18 +42,21 @@ Public Class FrmCreditNoteStockReason
         LblQuantityTotal.Text = _quantity.ToString.Replace(",", ".")
 
         ' Inicializar controlos com os motivos e quantidades
-        Dim arrRows() As String = _reasonsText.Split(Chr(13))
+        Dim arrRows() As String = _reasonsText.Split(New Char() {ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
 
         For Each sRow As String In arrRows
 
             ' Rows without "@", including empty ones, are ignored.
             If sRow.IndexOf("@") <> -1 Then
-                Dim tmpArr() As String = sRow.Split("@"c)
+                Dim tmpArr() As String = sRow.Split(New Char() {"@"c}, 2)
 
                 DgvReason.Rows.Add(tmpArr(0), tmpArr(1))
             End If
 
         Next
+
+        ' Calcular a quantidade apurada a partir dos motivos carregados
+        DgvReason_CellEndEdit(DgvReason, Nothing)
 
     End Sub
 
