@@ -153,6 +153,8 @@ Public Class FrmFileToDoc
             BrirobexComponents.MessageBox.Show("Erro ao aceder a base de dados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Me.Close()
+
+            Return
         End If
 
         For Each d As String In documents
@@ -187,6 +189,7 @@ Public Class FrmFileToDoc
             End If
         Next
         '#Load Documents to Listing
+        DgvData.Rows.Clear()
         Dim documentID As Long
         Dim documentCode As String
 
@@ -235,6 +238,8 @@ Public Class FrmFileToDoc
             BrirobexComponents.MessageBox.Show("Erro ao aceder a base de dados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Me.Close()
+
+            Return
         End If
 
         Dim dupCount As Integer = 0
@@ -374,6 +379,8 @@ Public Class FrmFileToDoc
             BrirobexComponents.MessageBox.Show("Erro ao aceder a base de dados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Me.Close()
+
+            Return
         End If
 
         Dim insertSQL As String = "INSERT INTO Imagens_Documento (Id_Documento, Imagem, Ficheiro, FileType) VALUES (@DocID, @FileData, @Filename, @FileType)"
@@ -390,6 +397,8 @@ Public Class FrmFileToDoc
         If Not _modelContext.BeginTransaction Then
             WriteLog("E", "Erro ao iniciar transação!")
 
+            _modelContext.Close()
+
             Return
         End If
 
@@ -404,9 +413,21 @@ Public Class FrmFileToDoc
                 Dim fileName As String = row.Cells(DgcFilename.Name).Value
 
                 Dim fullFile As String = Path.Combine(_selectedPath, fileName)
-                Dim fileData As Byte() = ReadFile(fullFile)
+                Dim fileData As Byte() = Nothing
                 Dim fileType As String = ".pdf"
-                Dim checksum As String = GetFileChecksum(fullFile)
+                Dim checksum As String = ""
+
+                Try
+                    fileData = ReadFile(fullFile)
+                    checksum = GetFileChecksum(fullFile)
+                Catch ex As Exception
+                    WriteLog("E", "Erro ao ler ficheiro (" & fileName & "). Fim de Operação! - " & ex.Message)
+
+                    _modelContext.RollbackTransaction()
+                    _modelContext.Close()
+
+                    Return
+                End Try
 
                 #Region "Insert File in Database"
 
@@ -479,11 +500,11 @@ Public Class FrmFileToDoc
 
                 Dim dbb As Byte() = DirectCast(dataTable.Rows(0)("Imagem"), Byte())
 
-                ' The bytes read for the insert are written to the temp folder, hashed, and
+                ' The bytes read back from the database are written to the temp folder, hashed, and
                 ' compared with the hash taken from the source file before insertion.
-                If Not fileData Is Nothing Then
+                If Not dbb Is Nothing Then
                     Using mStream As New FileStream(originalFile, FileMode.OpenOrCreate, FileAccess.Write)
-                        mStream.Write(fileData, 0, fileData.Length)
+                        mStream.Write(dbb, 0, dbb.Length)
                         mStream.Flush()
                         mStream.Close()
                     End Using
@@ -552,6 +573,8 @@ Public Class FrmFileToDoc
         ' If the commit fails, the files have already been moved to the import folder.
         If Not _modelContext.CommitTransaction Then
             WriteLog("E", "Erro ao submeter transação!")
+
+            _modelContext.Close()
 
             Return
         End If
