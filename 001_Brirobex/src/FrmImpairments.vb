@@ -18,6 +18,7 @@ Public Class FrmImpairments
             BrirobexComponents.MessageBox.Show("Erro ao aceder a base de dados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             Me.Close()
+            Return
         End If
 
         DgvListHeader.AutoGenerateColumns = False
@@ -202,9 +203,6 @@ Public Class FrmImpairments
     End Sub
 
     Private Sub BtnCreate_Click(sender As Object, e As EventArgs) Handles BtnCreateSave.Click
-        DtpEndDate.Value = #12/31/2019 11:59:59 PM#
-        TxtComments.Text = "teste"
-
         ' Create reads DtpEndDate, TxtComments and ChkIsActive directly, so they must hold the
         ' run's values before the call.
         Call Create()
@@ -261,13 +259,16 @@ Public Class FrmImpairments
         params.Add(New SqlParameter("CreatedBy", SqlDbType.NVarChar, 32), Principal.lblUser.Text)
 
         query = String.Empty
+        query &= "BEGIN TRANSACTION;" & vbNewLine
+        query &= "DECLARE @NewID INT = (SELECT ISNULL(MAX(ID), 0) + 1 FROM ImpairmentHeader WITH (UPDLOCK, HOLDLOCK));" & vbNewLine
         query &= "INSERT INTO ImpairmentHeader" & vbNewLine
         query &= "    (ID, BeginDate, EndDate, Comments, IsActive, CreatedAt, CreatedBy, UpdatedAt, UpdatedBy)" & vbNewLine
         query &= "VALUES" & vbNewLine
         query &= "(" & vbNewLine
-        ' The ID is MAX(ID)+1 inside the insert, and the trailing SELECT MAX(ID) reads it back as
-        ' the scalar result. With headers 1 to 7, the new header is 8 and 8 is returned.
-        query &= "    (SELECT ISNULL(MAX(ID), 0) + 1 FROM ImpairmentHeader) -- ID" & vbNewLine
+        ' The ID is MAX(ID)+1, read under a held update lock inside the transaction, and the
+        ' trailing SELECT @NewID returns it as the scalar result. With headers 1 to 7, the new
+        ' header is 8 and 8 is returned.
+        query &= "    @NewID -- ID" & vbNewLine
         ' BeginDate is fixed to the value DtpBeginDate is pinned to (disabled, with MinDate equal
         ' to MaxDate), and the T0 query uses the same lower bound.
         query &= "    , '2000-01-01 00:00:00' -- BeginDate" & vbNewLine
@@ -278,7 +279,7 @@ Public Class FrmImpairments
         query &= "    , @CreatedBy -- CreatedBy" & vbNewLine
         query &= "    , NULL -- UpdatedAt" & vbNewLine
         query &= "    , NULL -- UpdatedBy" & vbNewLine
-        query &= "); SELECT MAX(ID) FROM ImpairmentHeader" & vbNewLine
+        query &= "); COMMIT TRANSACTION; SELECT @NewID" & vbNewLine
         result = _modelContext.ExecuteScalar(query, params, success)
 
         If Not success Then
@@ -964,8 +965,9 @@ Public Class FrmImpairments
             CType(report.GetDataSource("ImpairmentBody"), FastReport.Data.TableDataSource).SelectCommand = queryIBody
             CType(report.GetDataSource("ReversalBody"), FastReport.Data.TableDataSource).SelectCommand = queryFBody
         Catch ex As Exception
-            Call _modelContext.LogException(_modelContext.LastException)
+            Call _modelContext.LogException(ex)
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            report.Dispose()
 
             Return False
         End Try
