@@ -355,10 +355,10 @@ Partial Public Class FrmSellerCommissions
             ' A correction line is skipped when earlier Correction texts for this seller and month
             ' already contain it. The pattern begins at the closing bracket, so the match holds
             ' whatever sequence prefix the earlier row carried.
-            sql += "                                            (SELECT STUFF((SELECT '', + Correction FROM Commission comm3 WHERE comm3.Correction IS NOT NULL AND comm3.SellerID = comm2.SellerID AND comm3.Year = comm2.Year AND comm3.Month = comm2.Month ORDER BY ID DESC FOR XML PATH(''), TYPE).value('.', 'NVARCHAR(MAX)'), 1, 0, '')) NOT LIKE ('%)' + CAST(YEAR(ISNULL(de.SIssuedDate, dcb.DataEmissao)) AS VARCHAR(4)) + RIGHT('00' + CAST(MONTH(ISNULL(de.SIssuedDate, dcb.DataEmissao)) AS VARCHAR(2)), 2) + '.' + ISNULL((de.SCode + '@' + dcb.Codigo), dcb.Codigo) + '#' + CAST(dln.Linha AS VARCHAR) + '_%')" & vbCrLf
+            sql += "                                            (SELECT STUFF((SELECT '', + Correction FROM Commission comm3 WHERE comm3.Correction IS NOT NULL AND comm3.SellerID = comm2.SellerID AND comm3.Year = comm2.Year AND comm3.Month = comm2.Month ORDER BY ID DESC FOR XML PATH(''), TYPE).value('.', 'NVARCHAR(MAX)'), 1, 0, '')) NOT LIKE ('%)' + CAST(YEAR(ISNULL(de.SIssuedDate, dcb.DataEmissao)) AS VARCHAR(4)) + RIGHT('00' + CAST(MONTH(ISNULL(de.SIssuedDate, dcb.DataEmissao)) AS VARCHAR(2)), 2) + '.' + ISNULL((de.SCode + '@' + dcb.Codigo), dcb.Codigo) + '#' + CAST(dln.Linha AS VARCHAR) + '[_]%')" & vbCrLf
             sql += "                                        )" & vbCrLf
             sql += "                                    )" & vbCrLf
-            sql += "                                AND CAST(YEAR(de.DIssuedDate) AS VARCHAR) + CAST(MONTH(de.DIssuedDate) AS VARCHAR) > CAST(comm2.Year AS VARCHAR) + CAST(comm2.Month AS VARCHAR)" & vbCrLf
+            sql += "                                AND CAST(CAST(YEAR(de.DIssuedDate) AS VARCHAR(4)) + RIGHT('00' + CAST(MONTH(de.DIssuedDate) AS VARCHAR(2)), 2) AS INT) > CAST(CAST(comm2.Year AS VARCHAR(4)) + RIGHT('00' + CAST(comm2.Month AS VARCHAR(2)), 2) AS INT)" & vbCrLf
             sql += "                            ORDER BY ISNULL(de.SIssuedDate, dcb.DataEmissao), dcb.Codigo, dln.Linha" & vbCrLf
             sql += "                            FOR XML PATH(''), TYPE" & vbCrLf
             sql += "                        ).value('.', 'NVARCHAR(MAX)'), 1, 1, ''" & vbCrLf
@@ -418,6 +418,7 @@ Partial Public Class FrmSellerCommissions
             sql += "                , (CASE dcb.Tipo_Doc WHEN 11 THEN -1 ELSE 1 END) * dln.Preco_Total AS Amount" & vbCrLf
             sql += "            FROM Documento_Ln dln" & vbCrLf
             sql += "            LEFT OUTER JOIN Documento_Cb dcb ON dln.Codigo = dcb.Codigo_Auto" & vbCrLf
+            sql += "            LEFT OUTER JOIN Produtos p ON dln.Cod_Prod = p.Codigo" & vbCrLf
             sql += "            LEFT OUTER JOIN Funcionarios func ON dcb.Vendedor = func.Codigo" & vbCrLf
             sql += "            LEFT OUTER JOIN DocumentExport de ON dln.Codigo_Auto = de.DLineId AND de.STypeId IN (1, 13)" & vbCrLf
             sql += "            WHERE" & vbCrLf
@@ -426,6 +427,7 @@ Partial Public Class FrmSellerCommissions
             sql += "                AND dcb.Tipo_Doc IN (11)" & vbCrLf
             sql += "                AND CAST(CAST(YEAR(ISNULL(de.SIssuedDate, dcb.DataEmissao)) AS VARCHAR(4)) + RIGHT('00' + CAST(MONTH(ISNULL(de.SIssuedDate, dcb.DataEmissao)) AS VARCHAR(2)), 2) AS INT) < CAST(CAST(YEAR(GETDATE()) AS VARCHAR(4)) + RIGHT('00' + CAST(MONTH(GETDATE()) AS VARCHAR(2)), 2) AS INT)" & vbCrLf
             sql += "                AND dcb.Vendedor IS NOT NULL" & vbCrLf
+            sql += "                AND p.Move_Stock = 1" & vbCrLf
             sql += "                AND func.Codigo IS NOT NULL" & vbCrLf
             sql += "        ) dt1" & vbCrLf
             sql += "        GROUP BY" & vbCrLf
