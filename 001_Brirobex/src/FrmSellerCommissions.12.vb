@@ -278,6 +278,7 @@ Partial Public Class FrmSellerCommissions
             ' cause.
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - Ficheiro de relatório não encontrado!")
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            oReport.Dispose()
             Exit Sub
         End Try
 
@@ -323,6 +324,7 @@ Partial Public Class FrmSellerCommissions
             ' reported as missing report fields.
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - Campos do relatório não encontrados!")
             BrirobexComponents.MessageBox.Show("Campos do relatório não encontrados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            oReport.Dispose()
             Exit Sub
         End Try
 
@@ -334,6 +336,7 @@ Partial Public Class FrmSellerCommissions
 
         '# Show Report
         oReport.Show()
+        oReport.Dispose()
 
     End Sub
 
@@ -351,6 +354,7 @@ Partial Public Class FrmSellerCommissions
         Catch ex As Exception
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - Ficheiro de relatório não encontrado!")
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            oReport.Dispose()
             Exit Sub
         End Try
 
@@ -408,6 +412,7 @@ Partial Public Class FrmSellerCommissions
         Catch ex As Exception
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - Campos do relatório não encontrados!")
             BrirobexComponents.MessageBox.Show("Campos do relatório não encontrados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            oReport.Dispose()
             Exit Sub
         End Try
 
@@ -419,6 +424,7 @@ Partial Public Class FrmSellerCommissions
 
         '# Show Report
         oReport.Show()
+        oReport.Dispose()
 
     End Sub
 
