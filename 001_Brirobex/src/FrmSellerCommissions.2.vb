@@ -300,6 +300,7 @@ Partial Public Class FrmSellerCommissions
         ' load Base Data
         If Not _LoadYears() Then
             Close()
+            Exit Sub
         End If
 
         ' load Data
@@ -329,6 +330,7 @@ Partial Public Class FrmSellerCommissions
         ' load Base Data
         If Not _LoadMonths(Nothing, Nothing) Then
             Close()
+            Exit Sub
         End If
 
         ' load Data
