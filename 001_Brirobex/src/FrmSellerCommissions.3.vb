@@ -121,12 +121,13 @@ Partial Public Class FrmSellerCommissions
             Case FormModeEnum.SalesQuery
                 If (e.ColumnIndex = 0) Or (e.ColumnIndex = DgvData.Columns.Count - 1) Then
                     If Not IsNothing(DgvData.Rows(e.RowIndex).Cells("DgcCorrection").Value) And Not IsDBNull(DgvData.Rows(e.RowIndex).Cells("DgcCorrection").Value) Then
-                        If DgvData.Rows(e.RowIndex).Cells("DgcCorrection").Value.ToString().Trim = "" Then Exit Sub
+                        If DgvData.Rows(e.RowIndex).Cells("DgcCorrection").Value.ToString().Trim <> "" Then
 
-                        MessageBox.Show(DgvData.Rows(e.RowIndex).Cells("DgcCorrection").Value.ToString().Trim.Replace("][", "]" & vbNewLine & "["), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                        ' A row that has a correction note shows only the note, never the sales
-                        ' detail below.
-                        Exit Sub
+                            MessageBox.Show(DgvData.Rows(e.RowIndex).Cells("DgcCorrection").Value.ToString().Trim.Replace("][", "]" & vbNewLine & "["), Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                            ' A row that has a correction note shows only the note, never the sales
+                            ' detail below.
+                            Exit Sub
+                        End If
                     End If
                 End If
 
