@@ -167,7 +167,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.Name = "DgcPercentage"
                     tmpDgc.Width = 50
                     tmpDgc.Visible = True
-                    tmpDgc.DefaultCellStyle.Format = "C2"
+                    tmpDgc.DefaultCellStyle.Format = "N2"
                     tmpDgc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing
@@ -319,7 +319,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.Name = "DgcPercentage"
                     tmpDgc.Width = 50
                     tmpDgc.Visible = True
-                    tmpDgc.DefaultCellStyle.Format = "C2"
+                    tmpDgc.DefaultCellStyle.Format = "N2"
                     tmpDgc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing
@@ -520,7 +520,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.Name = "DgcPercentage"
                     tmpDgc.Width = 50
                     tmpDgc.Visible = True
-                    tmpDgc.DefaultCellStyle.Format = "C2"
+                    tmpDgc.DefaultCellStyle.Format = "N2"
                     tmpDgc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing
@@ -741,7 +741,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.Name = "DgcPercentage"
                     tmpDgc.Width = 50
                     tmpDgc.Visible = True
-                    tmpDgc.DefaultCellStyle.Format = "C2"
+                    tmpDgc.DefaultCellStyle.Format = "N2"
                     tmpDgc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing
@@ -941,7 +941,7 @@ Partial Public Class FrmSellerCommissions
                     tmpDgc.Name = "DgcPercentage"
                     tmpDgc.Width = 50
                     tmpDgc.Visible = True
-                    tmpDgc.DefaultCellStyle.Format = "C2"
+                    tmpDgc.DefaultCellStyle.Format = "N2"
                     tmpDgc.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     .Columns.Add(tmpDgc)
                     tmpDgc = Nothing
