@@ -211,13 +211,13 @@ Partial Public Class FrmSellerCommissions
 
                             _listOfParams.Add(New SqlParameter("@SellerID", SqlDbType.Int), CmbSeller.SelectedValue)
                         End If
+                    End If
 
-                        If IsNumeric(CmbYear.SelectedValue) Then
-                            If CmbYear.SelectedValue > 0 Then
-                                _sSql += "    AND YEAR(dcb0.DataEmissao) = @Year" & vbNewLine
+                    If IsNumeric(CmbYear.SelectedValue) Then
+                        If CmbYear.SelectedValue > 0 Then
+                            _sSql += "    AND YEAR(dcb0.DataEmissao) = @Year" & vbNewLine
 
-                                _listOfParams.Add(New SqlParameter("@Year", SqlDbType.SmallInt), CmbYear.SelectedValue)
-                            End If
+                            _listOfParams.Add(New SqlParameter("@Year", SqlDbType.SmallInt), CmbYear.SelectedValue)
                         End If
                     End If
                 End If
