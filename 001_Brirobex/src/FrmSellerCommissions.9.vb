@@ -397,14 +397,17 @@ Partial Public Class FrmSellerCommissions
             sqlParameters.Add(New SqlParameter("@SellerID", SqlDbType.Int), CmbSeller.SelectedValue)
         End If
         If IsNumeric(CmbYear.SelectedValue) AndAlso CmbYear.SelectedValue > 0 Then
-            ' The year and month filters each match either date independently. For example, a
-            ' document from January 2024 whose source is from December 2023 passes a 2023 / month
-            ' 1 filter.
+            ' The year and month filters match either date. When both are set, year and month
+            ' must come from the same document.
             sql += "    AND (YEAR(dcb.DataEmissao) = @Year OR YEAR(sdcb.DataEmissao) = @Year)" & vbNewLine
             sqlParameters.Add(New SqlParameter("@Year", SqlDbType.SmallInt), CmbYear.SelectedValue)
         End If
         If IsNumeric(CmbMonth.SelectedValue) AndAlso CmbMonth.SelectedValue > 0 Then
-            sql += "    AND (MONTH(dcb.DataEmissao) = @Month OR MONTH(sdcb.DataEmissao) = @Month)" & vbNewLine
+            If IsNumeric(CmbYear.SelectedValue) AndAlso CmbYear.SelectedValue > 0 Then
+                sql += "    AND ((YEAR(dcb.DataEmissao) = @Year AND MONTH(dcb.DataEmissao) = @Month) OR (YEAR(sdcb.DataEmissao) = @Year AND MONTH(sdcb.DataEmissao) = @Month))" & vbNewLine
+            Else
+                sql += "    AND (MONTH(dcb.DataEmissao) = @Month OR MONTH(sdcb.DataEmissao) = @Month)" & vbNewLine
+            End If
             sqlParameters.Add(New SqlParameter("@Month", SqlDbType.TinyInt), CmbMonth.SelectedValue)
         End If
 
