@@ -384,6 +384,10 @@ Partial Public Class FrmSerial
                     End If
                 End If
             End If
+        Else
+            Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO - O Tipo de documento não é um tipo de documento de emissão!")
+            MessageBox.Show("O Tipo de documento não é um tipo de documento de emissão!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End If
 
     End Sub
