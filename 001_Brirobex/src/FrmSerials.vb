@@ -85,9 +85,9 @@ Public Class FrmSerials
             ' "SerialDescription" must be tested before "Serial", because every description tag
             ' also starts with "Serial" and would otherwise be drawn bold.
             If e.Node.Tag.ToString.StartsWith("SerialDescription") = True Then
-                textFont = New Font(textFont, FontStyle.Regular)
+                textFont = __RestyleFont(textFont, FontStyle.Regular)
             ElseIf e.Node.Tag.ToString.StartsWith("Serial") = True Then
-                textFont = New Font(textFont, FontStyle.Bold)
+                textFont = __RestyleFont(textFont, FontStyle.Bold)
             End If
 
             If e.Node.Tag = "Serial_Inactive" Then
@@ -105,7 +105,7 @@ Public Class FrmSerials
             End If
         End If
 
-        If e.State And TreeNodeStates.Selected <> 0 Then
+        If (e.State And TreeNodeStates.Selected) <> 0 Then
             If e.Node.Tag = "Serial" Or
                 e.Node.Tag = "Serial_Inactive" Or
                 e.Node.Tag = "Serial_ATCode" Or
@@ -134,7 +134,14 @@ Public Class FrmSerials
                                   TextFormatFlags.VerticalCenter)
         End If
 
+        textFont.Dispose()
     End Sub
+
+    Private Shared Function __RestyleFont(oldFont As Font, style As FontStyle) As Font
+        Dim newFont As New Font(oldFont, style)
+        oldFont.Dispose()
+        Return newFont
+    End Function
 
     ''' <summary>
     ''' This handler and TrvDownPayments_DoubleClick both handle TrvSerials.DoubleClick, so a single
@@ -353,14 +360,14 @@ Public Class FrmSerials
             Dim __treeNSerials As New TreeNode(rowDescription)
             __treeNSerials.Tag = "Serial"
             ' An inactive series always gets "_Inactive", whatever its AT code.
-            ' "_ATCode__IsDefault" is chosen whenever IsDefault is not DBNull, whether it holds
-            ' True or False. These tags are the only input TrvSerials_DrawNode uses for colour and
+            ' "_ATCode__IsDefault" is chosen only when IsDefault holds True; any other AT code row
+            ' gets "_ATCode". These tags are the only input TrvSerials_DrawNode uses for colour and
             ' weight.
             If row("IsActive") = False Then
                 __treeNSerials.Tag &= "_Inactive"
-            ElseIf IsDBNull(row("ATCode")) = False And IsDBNull(row("IsDefault")) = False Then
+            ElseIf IsDBNull(row("ATCode")) = False AndAlso IsDBNull(row("IsDefault")) = False AndAlso row("IsDefault") = True Then
                 __treeNSerials.Tag &= "_ATCode__IsDefault"
-            ElseIf IsDBNull(row("ATCode")) = False And IsDBNull(row("IsDefault")) = True Then
+            ElseIf IsDBNull(row("ATCode")) = False Then
                 __treeNSerials.Tag &= "_ATCode"
             End If
             ' __GetSerialIDFromTreeSelectedNode reads the ID back from this name. Description
@@ -375,9 +382,9 @@ Public Class FrmSerials
             __treeDownpayments.Tag = "SerialDescription"
             If row("IsActive") = False Then
                 __treeDownpayments.Tag &= "_Inactive"
-            ElseIf IsDBNull(row("ATCode")) = False And IsDBNull(row("IsDefault")) = False Then
+            ElseIf IsDBNull(row("ATCode")) = False AndAlso IsDBNull(row("IsDefault")) = False AndAlso row("IsDefault") = True Then
                 __treeDownpayments.Tag &= "_ATCode__IsDefault"
-            ElseIf IsDBNull(row("ATCode")) = False And IsDBNull(row("IsDefault")) = True Then
+            ElseIf IsDBNull(row("ATCode")) = False Then
                 __treeDownpayments.Tag &= "_ATCode"
             End If
             ' treeItemIndex only grows for rows that were added, so skipped rows never shift the
