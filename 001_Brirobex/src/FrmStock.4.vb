@@ -222,6 +222,8 @@ Partial Public Class FrmStock
 
             Case FormModeEnum.Detail
 
+                If IsNothing(_stockHeader) Then Exit Select
+
                 Dim client As ClientesTable = Nothing
                 ' The client is refreshed before its fields are read. A failed read aborts the
                 ' whole load.
