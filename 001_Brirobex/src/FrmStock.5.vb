@@ -41,7 +41,7 @@ Partial Public Class FrmStock
         ' matching rows.
         If Not IsNothing(maxRows) Then
             If maxRows > 0 Then
-                commandText += " TOP(200)"
+                commandText += " TOP(@MaxRows)"
                 commandParameters.Add(New SqlParameter("@MaxRows", SqlDbType.Int), maxRows)
             End If
         End If
@@ -311,9 +311,8 @@ Partial Public Class FrmStock
         If Not IsNumeric(det_baseqtd.Trim) Then Exit Sub
         Dim dqty As Decimal = CDec(det_baseqtd)
 
-        ' Only an upper bound is checked here: the entered quantity may not exceed the value read
-        ' from column 21.
-        If dqty > inettotal Then
+        ' The entered quantity must be positive and may not exceed the line's Quantity (column 21).
+        If dqty <= 0 OrElse dqty > inettotal Then
             ' Quantidade inválida!
             Exit Sub
         End If
