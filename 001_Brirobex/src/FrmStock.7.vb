@@ -133,7 +133,8 @@ Partial Public Class FrmStock
                                         product.Existen_Dispon, product.Existen_Encom, stockEle.Quantity,
                                         (stockEle.Quantity + product.Existen_Min) - product.Existen_Dispon - product.Existen_Encom,
                                         suppliersList(stockEle.ProductID)(0)(2), suppliersList(stockEle.ProductID)(0)(7),
-                                        Math.Round((stockEle.Quantity * suppliersList(stockEle.ProductID)(0)(7)), 3, MidpointRounding.AwayFromZero),
+                                        Math.Round((((stockEle.Quantity + product.Existen_Min) - product.Existen_Dispon - product.Existen_Encom) *
+                                                    suppliersList(stockEle.ProductID)(0)(7)), 3, MidpointRounding.AwayFromZero),
                                         New List(Of Long)({stockEle.ID})
                                     }
                                     )
@@ -159,7 +160,10 @@ Partial Public Class FrmStock
         Dim frm As New FrmStockAsk(Me, productList, suppliersList)
         Dim res As DialogResult = frm.ShowDialog(Me)
 
-        If res = Windows.Forms.DialogResult.Cancel Then Exit Sub
+        If res = Windows.Forms.DialogResult.Cancel Then
+            frm.Dispose()
+            Exit Sub
+        End If
         If res = Windows.Forms.DialogResult.OK Then
             products = frm.ProductAsk
         End If
@@ -251,7 +255,7 @@ Partial Public Class FrmStock
                 End If
 
                 'Peso Total
-                grandWeight += If(IsNothing(_Produto.Peso), 0, _Produto.Peso)
+                grandWeight += If(IsNothing(_Produto.Peso), 0, _Produto.Peso) * prodEle("quantity")
             Next
             grandQty = Math.Round(grandQty, 3, MidpointRounding.AwayFromZero)
             grandTot = Math.Round(grandTot, 3, MidpointRounding.AwayFromZero)
@@ -512,7 +516,7 @@ Partial Public Class FrmStock
                 _DocLn.CBarras = Nothing
                 _DocLn.Area = 0
                 _DocLn.Peso_Unit = If(IsNothing(_Produto.Peso), 0, _Produto.Peso)
-                _DocLn.Peso_TL = If(IsNothing(_Produto.Peso), 0, _Produto.Peso)
+                _DocLn.Peso_TL = If(IsNothing(_Produto.Peso), 0, _Produto.Peso) * prodEle("quantity")
                 _DocLn.CodWork = Nothing
                 _DocLn.Notas = " "
 
