@@ -107,10 +107,10 @@ Partial Public Class FrmStock
         Dim foundSerials As Dictionary(Of String, Model.SerialTable) = New Dictionary(Of String, Model.SerialTable)
 
         For Each serial As Model.SerialTable In serials.Values
-            dtDoc = serial.GetDate().Value
-            If IsNothing(dtDoc) Then
+            If IsNothing(serial.GetDate()) Then
                 Return Nothing
             End If
+            dtDoc = serial.GetDate().Value
 
             ' A serial qualifies only when its date lies strictly between BeginDate and EndDate
             ' and it has an ATCode.
