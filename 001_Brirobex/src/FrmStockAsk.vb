@@ -23,6 +23,7 @@ Public Class FrmStockAsk
     ''' </summary>
     Private _productAsk As Dictionary(Of Long, Dictionary(Of Short, Dictionary(Of [String], Object))) = Nothing
     Private _isLoaded As Boolean = False
+    Private _productFont As Font = Nothing
 
 #End Region
 
@@ -131,6 +132,12 @@ Public Class FrmStockAsk
         ' This is set only once the form is shown, so the cell writes made in Load do not trigger
         ' repricing and the initial blue colours stay.
         Me._isLoaded = True
+
+    End Sub
+
+    Private Sub FrmStockAsk_Disposed(sender As Object, e As EventArgs) Handles MyBase.Disposed
+
+        If Me._productFont IsNot Nothing Then Me._productFont.Dispose()
 
     End Sub
 
@@ -412,13 +419,14 @@ Public Class FrmStockAsk
                 ' quantity and total right-aligned in 10 each.
                 _level0.Text = CType((products.Key + 1), String).PadRight(4, " ").Substring(0, 4) & " " &
                                products.Value("productCode").ToString.PadRight(30, " ").Substring(0, 30) & " " &
-                               products.Value("supplierProductReference").ToString.PadRight(30, " ").Substring(0, 30) & " " &
+                               If(IsNothing(products.Value("supplierProductReference")), "", products.Value("supplierProductReference")).ToString.PadRight(30, " ").Substring(0, 30) & " " &
                                products.Value("productDescription").ToString.PadRight(60, " ").Substring(0, 60) & " " &
                                products.Value("price").ToString.PadLeft(10, " ").Substring(0, 10) & " " &
                                products.Value("quantity").ToString.PadLeft(10, " ").Substring(0, 10) & "      " &
                                products.Value("total").ToString.PadLeft(10, " ").Substring(0, 10)
 
-                _level0.NodeFont = New Font(Me.TrvStockAsk.Font, FontStyle.Regular)
+                If Me._productFont Is Nothing Then Me._productFont = New Font(Me.TrvStockAsk.Font, FontStyle.Regular)
+                _level0.NodeFont = Me._productFont
                 _level0.ForeColor = Color.Orange
                 _level0.Text &= String.Empty
                 Me.TrvStockAsk.Nodes(_level0Count).Nodes.Add(_level0)
