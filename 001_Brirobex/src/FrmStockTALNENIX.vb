@@ -41,6 +41,7 @@ Public Class FrmStockTALNENIX
         End If
 
         If Not Me.LoadData() Then
+            Me._modelContext.Close()
             Me._modelContext = Nothing
             Call Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - INICIO - Erro ao aceder a documentos de stock!")
             BrirobexComponents.MessageBox.Show("Erro ao calcular dados de stock!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -394,6 +395,7 @@ Public Class FrmStockTALNENIX
         If Not Me.LoadData() Then
             ' A failed refresh drops the context and closes the form, the same as a failed first
             ' load.
+            Me._modelContext.Close()
             Me._modelContext = Nothing
             Call Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - INICIO - Erro ao aceder a documentos de stock!")
 

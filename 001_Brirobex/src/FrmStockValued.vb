@@ -25,6 +25,7 @@ Public Class FrmStockValued
             Exit Sub
         End If
         If Not LoadData() Then
+            _modelContext.Close()
             _modelContext = Nothing
             Call Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString() & " - " & Now.ToLongTimeString() & " @ " & Me.Text & " - " & "INICIO" & " - " & "Erro ao aceder a documentos de stock!")
             BrirobexComponents.MessageBox.Show("Erro ao calcular dados de stock!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -445,6 +446,7 @@ Public Class FrmStockValued
 #Region "EVENTS"
     Private Sub BtnRefresh_Click(sender As Object, e As EventArgs) Handles BtnRefresh.Click
         If Not LoadData() Then
+            _modelContext.Close()
             _modelContext = Nothing
             Call Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString() & " - " & Now.ToLongTimeString() & " @ " & Me.Text & " - " & "INICIO" & " - " & "Erro ao aceder a documentos de stock!")
             BrirobexComponents.MessageBox.Show("Erro ao calcular dados de stock!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
