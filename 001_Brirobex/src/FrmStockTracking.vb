@@ -30,8 +30,8 @@ Public Class FrmStockTracking
 
     ''' <summary>
     ''' Loading happens on Shown, in this order: connection, barcode list, document list, then the
-    ''' optional preset row. Each failure clears _modelContext, so FormClosed does not call Close on
-    ''' it, then logs, warns and closes the form.
+    ''' optional preset row. Each failure after the open closes the context, and each failure clears
+    ''' _modelContext, so FormClosed does not call Close on it, then logs, warns and closes the form.
     ''' </summary>
     Private Sub FrmStockTracking_Shown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Shown
         If Not _modelContext.Open() Then
@@ -44,6 +44,7 @@ Public Class FrmStockTracking
         End If
 
         If Not LoadBarCodes() Then
+            _modelContext.Close()
             _modelContext = Nothing
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - INICIO - Erro ao aceder a códigos de barras de stock!")
             MessageBox.Show("Erro ao aceder a códigos de barras de stock!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -53,6 +54,7 @@ Public Class FrmStockTracking
         End If
 
         If Not LoadDocuments() Then
+            _modelContext.Close()
             _modelContext = Nothing
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - INICIO - Erro ao aceder a documentos de stock!")
             MessageBox.Show("Erro ao aceder a documentos de stock!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -65,6 +67,7 @@ Public Class FrmStockTracking
         ' set. It returns Nothing only when the row for a given id cannot be refreshed.
         Dim stockBody As StockBodyTable = LoadStockBody()
         If IsNothing(stockBody) Then
+            _modelContext.Close()
             _modelContext = Nothing
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - INICIO - Erro ao aceder a documentos de stock!")
             MessageBox.Show("Erro ao aceder a documento de stock!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -399,7 +402,7 @@ Public Class FrmStockTracking
             Else
                 'assume first line as present to show title information
                 Dim oStockBody As StockBodyTable = movimentations.Keys.ElementAtOrDefault(0)
-                Dim currentDate As Date = oStockBody.GetDate
+                Dim currentDate As Date? = oStockBody.GetDate
                 If IsNothing(currentDate) Then
                     MessageBox.Show("Erro ao obter data do servidor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Return False
@@ -494,7 +497,7 @@ Public Class FrmStockTracking
                                                 ' Margin is the share of the sale total left after
                                                 ' the purchase total, in percent with 2 decimals.
                                                 ' Example: sale 10.000, purchase 6.667 gives 33.33.
-                                                margin = Math.Round((stockPrice_Sale_PriceQty - stockPriceQty) / stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero)
+                                                margin = If(stockPrice_Sale_PriceQty = 0, 0, Math.Round((stockPrice_Sale_PriceQty - stockPriceQty) / stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero))
                                             End If
 
                                             'increment counters
@@ -601,7 +604,7 @@ Public Class FrmStockTracking
                                     If Not IsNothing(lnkData) Then
                                         order_value_Sale_PriceQty = Math.Round((If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                         order_stockPrice_Sale_PriceQty = Math.Round((linkedStockBody.OQuantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
-                                        order_margin = Math.Round((order_stockPrice_Sale_PriceQty - stockPriceQty) / order_stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero)
+                                        order_margin = If(order_stockPrice_Sale_PriceQty = 0, 0, Math.Round((order_stockPrice_Sale_PriceQty - stockPriceQty) / order_stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero))
                                     End If
 
                                     'increment counters
@@ -707,7 +710,7 @@ Public Class FrmStockTracking
                                         If Not IsNothing(lnkData) Then
                                             returned_value_Sale_Pricequantity = Math.Round((If(Not lnkData.Quantidade Is Nothing AndAlso lnkData.Quantidade = 0, 0, If(lnkData.Quantidade Is Nothing OrElse lnkData.Preco_Total Is Nothing, Nothing, lnkData.Preco_Total / lnkData.Quantidade))).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
                                             returned_stockPrice_Sale_PriceQty = Math.Round((orig.Quantity * If(lnkData.Quantidade = 0, 0, lnkData.Preco_Total / lnkData.Quantidade)).GetValueOrDefault, 3, MidpointRounding.AwayFromZero)
-                                            returned_margin = Math.Round((returned_stockPrice_Sale_PriceQty - returnedStockPrice) / returned_stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero)
+                                            returned_margin = If(returned_stockPrice_Sale_PriceQty = 0, 0, Math.Round((returned_stockPrice_Sale_PriceQty - returnedStockPrice) / returned_stockPrice_Sale_PriceQty * 100, 2, MidpointRounding.AwayFromZero))
                                         End If
 
                                         'get damaged per line stock price
@@ -798,7 +801,7 @@ Public Class FrmStockTracking
                         response &= "| " & StrDup(4, " ") & "Quantidade:" & StrDup(20, " ") & iStockQty.ToString.PadRight(12, " ") & StrDup(80, " ") & " |" & vbNewLine
                         ' Existencias is the product's stock as loaded now, stamped with the time
                         ' from GetDate.
-                        response &= "| " & StrDup(4, " ") & "Stock a (" & currentDate.ToString("yyyy-MM-dd HH:mm:ss") & "):" & StrDup(1, " ") & product.Existencias.ToString.PadRight(12, " ") & StrDup(80, " ") & " |" & vbNewLine
+                        response &= "| " & StrDup(4, " ") & "Stock a (" & currentDate.Value.ToString("yyyy-MM-dd HH:mm:ss") & "):" & StrDup(1, " ") & product.Existencias.ToString.PadRight(12, " ") & StrDup(80, " ") & " |" & vbNewLine
                         response &= " " & StrDup(129, "-") & " " & vbNewLine
                         response &= vbNewLine
 
