@@ -44,8 +44,8 @@ Partial Public Class Documentos
         If (docTable.Tipo_Doc = 19 Or docTable.Tipo_Doc = 20 Or docTable.Tipo_Doc = 21 Or docTable.Tipo_Doc = 15 Or docTable.Tipo_Doc = 7 _
                 Or docTable.Tipo_Doc = 16 Or docTable.Tipo_Doc = 8 Or docTable.Tipo_Doc = 22 Or docTable.Tipo_Doc = 9) Then
             If (docTable.SentAT) Then
-                Dim docDate As DateTime = docTable.GetDate().Value
-                If (IsNothing(docDate)) Then
+                Dim docDate As DateTime = docTable.GetDate().GetValueOrDefault()
+                If (docDate = Nothing) Then
                     _modelContext.RollbackTransaction()
                     MessageBox.Show("Erro ao obter data do servidor. Documento NÃO Anulado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Return False
@@ -80,8 +80,8 @@ Partial Public Class Documentos
             If (docFinalTable.Tipo_Doc = 19 Or docFinalTable.Tipo_Doc = 20 Or docFinalTable.Tipo_Doc = 21 Or docFinalTable.Tipo_Doc = 15 Or docFinalTable.Tipo_Doc = 7 _
                     Or docFinalTable.Tipo_Doc = 16 Or docFinalTable.Tipo_Doc = 8 Or docFinalTable.Tipo_Doc = 22 Or docFinalTable.Tipo_Doc = 9) Then
                 If (docFinalTable.SentAT) Then
-                    Dim finalDocDate As DateTime = docFinalTable.GetDate().Value
-                    If (IsNothing(finalDocDate)) Then
+                    Dim finalDocDate As DateTime = docFinalTable.GetDate().GetValueOrDefault()
+                    If (finalDocDate = Nothing) Then
                         _modelContext.RollbackTransaction()
                         MessageBox.Show("Erro ao obter data do servidor. Documento NÃO Anulado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         Return False

@@ -157,7 +157,7 @@ Partial Public Class DocumentosController
 
             ' This server time is the CreatedAt of the header only. Line records read their own
             ' time, so the two can differ slightly.
-            Dim serverDateTime As DateTime = newHeaderDoc.GetDate
+            Dim serverDateTime As DateTime? = newHeaderDoc.GetDate
             If IsNothing(serverDateTime) Then
                 modelContext.LogException(modelContext.LastException)
                 BrirobexComponents.MessageBox.Show("Erro ao obter data do servidor!",

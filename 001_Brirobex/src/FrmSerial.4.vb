@@ -81,7 +81,7 @@ Partial Public Class FrmSerial
         End If
 
         'obter a data de servidor
-        Dim _date As DateTime
+        Dim _date As DateTime?
         ' CreatedAt and UpdatedAt come from this server date, not from the local clock. Local Now
         ' is used only in the log text.
         _date = _serial.GetDate

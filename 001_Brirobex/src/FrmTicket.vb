@@ -200,8 +200,13 @@ Public Class FrmTicket
 
         ' Caso não hajam tickets: força estado de criação
         If Table.Rows.Count = 0 Then
-            ' With no rows, RowEnter never fires and FormList never sets the toolbar. Every
-            ' toolbar button starts hidden, so Create and Exit are shown here.
+            ' With no rows, RowEnter never fires and FormList never sets the toolbar. The detail
+            ' is cleared here and only Create and Exit are shown.
+            FormList(New DataGridViewCellEventArgs(-1, -1))
+            BtnArchive.Visible = False
+            BtnResponse.Visible = False
+            BtnSave.Visible = False
+            BtnCancel.Visible = False
             BtnCreate.Visible = True
             BtnExit.Visible = True
         End If
@@ -654,7 +659,7 @@ Public Class FrmTicket
 
         ' Obter variáveis
         Dim UserCode As String = String.Empty
-        Dim ServerDate As Date = Nothing
+        Dim ServerDate As Date? = Nothing
         Dim TicketTable As Model.TicketTable = Nothing
 
         ' Caso modo de Criação

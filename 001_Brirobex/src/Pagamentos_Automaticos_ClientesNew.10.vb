@@ -191,8 +191,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                         MessageBox.Show("Erro ao obter data do cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         Exit Sub
                     End If
-                    Dim date2 As Date = _pagamentoAutoCliCb.GetDate
-                    If IsNothing(date2) Then
+                    Dim date2 As Date = _pagamentoAutoCliCb.GetDate.GetValueOrDefault
+                    If date2 = Nothing Then
                         RollbackTransaction()
                         Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - " & "não é possível obter data do servidor!")
                         MessageBox.Show("Erro ao obter data do servidor!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)

@@ -36,9 +36,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
         Dim _myDataSets As Dictionary(Of String, String)
 
         _myDataSets = New Dictionary(Of String, String)
-        date_time = _modelContext.GetDate.Value
+        date_time = _modelContext.GetDate.GetValueOrDefault
 
-        If Not IsNothing(date_time) Then
+        If date_time <> Nothing Then
 
             ' If any of the four cells is blank, nothing is stored and no message is shown. The
             ' header needs Codigo_Auto, and the file names need Codigo and PaymentStatus.

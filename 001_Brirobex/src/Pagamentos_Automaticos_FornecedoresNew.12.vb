@@ -403,7 +403,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
 
         For Each serie In Series.Values
 
-            Dim documentDate = serie.GetDate().Value
+            Dim documentDate = serie.GetDate()
             ' A series without a date ends the whole search with Nothing; it is not just skipped.
             If IsNothing(documentDate) Then Return Nothing
 

@@ -179,8 +179,8 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
                         End If
 
                         'Get Server date
-                        Dim serverDateTime As Date = _pagamentoAutoFornCb.GetDate
-                        If IsNothing(serverDateTime) Then
+                        Dim serverDateTime As Date = _pagamentoAutoFornCb.GetDate.GetValueOrDefault
+                        If serverDateTime = Nothing Then
                             RollbackTransaction()
 
                             Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - ERRO - " & "não é possível obter data do servidor!")

@@ -1346,7 +1346,7 @@ Namespace Model
 
 
             'Server Date
-            Dim serverDate As Date = Me.GetDate()
+            Dim serverDate As Date? = Me.GetDate()
             If IsNothing(serverDate) Then
                 exception = New Exception("Erro ao obter data do servidor!")
                 Return Nothing

@@ -127,7 +127,7 @@ Partial Public Class StockHeaderTable
             Return Nothing
         End If
 
-        Dim _datetime As DateTime = Me.GetDate()
+        Dim _datetime As DateTime? = Me.GetDate()
 
         If IsNothing(_datetime) Then
             exception = New Exception("Erro ao obter data do servidor.")
@@ -346,7 +346,7 @@ Partial Public Class StockHeaderTable
             Return Nothing
         End If
 
-        Dim _datetime As DateTime = _i_documentoCb.GetDate()
+        Dim _datetime As DateTime? = _i_documentoCb.GetDate()
 
         If IsNothing(_datetime) Then
             Me.ModelContext.LogException(Me.ModelContext.LastException)

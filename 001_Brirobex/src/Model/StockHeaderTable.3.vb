@@ -62,7 +62,7 @@ Partial Public Class StockHeaderTable
             Return Nothing
         End If
 
-        Dim currentDateTime As DateTime = documentoCb.GetDate()
+        Dim currentDateTime As DateTime? = documentoCb.GetDate()
         If IsNothing(currentDateTime) Then
             exception = New Exception("Erro ao obter data do servidor para criação de Nota de Stock!")
             Return Nothing

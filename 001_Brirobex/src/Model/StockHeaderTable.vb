@@ -486,7 +486,7 @@ Partial Public Class StockHeaderTable
         If serialCb.IsActive = False Or serialCb.IsDeleted = True Then
             Return Nothing
         End If
-        Dim curDate = Me.GetDate().Value
+        Dim curDate = Me.GetDate()
         If IsNothing(curDate) Then
             Return Nothing
         End If
@@ -616,7 +616,7 @@ Partial Public Class StockHeaderTable
         If serialCb.IsActive = False Or serialCb.IsDeleted = True Then
             Return Nothing
         End If
-        Dim curDate = Me.GetDate().Value
+        Dim curDate = Me.GetDate()
         If IsNothing(curDate) Then
             Return Nothing
         End If
