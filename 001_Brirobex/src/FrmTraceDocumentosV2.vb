@@ -94,6 +94,7 @@ Public Class FrmTraceDocumentosV2
         TlvTracking.BeginUpdate()
 
         TlvTracking.SuspendLayout()
+        Try
 
         Dim i As Integer
         i = 1
@@ -383,8 +384,10 @@ Public Class FrmTraceDocumentosV2
             TlvTracking.Nodes.Add(objEmpty)
         Next
 
+        Finally
         TlvTracking.ResumeLayout()
         TlvTracking.EndUpdate()
+        End Try
 
         TlvTracking.Scrollable = True
 
