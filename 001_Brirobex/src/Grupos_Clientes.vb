@@ -192,9 +192,9 @@ Public Class Grupos_Clientes
 
       Try
          ' CInt throws on empty or non-numeric input, including a cancelled InputBox or an idioma
-         ' with no matching Case. The Catch swallows it, so the grid keeps its previous rows and
-         ' no message appears. With ClearBeforeFill set, a successful fill replaces the table with
-         ' only the matching rows.
+         ' with no matching Case. The Catch shows the error message, except for an empty input
+         ' such as Cancel, and the grid keeps its previous rows. With ClearBeforeFill set, a
+         ' successful fill replaces the table with only the matching rows.
          Me.GRUPOS_CLIENTESTableAdapter.FillByCodigo(Me.BrirobexDataSet.GRUPOS_CLIENTES, CInt(strSQL))
          ' No match: after the message, the full list is reloaded so the grid is never left empty.
          If Me.GRUPOS_CLIENTESDataGridView.RowCount < 1 Then
@@ -217,6 +217,7 @@ Public Class Grupos_Clientes
             End If
          End If
       Catch ex As Exception
+         If strSQL <> "" Then BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
    End Sub
 

@@ -226,8 +226,8 @@ Public Class Viaturas
         End Select
         Try
             ' CInt throws on empty or non-numeric input, including Cancel. The Catch below
-            ' swallows it, so icount stays 0, no message appears, and the grid keeps its previous
-            ' rows.
+            ' shows the error, except for an empty input such as Cancel; icount stays 0 and the
+            ' grid keeps its previous rows.
             Me.VIATURASTableAdapter.FillByCodigo(Me.BrirobexDataSet.VIATURAS, CInt(myvalue1))
             ' AllowUserToAddRows is False, so RowCount is exactly the number of matching rows,
             ' with no placeholder new row.
@@ -249,6 +249,7 @@ Public Class Viaturas
             Else
             End If
         Catch ex As Exception
+            If myvalue1 <> "" Then BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Fill re-enables the navigator's add and delete items, so level 3 is locked again after
         ' either outcome.
