@@ -211,6 +211,21 @@ Public Class DocumentosDialogosTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub MotivosDaSaidaReabertosGravamSemAlteracao()
+        ' The reasons given before (two lines, one with "@" in its text) shown again: saving them
+        ' unchanged closes the dialog with the same reasons.
+        Dim motivos As String = "1@Partido" & vbCrLf & "1,5@Riscado @ transporte"
+        Using d As New Dialogos(), m As New Global.Brirobex.FrmCreditNoteStockReason(2.5D, motivos)
+            d.Outros = Function(f As Form) Trata(Of Global.Brirobex.FrmCreditNoteStockReason)(f, Sub(r)
+                                                                                                     Ctl(Of Button)(r, "BtnSubmit").PerformClick()
+                                                                                                     If r.DialogResult = DialogResult.None Then r.Close()
+                                                                                                 End Sub)
+            Assert.Equal(DialogResult.OK, m.ShowDialog())
+            Assert.Equal(motivos, m.ReasonsText)
+        End Using
+    End Sub
+
 End Class
 
 End Namespace

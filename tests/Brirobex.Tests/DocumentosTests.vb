@@ -147,6 +147,21 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>A line of VAT type OUT (another rate) counts in the totals the QR code checks: the invoice is issued.</summary>
+    <Fact>
+    Public Sub FaturaComLinhaDeIvaOutrosEmitidaComQr()
+        Exec("IF NOT EXISTS (SELECT 1 FROM TIPOS_IVA WHERE Codigo = 'OUT') INSERT INTO TIPOS_IVA (Codigo, Descricao, Taxa, Tipo, TaxCountryRegion, Activo) VALUES ('OUT', 'Outra taxa', 9, 'OUT', 'PT', 1)")
+        Using d As New Dialogos()
+            Dim produto As String = NovoProduto()
+            Exec("UPDATE PRODUTOS SET IVA = 'OUT' WHERE Codigo = @p0", produto)
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {produto, 1, "100", "0", "9"})
+            Assert.True(Emite(frm, id).StartsWith("FT A/"), String.Join(" | ", d.Mensagens))
+            Assert.Contains("*N:9.00*O:109.00*", CStr(Valor("SELECT QRCodeMessage FROM ImageDocQRCode WHERE DocumentID = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
 
     ''' <summary>A new line (F6) leaves the line before it as saved: the invoice, Principal's MDI child, is issued with both products.</summary>
     <Fact>
@@ -391,6 +406,34 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>The invoice of a quote, cancelled: only its own code leaves the quote's list of invoices.</summary>
+    <Fact>
+    Public Sub FaturaDeOrcamentoAnuladaSaiSoElaDaListaDoOrcamento()
+        Using d As New Dialogos()
+            d.Responde("Tem a certeza", DialogResult.Yes)
+            d.Outros = AddressOf CodigoApagar
+            Dim cliente As String = NovoClienteDoc()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Dim orcamento As String = Emite(frm, id)
+            Seleciona(frm, id)
+            ExportaParaFatura(frm, orcamento)
+            Dim faturaId As Long = CLng(Valor("SELECT Codigo_Auto FROM DOCUMENTO_CB WHERE Tipo_Doc = 1 AND Cod_Cliente = @p0", cliente))
+            frm = AbreDocumentos("ButtonItem30")
+            Seleciona(frm, faturaId)
+            Clica(frm, "ToolStripButton1")
+            Dim fatura As String = Emite(frm, faturaId)
+            ' The quote also lists a later invoice whose code begins with this one's.
+            Exec("UPDATE DOCUMENTO_CB SET CodFT = CodFT + ', ' + @p1 WHERE Codigo_Auto = @p0", id, fatura & "0")
+            Seleciona(frm, faturaId)
+            Clica(frm, "btnDeleteFactura")
+            Espera(500)
+            Assert.True("A" = CStr(Valor("SELECT InvoiceStatus FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", faturaId)), String.Join(" | ", d.Mensagens))
+            Assert.Equal(fatura & "0", CStr(Valor("SELECT CodFT FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RastreioMostraAOrigemEODestino()
         Using d As New Dialogos()
@@ -607,12 +650,19 @@ Public Class DocumentosTests
         Return True
     End Function
 
-    <Fact>
-    Public Sub FicheiroSepaDaFaturaComDebitoDirecto()
+    ''' <summary>
+    ''' The SEPA file of an invoice with direct debit, made under a culture with a dot as decimal point, carries
+    ''' the invoice's total (123.00); without the customer's IBAN no file is made and the invoice stays to be sent.
+    ''' </summary>
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub FicheiroSepaDaFaturaComDebitoDirecto(ByVal comIban As Boolean)
         Dim cliente As String = NovoClienteDoc()
-        Exec("UPDATE CLIENTES SET ContratoSEPA = 1, DataSEPA = '2020-01-01', IBAN = 'PT50000201231234567890154', SWIFT = 'CGDIPTPL', Mandato_SEPA = @p1 WHERE Codigo_Manual = @p0", cliente, "MND" & cliente)
+        Exec("UPDATE CLIENTES SET ContratoSEPA = 1, DataSEPA = '2020-01-01', IBAN = @p1, SWIFT = 'CGDIPTPL', Mandato_SEPA = @p2 WHERE Codigo_Manual = @p0", cliente, If(comIban, "PT50000201231234567890154", Nothing), "MND" & cliente)
         Exec("UPDATE BANCOS SET SEPA = 1, IBAN = ISNULL(IBAN, 'PT50003300004531234567890'), SWIFT = ISNULL(SWIFT, 'BCOMPTPL')")
         Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "sepa_" & cliente & ".xml")
+        Dim cultura = Thread.CurrentThread.CurrentCulture
         Using d As New Dialogos()
             d.Outros = Function(f As Form) EscolheFicheiro(f, ficheiro)
             Dim frm = AbreDocumentos("ButtonItem30")
@@ -624,13 +674,21 @@ Public Class DocumentosTests
             Dim sepa = AbreFilho(Function() New Global.Brirobex.DocumentosSEPA())
             Dim grelha = Ctl(Of DataGridView)(sepa, "DataGridViewX1")
             grelha.CurrentCell = grelha.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("Documento").Value) = fatura).Cells("Documento")
-            Ctl(Of ToolStripMenuItem)(sepa, "GerarFicheiroSEPAToolStripMenuItem").PerformClick()
-            Espera(500)
-            Assert.True(File.Exists(ficheiro), String.Join(" | ", d.Mensagens))
-            Dim xml As String = File.ReadAllText(ficheiro)
-            Assert.Contains("pain.008.001.02", xml)
-            Assert.Contains("MND" & cliente, xml)
-            Assert.True(CBool(Valor("SELECT FicheiroSEPA FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            Try
+                Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+                Ctl(Of ToolStripMenuItem)(sepa, "GerarFicheiroSEPAToolStripMenuItem").PerformClick()
+                Espera(500)
+            Finally
+                Thread.CurrentThread.CurrentCulture = cultura
+            End Try
+            Assert.Equal(comIban, CBool(Valor("SELECT FicheiroSEPA FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            If comIban Then
+                Assert.True(File.Exists(ficheiro), String.Join(" | ", d.Mensagens))
+                Dim xml As String = File.ReadAllText(ficheiro)
+                Assert.Contains("pain.008.001.02", xml)
+                Assert.Contains("MND" & cliente, xml)
+                Assert.Contains("<CtrlSum>123.00</CtrlSum>", xml)
+            End If
             sepa.Close()
         End Using
     End Sub
@@ -675,6 +733,13 @@ Public Class DocumentosTests
             Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 2, "10", "0", "23"})
             Dim encomenda As String = Emite(frm, id)
             frm.Close()
+            ' An order line invoiced on its own, on a transport guide whose line is not invoiced yet.
+            Dim outra As Long = NovaFatura(NovoCliente(), 10D, tipo:=3, dias:=0)
+            Dim guia As Long = NovaFatura(NovoCliente(), 10D, tipo:=8, dias:=0)
+            Dim gt As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", guia))
+            For Each linha In {New Object() {outra, "FT L" & outra & "/1"}, New Object() {guia, Nothing}}
+                Exec("UPDATE DOCUMENTO_LN SET Largura = 1000, Altura = 500, CodOP = 'OP 1', CodGT = @p1, CodFT = @p2 WHERE Codigo = @p0", linha(0), gt, linha(1))
+            Next
             Ctl(Of Object)(Principal, "ButtonItem47").RaiseClick()
             Dim controlo = AbreFilho(Function() New Global.Brirobex.Controlo_Linhas())
             Ctl(Of RadioButton)(controlo, "RadioButton1").Checked = True
@@ -682,6 +747,11 @@ Public Class DocumentosTests
             Espera(300)
             Dim arvore = Ctl(Of TreeView)(controlo, "AdvTree1")
             Assert.True(arvore.Nodes.Cast(Of TreeNode)().Any(Function(n) n.Text.StartsWith(encomenda)), String.Join(" | ", d.Mensagens))
+            ' Its own invoice shows under Fatura, with no error for the guide's empty invoice code.
+            Assert.False(d.Viu("Erro ao verificar código da factura na linha!"), String.Join(" | ", d.Mensagens))
+            Dim codigo As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", outra))
+            Dim no = arvore.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text.StartsWith(codigo & Chr(9))).Nodes(0)
+            Assert.Equal("Vidro   " & gt & "   |      |   FT L" & outra & "/1", no.Text)
             controlo.Close()
         End Using
     End Sub
@@ -778,6 +848,134 @@ Public Class DocumentosTests
             Ctl(Of ToolStripMenuItem)(frm, item).PerformClick()
             Espera(500)
             Assert.True(d.Relatorios.Count > 0, String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A line edited in a document of two lines: each line keeps its own product's type.</summary>
+    <Fact>
+    Public Sub LinhaEditadaNaoMudaAOutraLinha()
+        Using d As New Dialogos()
+            Dim servico As String = NovoProduto()
+            Exec("UPDATE PRODUTOS SET TpArtigo = 'Serviço' WHERE Codigo = @p0", servico)
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {servico, 1, "10", "0", "23"}, New Object() {NovoProduto(), 1, "20", "0", "23"})
+            Dim arvore = Ctl(Of TreeView)(frm, "AdvTree1")
+            arvore.SelectedNode = arvore.Nodes(0)
+            Espera(200)
+            TB(frm, "QuantidadeTextBox").Text = "3"
+            Clica(frm, "ToolStripButton4")
+            Dim ln = Linhas("SELECT Quantidade, TpProd FROM DOCUMENTO_LN WHERE Codigo = @p0 ORDER BY Linha", id)
+            Assert.Equal(3D, CDec(ln.Rows(0)("Quantidade")))
+            Assert.Equal({"Serviço", "Produto"}, ln.Rows.Cast(Of DataRow)().Select(Function(r) Convert.ToString(r("TpProd"))))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>With the product list showing descriptions (VDescricaoProd), the product picked is taken by its code.</summary>
+    <Fact>
+    Public Sub ProdutoEscolhidoPelaDescricao()
+        Definicoes("VDescricaoProd") = True
+        Try
+            Using d As New Dialogos()
+                Dim produto As String = NovoProduto()
+                Dim frm = AbreDocumentos("ButtonItem30")
+                Dim id As Long = NovoDocumento(frm, NovoClienteDoc())
+                Clica(frm, "ToolStripButton5")
+                Ctl(Of CheckBox)(frm, "PrecoManualCheckBox").Checked = True
+                Dim vd1 = Ctl(Of ComboBox)(frm, "Vd1")
+                vd1.SelectedValue = produto
+                Deixa(vd1)
+                TB(frm, "Preco_M2TextBox").Text = "10"
+                TB(frm, "Taxa_IvaTextBox").Text = "23"
+                Clica(frm, "ToolStripButton4")
+                Dim ln = Linhas("SELECT Cod_Prod, TpProd FROM DOCUMENTO_LN WHERE Codigo = @p0", id)
+                Assert.True(ln.Rows.Count = 1 AndAlso Convert.ToString(ln.Rows(0)("Cod_Prod")) = produto, String.Join(" | ", d.Mensagens))
+                Assert.Equal("Produto", Convert.ToString(ln.Rows(0)("TpProd")))
+                frm.Close()
+            End Using
+        Finally
+            Definicoes("VDescricaoProd") = False
+        End Try
+    End Sub
+
+    ''' <summary>A customer over the credit limit who also has an overdue invoice (without the block for it) is warned of the limit.</summary>
+    <Fact>
+    Public Sub LimiteDeCreditoAvisadoComFaturaVencida()
+        Dim cliente As String = NovoClienteDoc()
+        Exec("UPDATE CLIENTES SET Limite_Credito = 50, PagAtrasoBloqueiaDocs = 0 WHERE Codigo_Manual = @p0", cliente)
+        NovaFatura(cliente, 100D, dias:=40)
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Clica(frm, "BindingNavigatorAddNewItem")
+            TB(frm, "Cod_ClienteTextBox").Text = cliente
+            For Each caixa In {"txtNomeCliente", "NomeTextBox"}
+                TB(frm, caixa).Text = "Cliente " & cliente
+            Next
+            TB(frm, "NIFTextBox").Text = "123456789"
+            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
+            Espera()
+            Assert.True(d.Viu("excedeu o limite de crédito"), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A search by requisition, then the search box cleared with a period chosen: the period's other documents are listed again.</summary>
+    <Fact>
+    Public Sub PesquisaPorRequisicaoLimpaMostraOsOutrosDocumentos()
+        Dim cliente As String = NovoClienteDoc()
+        Dim comRequisicao As Long = NovaFatura(cliente, 10D, dias:=0)
+        Dim outra As Long = NovaFatura(cliente, 20D, dias:=0)
+        Dim requisicao As String = NovoCodigo("REQ")
+        Exec("UPDATE DOCUMENTO_CB SET Requisicao = @p1 WHERE Codigo_Auto = @p0", comRequisicao, requisicao)
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Ctl(Of ToolStripMenuItem)(frm, "RequisiçãoToolStripMenuItem").PerformClick()
+            Dim pesquisa = Ctl(Of ToolStripTextBox)(frm, "txtPesquisa")
+            Dim grelha = Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView")
+            Dim ids = Function() grelha.Rows.Cast(Of DataGridViewRow)().Select(Function(r) Convert.ToInt64(r.Cells("CodigoAutoDataGridViewTextBoxColumn").Value)).ToList()
+            pesquisa.Text = requisicao
+            Espera()
+            Assert.Contains(comRequisicao, ids())
+            Assert.DoesNotContain(outra, ids())
+            pesquisa.Text = String.Empty
+            Espera()
+            Assert.Contains(outra, ids())
+            frm.Close()
+        End Using
+    End Sub
+
+    ' The lines' VAT exemption for the whole document, and the list's month filter.
+
+    ''' <summary>Cancelling the exemption picker leaves the lines' VAT as it was.</summary>
+    <Fact>
+    Public Sub IsencaoDasLinhasCanceladaDeixaOIva()
+        Using d As New Dialogos()
+            d.Responde("Vai aplicar o mesmo motivo", DialogResult.Yes)
+            d.Outros = Function(f As Form)
+                           If Not TypeOf f Is Global.Brirobex.RIsencoesDoc Then Return False
+                           f.BeginInvoke(New Action(Sub() f.Close()))
+                           Return True
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Clica(frm, "btnRisenIva")
+            Espera(300)
+            Assert.True(d.Viu("Vai aplicar o mesmo motivo"), String.Join(" | ", d.Mensagens))
+            Assert.Equal(23D, CDec(Valor("SELECT Taxa_Iva FROM DOCUMENTO_LN WHERE Codigo = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>February of every year ("+") lists the documents without an error.</summary>
+    <Fact>
+    Public Sub FevereiroDeTodosOsAnosListado()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Ctl(Of ToolStripComboBox)(frm, "cboAnos1").SelectedIndex = 0
+            Ctl(Of ToolStripComboBox)(frm, "cboMeses1").SelectedIndex = 2
+            Clica(frm, "ToolStripButton2")
+            SemMensagens(d)
             frm.Close()
         End Using
     End Sub

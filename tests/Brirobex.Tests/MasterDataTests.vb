@@ -117,6 +117,40 @@ Public Class TabelasTests
         Ciclo(Of Global.Brirobex.Cavaletes)("CAVALETES", {{"Cod_CavaleteTextBox", codigo}, {"DescricaoTextBox", "Cavalete " & codigo}, {"ProfundidadeTextBox", "3"}}, "ProfundidadeTextBox", "5")
     End Sub
 
+    ''' <summary>
+    ''' Novo then Cancelar returns to the list with nothing added; a level 3 user's Cancelar after
+    ''' a double-click leaves Novo and Apagar off.
+    ''' </summary>
+    <Fact>
+    Public Sub TabelasPequenas_NovoECancelar()
+        For Each frm As Form In {New Global.Brirobex.Armazens, New Global.Brirobex.Cavaletes}
+            Using j As New Dialogos, f = frm
+                Abre(f)
+                Dim grelha = Todos(f).OfType(Of DataGridView)().First()
+                Dim linhas As Integer = grelha.RowCount
+                Clica(f, "BindingNavigatorAddNewItem")
+                Assert.False(Ctl(Of ToolStripItem)(f, "ToolStripButton2").Enabled)
+                Clica(f, "ToolStripButton3")
+                Assert.True(grelha.Visible)
+                Assert.Equal(linhas, grelha.RowCount)
+                SemMensagens(j)
+            End Using
+        Next
+        Exec("INSERT INTO CORES (Desc_Cor) VALUES (@p0)", "Cor " & Numero())
+        Ctl(Of Object)(Apoio.Principal, "User_Level").Text = "3 - Consulta"
+        Try
+            Using j As New Dialogos, frm As New Global.Brirobex.Cores
+                Abre(frm)
+                Edita(frm, frm.CORESBindingSource)
+                Clica(frm, "ToolStripButton3")
+                Assert.False(Ctl(Of ToolStripItem)(frm, "BindingNavigatorAddNewItem").Enabled)
+                Assert.False(Ctl(Of ToolStripItem)(frm, "BindingNavigatorDeleteItem").Enabled)
+            End Using
+        Finally
+            Ctl(Of Object)(Apoio.Principal, "User_Level").Text = "1 - Administrador"
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Viaturas_CriaAlteraProcuraEApaga()
         Dim nome As String = "Carrinha " & Numero()
@@ -648,6 +682,8 @@ Public Class ProdutosTests
         Assert.Equal(1, r.Count)
         Assert.Equal("Vidro " & codigo, r(0)("Descricao"))
         Assert.Equal("Geral", r(0)("Categoria"))
+        ' The source product keeps its code.
+        Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM PRODUTOS WHERE Codigo = @p0", codigo)))
     End Sub
 
     <Fact>

@@ -136,6 +136,8 @@ Public Class MovimentosStockTests
             Ctl(Of ToolStripMenuItem)(frm, "AnularEntradaToolStripMenuItem").PerformClick()
             Espera()
             Assert.True(j.Viu("Deseja retirar o stock desta entrada?"), String.Join(" | ", j.Mensagens))
+            ' The cancelled entry leaves the list, so its stock cannot be taken off a second time.
+            Assert.DoesNotContain(grelha.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("CodProduto").Value) = produto)
         End Using
         Assert.Equal(6D, Existencias(produto))
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM LANCASTOCKS WHERE CodProduto = @p0", produto)))
@@ -169,7 +171,7 @@ Public Class MovimentosStockTests
         End Using
         Dim xml = System.Xml.Linq.XDocument.Load(ficheiro)
         Dim ns As System.Xml.Linq.XNamespace = "urn:StockFile:PT_1_01"
-        Dim artigo = xml.Root.Elements(ns + "StockHeader").Single(Function(e) CStr(e.Element(ns + "ProductCode")) = produto)
+        Dim artigo = xml.Root.Elements(ns + "Stock").Single(Function(e) CStr(e.Element(ns + "ProductCode")) = produto)
         Assert.Equal("5", CStr(artigo.Element(ns + "ClosingStockQuantity")))
     End Sub
 
@@ -242,18 +244,26 @@ Public Class MovimentosStockTests
 
     <Fact>
     Public Sub RequisicaoDeStockAbreAEncomendaEEArquivada()
-        Dim produto As String = NovoProduto("Stock", 0D, 1D)
+        Dim produto As String = NovoProduto("Stock", 0D, 2D)
         Dim e = Linhas("SELECT ProductID, SupplierID, SupplierCode FROM StockBody WHERE ID = @p0", Entrada(produto, 6D)).Rows(0)
+        ' Nothing available and a minimum of 2: 3 requested suggest an order of 5, at 2,50 each.
+        Exec("UPDATE PRODUTOS SET Existen_Dispon = 0 WHERE Codigo = @p0", produto)
+        Exec("UPDATE PRODUTOS_FORNECEDORES SET Ref_Forn = NULL WHERE CodProduto = @p0", produto)
         Dim nrs As Long = CLng(Valor("INSERT INTO StockHeader (Code, DocDate, DocTypeID, DocTypeCode, Lines, IsActive, IsDeleted, IsArchived) VALUES (@p0, GETDATE(), 39, 'NRS', 1, 1, 0, 0); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", NovoCodigo("NRS T")))
         Dim id As Long = CLng(Valor("INSERT INTO StockBody (Code, StockHeaderID, StockHeaderCode, Type, SupplierID, SupplierCode, ProductID, ProductCode, StockDate, ZQuantity, BQuantity, IQuantity, OQuantity, Quantity, IsActive, IsDeleted, IsArchived) " &
                                     "SELECT @p0, ID, Code, 'R', @p1, @p2, @p3, @p4, GETDATE(), 0, 0, 3, 0, 3, 1, 0, 0 FROM StockHeader WHERE ID = @p5; SELECT CAST(SCOPE_IDENTITY() AS BIGINT)",
                                     e("ProductID") & "-R", e("SupplierID"), e("SupplierCode"), e("ProductID"), produto, nrs))
-        Dim pedido As Boolean = False
+        Dim pedido As Boolean = False, proposta As Decimal() = Nothing, previa As String = Nothing
         Using j As New Dialogos, frm As New Global.Brirobex.FrmStock
-            ' The restock wizard opens on the requisition's row (and is cancelled).
+            ' The restock wizard opens on the requisition's row, priced on the suggested quantity (and is cancelled).
             j.Outros = Function(f As Form)
                            If TypeOf f IsNot Global.Brirobex.FrmStockAsk Then Return False
                            pedido = True
+                           Dim l = Ctl(Of DataGridView)(f, "DgvStockAsk").Rows.Cast(Of DataGridViewRow)().First(Function(x) Convert.ToString(x.Cells("ColProductID").Value) = CStr(e("ProductID")))
+                           proposta = {CDec(l.Cells("ColQuantity").Value), CDec(l.Cells("ColTotal").Value)}
+                           ' The preview shows it too, with no supplier's reference.
+                           Ctl(Of Button)(f, "BtnSubmit").PerformClick()
+                           previa = String.Join(vbLf, Ctl(Of TreeView)(f, "TrvStockAsk").Nodes.Cast(Of TreeNode)().SelectMany(Function(n) n.Nodes.Cast(Of TreeNode)()).Select(Function(n) n.Text))
                            f.DialogResult = DialogResult.Cancel
                            Return True
                        End Function
@@ -262,6 +272,8 @@ Public Class MovimentosStockTests
             Ctl(Of ToolStripMenuItem)(frm, "CmsiNPS").PerformClick()
             Espera()
             Assert.True(pedido, String.Join(" | ", j.Mensagens))
+            Assert.Equal(New Decimal() {5D, 12.5D}, proposta)
+            Assert.Contains(produto, previa)
             Ctl(Of ToolStripMenuItem)(frm, "CmsiNRSArchive").PerformClick()
             Espera()
             Assert.True(j.Viu("Requisição de Stock Arquivada: "), String.Join(" | ", j.Mensagens))
@@ -279,6 +291,10 @@ Public Class MovimentosStockTests
         Using j As New Dialogos, frm As New Global.Brirobex.FrmStock
             Abre(frm)
             Seleciona(frm, id)
+            ' A negative quantity makes no note at all.
+            j.Entradas.Enqueue("-2")
+            Ctl(Of ToolStripMenuItem)(frm, "CmsiNSD").PerformClick()
+            Espera()
             j.Entradas.Enqueue("2")
             Ctl(Of ToolStripMenuItem)(frm, "CmsiNSD").PerformClick()
             Espera()
@@ -322,6 +338,22 @@ Public Class MovimentosStockTests
             Dim texto As String = Ctl(Of RichTextBox)(frm, "RtbData").Text
             Assert.Contains(produto, texto)
             Assert.True(texto.Contains(CStr(Valor("SELECT Code FROM StockBody WHERE ID = @p0", id))) AndAlso texto.Contains("37.50%"), texto)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RastreioDeStockMostraUmaSaidaSemValor()
+        Dim produto As String = NovoProduto("Stock", 0D, 1D)
+        Dim codigo As String = Saida(Entrada(produto, 6D), 2D)
+        ' The invoice line was given away: a sale total of 0.
+        Exec("UPDATE DOCUMENTO_LN SET Preco_Total = 0 WHERE Codigo_Auto = (SELECT ODocLineID FROM StockBody WHERE Code = @p0)", codigo)
+        Using j As New Dialogos, frm As New Global.Brirobex.FrmStockTracking(Nothing)
+            Abre(frm)
+            Ctl(Of TextBox)(frm, "TxtBarCode").Text = codigo
+            Ctl(Of Button)(frm, "BtnBarCode").PerformClick()
+            Espera()
+            Assert.Empty(j.Mensagens)
+            Assert.Contains(produto, Ctl(Of RichTextBox)(frm, "RtbData").Text)
         End Using
     End Sub
 

@@ -92,6 +92,17 @@ Public Class RecebimentosTests
         Assert.Equal(2, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Liquidado = 1 AND CodPagamento = @p0 AND Codigo_Auto IN (@p1, @p2)", r("Codigo"), ft1, ft2)))
     End Sub
 
+    ''' <summary>The receipt of an invoice whose line is of VAT type OUT (another rate) is saved with its QR code.</summary>
+    <Fact>
+    Public Sub ReciboDeFaturaComLinhaDeIvaOutros_GravaComQr()
+        Exec("IF NOT EXISTS (SELECT 1 FROM TIPOS_IVA WHERE Codigo = 'OUT') INSERT INTO TIPOS_IVA (Codigo, Descricao, Taxa, Tipo, TaxCountryRegion, Activo) VALUES ('OUT', 'Outra taxa', 9, 'OUT', 'PT', 1)")
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 100D)
+        Exec("UPDATE DOCUMENTO_LN SET Taxa_Iva = 9, Valor_Iva = 9, TaxCode = 'OUT' WHERE Codigo = @p0; UPDATE DOCUMENTO_CB SET ValorIva = 9, GrandTotal = 109, Total_Sem_Retencao = 109, VPendente = 109 WHERE Codigo_Auto = @p0", ft)
+        Dim id As Long = Recibo(cliente)
+        Assert.Contains("*I7:100.00*I8:9.00*", CStr(Valor("SELECT QRCodeMessage FROM ImageDocQRCode WHERE CustomerPaymentID = @p0", id)))
+    End Sub
+
     <Theory>
     <InlineData("Numerario")>
     <InlineData("Transferencia")>
@@ -761,7 +772,7 @@ Public Class ImparidadesTests
     Public Sub CorridaDeImparidades_ImparidadeDaFaturaAntiga_RevertidaPeloRecibo()
         Dim cliente As String = NovoCliente()
         Dim ft As Long = NovaFatura(cliente, 100D)
-        ' Issued 213 days before the run's end date (31-12-2019): the 181-365 days bracket, 25%.
+        ' Issued 212 days before the run's end date, picked as 30-12-2019: the 181-365 days bracket, 25%.
         Exec("UPDATE DOCUMENTO_CB SET DataEmissao = '2019-06-01', DataVencimento = '2019-07-01' WHERE Codigo_Auto = @p0", ft)
         Dim documento As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft))
 
@@ -769,6 +780,7 @@ Public Class ImparidadesTests
             Abre(frm)
             frm.TabControl1.SelectedTab = frm.TabPage2
             Espera()
+            frm.DtpEndDate.Value = New Date(2019, 12, 30, 23, 59, 59)
             frm.BtnCreateSave.PerformClick() : Espera()
             ' The new run's grid shows the document's customer.
             Dim linha = frm.DgvDocuments.Rows.Cast(Of DataGridViewRow)().Single(Function(x) x.DataBoundItem IsNot Nothing AndAlso ft.Equals(CType(x.DataBoundItem, DataRowView)("IDocID")))
@@ -779,7 +791,7 @@ Public Class ImparidadesTests
         End Using
         Dim i = Linhas("SELECT TypeID, IntervalValue, IssueDays, IDocDebtTotal, ITotal FROM ImpairmentBody WHERE IDocID = @p0", ft).Rows.Cast(Of DataRow).Single()
         Assert.Equal("I", i("TypeID"))
-        Assert.Equal(213, CInt(i("IssueDays")))
+        Assert.Equal(212, CInt(i("IssueDays")))
         Assert.Equal(25D, CDec(i("IntervalValue")))
         Assert.Equal(123D, CDec(i("IDocDebtTotal")))
         Assert.Equal(30.75D, CDec(i("ITotal")))
@@ -862,6 +874,38 @@ Public Class ComissoesTests
             Assert.Equal({"CommissionsPaymentQuery"}, d.Relatorios)
             Assert.Contains(CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", recibo)), d.Textos(0))
         End Using
+    End Sub
+
+    ''' <summary>The monthly processing, run again this month (earlier runs of this month count as last month's).</summary>
+    Private Shared Sub Processa()
+        Exec("UPDATE Commission SET CreatedAt = DATEADD(MONTH, -1, CreatedAt) WHERE CreatedAt >= @p0", New Date(Date.Today.Year, Date.Today.Month, 1))
+        Using d As New Dialogos("Confirma o Processamento", DialogResult.Yes), frm As New Global.Brirobex.FrmSellerCommissions
+            Abre(frm)
+            frm.BtnDocumentSellerCheck.PerformClick() : Espera()
+            frm.BtnCreditNotesPaymentCheck.PerformClick() : Espera()
+            frm.BtnSalesProcessor.PerformClick() : Espera()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NotaDeCreditoDeUmMesProcessado_CorrigeAsVendasQueMovemStock()
+        ' September's sales (500 of a stock product) processed; an October credit note takes back
+        ' 100 of them and 50 of a service: the next run corrects September to 400.
+        Dim codigo As String = NovoCodigo()
+        Dim vendedor As Integer = CInt(Valor("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo, Vendedor, CodContabilistico, TComissoes, Data_Criacao, Criado_por) VALUES (@p0, @p1, 2, 1, 1, @p1, 1, GETDATE(), 'admin'); SELECT CAST(SCOPE_IDENTITY() AS INT)", "Vendedor " & codigo, codigo))
+        Exec("UPDATE PRODUTOS SET Move_Stock = 1 WHERE Codigo = 'VTESTE'")
+        Exec("INSERT INTO PRODUTOS (Codigo, Descricao, IVA, Visivel, Move_Stock) VALUES (@p0, 'Transporte', 'NOR', 1, 0)", "S" & codigo)
+        Dim cliente As String = NovoCliente()
+        Dim ft As Long = NovaFatura(cliente, 500D)
+        Exec("UPDATE DOCUMENTO_CB SET Vendedor = @p1, DataEmissao = '2023-09-15' WHERE Codigo_Auto = @p0", ft, vendedor)
+        Processa()
+        Dim nc As Long = CLng(Valor("INSERT INTO DOCUMENTO_CB (Codigo, Cod_Cliente, Nome_Cliente, Tipo_Doc, DataEmissao, Emitir, InvoiceStatus, Vendedor) VALUES (@p0, @p1, @p2, 11, '2023-10-05', 1, 'N', @p3); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", "NC T" & codigo & "/1", cliente, "Cliente " & cliente, vendedor))
+        For Each l In {New Object() {1, "VTESTE", 100D}, New Object() {2, "S" & codigo, 50D}}
+            Dim linha As Long = CLng(Valor("INSERT INTO DOCUMENTO_LN (Codigo, Linha, Cod_Prod, Quantidade, Preco_Total) VALUES (@p0, @p1, @p2, 1, @p3); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", nc, l(0), l(1), l(2)))
+            Exec("INSERT INTO DocumentExport (STypeId, SId, SCode, SIssuedDate, DTypeId, DId, DLineId, DIssuedDate) SELECT 1, Codigo_Auto, Codigo, DataEmissao, 11, @p1, @p2, '2023-10-05' FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft, nc, linha)
+        Next
+        Processa()
+        Assert.Equal(400D, CDec(Valor("SELECT Amount FROM Commission WHERE SellerID = @p0 AND Correction IS NOT NULL", vendedor)))
     End Sub
 
 End Class

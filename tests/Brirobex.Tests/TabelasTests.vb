@@ -39,6 +39,25 @@ Public Class TabelasTests
         End Using
     End Sub
 
+    ''' <summary>After a click on the third column's header, the general and selected listings still list the supplier.</summary>
+    <Fact>
+    Public Sub ListagensDeFornecedoresOrdenadasPorOutraColuna()
+        Dim fornecedor As String = NovoFornecedor()
+        Using j As New Dialogos, frm As New Brirobex.Fornecedores
+            Abre(frm)
+            Dim grelha = frm.FORNECEDORESDataGridView
+            GetType(DataGridView).GetMethod("OnColumnHeaderMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(grelha, New Object() {New DataGridViewCellMouseEventArgs(2, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))})
+            Ctl(Of ToolStripMenuItem)(frm, "GeralToolStripMenuItem").PerformClick()
+            Espera()
+            Assert.Contains("Fornecedor " & fornecedor, j.Relatorio("ListagemFornecedores"))
+            grelha.ClearSelection()
+            grelha.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("CodigoManual").Value) = fornecedor).Selected = True
+            Ctl(Of ToolStripMenuItem)(frm, "SeleccionadosToolStripMenuItem").PerformClick()
+            Espera()
+            Assert.Contains("Fornecedor " & fornecedor, j.Textos.Last())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ListagemGeralDeClientesImprimeOsClientes()
         Dim cliente As String = NovoClienteNum()
