@@ -11,7 +11,16 @@ rm -rf "$HOME/.local/share/Mono development team"/Brirobex.Tests_*
 # Mono's native crash handler would wait on a debugger for a backtrace: it ends the process at once instead.
 export MONO_DEBUG=no-gdb-backtrace
 log=$(mktemp)
-run_tests() { timeout 1800 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo --logger "console;verbosity=normal" 2>&1 | tee "$log"; }
+# Mono's crash handler now and then hangs after it has reported a native crash: a host still running a minute after
+# the report is ended, and the run counts as one whose host crashed.
+watch_crash() { until grep -q "Native Crash Reporting" "$log"; do sleep 10; done; sleep 60; pkill -f testhost.net48.exe || true; }
+run_tests() {
+  : > "$log"
+  watch_crash & local watcher=$! rc=0
+  timeout 1800 xvfb-run -a dotnet test Brirobex.sln --no-build -nologo --logger "console;verbosity=normal" 2>&1 | tee "$log" || rc=$?
+  kill "$watcher" 2>/dev/null || true
+  return "$rc"
+}
 # Mono's System.Drawing (libgdiplus) now and then corrupts its heap and ends the test host ("double free or
 # corruption"), during the run or at its exit. A host that ended so after every test had run and passed is
 # taken as the run it was; one that ended during the run makes the run once more (twice at most). A failing
