@@ -735,6 +735,8 @@ Public Class DocumentosTests
             frm.Close()
             ' An order line invoiced on its own, on a transport guide whose line is not invoiced yet.
             Dim outra As Long = NovaFatura(NovoCliente(), 10D, tipo:=3, dias:=0)
+            ' A delivery date, as the program's orders have (the work calendar reads it).
+            Exec("UPDATE DOCUMENTO_CB SET Data_Entrega = @p1 WHERE Codigo_Auto = @p0", outra, Date.Today)
             Dim guia As Long = NovaFatura(NovoCliente(), 10D, tipo:=8, dias:=0)
             Dim gt As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", guia))
             For Each linha In {New Object() {outra, "FT L" & outra & "/1"}, New Object() {guia, Nothing}}
@@ -859,9 +861,10 @@ Public Class DocumentosTests
             Dim servico As String = NovoProduto()
             Exec("UPDATE PRODUTOS SET TpArtigo = 'Serviço' WHERE Codigo = @p0", servico)
             Dim frm = AbreDocumentos("ButtonItem30")
-            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {servico, 1, "10", "0", "23"}, New Object() {NovoProduto(), 1, "20", "0", "23"})
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {servico, 2, "10", "0", "23"}, New Object() {NovoProduto(), 1, "20", "0", "23"})
+            ' The tree lists the lines in no set order: the service's line is the one of quantity 2 (the third cell).
             Dim arvore = Ctl(Of TreeView)(frm, "AdvTree1")
-            arvore.SelectedNode = arvore.Nodes(0)
+            arvore.SelectedNode = arvore.Nodes.Cast(Of Object)().First(Function(n) Val(CStr(n.Cells(2).Text).Replace(",", ".")) = 2)
             Espera(200)
             TB(frm, "QuantidadeTextBox").Text = "3"
             Clica(frm, "ToolStripButton4")
