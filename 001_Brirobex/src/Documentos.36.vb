@@ -360,7 +360,7 @@ Partial Public Class Documentos
                 ' The code field can hold several codes joined by ", ". With "A1, B2, C3" and
                 ' Codigo "B2", the removal gives "A1, C3". With just "B2", the removal leaves "",
                 ' which the next line turns into Nothing.
-                If documentLineId = 0 Then documentoSource.CodFT = RemoveExportCode(documentoSource.CodFT, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodFT = RemoverCodigoLista(documentoSource.CodFT, documento.Codigo)
                 ' A blank or whitespace-only leftover is stored as Nothing rather than as an empty
                 ' string.
                 documentoSource.CodFT = If(String.IsNullOrWhiteSpace(documentoSource.CodFT), Nothing, documentoSource.CodFT)
@@ -372,7 +372,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OP = False
                 ' Same removal as for the invoice pair, applied to CodOP.
-                If documentLineId = 0 Then documentoSource.CodOP = RemoveExportCode(documentoSource.CodOP, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodOP = RemoverCodigoLista(documentoSource.CodOP, documento.Codigo)
                 documentoSource.CodOP = If(String.IsNullOrWhiteSpace(documentoSource.CodOP), Nothing, documentoSource.CodOP)
                 If documentoSource.Save("Export_OP", "CodOP") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -382,7 +382,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OPM = False
                 ' Same removal as for the invoice pair, applied to CodOPM.
-                If documentLineId = 0 Then documentoSource.CodOPM = RemoveExportCode(documentoSource.CodOPM, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodOPM = RemoverCodigoLista(documentoSource.CodOPM, documento.Codigo)
                 documentoSource.CodOPM = If(String.IsNullOrWhiteSpace(documentoSource.CodOPM), Nothing, documentoSource.CodOPM)
                 If documentoSource.Save("Export_OPM", "CodOPM") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -392,7 +392,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OPNC = False
                 ' Same removal as for the invoice pair, applied to CodOPNC.
-                If documentLineId = 0 Then documentoSource.CodOPNC = RemoveExportCode(documentoSource.CodOPNC, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodOPNC = RemoverCodigoLista(documentoSource.CodOPNC, documento.Codigo)
                 documentoSource.CodOPNC = If(String.IsNullOrWhiteSpace(documentoSource.CodOPNC), Nothing, documentoSource.CodOPNC)
                 If documentoSource.Save("Export_OPNC", "CodOPNC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -402,7 +402,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_OPMT = False
                 ' Same removal as for the invoice pair, applied to CodOPMT.
-                If documentLineId = 0 Then documentoSource.CodOPMT = RemoveExportCode(documentoSource.CodOPMT, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodOPMT = RemoverCodigoLista(documentoSource.CodOPMT, documento.Codigo)
                 documentoSource.CodOPMT = If(String.IsNullOrWhiteSpace(documentoSource.CodOPMT), Nothing, documentoSource.CodOPMT)
                 If documentoSource.Save("Export_OPMT", "CodOPMT") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -412,7 +412,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_GRM = False
                 ' Same removal as for the invoice pair, applied to CodGRM.
-                If documentLineId = 0 Then documentoSource.CodGRM = RemoveExportCode(documentoSource.CodGRM, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodGRM = RemoverCodigoLista(documentoSource.CodGRM, documento.Codigo)
                 documentoSource.CodGRM = If(String.IsNullOrWhiteSpace(documentoSource.CodGRM), Nothing, documentoSource.CodGRM)
                 If documentoSource.Save("Export_GRM", "CodGRM") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -422,7 +422,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_GT = False
                 ' Same removal as for the invoice pair, applied to CodGT.
-                If documentLineId = 0 Then documentoSource.CodGT = RemoveExportCode(documentoSource.CodGT, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodGT = RemoverCodigoLista(documentoSource.CodGT, documento.Codigo)
                 documentoSource.CodGT = If(String.IsNullOrWhiteSpace(documentoSource.CodGT), Nothing, documentoSource.CodGT)
                 If documentoSource.Save("Export_GT", "CodGT") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -432,7 +432,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_GTO = False
                 ' Same removal as for the invoice pair, applied to CodGTO.
-                If documentLineId = 0 Then documentoSource.CodGTO = RemoveExportCode(documentoSource.CodGTO, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodGTO = RemoverCodigoLista(documentoSource.CodGTO, documento.Codigo)
                 documentoSource.CodGTO = If(String.IsNullOrWhiteSpace(documentoSource.CodGTO), Nothing, documentoSource.CodGTO)
                 If documentoSource.Save("Export_GTO", "CodGTO") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -442,7 +442,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_NTD = False
                 ' Same removal as for the invoice pair, applied to CodNTD.
-                If documentLineId = 0 Then documentoSource.CodNTD = RemoveExportCode(documentoSource.CodNTD, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodNTD = RemoverCodigoLista(documentoSource.CodNTD, documento.Codigo)
                 documentoSource.CodNTD = If(String.IsNullOrWhiteSpace(documentoSource.CodNTD), Nothing, documentoSource.CodNTD)
                 If documentoSource.Save("Export_NTD", "CodNTD") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -452,7 +452,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_NTC = False
                 ' Same removal as for the invoice pair, applied to CodNTC.
-                If documentLineId = 0 Then documentoSource.CodNTC = RemoveExportCode(documentoSource.CodNTC, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodNTC = RemoverCodigoLista(documentoSource.CodNTC, documento.Codigo)
                 documentoSource.CodNTC = If(String.IsNullOrWhiteSpace(documentoSource.CodNTC), Nothing, documentoSource.CodNTC)
                 If documentoSource.Save("Export_NTC", "CodNTC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -462,7 +462,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_ORC = False
                 ' Same removal as for the invoice pair, applied to the ORC code field.
-                If documentLineId = 0 Then documentoSource.CodOrc = RemoveExportCode(documentoSource.CodOrc, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodOrc = RemoverCodigoLista(documentoSource.CodOrc, documento.Codigo)
                 documentoSource.CodOrc = If(String.IsNullOrWhiteSpace(documentoSource.CodOrc), Nothing, documentoSource.CodOrc)
                 If documentoSource.Save("Export_ORC", "CodORC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -472,7 +472,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_VND = False
                 ' Same removal as for the invoice pair, applied to CodVND.
-                If documentLineId = 0 Then documentoSource.CodVND = RemoveExportCode(documentoSource.CodVND, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodVND = RemoverCodigoLista(documentoSource.CodVND, documento.Codigo)
                 documentoSource.CodVND = If(String.IsNullOrWhiteSpace(documentoSource.CodVND), Nothing, documentoSource.CodVND)
                 If documentoSource.Save("Export_VND", "CodVND") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -482,7 +482,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_DEV = False
                 ' Same removal as for the invoice pair, applied to CodDEV.
-                If documentLineId = 0 Then documentoSource.CodDEV = RemoveExportCode(documentoSource.CodDEV, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodDEV = RemoverCodigoLista(documentoSource.CodDEV, documento.Codigo)
                 documentoSource.CodDEV = If(String.IsNullOrWhiteSpace(documentoSource.CodDEV), Nothing, documentoSource.CodDEV)
                 If documentoSource.Save("Export_DEV", "CodDEV") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -492,7 +492,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_EMP = False
                 ' Same removal as for the invoice pair, applied to CodEMP.
-                If documentLineId = 0 Then documentoSource.CodEMP = RemoveExportCode(documentoSource.CodEMP, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodEMP = RemoverCodigoLista(documentoSource.CodEMP, documento.Codigo)
                 documentoSource.CodEMP = If(String.IsNullOrWhiteSpace(documentoSource.CodEMP), Nothing, documentoSource.CodEMP)
                 If documentoSource.Save("Export_EMP", "CodEMP") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -502,7 +502,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_ENC = False
                 ' Same removal as for the invoice pair, applied to CodENC.
-                If documentLineId = 0 Then documentoSource.CodENC = RemoveExportCode(documentoSource.CodENC, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.CodENC = RemoverCodigoLista(documentoSource.CodENC, documento.Codigo)
                 documentoSource.CodENC = If(String.IsNullOrWhiteSpace(documentoSource.CodENC), Nothing, documentoSource.CodENC)
                 If documentoSource.Save("Export_ENC", "CodENC") = False Then
                     BrirobexComponents.MessageBox.Show("Erro ao gravar estado de exportação do documento de origem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -512,7 +512,7 @@ Partial Public Class Documentos
                 ' Update document export state
                 documentoSource.Export_NC = False
                 ' Same removal as for the invoice pair, applied to Cod_NC.
-                If documentLineId = 0 Then documentoSource.Cod_NC = RemoveExportCode(documentoSource.Cod_NC, documento.Codigo)
+                If documentLineId = 0 Then documentoSource.Cod_NC = RemoverCodigoLista(documentoSource.Cod_NC, documento.Codigo)
                 documentoSource.Cod_NC = If(String.IsNullOrWhiteSpace(documentoSource.Cod_NC), Nothing, documentoSource.Cod_NC)
                 ' Only this pair also names BLOQUEIA_EXPORTACOES in the save. This method never
                 ' assigns that field, so the value written is whatever Refresh loaded.
@@ -526,15 +526,6 @@ Partial Public Class Documentos
         ' that the code belonged to another document.
         Return True
 
-    End Function
-
-    Private Shared Function RemoveExportCode(ByVal codes As String, ByVal codigo As String) As String
-        If codes Is Nothing Then Return Nothing
-        Dim parts As New System.Collections.Generic.List(Of String)
-        For Each part As String In codes.Split(","c)
-            If part.Trim() <> codigo Then parts.Add(part.Trim())
-        Next
-        Return String.Join(", ", parts.ToArray())
     End Function
 
 End Class

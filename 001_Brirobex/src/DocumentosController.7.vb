@@ -701,11 +701,6 @@ Partial Public Class DocumentosController
 
     End Function
 
-    ' Removes whole entries equal to codigo from a ", "-separated list of codes.
-    Private Shared Function RemoverCodigoLista(ByVal lista As String, ByVal codigo As String) As String
-        Return String.Join(", ", (If(IsNothing(lista), "", lista)).Split({", "}, StringSplitOptions.None).Where(Function(c) c.Trim() <> codigo))
-    End Function
-
 
 #End Region
 

@@ -201,6 +201,14 @@ Public Module Funcoes_Partilhadas
         Next
         Return System.Text.RegularExpressions.Regex.Replace(sb.ToString, " {2,}", " ").Trim
     End Function
+
+    ''' <summary>
+    ''' Removes the whole entries equal to codigo from a comma-separated list of codes, and joins
+    ''' the rest with ", ": "FT 1, FT 2" minus "FT 2" gives "FT 1". Nothing counts as an empty list.
+    ''' </summary>
+    Public Function RemoverCodigoLista(ByVal lista As String, ByVal codigo As String) As String
+        Return String.Join(", ", If(lista, "").Split(","c).Select(Function(c) c.Trim()).Where(Function(c) c <> codigo))
+    End Function
 #End Region
 
 #Region "NIF"
