@@ -25,7 +25,7 @@ Partial Public Class Documentos
         Dim numCopias As Integer = GetNCopiasDoc(lblTipoDoc.Text)
 
         ' The report of the previous print is released before a new one takes its place.
-        Report.Dispose()
+        If Report IsNot Nothing Then Report.Dispose()
         Report = New FastReport.Report
         strNomeFile = My.Settings.Reports & "\Documento.frx"
 
