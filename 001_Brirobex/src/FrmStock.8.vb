@@ -107,10 +107,11 @@ Partial Public Class FrmStock
         Dim foundSerials As Dictionary(Of String, Model.SerialTable) = New Dictionary(Of String, Model.SerialTable)
 
         For Each serial As Model.SerialTable In serials.Values
-            If IsNothing(serial.GetDate()) Then
+            Dim serverDate As DateTime? = serial.GetDate()
+            If IsNothing(serverDate) Then
                 Return Nothing
             End If
-            dtDoc = serial.GetDate().Value
+            dtDoc = serverDate.Value
 
             ' A serial qualifies only when its date lies strictly between BeginDate and EndDate
             ' and it has an ATCode.
