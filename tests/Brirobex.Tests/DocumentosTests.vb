@@ -910,14 +910,7 @@ Public Class DocumentosTests
         NovaFatura(cliente, 100D, dias:=40)
         Using d As New Dialogos()
             Dim frm = AbreDocumentos("ButtonItem30")
-            Clica(frm, "BindingNavigatorAddNewItem")
-            TB(frm, "Cod_ClienteTextBox").Text = cliente
-            For Each caixa In {"txtNomeCliente", "NomeTextBox"}
-                TB(frm, caixa).Text = "Cliente " & cliente
-            Next
-            TB(frm, "NIFTextBox").Text = "123456789"
-            Ctl(Of TabControl)(frm, "TabControl1").SelectedIndex = 1
-            Espera()
+            NovoDocumento(frm, cliente)
             Assert.True(d.Viu("excedeu o limite de crédito"), String.Join(" | ", d.Mensagens))
             frm.Close()
         End Using
