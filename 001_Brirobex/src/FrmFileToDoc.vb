@@ -503,7 +503,7 @@ Public Class FrmFileToDoc
                 ' The bytes read back from the database are written to the temp folder, hashed, and
                 ' compared with the hash taken from the source file before insertion.
                 If Not dbb Is Nothing Then
-                    Using mStream As New FileStream(originalFile, FileMode.OpenOrCreate, FileAccess.Write)
+                    Using mStream As New FileStream(originalFile, FileMode.Create, FileAccess.Write)
                         mStream.Write(dbb, 0, dbb.Length)
                         mStream.Flush()
                         mStream.Close()

@@ -62,8 +62,7 @@ Public Class Imagens_Doc
             ' Select Case compares case-sensitively. Only all-lower or all-upper extensions are
             ' treated as images; a mixed-case one such as .Jpg takes the Else branch.
             Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
-                ' Image.FromFile keeps the file locked while the image is alive.
-                PictureBox1.BackgroundImage = Image.FromFile(TextBox1.Text)
+                PictureBox1.BackgroundImage = Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(TextBox1.Text)))
             Case Else
                 PictureBox1.BackgroundImage = My.Resources.myfiles
 
@@ -197,7 +196,7 @@ Public Class Imagens_Doc
                 Extension = Path.GetExtension(filePath)
                 Select Case Extension
                     Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
-                        PictureBox1.BackgroundImage = Image.FromFile(OpenFD.FileName)
+                        PictureBox1.BackgroundImage = Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(OpenFD.FileName)))
                     Case Else
                         PictureBox1.BackgroundImage = My.Resources.myfiles
 
@@ -219,15 +218,17 @@ Public Class Imagens_Doc
         Dim numBytes As Long = fInfo.Length
 
         ' Open FileStream to read file
-        Dim fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
+        Using fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
 
-        ' Use BinaryReader to read file stream into byte array.
-        Dim br As New BinaryReader(fStream)
-        ' When you use BinaryReader, you need to supply number of bytes 
-        ' to read from file.
-        ' In this case we want to read entire file. 
-        ' So supplying total number of bytes.
-        data = br.ReadBytes(CInt(numBytes))
+            ' Use BinaryReader to read file stream into byte array.
+            Using br As New BinaryReader(fStream)
+                ' When you use BinaryReader, you need to supply number of bytes 
+                ' to read from file.
+                ' In this case we want to read entire file. 
+                ' So supplying total number of bytes.
+                data = br.ReadBytes(CInt(numBytes))
+            End Using
+        End Using
 
         Return data
     End Function
@@ -268,7 +269,7 @@ Public Class Imagens_Doc
                     ' Image attachments are re-encoded from the displayed image in its original
                     ' format, not read from disk.
                     PictureBox1.BackgroundImage.Save(ms, PictureBox1.BackgroundImage.RawFormat)
-                    picture_byte = ms.GetBuffer()
+                    picture_byte = ms.ToArray()
                     ms.Close()
 
                     cm.Parameters.Add(New SqlParameter("@Imagem", SqlDbType.Image)).Value = picture_byte
@@ -351,7 +352,7 @@ Public Class Imagens_Doc
                     sFileName = sFileName & sFileExtension
                 End If
 
-                Using objStream = New FileStream(sFileName, FileMode.OpenOrCreate, FileAccess.Write)
+                Using objStream = New FileStream(sFileName, FileMode.Create, FileAccess.Write)
                     objStream.Write(data, 0, data.Length)
                     objStream.Flush()
                     objStream.Close()
@@ -425,21 +426,23 @@ Public Class Imagens_Doc
             Dim bm As Bitmap = New Bitmap(ms)
 
 
+            Dim oldImg As Image = PictureBox1.BackgroundImage
             PictureBox1.BackgroundImage = bm
+            If oldImg IsNot Nothing Then oldImg.Dispose()
             MyCommand.Dispose()
             myData.Dispose()
             MyCommand.Dispose()
 
 
-            ' The box size is reset before the slider. Setting Value to 0 then raises
-            ' ValueChanged, which subtracts 0% and sets OldValue back to 0, so the next zoom
-            ' starts from 600×545.
+            ' The slider is reset before the box size. Setting Value to 0 raises ValueChanged,
+            ' which shrinks the box and sets OldValue back to 0; the size set after it then
+            ' makes the next zoom start from 600×545.
+            Slider1.Value = 0
             PictureBox1.Width = 600
             PictureBox1.Height = 545
-            Slider1.Value = 0
 
         Catch ex As Exception
-            PictureBox1.Image = Nothing
+            PictureBox1.BackgroundImage = Nothing
             PictureBox1.Refresh()
             MessageBox.Show("Erro ao carregar a imagem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
@@ -459,10 +462,12 @@ Public Class Imagens_Doc
 
             OldValue = Slider1.Value
         ElseIf Slider1.Value < OldValue Then
-            ' Going down subtracts the new value's share, not the old one. From 792, going 2→1
-            ' subtracts 10% and the Double result 712.8 rounds to 713.
-            PictureBox1.Width -= (PictureBox1.Width * (Slider1.Value / 10))
-            PictureBox1.Height -= (PictureBox1.Height * (Slider1.Value / 10))
+            ' Going down divides out each step's growth, from the old value down. From 792, going
+            ' 2→1 divides by 1.2 and gives 660 again.
+            For k As Integer = OldValue To Slider1.Value + 1 Step -1
+                PictureBox1.Width = CInt(PictureBox1.Width / (1 + k / 10))
+                PictureBox1.Height = CInt(PictureBox1.Height / (1 + k / 10))
+            Next
             OldValue = Slider1.Value
 
         End If
@@ -496,7 +501,7 @@ Public Class Imagens_Doc
 
             strMessage = "Deseja apagar a imagem seleccionada?"
             ' Images are deleted by document and file name, so every row of this document with
-            ' that name goes. The delete always runs on the main connection string.
+            ' that name goes. The delete runs on the database the list was read from.
             strSql = "DELETE FROM IMAGENS_DOCUMENTO WHERE ID_DOCUMENTO = @Documento AND FICHEIRO = @Ficheiro"
             sqlParams.Add(New SqlParameter("@Documento", Documento))
             sqlParams.Add(New SqlParameter("@Ficheiro", DataGridView1.CurrentRow.Cells(0).Value.ToString))
@@ -535,6 +540,16 @@ Public Class Imagens_Doc
         ' Tenta estabelecer a ligação
         Try
             cn = New SqlConnection(strConnString)
+            cn.Open()
+            Dim cmdyear As New SqlCommand("SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento", cn)
+            cmdyear.Parameters.AddWithValue("@Documento", Documento)
+            Dim year As Integer = cmdyear.ExecuteScalar()
+            cn.Close()
+            If year < 2019 Then
+                strConnString = My.Settings.BrirobexConnectionString.Replace("NewIndustry", "NewIndustryImages2018")
+                cn = New SqlConnection(strConnString)
+                strSql = strSql.Replace("IMAGENS_DOCUMENTO", "IMAGENS_DOCUMENTO2018")
+            End If
 
             cm = New SqlCommand
             cm.CommandType = CommandType.Text
@@ -561,7 +576,7 @@ Public Class Imagens_Doc
                 ' After a delete the list is reloaded and the first image is shown again.
                 Fill_Nomes_Imagens()
                 If DataGridView1.RowCount = 0 Then
-                    PictureBox1.Image = My.Resources.FBranco
+                    PictureBox1.BackgroundImage = My.Resources.FBranco
                     Exit Sub
                 End If
                 Get_Imagens_Doc(DataGridView1.Rows(0).Cells(0).Value.ToString)
@@ -622,8 +637,7 @@ Public Class Imagens_Doc
                     If rowselectedstring = "" Then
                         ' Each name is quoted with its single quotes doubled, because the list is
                         ' pasted into SQL text. Names a.jpg and O'Neil.png give
-                        ' 'a.jpg','O''Neil.png'. With no rows selected the list is empty, the IN
-                        ' () fails, and the outer Catch shows the error.
+                        ' 'a.jpg','O''Neil.png'. With no rows selected nothing is printed.
                         rowselectedstring = rowselectedstring & "'" & DataGridView1.Rows(line).Cells(0).Value.ToString.Replace("'", "''") & "'"
                     Else
                         rowselectedstring = rowselectedstring & "," & "'" & DataGridView1.Rows(line).Cells(0).Value.ToString.Replace("'", "''") & "'"
@@ -631,6 +645,7 @@ Public Class Imagens_Doc
 
                 End If
             Next
+            If rowselectedstring = "" Then Exit Sub
 
 
             'Imprimir relatório
@@ -646,6 +661,7 @@ Public Class Imagens_Doc
                 Next
             Catch ex As Exception
                 MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                report.Dispose()
                 Exit Sub
 
             End Try

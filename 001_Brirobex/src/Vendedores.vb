@@ -92,7 +92,7 @@ Public Class Vendedores
             ' With no image in the picture box, Save throws, the catch swallows it, and no UPDATE
             ' is sent. RawFormat keeps the image's own encoding.
             FotoPictureBox.Image.Save(mstream, FotoPictureBox.Image.RawFormat)
-            arrImage = mstream.GetBuffer()
+            arrImage = mstream.ToArray()
             mstream.Close()
             sqlcmd.Parameters.Add(New SqlParameter("@Foto", SqlDbType.Image)).Value = arrImage
             con.Open()
