@@ -62,7 +62,7 @@ Public Class Imagens_Pagamentos
                 Exit Sub
         End Select
 
-        Me.PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(Me.TextBox1.Text)
+        Me.PictureBox1.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(Me.TextBox1.Text)))
     End Sub
 
     Private Sub Imagens_Pagamentos_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -151,7 +151,7 @@ Public Class Imagens_Pagamentos
                         Exit Sub
                 End Select
 
-                Me.PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(b.FileName)
+                Me.PictureBox1.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(b.FileName)))
 
             End If
         End Using
@@ -168,7 +168,7 @@ Public Class Imagens_Pagamentos
         Dim numBytes As Long = fInfo.Length
 
         'Open FileStream to read file
-        Dim fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
+        Using fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
 
         'Use BinaryReader to read file stream into byte array.
         Dim br As New BinaryReader(fStream)
@@ -179,6 +179,7 @@ Public Class Imagens_Pagamentos
         '
         'So supplying total number of bytes.
         data = br.ReadBytes(CType(numBytes, Integer))
+        End Using
 
         Return data
 
@@ -209,7 +210,7 @@ Public Class Imagens_Pagamentos
                 Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
 
                     Me.PictureBox1.BackgroundImage.Save(FileCopy, Me.PictureBox1.BackgroundImage.RawFormat)
-                    Dim Img() As Byte = FileCopy.GetBuffer()
+                    Dim Img() As Byte = FileCopy.ToArray()
                     FileCopy.Close()
 
                     CommInsert.Parameters.Add(New SqlClient.SqlParameter("@Imagem", SqlDbType.Image)).Value = Img
@@ -250,7 +251,7 @@ Public Class Imagens_Pagamentos
             Dim ConnectionString As String
             ConnectionString = My.Settings.BrirobexConnectionString
 
-            Dim connection As New SqlConnection(ConnectionString)
+            Using connection As New SqlConnection(ConnectionString)
             Dim strSQL As String
             connection.Open()
             strSQL = "Select Imagem from IMAGENS_PAGAMENTOS WHERE Id=" & iFileId
@@ -276,6 +277,7 @@ Public Class Imagens_Pagamentos
 
             End If
             connection.Close()
+            End Using
 
         Catch exc As Exception
             BrirobexComponents.MessageBox.Show("Erro ao abrir o ficheiro anexo!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -307,7 +309,9 @@ Public Class Imagens_Pagamentos
             ms = New IO.MemoryStream(bin)
 
             bm = New Bitmap(ms)
+            Dim oldImg As Image = Me.PictureBox1.BackgroundImage
             Me.PictureBox1.BackgroundImage = bm
+            If oldImg IsNot Nothing Then oldImg.Dispose()
 
             Comm.Dispose()
             ds.Dispose()
@@ -321,10 +325,11 @@ Public Class Imagens_Pagamentos
             SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess.Handle, -1, -1)
             ReleaseCapture()
 
+            OldValue = 0
             Me.Slider1.Value = 0
 
         Catch ex As Exception
-            Me.PictureBox1.Image = Nothing
+            Me.PictureBox1.BackgroundImage = Nothing
             Me.PictureBox1.Refresh()
             BrirobexComponents.MessageBox.Show("Erro ao carregar a imagem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
@@ -338,8 +343,8 @@ Public Class Imagens_Pagamentos
             Me.PictureBox1.Height = Me.PictureBox1.Height + Me.PictureBox1.Height * (Slider1.Value / 10)
             OldValue = Slider1.Value
         ElseIf Slider1.Value < OldValue Then
-            Me.PictureBox1.Width = Me.PictureBox1.Width - Me.PictureBox1.Width * (Slider1.Value / 10)
-            Me.PictureBox1.Height = Me.PictureBox1.Height - Me.PictureBox1.Height * (Slider1.Value / 10)
+            Me.PictureBox1.Width = Me.PictureBox1.Width / (1 + OldValue / 10)
+            Me.PictureBox1.Height = Me.PictureBox1.Height / (1 + OldValue / 10)
             OldValue = Slider1.Value
         End If
 
@@ -472,6 +477,8 @@ Public Class Imagens_Pagamentos
             End If
         Next
 
+        If filtro = "" Then Exit Sub
+
         Dim report As FastReport.Report = New FastReport.Report
 
         Try
@@ -483,6 +490,7 @@ Public Class Imagens_Pagamentos
 
         Catch
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            report.Dispose()
             Exit Sub
         End Try
 
