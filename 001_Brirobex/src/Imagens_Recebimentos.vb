@@ -45,7 +45,7 @@ Public Class Imagens_Recebimentos
         Extension = System.IO.Path.GetExtension(Fichier)
         Select Case Extension
             Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
-                PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(TextBox1.Text)
+                PictureBox1.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(TextBox1.Text)))
             Case Else
                 PictureBox1.BackgroundImage = My.Resources.myfiles
         End Select
@@ -124,7 +124,7 @@ Public Class Imagens_Recebimentos
                 Extension = System.IO.Path.GetExtension(Fichier)
                 Select Case Extension
                     Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
-                        PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(Dlg.FileName)
+                        PictureBox1.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(Dlg.FileName)))
                     Case Else
                         PictureBox1.BackgroundImage = My.Resources.myfiles
                 End Select
@@ -142,7 +142,7 @@ Public Class Imagens_Recebimentos
         Dim numBytes As Long = fInfo.Length
 
         'Open FileStream to read file
-        Dim fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
+        Using fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
 
         'Use BinaryReader to read file stream into byte array.
         Dim br As New BinaryReader(fStream)
@@ -152,6 +152,7 @@ Public Class Imagens_Recebimentos
         'In this case we want to read entire file. 
         'So supplying total number of bytes.
         data = br.ReadBytes(CInt(numBytes))
+        End Using
 
         Return data
 
@@ -175,7 +176,7 @@ Public Class Imagens_Recebimentos
             Select Case Extension
                 Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
                     Me.PictureBox1.BackgroundImage.Save(MS, Me.PictureBox1.BackgroundImage.RawFormat)
-                    Dim arrImage() As Byte = MS.GetBuffer()
+                    Dim arrImage() As Byte = MS.ToArray()
                     MS.Close()
                     cmd.Parameters.Add(New SqlClient.SqlParameter("@Imagem", SqlDbType.Image)).Value = arrImage
                 Case Else
@@ -203,7 +204,7 @@ Public Class Imagens_Recebimentos
         Try
             Dim sSql As String
             Dim sConString As String = My.Settings.BrirobexConnectionString
-            Dim conn As New SqlClient.SqlConnection(sConString)
+            Using conn As New SqlClient.SqlConnection(sConString)
             conn.Open()
             sSql = "Select Imagem from IMAGENS_RECEBIMENTOS WHERE Id=" & iFileId
 
@@ -214,7 +215,7 @@ Public Class Imagens_Recebimentos
 
                 Dim sLocalName As String = Path.GetFileName(sFileName)
 
-                Using fs As New FileStream(sLocalName, FileMode.OpenOrCreate, FileAccess.Write)
+                Using fs As New FileStream(sLocalName, FileMode.Create, FileAccess.Write)
                     fs.Write(myData, 0, myData.Length)
                     fs.Flush()
                     fs.Close()
@@ -224,6 +225,7 @@ Public Class Imagens_Recebimentos
                      sLocalName, "", "", 10)
             End If
             conn.Close()
+            End Using
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao abrir o ficheiro anexo!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -248,7 +250,9 @@ Public Class Imagens_Recebimentos
             Dim data As Byte() = DirectCast(MyDataSet.Tables(0).Rows(0).Item(0), Byte())
             Dim ms As New MemoryStream(data)
             Dim bmp As New Bitmap(ms)
+            Dim oldImg As Image = PictureBox1.BackgroundImage
             PictureBox1.BackgroundImage = bmp
+            If oldImg IsNot Nothing Then oldImg.Dispose()
 
             Dim cmd1 As SqlClient.SqlCommand
             cmd1 = New SqlClient.SqlCommand(strSql, MyConnection)
@@ -257,11 +261,11 @@ Public Class Imagens_Recebimentos
             MyDataSet.Dispose()
             cmd1.Dispose()
 
+            Slider1.Value = 0
             PictureBox1.Width = 600
             PictureBox1.Height = 545
-            Slider1.Value = 0
         Catch
-            PictureBox1.Image = Nothing
+            PictureBox1.BackgroundImage = Nothing
             PictureBox1.Refresh()
             BrirobexComponents.MessageBox.Show("Erro ao carregar a imagem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -274,8 +278,8 @@ Public Class Imagens_Recebimentos
             PictureBox1.Height = CInt(PictureBox1.Height + (PictureBox1.Height * (Slider1.Value / 10)))
             OldValue = Slider1.Value
         ElseIf Slider1.Value < OldValue Then
-            PictureBox1.Width = CInt(PictureBox1.Width - (PictureBox1.Width * (Slider1.Value / 10)))
-            PictureBox1.Height = CInt(PictureBox1.Height - (PictureBox1.Height * (Slider1.Value / 10)))
+            PictureBox1.Width = CInt(PictureBox1.Width / (1 + (OldValue / 10)))
+            PictureBox1.Height = CInt(PictureBox1.Height / (1 + (OldValue / 10)))
             OldValue = Slider1.Value
         End If
     End Sub
@@ -347,7 +351,7 @@ Public Class Imagens_Recebimentos
                 If Me.SuperTabControl1.SelectedTabIndex = 0 Then
                     Fill_Nomes_Imagens()
                     If Me.DataGridView1.RowCount = 0 Then
-                        PictureBox1.Image = My.Resources.FBranco
+                        PictureBox1.BackgroundImage = My.Resources.FBranco
                     Else
                         Get_Imagens_Doc(Me.DataGridView1.Rows(0).Cells(0).Value.ToString)
                     End If
@@ -379,6 +383,7 @@ Public Class Imagens_Recebimentos
                 End If
             End If
         Next
+        If StrSql = "" Then Exit Sub
         rpt = New FastReport.Report()
         Try
             rpt.Load(My.Settings.Reports.ToString() & "\ImagemDocumento.frx")
@@ -387,6 +392,7 @@ Public Class Imagens_Recebimentos
             Next
         Catch
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            rpt.Dispose()
             Exit Sub
         End Try
         CType(rpt.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = "SELECT * FROM IMAGENS_RECEBIMENTOS WHERE ID_DOCUMENTO = " & Documento & " AND FICHEIRO IN (" & StrSql & ")"
