@@ -32,7 +32,7 @@ Public Class Imagens_Taloes_Deposito
         Extension = Path.GetExtension(strExt)
         Select Case Extension
             Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
-                PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(TextBox1.Text)
+                PictureBox1.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(TextBox1.Text)))
             Case Else
                 PictureBox1.BackgroundImage = My.Resources.myfiles
         End Select
@@ -98,7 +98,7 @@ Public Class Imagens_Taloes_Deposito
                 Extension = Path.GetExtension(strExt)
                 Select Case Extension
                     Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
-                        PictureBox1.BackgroundImage = System.Drawing.Image.FromFile(ofd.FileName)
+                        PictureBox1.BackgroundImage = System.Drawing.Image.FromStream(New MemoryStream(IO.File.ReadAllBytes(ofd.FileName)))
                     Case Else
                         PictureBox1.BackgroundImage = My.Resources.myfiles
                 End Select
@@ -112,11 +112,12 @@ Public Class Imagens_Taloes_Deposito
 
         Dim fInfo As New FileInfo(sPath)
         Dim numBytes As Long = fInfo.Length
-        Dim fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
+        Using fStream As New FileStream(sPath, FileMode.Open, FileAccess.Read)
 
-        Dim br As New BinaryReader(fStream)
+            Dim br As New BinaryReader(fStream)
 
-        data = br.ReadBytes(CType(numBytes, Integer))
+            data = br.ReadBytes(CType(numBytes, Integer))
+        End Using
         Return data
 
     End Function
@@ -147,7 +148,7 @@ Public Class Imagens_Taloes_Deposito
             Select Case Extension
                 Case ".bmp", ".jpg", ".jpeg", ".gif", ".png", ".BMP", ".JPG", ".JPEG", ".GIF", ".PNG"
                     PictureBox1.BackgroundImage.Save(ms, PictureBox1.BackgroundImage.RawFormat)
-                    img = ms.GetBuffer()
+                    img = ms.ToArray()
                     ms.Close()
                     cmd.Parameters.Add(New SqlParameter("@Imagem", SqlDbType.Image)).Value = img
                 Case Else
@@ -178,7 +179,7 @@ Public Class Imagens_Taloes_Deposito
             Dim connectionString As String
             Dim sqlString As String
             connectionString = My.Settings.BrirobexConnectionString
-            Dim cnn As SqlConnection = New SqlConnection(connectionString)
+            Using cnn As SqlConnection = New SqlConnection(connectionString)
             cnn.Open()
 
             sqlString = "Select Imagem from IMAGENS_TALOES_DEPOSITO WHERE Id=" & iFileId
@@ -187,7 +188,7 @@ Public Class Imagens_Taloes_Deposito
             Dim filePath As String = "C:\Brirobex\" & sFileName
             Dim localFileName As String = Path.GetFileNameWithoutExtension(Path.GetFileName(sFileName)) & sFileExtension
             If Not img Is Nothing Then
-                Using fs As New FileStream(localFileName, FileMode.OpenOrCreate, FileAccess.Write)
+                Using fs As New FileStream(localFileName, FileMode.Create, FileAccess.Write)
                     fs.Write(img, 0, img.Length)
                     fs.Flush()
                     fs.Close()
@@ -199,6 +200,7 @@ Public Class Imagens_Taloes_Deposito
                 Dim res As Integer = ShellEx(hw, lpOp, localFileName, lpRet, sDir, 10)
             End If
             cnn.Close()
+            End Using
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao abrir o ficheiro anexo!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -219,15 +221,17 @@ Public Class Imagens_Taloes_Deposito
             Dim imageBytes As Byte() = CType(ds.Tables(0).Rows(0)(0), Byte())
             Dim ms As New MemoryStream(imageBytes)
             Dim bm As New Bitmap(ms)
+            Dim oldImg As Image = PictureBox1.BackgroundImage
             PictureBox1.BackgroundImage = bm
+            If oldImg IsNot Nothing Then oldImg.Dispose()
             command.Dispose()
             ds.Dispose()
             command.Dispose()
+            Slider1.Value = 0
             PictureBox1.Width = 600
             PictureBox1.Height = 545
-            Slider1.Value = 0
         Catch ex As Exception
-            PictureBox1.Image = Nothing
+            PictureBox1.BackgroundImage = Nothing
             PictureBox1.Refresh()
             BrirobexComponents.MessageBox.Show("Erro ao carregar a imagem!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
@@ -235,12 +239,12 @@ Public Class Imagens_Taloes_Deposito
 
     Private Sub Slider1_ValueChanged(sender As Object, e As EventArgs) Handles Slider1.ValueChanged
         If Slider1.Value > OldValue Then
-            PictureBox1.Width = PictureBox1.Width + PictureBox1.Width * (Slider1.Value / 10)
-            PictureBox1.Height = PictureBox1.Height + PictureBox1.Height * (Slider1.Value / 10)
+            PictureBox1.Width = PictureBox1.Width * (10 + Slider1.Value) / (10 + OldValue)
+            PictureBox1.Height = PictureBox1.Height * (10 + Slider1.Value) / (10 + OldValue)
             OldValue = Slider1.Value
         ElseIf Slider1.Value < OldValue Then
-            PictureBox1.Width = PictureBox1.Width - PictureBox1.Width * (Slider1.Value / 10)
-            PictureBox1.Height = PictureBox1.Height - PictureBox1.Height * (Slider1.Value / 10)
+            PictureBox1.Width = PictureBox1.Width * (10 + Slider1.Value) / (10 + OldValue)
+            PictureBox1.Height = PictureBox1.Height * (10 + Slider1.Value) / (10 + OldValue)
             OldValue = Slider1.Value
         End If
     End Sub
@@ -320,7 +324,7 @@ Public Class Imagens_Taloes_Deposito
             If SuperTabControl1.SelectedTabIndex = 0 Then
                 Fill_Nomes_Imagens()
                 If DataGridView1.RowCount = 0 Then
-                    PictureBox1.Image = My.Resources.FBranco
+                    PictureBox1.BackgroundImage = My.Resources.FBranco
                 Else
                     Get_Imagens_Doc(DataGridView1.Rows(0).Cells(0).Value.ToString)
                 End If
@@ -352,6 +356,7 @@ Public Class Imagens_Taloes_Deposito
                 End If
             End If
         Next
+        If Grid = "" Then Return
 
         Dim report As Report = New Report()
         Try
@@ -361,6 +366,7 @@ Public Class Imagens_Taloes_Deposito
             Next
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            report.Dispose()
             Return
         End Try
         DirectCast(report.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = "SELECT * FROM IMAGENS_TALOES_DEPOSITO WHERE ID_DOCUMENTO = " & Documento & " AND FICHEIRO IN (" & Grid & ")"
