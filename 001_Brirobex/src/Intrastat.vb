@@ -1223,7 +1223,7 @@ Public Class Intrastat
                 Dim Cmd As SqlDataAdapter
 
                 Dset = New DataSet
-                Cmd = New SqlDataAdapter("SELECT Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like '%' + @Pesquisa + '%'", _SQLCon)
+                Cmd = New SqlDataAdapter("SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like '%' + @Pesquisa + '%'", _SQLCon)
                 Cmd.SelectCommand.Parameters.AddWithValue("@Pesquisa", ToolStripTextBox1.Text)
                 Select_Por_Vendedor = "SELECT Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like '%" & ToolStripTextBox1.Text & "%'"
                 Cmd.Fill(Dset, "FUNCIONARIOS")
@@ -1258,7 +1258,7 @@ Public Class Intrastat
                 Dim Cmd As SqlDataAdapter
 
                 Dset = New DataSet
-                Cmd = New SqlDataAdapter("SELECT Codigo, Nome as Nome_Cliente FROM FUNCIONARIOS WHERE (Vendedor = 1) and  Codigo like '%' + @Pesquisa + '%'", _SQLCon)
+                Cmd = New SqlDataAdapter("SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM FUNCIONARIOS WHERE (Vendedor = 1) and  CodContabilistico like '%' + @Pesquisa + '%'", _SQLCon)
                 Cmd.SelectCommand.Parameters.AddWithValue("@Pesquisa", ToolStripTextBox1.Text)
                 Select_Por_Vendedor = "SELECT Codigo, Nome as Nome_Cliente FROM FUNCIONARIOS  WHERE (Vendedor = 1) and Codigo like '%" & ToolStripTextBox1.Text & "%'"
                 Cmd.Fill(Dset, "FUNCIONARIOS")
@@ -1277,13 +1277,13 @@ Public Class Intrastat
             End If
         End If
 
-        If NomeToolStripMenuItem.Text = "" Then
+        If ToolStripTextBox1.Text = "" Then
             If GbConsulta.Text = "Por Cliente" Then
                 Dim Dset As DataSet
                 Dim Cmd As SqlDataAdapter
 
                 Dset = New DataSet
-                Cmd = New SqlDataAdapter("SELECT Codigo_Manual as Codigo, Nome_Cliente as Nome FROM CLIENTES", _SQLCon)
+                Cmd = New SqlDataAdapter("SELECT Codigo_Manual as Codigo, Nome_Cliente FROM CLIENTES", _SQLCon)
                 Select_Por_Cliente = "SELECT Codigo_Manual as Codigo, Nome_Cliente as Nome FROM CLIENTES"
                 Cmd.Fill(Dset, "CLIENTES")
                 FiltroDataGridView.DataSource = Dset.Tables("CLIENTES")
@@ -1293,7 +1293,7 @@ Public Class Intrastat
                 Dim Cmd As SqlDataAdapter
 
                 Dset = New DataSet
-                Cmd = New SqlDataAdapter("SELECT Codigo, Nome as Nome_Cliente FROM FUNCIONARIOS WHERE (Vendedor = 1)", _SQLCon)
+                Cmd = New SqlDataAdapter("SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM FUNCIONARIOS WHERE (Vendedor = 1)", _SQLCon)
                 Select_Por_Vendedor = "SELECT Codigo, Nome as Nome_Cliente FROM FUNCIONARIOS WHERE (Vendedor = 1)"
                 Cmd.Fill(Dset, "FUNCIONARIOS")
                 FiltroDataGridView.DataSource = Dset.Tables("FUNCIONARIOS")
