@@ -40,7 +40,8 @@ Public Class Inventario
     End Function
 
     ''' <summary>
-    ''' This inserts one inventory row and always returns 0, whether or not the insert succeeded.
+    ''' This inserts one inventory row. It returns the inserted row count as a string, or an empty
+    ''' string on error.
     ''' </summary>
     Private Function Inserir_Inventario(Productcategory As String, ProductCode As String, ProductDescription As String, ProductNumberCode As String, ClosingStockQuantity As String, UnitOfMeasure As String, UnitPrice As String, Login As String, PrecoVenda As String)
 
@@ -81,7 +82,7 @@ Public Class Inventario
         Finally
             MyConnection.Close()
         End Try
-        Return 0
+        Return ObjRet
     End Function
 
     Private Sub ToolStripButton2_Click(sender As Object, e As EventArgs) Handles ToolStripButton2.Click
@@ -364,14 +365,16 @@ Public Class Inventario
             Exit Sub
         End If
         'Antes de Exportar vai gravar o inventário
+        Dim Falhou As Boolean = False
         Apaga_Inventario_Anterior(Principal.lblUser.Text)
         For i = 0 To DataGridViewX1.RowCount - 1
             ' The Inserir, Apaga and Actualiza functions catch their own errors, so this loop
             ' always runs to the last row.
-            Inserir_Inventario(DataGridViewX1.Rows(i).Cells(0).Value, DataGridViewX1.Rows(i).Cells(1).Value, DataGridViewX1.Rows(i).Cells(2).Value, DataGridViewX1.Rows(i).Cells(3).Value, DataGridViewX1.Rows(i).Cells(4).Value, DataGridViewX1.Rows(i).Cells(5).Value, DataGridViewX1.Rows(i).Cells(6).Value, Principal.lblUser.Text, DataGridViewX1.Rows(i).Cells(8).Value)
+            If CStr(Inserir_Inventario(DataGridViewX1.Rows(i).Cells(0).Value, DataGridViewX1.Rows(i).Cells(1).Value, DataGridViewX1.Rows(i).Cells(2).Value, DataGridViewX1.Rows(i).Cells(3).Value, DataGridViewX1.Rows(i).Cells(4).Value, DataGridViewX1.Rows(i).Cells(5).Value, DataGridViewX1.Rows(i).Cells(6).Value, Principal.lblUser.Text, DataGridViewX1.Rows(i).Cells(8).Value)) = "" Then Falhou = True
             'Actualiza o preço médio de cada das compras
             Actualiza_Preco_Compra_Medio(DataGridViewX1.Rows(i).Cells(1).Value.ToString(), DataGridViewX1.Rows(i).Cells(6).Value.ToString())
         Next
+        If Falhou Then BrirobexComponents.MessageBox.Show("Erro ao gravar o inventário.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Dim Exportou As Boolean = False
         'CODIGO PARA GERAR O CSV
 
@@ -380,10 +383,11 @@ Public Class Inventario
         SaveFileDialog1.Filter = "csv files (*.csv)|*.csv|All files (*.*)|*.*"
         If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ficheiro = SaveFileDialog1.FileName
+            Dim objWriter As IO.StreamWriter = Nothing
 
             Try
                 ' Creates a New file, writes the contents to the file, And then closes the file.
-                Dim objWriter As New IO.StreamWriter(ficheiro, False)
+                objWriter = New IO.StreamWriter(ficheiro, False)
 
                 objWriter.WriteLine("ProductCategory;ProductCode;ProductDescription;ProductNumberCode;ClosingStockQuantity;UnitOfMeasure;UnitPrice;TotalPrice;PrecoVenda")
 
@@ -438,6 +442,7 @@ Public Class Inventario
                 ' when every row was written.
                 Exportou = True
             Finally
+                If objWriter IsNot Nothing Then objWriter.Close()
                 If Exportou = False Then BrirobexComponents.MessageBox.Show("Ficheiro de inventário gerado com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try
         End If
@@ -503,12 +508,17 @@ Public Class Inventario
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         'Gravar Inventário
+        Dim Falhou As Boolean = False
         Apaga_Inventario_Anterior(Principal.lblUser.Text)
         For i = 0 To DataGridViewX1.RowCount - 1
-            Inserir_Inventario(DataGridViewX1.Rows(i).Cells(0).Value, DataGridViewX1.Rows(i).Cells(1).Value, DataGridViewX1.Rows(i).Cells(2).Value, DataGridViewX1.Rows(i).Cells(3).Value, DataGridViewX1.Rows(i).Cells(4).Value, DataGridViewX1.Rows(i).Cells(5).Value, DataGridViewX1.Rows(i).Cells(6).Value, Principal.lblUser.Text, DataGridViewX1.Rows(i).Cells(8).Value)
+            If CStr(Inserir_Inventario(DataGridViewX1.Rows(i).Cells(0).Value, DataGridViewX1.Rows(i).Cells(1).Value, DataGridViewX1.Rows(i).Cells(2).Value, DataGridViewX1.Rows(i).Cells(3).Value, DataGridViewX1.Rows(i).Cells(4).Value, DataGridViewX1.Rows(i).Cells(5).Value, DataGridViewX1.Rows(i).Cells(6).Value, Principal.lblUser.Text, DataGridViewX1.Rows(i).Cells(8).Value)) = "" Then Falhou = True
             'Actualiza o preço médio de cada das compras
             Actualiza_Preco_Compra_Medio(DataGridViewX1.Rows(i).Cells(1).Value.ToString(), DataGridViewX1.Rows(i).Cells(6).Value.ToString())
         Next
+        If Falhou Then
+            BrirobexComponents.MessageBox.Show("Erro ao gravar o inventário.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Exit Sub
+        End If
         BrirobexComponents.MessageBox.Show("Alterações ao inventário gravadas com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
