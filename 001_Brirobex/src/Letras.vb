@@ -43,12 +43,12 @@ Public Class Letras
             Exit Sub
         End If
 
-        If Trim(ValorTextBox.Text = "") Then
+        If Trim(ValorTextBox.Text) = "" Then
             BrirobexComponents.MessageBox.Show("Não introduziu o valor da letra!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
 
-        If Trim(ClienteTextBox.Text = "") Then
+        If Trim(ClienteTextBox.Text) = "" Then
             BrirobexComponents.MessageBox.Show("Não introduziu o cliente da letra!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -359,6 +359,8 @@ Public Class Letras
         If PickCliente.ShowDialog = Windows.Forms.DialogResult.OK Then
             ClienteTextBox.Text = PickCliente.CLIENTESDataGridView.CurrentRow.Cells(1).Value.ToString
         End If
+
+        PickCliente.Dispose()
 
     End Sub
 
