@@ -47,6 +47,11 @@ Public Class ListaClientesVendedor
             End If
         Next
 
+        If nConta = 0 Then
+            cRelatorio.Dispose()
+            Exit Sub
+        End If
+
         If nConta > 1 Then
             For lSeleciona = 0 To nLinha - 1 Step 1
                 If GRUPOS_CLIENTESDataGridView.Rows(lSeleciona).Selected Then
