@@ -74,6 +74,9 @@ Public Class ListaClientesZona
                     sqlCommand = "SELECT * FROM CLIENTES WHERE ZONA_CLIENTE IN (" & varZonas & ")" & " ORDER BY NOME_CLIENTE"
             End Select
         Else
+            If qtd = 0 Then
+                Exit Sub
+            End If
 
             For i = 0 To rows - 1
                 If ZONASDataGridView.Rows(i).Selected = True Then
