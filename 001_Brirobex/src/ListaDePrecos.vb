@@ -121,6 +121,10 @@ Public Class ListaDePrecos
         If InStr(e.Node.FullPath, "\") > 0 Then
 
             Dim procura As String = e.Node.Text
+            Dim pos As Integer = Me.TRANSFORM_CBBindingSource.Find("Descricao", procura)
+            If pos >= 0 Then
+                Me.TRANSFORM_CBBindingSource.Position = pos
+            End If
         End If
 
     End Sub
