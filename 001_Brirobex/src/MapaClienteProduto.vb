@@ -74,6 +74,11 @@ Public Class MapaClienteProduto
             End If
         Next
 
+        If linhas = 0 Then
+            BrirobexComponents.MessageBox.Show("Nenhum produto seleccionado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
         If linhas > 1 Then
             For row = 0 To Me.PRODUTOSDataGridView.RowCount - 1
                 If Me.PRODUTOSDataGridView.Rows(row).Selected = True Then
@@ -110,6 +115,7 @@ Public Class MapaClienteProduto
             ' Any failure while loading or reassigning connections ends up here, not only a
             ' missing file.
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            reportFile2.Dispose()
             Exit Sub
         End Try
 
@@ -119,6 +125,7 @@ Public Class MapaClienteProduto
             CType(reportFile2.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = Condicao
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Campos do relatório não encontrados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            reportFile2.Dispose()
             Exit Sub
         End Try
 
@@ -127,6 +134,7 @@ Public Class MapaClienteProduto
         FastReport.Utils.Config.PreviewSettings.Buttons = (PreviewButtons.Print Or PreviewButtons.Open Or PreviewButtons.Save Or PreviewButtons.Email Or PreviewButtons.Find Or PreviewButtons.Zoom Or PreviewButtons.Outline Or PreviewButtons.PageSetup Or PreviewButtons.Edit Or PreviewButtons.Watermark Or PreviewButtons.Navigator Or PreviewButtons.Close Or PreviewButtons.Design)
 
         reportFile2.Show()
+        reportFile2.Dispose()
     End Sub
 
     Private Sub txtClientSearch_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtClientSearch.TextChanged
