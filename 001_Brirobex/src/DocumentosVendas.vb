@@ -235,7 +235,7 @@ Partial Public Class Documentos
                                 ParametroSql(cmd, GridLinhas.Rows(intReg).Cells(104).Value.ToString) + "," & _
                                 ParametroSql(cmd, GridLinhas.Rows(intReg).Cells(105).Value.ToString) + "," & _
                                 ParametroSql(cmd, GridLinhas.Rows(intReg).Cells(106).Value.ToString) + ") " & _
-                                "SELECT IDENT_CURRENT ('DOCUMENTO_LN')"
+                                "SELECT SCOPE_IDENTITY()"
 
                 ' The command must be given both the connection and its transaction. ADO.NET
                 ' rejects a command on a connection with a pending local transaction unless its

@@ -68,12 +68,11 @@ Public Class Mapa_Trabalhos
                 Actualiza_Data_Compromisso(appView.Appointment.Tooltip, appView.Appointment.StartTime, appView.Appointment.EndTime)
             Else
                 Actualiza_Data_Documento(appView.Appointment.Tooltip, appView.Appointment.StartTime)
-                ' The full start time is compared with midnight today. A start at 10:00 today
-                ' counts as later than today and turns green. Yellow appears only for a start of
-                ' exactly 00:00 today.
-                If Date.Today < appView.Appointment.StartTime Then
+                ' The date part of the start time is compared with today: a later day turns
+                ' green, an earlier day red, and any time today yellow.
+                If Date.Today < appView.Appointment.StartTime.Date Then
                     appView.Appointment.CategoryColor = Appointment.CategoryGreen
-                ElseIf Date.Today > appView.Appointment.StartTime Then
+                ElseIf Date.Today > appView.Appointment.StartTime.Date Then
                     appView.Appointment.CategoryColor = Appointment.CategoryRed
                 Else
                     appView.Appointment.CategoryColor = Appointment.CategoryYellow
@@ -166,7 +165,7 @@ Public Class Mapa_Trabalhos
         'Carrega Documentos
         Try
             ' First block: open orders (tipo_doc '3', pronto = 0) become appointments. Any error
-            ' here is swallowed, and the compromissos below are still loaded.
+            ' here is reported, and the compromissos below are still loaded.
             cnsql = New SqlClient.SqlConnection(My.Settings.BrirobexConnectionString)
             cnsql.Open()
             Dim cmdsql As SqlClient.SqlCommand = New SqlClient.SqlCommand( _
@@ -186,7 +185,7 @@ Public Class Mapa_Trabalhos
                     ' today, green when later.
                     If rdrsql("data_entrega") < Date.Today Then
                         a.CategoryColor = Appointment.CategoryRed
-                    ElseIf rdrsql("data_entrega") = Date.Today Then
+                    ElseIf CDate(rdrsql("data_entrega")).Date = Date.Today Then
                         a.CategoryColor = Appointment.CategoryYellow
                     Else
                         a.CategoryColor = Appointment.CategoryGreen
@@ -201,6 +200,7 @@ Public Class Mapa_Trabalhos
 
             rdrsql.Close()
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show("Erro ao carregar documentos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             cnsql.Close()
         End Try
@@ -235,6 +235,7 @@ Public Class Mapa_Trabalhos
 
             rdrsql1.Close()
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show("Erro ao carregar compromissos!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         Finally
             cnsql.Close()
@@ -442,9 +443,9 @@ Public Class Mapa_Trabalhos
 
             Dim infoapp As String = String.Empty
             ' Subjects starting with "OF " are documents, because a document's subject is its
-            ' codigo; a compromisso's subject is the user name. Subject must have at least three
+            ' codigo; a compromisso's subject is the user name. Subject may be shorter than three
             ' characters here.
-            If app.Subject.Substring(0, 3) = "OF " Then
+            If app.Subject.StartsWith("OF ", StringComparison.Ordinal) Then
                 infoapp = String.Format("Documento : {0}" & vbLf & vbLf & "Cliente : {1}" & vbLf & vbLf & "Dica  : {2}" & vbLf & vbLf & "Data de entrega : {3}", app.Subject, app.Description, app.Tooltip, app.StartTime)
             Else
                 infoapp = String.Format("Utilizador : {0}" & vbLf & "Mensagem : {1}" & vbLf & "Dica : {2}" & vbLf & vbLf & "Data Inicio : {3}" & vbLf & "Data Final : {4}" & vbLf & vbLf & "CategoryColor: {5}" & vbLf & "TimeMarkedAs: {6}", app.Subject, app.Description, app.Tooltip, app.StartTime, app.EndTime, color, marker)
@@ -454,7 +455,7 @@ Public Class Mapa_Trabalhos
             Calendario.lblDoc.Text = app.Subject
             ' The view button appears only for documents. When it is hidden, OK moves to x 356,
             ' the spot the view button would take, so no gap is left.
-            If app.Subject.Substring(0, 3) = "OF " Then
+            If app.Subject.StartsWith("OF ", StringComparison.Ordinal) Then
                 Calendario.btnView.Visible = True
                 Calendario.OK_Button.Location = New Point(277, 239)
                 Calendario.btnView.Location = New Point(356, 239)
@@ -612,8 +613,8 @@ Public Class Mapa_Trabalhos
     ''' <summary>
     ''' Adds the appointment to the model first, then inserts the row, then rewrites Tooltip to "id
     ''' - user". That rewrite is what lets the move, colour and delete handlers treat the item as a
-    ''' compromisso. InputBox returns an empty string when cancelled, and the appointment is still
-    ''' created.
+    ''' compromisso. InputBox returns an empty string when cancelled, and then no appointment is
+    ''' created; Nothing is returned then, and also when the insert fails.
     ''' </summary>
     Private Function AddNewAppointment(ByVal startDate As Date, ByVal endDate As Date) As Appointment
 
@@ -622,6 +623,9 @@ Public Class Mapa_Trabalhos
         a.EndTime = endDate
         a.Subject = Principal.lblUser.Text & a.CategoryColor
         a.Description = InputBox("Escreva a mensagem :", Application.ProductName, "Compromisso")
+        If String.IsNullOrEmpty(a.Description) Then
+            Return Nothing
+        End If
         a.Tooltip = Principal.lblUser.Text
         CalendarView1.CalendarModel.Appointments.Add(a)
         Dim cod As String
@@ -630,11 +634,15 @@ Public Class Mapa_Trabalhos
         cod = Criar_Compromisso(Principal.lblUser.Text, a.Description, a.StartTime, a.EndTime, a.Tooltip, "Default")
         ' Until this line Tooltip holds only the user name, so the item would be handled as a
         ' document.
+        If String.IsNullOrEmpty(cod) Then
+            CalendarView1.CalendarModel.Appointments.Remove(a)
+            Return Nothing
+        End If
         a.Tooltip = cod & " - " & Principal.lblUser.Text
         Return a
     End Function
     ''' <summary>
-    ''' Returns the IDENT_CURRENT value read after the insert, as text, or an empty string if the
+    ''' Returns the SCOPE_IDENTITY value read after the insert, as text, or an empty string if the
     ''' insert failed.
     ''' </summary>
     Private Function Criar_Compromisso(ByVal Utilizador As String, ByVal Descricao As String, ByVal DataInicio As String, ByVal DataFim As String, ByVal Dica As String, ByVal Cor As String)
@@ -651,7 +659,7 @@ Public Class Mapa_Trabalhos
                 .CommandType = CommandType.Text
                 .CommandText = "INSERT INTO COMPROMISSOS (Utilizador,Descricao,DataInicio,DataFim,Dica,Cor)" & _
                                 " VALUES (@Utilizador,@Descricao, CONVERT (smalldatetime,@DataInicio,103), CONVERT (smalldatetime,@DataFim,103),@Dica,@Cor)" & _
-                                " SELECT IDENT_CURRENT('COMPROMISSOS')"
+                                " SELECT SCOPE_IDENTITY()"
                 .Parameters.AddWithValue("@Utilizador", Utilizador)
                 .Parameters.AddWithValue("@Descricao", Descricao)
                 .Parameters.AddWithValue("@DataInicio", DataInicio)
@@ -1340,7 +1348,9 @@ Public Class Mapa_Trabalhos
 
         Dim a As Appointment = AddNewAppointment(startDate, endDate)
         ' Scrolls so the new appointment is in view.
-        CalendarView1.EnsureVisible(a)
+        If a IsNot Nothing Then
+            CalendarView1.EnsureVisible(a)
+        End If
     End Sub
 
     ' If the view changes then programmatically select the correct item

@@ -626,7 +626,7 @@ Partial Public Class Tree_Export_Doc
                 sSQL &= ",'" & EscapeSqlText(GridLinhas.Rows(a).Cells(115).Value.ToString) & "'" & vbNewLine
                 sSQL &= ",'" & EscapeSqlText(GridLinhas.Rows(a).Cells(116).Value.ToString) & "'" & vbNewLine
                 sSQL &= ",'" & EscapeSqlText(GridLinhas.Rows(a).Cells(117).Value.ToString) & "'" & vbNewLine
-                sSQL &= ",'" & EscapeSqlText(GridLinhas.Rows(a).Cells(118).Value.ToString) & "') " & "SELECT IDENT_CURRENT('DOCUMENTO_LN')" & vbNewLine
+                sSQL &= ",'" & EscapeSqlText(GridLinhas.Rows(a).Cells(118).Value.ToString) & "') " & "SELECT SCOPE_IDENTITY()" & vbNewLine
 
                 'Execute do comando SQL
                 esScalar = _modelContext.ExecuteScalar(sSQL, esParameters, esSuccess)
