@@ -430,6 +430,7 @@ Partial Public Class MenuPrincipal
 
         'SE TABELA EXISTE
         'contar numero de encomendas existentes
+        numRows = 0
         Try
             Connection = New SqlClient.SqlConnection(connString)
             Dim Command As New SqlClient.SqlCommand
@@ -440,8 +441,7 @@ Partial Public Class MenuPrincipal
             Command.Connection = Connection
 
             Connection.Open()
-            ' If this query fails, numRows still holds the table count from the first query (1),
-            ' so the result and the toast treat it as one order.
+            ' If this query fails, numRows stays 0, so no order is reported and no toast is shown.
             numRows = Command.ExecuteScalar()
 
         Catch ex As Exception
