@@ -95,16 +95,10 @@ Partial Public Class MenuPrincipal
             ' overdue is skipped without stamping the date.
             If ds_Data_DiasLimite.Tables("CONTROLO_DEBITO_CLIENTES_NEW").Rows.Count > 0 Then
 
-                ' The date is stamped before the report is loaded. It is kept even when the load
-                ' fails and the method exits.
-                DataNow = Date.Today().Date.ToString
-                'Alterar a data para a data e hora Diario_data_envio_COBRANCA
-                Actualiza_Data_Cobra_Diario(DataNow.ToString)
-
                 '* Que report vai ser utilizado ficheiro fastrepor tem de estar na directoria general dos reports
                 Try
-                    ' Any failure in this block shows the message and leaves the whole Sub.
-                    ' Customers later in the list are then not processed in this run.
+                    ' Any failure in this block shows the message and moves on to the next
+                    ' customer in the list.
                     reportConvert.load(reportFile)
                     Dim i As Integer
                     'Muda da conexão para a da BD.
@@ -115,8 +109,13 @@ Partial Public Class MenuPrincipal
                     Next
                 Catch
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                    Exit Sub
+                    Continue For
                 End Try
+
+                ' The date is stamped only after the report has loaded.
+                DataNow = Date.Today().Date.ToString
+                'Alterar a data para a data e hora Diario_data_envio_COBRANCA
+                Actualiza_Data_Cobra_Diario(DataNow.ToString)
 
                 'coloca a query na datasource
                 CType(reportConvert.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = strQry
@@ -251,11 +250,11 @@ Partial Public Class MenuPrincipal
                     "{\*\generator Riched20 10.0.10586}\viewkind4\uc1" & Chr(10) & Chr(13) & "\pard\sa200\sl276\slmult1\b\fs22\lang22\par" & Chr(10) & Chr(13) & "" & Chr(10) & Chr(13) & _
                     "\pard\sl240\slmult1\fs24 Inovaglass\par" & Chr(10) & Chr(13) & "\fs22 ______________________________________________________________________\par" & Chr(10) & Chr(13) & "" & Chr(10) & Chr(13) & _
                     "\pard\sl276\slmult1\ul\par" & Chr(10) & Chr(13) & "\ulnone\lang2070 De:\b0  \tab\tab\tab cobrancas@empresa-alfa.example\par" & Chr(10) & Chr(13) & "\b Enviado:\b0  \tab\tab " & MyEmailDateNow & "\par" & Chr(10) & Chr(13) & _
-                    "\b Para:\b0  \tab\tab\tab " & strDestinations & "\par" & Chr(10) & Chr(13) & _
+                    "\b Para:\b0  \tab\tab\tab " & EscapeRtf(strDestinations) & "\par" & Chr(10) & Chr(13) & _
                     "\b Assunto:\b0  \tab\tab ULTIMO AVISO - Valores pendentes com a Empresa Alfa, Lda\par" & Chr(10) & Chr(13) & _
                     "\b Anexos:\b0  \tab\tab Email_Cobr_Diario.zip\par" & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & _
                     "" & Chr(10) & Chr(13) & "\pard\sl276\slmult1\qj Assunto : VALORES PENDENTES\par" & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & "Exmo (s). Senhor (es): " _
-                    & Get_Nome_Cliente(m.Item("CODIGO_MANUAL").ToString) & "\par" & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & _
+                    & EscapeRtf(Get_Nome_Cliente(m.Item("CODIGO_MANUAL").ToString)) & "\par" & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & _
                     "Vimos desta forma lembrar que os documentos em anexo se encontram vencidos.\par" & Chr(10) & Chr(13) _
                     & "Solicitamos a V. melhor aten\'e7\'e3o tendo em vista a sua imediata liquida\'e7\'e3o.\par" & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & "As condi\'e7\'f5es de pagamento s\'e3o as que constam na Factura.\par" _
                     & Chr(10) & Chr(13) & "\par" & Chr(10) & Chr(13) & "Caso j\'e1 tenham efectuado o pagamento destes valores, queiram por favor considerar este pedido de pagamento sem efeito e, enviem-nos o respectivo comprovativo por fax ou email.\par" & Chr(10) & Chr(13) _
@@ -279,5 +278,21 @@ Partial Public Class MenuPrincipal
         Next m
 
     End Sub
+
+    Private Function EscapeRtf(ByVal text As String) As String
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In text
+            Dim code As Integer = AscW(c)
+            If c = "\"c OrElse c = "{"c OrElse c = "}"c Then
+                sb.Append("\").Append(c)
+            ElseIf code > 127 Then
+                If code > 32767 Then code -= 65536
+                sb.Append("\u").Append(code.ToString(System.Globalization.CultureInfo.InvariantCulture)).Append("?")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString()
+    End Function
 
 End Class
