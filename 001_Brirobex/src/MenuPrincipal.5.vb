@@ -63,8 +63,6 @@ Partial Public Class MenuPrincipal
 
                 Hoje = Date.Today
                 Hoje = Hoje.Date
-                'Actualiza a data da última cobrança semanal 
-                Actualiza_Data_Cobra_Mensal(Hoje.ToString)
 
                 Try
                     vEmail.load(rptName)
@@ -77,6 +75,9 @@ Partial Public Class MenuPrincipal
                     MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     Exit Sub
                 End Try
+
+                'Actualiza a data da última cobrança semanal 
+                Actualiza_Data_Cobra_Mensal(Hoje.ToString)
 
                 CType(vEmail.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = strSelect_Rec
 
@@ -126,6 +127,9 @@ Partial Public Class MenuPrincipal
 
                 strEmail_Separa = ""
 
+                Dim Assunto_Lembrete As String = Email.Subject
+                Dim Corpo_Lembrete As String = Email.MessageBody
+
                 For Each strEmail_Separa In txtSeparator_txt
 
                     Text_Destino = strEmail_Separa
@@ -137,8 +141,13 @@ Partial Public Class MenuPrincipal
                         Email.Subject = "Erro ao enviar email semanal a cliente"
                         Email.Address = "cobrancas@primeiraempresa.example"
                         Email.MessageBody = "Erro ao enviar email semanal a cliente" & Chr(10) & Chr(13) & "       Cliente :  " & dtCliente.Item("CODIGO_MANUAL").ToString & " - " & Get_Nome_Cliente(dtCliente.Item("CODIGO_MANUAL").ToString) & Chr(10) & Chr(13) & "Por favor verificar o email na ficha do cliente." & Chr(10) & Chr(13) & " " & Chr(10) & Chr(13) & "******************************" & Chr(10) & "Email enviado automaticamente pelo software Brirobex Industry"
-                        Email.SendEmail(vEmail)
+                        Try
+                            Email.SendEmail(vEmail)
+                        Catch
+                        End Try
                     End Try
+                    Email.Subject = Assunto_Lembrete
+                    Email.MessageBody = Corpo_Lembrete
 
 
                 Next
