@@ -388,18 +388,19 @@ Partial Public Class Documentos
 
         _exporterEmail.Export = exportimg
 
-        For Each linha In Get_Notify_EMAILNOTIFICAR_SEPA().ToString.Replace(" ", "").Replace(",", ";").Split(";")
+        For Each linha In Get_Notify_EMAILNOTIFICAR_SEPA().ToString.Replace(" ", "").Replace(",", ";").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             _exporterEmail.Address = linha
             _exporterEmail.SendEmail(lista)
         Next
 
-        For Each linha1 In Get_Cliente_EMAILNOTIFICAR(CodDocumento).ToString.Replace(" ", "").Replace(",", ";").Split(";")
+        For Each linha1 In Convert.ToString(Get_Cliente_EMAILNOTIFICAR(CodDocumento)).Replace(" ", "").Replace(",", ";").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             _exporterEmail.Address = linha1
             _exporterEmail.SendEmail(lista)
         Next
 
         exportimg.Dispose()
         lista.Dispose()
+        File.Delete(CodDocumento.Replace(" ", "_").Replace("/", "_") + ".jpg")
 
     End Sub
 

@@ -145,8 +145,8 @@ Partial Public Class MenuPrincipal
 
         Dim emails() As String
         ' Spaces are removed, and commas or semicolons split the list, so "one, two;three" gives
-        ' three recipients. An empty setting or a trailing separator yields an empty entry.
-        emails = Get_Notify_EMAILNOTIFICAR.ToString.Replace(" ", "").Replace(",", ";").Split(";")
+        ' three recipients. Empty entries, such as one after a trailing separator, are skipped.
+        emails = Get_Notify_EMAILNOTIFICAR.ToString.Replace(" ", "").Replace(",", ";").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
         Dim s_email As String
         For Each s_email In emails
 
@@ -234,7 +234,7 @@ Partial Public Class MenuPrincipal
         Email.Export = pdf
 
         Dim emails() As String
-        emails = Get_Notify_EMAILNOTIFICAR.ToString.Replace(" ", "").Replace(",", ";").Split(";")
+        emails = Get_Notify_EMAILNOTIFICAR.ToString.Replace(" ", "").Replace(",", ";").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
         Dim s_email As String
         For Each s_email In emails
 

@@ -47,6 +47,7 @@ Partial Public Class MenuPrincipal
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Select
+            Report.Dispose()
             Exit Sub
         End Try
         '***Change the SelectCommand for the DataSource 
@@ -120,20 +121,22 @@ Partial Public Class MenuPrincipal
         email.Export = Export
 
         'Send the report 
-        For Each emailnotificar As String In Get_Notify_EMAILNOTIFICARSEPA().ToString.Replace(" ", "").Replace(",", ";").Split(";"c)
+        For Each emailnotificar As String In Get_Notify_EMAILNOTIFICARSEPA().ToString.Replace(" ", "").Replace(",", ";").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             ' Spaces are removed and commas become semicolons, so "A, B;C" gives three separate
-            ' sends. A trailing separator yields an empty entry, and SendEmail is still called for
-            ' it.
+            ' sends. Empty entries, such as one after a trailing separator, are skipped.
             email.Address = emailnotificar
             email.SendEmail(Report)
         Next
 
         ' Customer addresses are sent after all notice addresses, following the same splitting
         ' rules. Each address gets its own message.
-        For Each emailclientrnotificar As String In Get_Cliente_EMAILNOTIFICAR(CodDocumento).ToString.Replace(" ", "").Replace(",", ";").Split(";"c)
+        For Each emailclientrnotificar As String In Convert.ToString(Get_Cliente_EMAILNOTIFICAR(CodDocumento)).Replace(" ", "").Replace(",", ";").Split(New Char() {";"c}, StringSplitOptions.RemoveEmptyEntries)
             email.Address = emailclientrnotificar
             email.SendEmail(Report)
         Next
+
+        Report.Dispose()
+        File.Delete(CodDocumento.Replace(" ", "_").Replace("/", "_") & ".jpg")
 
 
     End Sub
