@@ -387,9 +387,9 @@ Partial Public Class MenuPrincipal
             Dim sqlCmdSelect As New SqlCommand
             With sqlCmdSelect
                 .CommandType = CommandType.Text
-                ' Counts visible products whose stock is negative, zero, or exactly equal to
+                ' Counts visible products whose stock is negative, zero, or at or below
                 ' EXISTEN_MIN. The first two conditions are the same as EXISTENCIAS <= 0.
-                .CommandText = "SELECT COUNT(*) FROM PRODUTOS WHERE (EXISTENCIAS < 0 AND VISIVEL = 1) OR (EXISTENCIAS = 0 AND VISIVEL = 1) OR (EXISTENCIAS = EXISTEN_MIN AND VISIVEL = 1)"
+                .CommandText = "SELECT COUNT(*) FROM PRODUTOS WHERE (EXISTENCIAS < 0 AND VISIVEL = 1) OR (EXISTENCIAS = 0 AND VISIVEL = 1) OR (EXISTENCIAS <= EXISTEN_MIN AND VISIVEL = 1)"
                 .Connection = sqlCon
             End With
             sqlCon.Open()
