@@ -52,6 +52,7 @@ Partial Public Class MenuPrincipal
 
         ' Opens database connection
         objCommand.Connection.Open()
+        Try
 
         Dim objAdapter As New SqlDataAdapter()
         objAdapter.SelectCommand = objCommand
@@ -90,8 +91,10 @@ Partial Public Class MenuPrincipal
 
 
 
+        Finally
         ' Close the connection.
         objCommand.Connection.Close()
+        End Try
 
     End Sub
     ''' <summary>
