@@ -157,8 +157,8 @@ Namespace Model
             TableFieldTextSizes.Add("Distrito_3", 50)
             TableFieldTextSizes.Add("Pais_3", 30)
             TableFieldTextSizes.Add("VEND", 50)
-            TableFieldTextSizes.Add("IdSepa ", 100)
-            TableFieldTextSizes.Add("Mandato_SEPA ", 50)
+            TableFieldTextSizes.Add("IdSepa", 100)
+            TableFieldTextSizes.Add("Mandato_SEPA", 50)
             TableFieldTextSizes.Add("RIsencaoCode", 4)
 
             TableFieldDecimalSizes.Add("Limite_Credito", 19.2D)
