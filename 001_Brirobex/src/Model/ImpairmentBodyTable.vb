@@ -329,15 +329,15 @@ Namespace Model
             TableFieldTextSizes.Add("TypeID", 1)
             ' Uses the same 18.3 decimal size as the interval Value and the surcharge Valor.
             TableFieldDecimalSizes.Add("IntervalValue", 18.3)
-            TableFieldDecimalSizes.Add("Total", 18.3)
-            TableFieldDecimalSizes.Add("Amount", 18.3)
-            TableFieldDecimalSizes.Add("TaxAmount", 18.3)
-            TableFieldDecimalSizes.Add("RevTotal", 18.3)
-            TableFieldDecimalSizes.Add("RevAmount", 18.3)
-            TableFieldDecimalSizes.Add("RevTaxAmount", 18.3)
-            TableFieldDecimalSizes.Add("DocDebtTotal", 18.3)
-            TableFieldDecimalSizes.Add("DocDebtAmount", 18.3)
-            TableFieldDecimalSizes.Add("DocDebtTaxAmount", 18.3)
+            TableFieldDecimalSizes.Add("ITotal", 18.3)
+            TableFieldDecimalSizes.Add("IAmount", 18.3)
+            TableFieldDecimalSizes.Add("ITaxAmount", 18.3)
+            TableFieldDecimalSizes.Add("RTotal", 18.3)
+            TableFieldDecimalSizes.Add("RAmount", 18.3)
+            TableFieldDecimalSizes.Add("RTaxAmount", 18.3)
+            TableFieldDecimalSizes.Add("IDocDebtTotal", 18.3)
+            TableFieldDecimalSizes.Add("IDocDebtAmount", 18.3)
+            TableFieldDecimalSizes.Add("IDocDebtTaxAmount", 18.3)
         End Sub
 
         Public Overrides Function Clone() As Object
