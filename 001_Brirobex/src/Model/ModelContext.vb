@@ -294,6 +294,16 @@ Namespace Model
                         Call aux.Load(dataReader)
                         dataReader.Close()
                         cmdRetVal = aux
+                    Case "M"c
+                        dataReader = command.ExecuteReader()
+                        Dim tables As New List(Of DataTable)()
+                        ' Load moves to the next result set and closes the reader after the last.
+                        Do While Not dataReader.IsClosed
+                            Dim aux As New DataTable()
+                            Call aux.Load(dataReader)
+                            tables.Add(aux)
+                        Loop
+                        cmdRetVal = tables.ToArray()
                     Case "W"c : cmdRetVal = command.ExecuteNonQuery()
                 End Select
                 ' A database NULL gives the same default as a failure.
@@ -304,6 +314,7 @@ Namespace Model
                 isSuccess = False
                 Return returnValue
             Finally
+                If Not IsNothing(dataReader) Then dataReader.Close()
                 dataReader = Nothing
                 If Not IsNothing(command) Then
                     command.Dispose()
