@@ -954,8 +954,7 @@ Namespace Model
 
             End If
 
-            If Me.DocCode.Trim.Length = 0 Or
-                Me.DocID < 1 Then
+            If Me.DocLineID < 1 Then
 
                 Return documentoLn
 
@@ -1054,8 +1053,7 @@ Namespace Model
 
             End If
 
-            If Me.IDocCode.Trim.Length = 0 Or
-                Me.IDocID < 1 Then
+            If Me.IDocLineID < 1 Then
 
                 Return documentoLn
 
