@@ -109,7 +109,7 @@ Public Class StockDamagedTable
         Dim auxClient As New ClientesTable(Me.ModelContext)
         auxClient.Init()
 
-        If IsNothing(EntityId) Or IsNothing(EntityId2) Or
+        If IsNothing(EntityId) Or
                 IsNothing(EntityLastDatabaseLoad) Or
                 EntityIsDeleted Or
                 IsNothing(ClientID) Or
@@ -147,7 +147,7 @@ Public Class StockDamagedTable
         Dim auxSupplier As New FornecedoresTable(Me.ModelContext)
         auxSupplier.Init()
 
-        If IsNothing(EntityId) Or IsNothing(EntityId2) Or
+        If IsNothing(EntityId) Or
                 IsNothing(EntityLastDatabaseLoad) Or
                 EntityIsDeleted Or
                 IsNothing(SupplierID) Or
@@ -183,7 +183,7 @@ Public Class StockDamagedTable
         Dim auxProduct As New ProdutosTable(Me.ModelContext)
         auxProduct.Init()
 
-        If IsNothing(EntityId) Or IsNothing(EntityId2) Or
+        If IsNothing(EntityId) Or
                 IsNothing(EntityLastDatabaseLoad) Or
                 EntityIsDeleted Or
                 IsNothing(ProductID) Or
