@@ -302,6 +302,23 @@ Partial Public Class StockHeaderTable
                 If IsNothing(productSupplier2) AndAlso Not IsNothing(creditNoteStockBody.SupplierID) Then
                     exception = New Exception("Erro: Associação produtos/fornecedores não encontrada!")
                     Return Nothing
+                ElseIf IsNothing(productSupplier2) Then
+                    productSupplier2 = New ProdutosFornecedoresTable(Me.ModelContext)
+                    productSupplier2.Init()
+                    productSupplier2.CodPrdAuto = product.EntityId
+                    productSupplier2.CodFornAuto = Nothing
+                    productSupplier2.CodProduto = product.EntityId2
+                    productSupplier2.CodFornecedor = Nothing
+                    productSupplier2.NomeFornecedor = Nothing
+                    productSupplier2.Ref_Forn = product.EntityId2
+                    productSupplier2.Stock = New Decimal(0)
+                    productSupplier2.PrecoValor = New Decimal(0)
+                    productSupplier2.PrecoData = Nothing
+                    productSupplier2.PrecoDoc = Nothing
+                    If productSupplier2.Save() = False Then
+                        exception = New Exception("Erro ao criar associação de produtos/fornecedores!")
+                        Return Nothing
+                    End If
                 End If
 
                 productSupplier2.Stock += creditNoteStockBody.Quantity
@@ -596,11 +613,9 @@ Partial Public Class StockHeaderTable
                                              "O preço do produto NÃO será atualizado na associação produto / fornecedor."
                                 End If
 
-                                ' This block runs after the zero-price text and overwrites it
-                                ' whenever the prices differ. A zero line price against a stored
-                                ' price of 4 ends up as a reduction alert. The zero-price text
-                                ' only survives when the stored price is also zero.
-                                If produtoFornecedor2.PrecoValor <> documentoLn.Preco_Unit Then
+                                ' This block only runs for a non-zero line price whose value
+                                ' differs from the stored price, so the zero-price text is kept.
+                                If documentoLn.Preco_Unit <> Decimal.Zero AndAlso produtoFornecedor2.PrecoValor <> documentoLn.Preco_Unit Then
                                     If documentoLn.Preco_Unit > produtoFornecedor2.PrecoValor Then
                                         .Assunto = "Aumento Preço Compra para <" + stockBody.ProductCode + ">!"
                                         .SmsMgs = "O preço de compra para o produto <" + stockBody.ProductCode + "> sofreu aumento, na fatura <" + stockBody.DocCode + "> (fornecedor: <" + stockBody.SupplierCode + "> - <" + documentoCb.Nome_Cliente + ">), passando do valor <" + CStr(produtoFornecedor2.PrecoValor) + "> para <" + CStr(documentoLn.Preco_Unit) + ">!" + vbCrLf +
@@ -1533,7 +1548,7 @@ Partial Public Class StockHeaderTable
                 End If
                 ' totalPC is an Integer fed with Decimal quantities, so each addition rounds half
                 ' to even. For 1.5 twice, it goes 0+1.5 to 2, then 2+1.5=3.5 to 4. This total is
-                ' not among the fields saved for documentoCb.
+                ' saved as Total_PC of documentoCb.
                 totalPC += documentoLn.Quantidade
                 i_Descontos += documentoLn.Descontos
                 i_Valor_Base += documentoLn.Preco_Total
@@ -1541,6 +1556,7 @@ Partial Public Class StockHeaderTable
                 i_ValorIva += documentoLn.Valor_Iva
             Next
 
+            documentoCb.Total_PC = totalPC
             documentoCb.Descontos = i_Descontos
             documentoCb.Valor_Base = i_Valor_Base
             documentoCb.ValorTotal = i_ValorTotal
@@ -1550,7 +1566,7 @@ Partial Public Class StockHeaderTable
             documentoCb.Total_Sem_Retencao = i_ValorTotal + i_ValorIva
             documentoCb.GrandTotal = i_ValorTotal + i_ValorIva
             documentoCb.VPendente = documentoCb.Total_Sem_Retencao
-            If documentoCb.Save("Descontos", "Valor_Base", "ValorTotal", "ValorIva", "Total_Sem_Retencao", "GrandTotal", "VPendente") = False Then
+            If documentoCb.Save("Total_PC", "Descontos", "Valor_Base", "ValorTotal", "ValorIva", "Total_Sem_Retencao", "GrandTotal", "VPendente") = False Then
                 exception = New Exception("Erro ao atualizar valores de documento!")
                 Return Nothing
             End If
