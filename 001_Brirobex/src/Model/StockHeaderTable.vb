@@ -719,7 +719,7 @@ Partial Public Class StockHeaderTable
         Dim auxDocTypeID As Integer = Me.DocTypeID
 
         ' Procura o tipo de documento associado
-        Dim auxTiposDocumentos = New TiposDocumentosTable(Me.ModelContext, Nothing, auxDocTypeID)
+        Dim auxTiposDocumentos = New TiposDocumentosTable(Me.ModelContext, auxDocTypeID)
         Dim auxAbreviatura As String = String.Empty
         Dim auxContador As String = String.Empty
 
