@@ -82,7 +82,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Server=server2.example;Database=NewIndustry;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Server=server2.example;Database=NewIndustry;User Id=sa;Password=")>  _
         Public Property Brirobex_Express() As String
             Get
                 Return CType(Me("Brirobex_Express"),String)
@@ -250,7 +250,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server2.example;Initial Catalog=NewIndustry;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server2.example;Initial Catalog=NewIndustry;User Id=sa;Password=")>  _
         Public Property Brirobex_vpn() As String
             Get
                 Return CType(Me("Brirobex_vpn"),String)
@@ -286,7 +286,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
         Public Property vpn_pass() As String
             Get
                 Return CType(Me("vpn_pass"),String)
@@ -310,7 +310,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Server=server1.example\INSTANCE1;Database=NewIndustry;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Server=server1.example\INSTANCE1;Database=NewIndustry;User Id=sa;Password=")>  _
         Public Property Brirobex_Server() As String
             Get
                 Return CType(Me("Brirobex_Server"),String)
@@ -382,7 +382,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server3.example\INSTANCE2;Initial Catalog=Parabola;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server3.example\INSTANCE2;Initial Catalog=Parabola;User Id=sa;Password=")>  _
         Public Property Parabola_Server() As String
             Get
                 Return CType(Me("Parabola_Server"),String)
@@ -394,7 +394,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server3.example\INSTANCE2;Initial Catalog=Parabola;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server3.example\INSTANCE2;Initial Catalog=Parabola;User Id=sa;Password=")>  _
         Public Property Parabola_Local() As String
             Get
                 Return CType(Me("Parabola_Local"),String)
@@ -406,7 +406,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server1.example;Initial Catalog=Parabola;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Data Source=server1.example;Initial Catalog=Parabola;User Id=sa;Password=")>  _
         Public Property Parabola_VPN() As String
             Get
                 Return CType(Me("Parabola_VPN"),String)
@@ -454,7 +454,7 @@ Namespace My
 
         <Global.System.Configuration.UserScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
         Public Property Parabola_VPN_Pass() As String
             Get
                 Return CType(Me("Parabola_VPN_Pass"),String)
@@ -501,7 +501,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.ConnectionString),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("Server=workstation.example;Database=NewIndustry;User Id=sa;Password=<password>")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("Server=workstation.example;Database=NewIndustry;User Id=sa;Password=")>  _
         Public ReadOnly Property BrirobexConnectionString() As String
             Get
                 Return CType(Me("BrirobexConnectionString"),String)
