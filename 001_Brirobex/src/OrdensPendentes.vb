@@ -104,11 +104,11 @@ Public Class OrdensPendentes
             DataGridViewX2.Columns(4).Width = 80
             DataGridViewX2.Columns(5).Width = 80
             DataGridViewX2.Columns(6).Width = 80
-            ' Errors are swallowed; the panel is already visible and keeps whatever it showed
-            ' before.
+            ' On error the panel is hidden so it does not show lines from another order.
             DataGridViewX2.Columns(7).Width = 80
         Catch ex As Exception
-
+            Panel1.Visible = False
+            MsgBox("Ocorreu um erro ao carregar as linhas.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
         End Try
 
     End Sub
@@ -218,7 +218,8 @@ Public Class OrdensPendentes
             DataGridViewX2.Columns(6).Width = 80
             DataGridViewX2.Columns(7).Width = 80
         Catch ex As Exception
-
+            Panel1.Visible = False
+            MsgBox("Ocorreu um erro ao carregar as linhas.", MsgBoxStyle.Exclamation, Application.ProductName.ToString)
         End Try
     End Sub
 
@@ -322,6 +323,11 @@ Public Class OrdensPendentes
             End If
 
         Next
+
+        If Codigos = "" Then
+            BrirobexComponents.MessageBox.Show("Nenhuma linha seleccionada!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
 
         Dim Sel_1 As String = "SELECT Codigo_Auto, Codigo, Nome_Cliente, DataEmissao,Observacoes FROM DOCUMENTO_CB WHERE (Codigo IN (" & Codigos & ")) and (Tipo_Doc = 3) AND (Export_GT = 0) AND (Export_FT = 0) AND (Export_GRM = 0)"
         Dim Sel_2 As String = "SELECT * FROM DOCUMENTO_LN WHERE codigo in (SELECT Codigo_Auto FROM DOCUMENTO_CB WHERE (Codigo IN (" & Codigos & ")) and (Tipo_Doc = 3) AND (Export_GT = 0) AND (Export_FT = 0) AND (Export_GRM = 0)) and (Export_FT=0 and Export_GRM=0 and export_gt=0) order by codigo"
