@@ -79,9 +79,9 @@ Public Class Paga_Comissoes
         FuncionarioDataSet = New DataSet
         FuncionarioAdapter.Fill(FuncionarioDataSet, "FUNCIONARIOS")
 
-        cboVendedores.DataSource = FuncionarioDataSet.Tables("FUNCIONARIOS")
         cboVendedores.DisplayMember = "Nome"
         cboVendedores.ValueMember = "Codigo"
+        cboVendedores.DataSource = FuncionarioDataSet.Tables("FUNCIONARIOS")
     End Sub
 
     ''' <summary>
@@ -127,8 +127,8 @@ Public Class Paga_Comissoes
                 ' The rate tier depends on the month's net sales, not on the settled invoices
                 ' shown. That net figure also counts type 13 documents, unsettled invoices and
                 ' documents already paid out.
-                TotalVendas = Val(GetTotalVendasMes(CodVendedor, j.ToString, GridAnos.Rows(i).Cells(0).Value.ToString)).ToString.Replace(",", ".")
-                Dim Percentagem As Double = Verificar_Percentagem(CodVendedor, TotalVendas.ToString)
+                TotalVendas = CDbl(GetTotalVendasMes(CodVendedor, j.ToString, GridAnos.Rows(i).Cells(0).Value.ToString))
+                Dim Percentagem As Double = Verificar_Percentagem(CodVendedor, TotalVendas.ToString(Globalization.CultureInfo.InvariantCulture))
 
                 ' Invoices get a row only when a tier matched, meaning the percentage is above 0.
                 ' A month with no matching tier adds no invoice rows.
@@ -494,9 +494,9 @@ Public Class Paga_Comissoes
     Private Sub btnAdicionar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAdicionar.Click
         Me.PAGAMENTOS_COMISSOES_CBBindingSource.AddNew()
 
+        Carregar_Anos_Recibos()
         Carregar_Vendedores()
         cboVendedores.SelectedIndex = 0
-        Carregar_Anos_Recibos()
 
         Panel1.Visible = True
         Panel2.Visible = False
