@@ -18,9 +18,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             ' The stamp reads user : d/M/yyyy - H:mm; only the minutes are zero-padded.
             _pagamentoAutoCliCb.Modificado = Principal.lblUser.Text & " : " & Date.Now.Date.Day.ToString & "/" & Date.Now.Date.Month.ToString & "/" & Date.Now.Date.Year.ToString & " - " & Date.Now.Hour.ToString & ":" & Date.Now.Minute.ToString.PadLeft(2, "0")
             If _pagamentoAutoCliCb.Save(New String() {"Cod_Letra", "Modificado"}) = False Then
-                TstPagamentos.Enabled = False
                 Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - " & "Erro ao atualizar pagamento!")
                 MessageBox.Show("Erro ao atualizar pagamento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Exit Sub
             End If
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ATUALIZADO" & " - " & "Pagamento " & _pagamentoAutoCliCb.Codigo & " Gravado!")
             ChangeFormMode(FormModeEnum.Master)
