@@ -66,6 +66,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             Catch ex As Exception
                 Escreve_Log(Principal.lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString + " @ " + Me.Text + " - ERRO - Ficheiro de relatório não encontrado!")
                 BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                report.Dispose()
                 Exit Sub
             End Try
 
@@ -197,6 +198,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             Catch ex As Exception
                 Escreve_Log(Principal.lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString + " @ " + Me.Text + " - ERRO - Campos do relatório não encontrados!")
                 BrirobexComponents.MessageBox.Show("Campos do relatório não encontrados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                report.Dispose()
                 Exit Sub
             End Try
 
@@ -247,6 +249,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                 report.PrintSettings.Copies = CInt(_tipoDocumento.NCopias.Value)
                 report.Print()
             End If
+            report.Dispose()
         End If
     End Sub
     ''' <summary>
@@ -269,7 +272,11 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             End If
         Next
 
-        strId += strId.Remove(strId.Length - 1, 1)
+        If strId.Length = 0 Then
+            Exit Sub
+        End If
+
+        strId = strId.Remove(strId.Length - 1, 1)
 
         'Initializes the file you will obtain the report master data
         Dim file As String = My.Settings.Reports.ToString + "\Pagamentos_Cli.frx"
@@ -285,6 +292,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
         Catch ex As Exception
             Escreve_Log(Principal.lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString + " @ " + Me.Text + " - ERRO - Ficheiro de relatório não encontrado!")
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            report.Dispose()
             Exit Sub
         End Try
 
@@ -294,11 +302,13 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
         Catch ex As Exception
             Escreve_Log(Principal.lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString + " @ " + Me.Text + " - ERRO - Campos de relátório não encontrados!")
             BrirobexComponents.MessageBox.Show("Campos de relátório não encontrados!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            report.Dispose()
             Exit Sub
         End Try
 
         Config.PreviewSettings.Buttons = PreviewButtons.All
         report.Show()
+        report.Dispose()
 
     End Sub
     ''' <summary>
