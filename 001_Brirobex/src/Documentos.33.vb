@@ -480,6 +480,10 @@ Partial Public Class Documentos
 
         dlg = New EnderecosEmail(emailAddress)
         If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            Try
+                File.Delete(filename)
+            Catch
+            End Try
             Return
         End If
         ' The dialog text is used as entered, without the normalisation above. Only ';' separates
@@ -620,9 +624,9 @@ Partial Public Class Documentos
                 BrirobexComponents.MessageBox.Show("emails enviados com sucesso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Else
-            ' With exactly one failure, a summary appears only when exactly one send succeeded.
-            ' Otherwise the error box shown inside the loop is the only report.
-            If listaEmailsErro.Count = 1 Then
+            ' With exactly one failure and no success, the error box shown inside the loop is the
+            ' only report.
+            If listaEmailsErro.Count = 1 AndAlso listaEmailsSucesso.Count <= 1 Then
                 If listaEmailsSucesso.Count > 0 Then
                     If listaEmailsSucesso.Count = 1 Then
                         BrirobexComponents.MessageBox.Show(listaEmailsErro.Item(0) & " - Erro!" & vbNewLine & listaEmailsSucesso.Item(0) & " - Sucesso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)

@@ -300,7 +300,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                         If _tmpEndereco.Length = 0 Then
                             Call Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Date.Now.ToShortDateString & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - Erro ao Enviar Documento por Email - Endereço de Email Vazio.")
                             Call MessageBox.Show("Endereço de Email Vazio!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
-                            Return
+                            Continue For
                         End If
                         ' An invalid address also stops the loop. Addresses before it have already
                         ' been sent.
@@ -348,8 +348,12 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                             Call Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Date.Now.ToShortDateString & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - Erro ao Enviar Documento por Email " & ex.Message)
                             Call MessageBox.Show("Erro ao enviar email para (" & _tmpEndereco & ")!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                         End Try
+                        _MailMessage.Attachments.Remove(_Attachment)
+                        _MailMessage.Dispose()
+                        _SMTPClient.Dispose()
                     Next
 
+                    _Attachment.Dispose()
                     ' The temporary PDF is removed only after the loop has finished. Errors here
                     ' are ignored.
                     Try
@@ -364,14 +368,15 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                         ElseIf sents.Count > 1 Then
                             MessageBox.Show("emails enviados com sucesso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                         End If
-                    ElseIf failure.Count = 1 Then
+                    ElseIf failure.Count = 1 AndAlso sents.Count <= 1 Then
                         If sents.Count <> 0 Then
                             If sents.Count = 1 Then
                                 MessageBox.Show(failure(0) & " - Erro!" & vbNewLine & sents(0) & " - Sucesso!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             End If
                         End If
                     Else
-                        ' With two or more failures, all failed addresses are listed first, then
+                        ' With two or more failures, or one failure and several successful sends,
+                        ' all failed addresses are listed first, then
                         ' all successful ones.
                         Dim msg As String = ""
                         For Each fail In failure
@@ -382,6 +387,11 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                         Next
                         MessageBox.Show(msg, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
+                Else
+                    Try
+                        IO.File.Delete(_TempFile)
+                    Catch
+                    End Try
                 End If
             End If
         End If
