@@ -100,6 +100,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                 ' Load and connection errors both get this text; ex.Message holds the actual
                 ' cause.
                 message = "Ficheiro de relatório não encontrado (" & ex.Message & ")!"
+                rptObj.Dispose()
+                rptExportPDF.Dispose()
                 Return -1
             End Try
 
@@ -112,6 +114,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                 Next
             Catch ex As Exception
                 message = "Campos do relatório não encontrados (" & ex.Message & ")!"
+                rptObj.Dispose()
+                rptExportPDF.Dispose()
                 Return -1
             End Try
 
@@ -135,7 +139,13 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
 
             ' PREPARE
 
-            rptObj.Prepare()
+            Try
+                rptObj.Prepare()
+            Catch
+                rptObj.Dispose()
+                rptExportPDF.Dispose()
+                Throw
+            End Try
 
             ' SAVE TO PDF FILE
 
@@ -388,6 +398,10 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     End If
                 End Using
             Catch ex As WebException ' Check if the folder exists 
+                If ex.Response Is Nothing Then
+                    message = "Erro ao verificar pasta FTP de XML de Série de Documento (" & ex.Message & ")!"
+                    Return -1
+                End If
                 Using response As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
                     If response.StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then
                         folderExists1 = False
@@ -428,6 +442,10 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     End If
                 End Using
             Catch ex As WebException ' Check if the folder exists 
+                If ex.Response Is Nothing Then
+                    message = "Erro ao verificar pasta FTP de PDF de Série de Documento (" & ex.Message & ")!"
+                    Return -1
+                End If
                 Using response As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
                     If response.StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then
                         folderExists10 = False
@@ -479,6 +497,10 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     End If
                 End Using
             Catch ex As WebException ' Check if the folder exists 
+                If ex.Response Is Nothing Then
+                    message = "Erro ao verificar ligação a pasta FTP de XML de Tipo de Documento (" & ex.Message & ")!"
+                    Return -1
+                End If
                 Using response As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
                     If response.StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then
                         folderExists2 = False
@@ -515,6 +537,10 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     End If
                 End Using
             Catch ex As WebException ' Check if the folder exists 
+                If ex.Response Is Nothing Then
+                    message = "Erro ao verificar pasta FTP de PDF de Tipo de Documento (" & ex.Message & ")!"
+                    Return -1
+                End If
                 Using response As FtpWebResponse = DirectCast(ex.Response, FtpWebResponse)
                     If response.StatusCode = FtpStatusCode.ActionNotTakenFileUnavailable Then
                         folderExists20 = False
@@ -698,9 +724,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     ' tmpPath.
                     Dim pdfSignedFilePath0R As String = pdfSignedFilePath.Replace(".pdf", "_db.pdf")
                     If Not fileDataR Is Nothing Then
-                        ' OpenOrCreate writes from the start of an existing file without
-                        ' truncating it.
-                        Using streamR As New FileStream(pdfSignedFilePath0R, FileMode.OpenOrCreate, FileAccess.Write)
+                        ' Create replaces any existing file of the same name.
+                        Using streamR As New FileStream(pdfSignedFilePath0R, FileMode.Create, FileAccess.Write)
                             streamR.Write(fileDataR, 0, fileDataR.Length)
                             streamR.Flush()
                             streamR.Close()
