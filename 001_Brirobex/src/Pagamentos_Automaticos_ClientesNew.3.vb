@@ -215,8 +215,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
         End Try
 
         ' The attachment form opens modally in "Inserir" mode, with the id passed as a string.
-        Dim f As New Imagens_Recebimentos("Inserir", CStr(pagamentoAutoCliCbId))
-        f.ShowDialog()
+        Using f As New Imagens_Recebimentos("Inserir", CStr(pagamentoAutoCliCbId))
+            f.ShowDialog()
+        End Using
 
     End Sub
 

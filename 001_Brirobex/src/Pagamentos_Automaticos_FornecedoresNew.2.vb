@@ -186,8 +186,9 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
         End Try
 
         ' The attachment dialog takes the payment id as a string and blocks until closed.
-        Dim Imagens As New Imagens_Recebimentos("Inserir", CStr(PagamentoId))
-        Imagens.ShowDialog()
+        Using Imagens As New Imagens_Recebimentos("Inserir", CStr(PagamentoId))
+            Imagens.ShowDialog()
+        End Using
     End Sub
 
     Private Sub BtnPagamentosAnexoView_Click(sender As Object, e As EventArgs) Handles BtnPagamentosAnexoView.Click
