@@ -134,7 +134,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     _pagamentoValor = CDec(CInt(Math.Floor(_pagamentoValor * 100.0))) / 100.0
                     TxtPagamentoValor.Text = _pagamentoValor
                 Else
-                    _pagamentoValor = TxtPagamentoValor.Text
+                    If IsNumeric(TxtPagamentoValor.Text) Then _pagamentoValor = TxtPagamentoValor.Text
                 End If
             End If
             ' For example, credit 10 + documents 5 + payment 100 gives 115.
