@@ -425,9 +425,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                         ' A null bank is mapped to "" so SelectedValue gets a string instead of
                         ' Nothing.
                         Me.CmbPagamentoDocumentoBanco.SelectedValue = If(IsNothing(Me._pagamentoAutoCliCb.Banco), "", Me._pagamentoAutoCliCb.Banco)
-                        ' DataCheque is also read through .Value, so every stored payment needs a
-                        ' cheque date, even one paid in cash.
-                        Me.DtpPagamentoDocumentoData.Value = Me._pagamentoAutoCliCb.DataCheque.Value
+                        ' A stored payment with no cheque date, such as one paid in cash, shows
+                        ' today's date here.
+                        Me.DtpPagamentoDocumentoData.Value = Me._pagamentoAutoCliCb.DataCheque.GetValueOrDefault(Date.Today)
                         ' Loads Pagamento Codigo Descricao
                         Me.TxtPagamentoDescricao.Text = Me._pagamentoAutoCliCb.Cod_Letra
                         ' Loads Pagamento Codigo Transferencia NIB

@@ -349,9 +349,9 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
                     ' A null bank is turned into an empty string before it is assigned as the
                     ' combo's SelectedValue.
                     CmbPagamentoDocumentoBanco.SelectedValue = If(IsNothing(_pagamentoAutoFornCb.Banco), "", _pagamentoAutoFornCb.Banco)
-                    ' DataCheque must hold a value for every saved header, not only for cheques,
-                    ' because .Value throws when it is empty.
-                    DtpPagamentoDocumentoData.Value = _pagamentoAutoFornCb.DataCheque.Value
+                    ' A saved header with no cheque date, such as one paid in cash, shows today's
+                    ' date here.
+                    DtpPagamentoDocumentoData.Value = _pagamentoAutoFornCb.DataCheque.GetValueOrDefault(Date.Today)
                     TxtPagamentoDescricao.Text = _pagamentoAutoFornCb.Cod_Letra
                     TxtPagamentoTransferenciaNib.Text = _pagamentoAutoFornCb.Num_Conta_Trf
 
