@@ -129,9 +129,10 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
 
         If BrirobexComponents.MessageBox.Show("Deseja anular o pagamento seleccionado?", Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Return
 
-        ' The toolbar is disabled while the void runs and is enabled again after a successful
-        ' commit.
+        ' The toolbar is disabled while the void runs and is enabled again when it ends, whatever
+        ' the outcome.
         TstPagamentos.Enabled = False
+        Try
 
         ' Reopening the documents, changing the status and storing the QR code all share one
         ' transaction, so every failure path rolls back and returns before the commit.
@@ -260,7 +261,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             _pagamentoAutoCliCb.PaymentStatusDate = _pagamentoAutoCliCb.GetDate()
             _pagamentoAutoCliCb.PaymentStatusReason = Nothing
             _pagamentoAutoCliCb.PaymentStatusSourceID = Principal.lblUser.Text
-            If _pagamentoAutoCliCb.Save("PaymentStatus") = False Then
+            If _pagamentoAutoCliCb.Save("PaymentStatus", "PaymentStatusDate", "PaymentStatusReason", "PaymentStatusSourceID") = False Then
                 RollbackTransaction()
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO" & " - " & "Erro ao atualizar documento pago!")
                 BrirobexComponents.MessageBox.Show("Erro ao atualizar estado do pagamento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -295,6 +296,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
             End If
 
         End If
+        Finally
+            TstPagamentos.Enabled = True
+        End Try
 
     End Sub
 
