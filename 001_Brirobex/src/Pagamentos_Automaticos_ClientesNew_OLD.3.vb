@@ -111,7 +111,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
         ' percentage, so both values use the same precision.
         valor_total = Math.Round(valor_total, 2, MidpointRounding.AwayFromZero)
         lblDivida.Text = Format(valor_total, "0.00")
-        lblPercent.Text = "0%"
+        DGDocs_SelectionChanged(DGDocs, EventArgs.Empty)
         ' Only en-EN renames the headers. Every other language keeps the database column names.
         Select Case My.MySettings.Default.idioma
             Case "de-DE"
@@ -145,7 +145,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
         ' lblDivida was written with Format "0.00", which uses the current culture's decimal
         ' separator, such as a comma in pt-PT. Val only reads a dot, so the comma is replaced
         ' first. For example, "250,00" becomes 250, and a 50.00 selection then shows "20%".
-        lblPercent.Text = Math.Round(valor_total * 100 / Val(lblDivida.Text.Replace(",", ".")), 3, MidpointRounding.AwayFromZero).ToString & "%"
+        Dim divida As Double = Val(lblDivida.Text.Replace(",", "."))
+        lblPercent.Text = If(divida = 0, "0%", Math.Round(valor_total * 100 / divida, 3, MidpointRounding.AwayFromZero).ToString & "%")
 
     End Sub
 
@@ -159,7 +160,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
     End Sub
 
     Private Sub CLIENTESDataGridView_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CLIENTESDataGridView.SelectionChanged
-        ' Any exception here, including a missing current row, is ignored.
+        ' A failed document query clears the grid and is reported. Any other exception here,
+        ' including a missing current row, is ignored.
         Try
             Preenche_GDocs(CLIENTESDataGridView.CurrentRow.Cells("CodCli").Value)
             If DGDocs.RowCount = 0 Then
@@ -183,6 +185,11 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
                     End If
                 Next
             End If
+        Catch ex As SqlException
+            DGDocs.DataSource = Nothing
+            lblDivida.Text = Format(0.0, "0.00")
+            DGDocs_SelectionChanged(DGDocs, EventArgs.Empty)
+            BrirobexComponents.MessageBox.Show("Erro ao carregar documentos do cliente!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Catch
         End Try
     End Sub
