@@ -27,7 +27,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
             ' slash and the counter. For example, with counter 15 the candidate becomes "<abbrev>
             ' <yy>/15". The counter is only incremented locally here and is never stored.
             Codigo = Abrev_Doc & " " & DateTime.Now.Year.ToString().Substring(2, 2) & "/" & Contador_Doc.ToString
-            ' If the check fails it reports False, which ends the loop with the current candidate.
+            ' If the check fails its error is passed on, so no candidate is returned.
             existe = VerificaCodigoDocumento(Codigo)
 
             If existe = True Then
@@ -44,7 +44,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
 
     ''' <summary>
     ''' Returns True when a receipt header with this code already exists. On any error it shows a
-    ''' message and returns False.
+    ''' message and passes the error on.
     ''' </summary>
     Private Function VerificaCodigoDocumento(ByVal CodDocumento As String)
 
@@ -77,6 +77,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
             BrirobexComponents.MessageBox.Show("Erro ao verificar codigo do documento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
 
             Existe = False
+            Throw
 
         Finally
             sqlConnection1.Close()
@@ -205,7 +206,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
             DataGridView1.Rows(DataGridView1.RowCount - 1).Cells("VFinal").Value = DGDocs.Rows(i).Cells("Divida").Value
             DataGridView1.Columns("VFinal").DefaultCellStyle.Format = "C3"
             DataGridView1.Rows(DataGridView1.RowCount - 1).Cells("VFinal2").Value = DGDocs.Rows(i).Cells("Divida").Value
-            DataGridView1.Columns("VFinal").DefaultCellStyle.Format = "C3"
+            DataGridView1.Columns("VFinal2").DefaultCellStyle.Format = "C3"
             DataGridView1.Rows(DataGridView1.RowCount - 1).Cells("VDocumento").Value = DGDocs.Rows(i).Cells("Valor").Value
             DataGridView1.Columns("VDocumento").DefaultCellStyle.Format = "C3"
 
@@ -279,12 +280,12 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao criar linhas do pagamento!" & vbLf & vbCr & ex.Message.ToString, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Erro ao criar linhas do pagamento!" & vbLf & vbCr & ex.Message.ToString)
+            Return 1
         Finally
             sqlConnection1.Close()
         End Try
 
-        ' Always returns 0, even after a failed insert, so the caller cannot tell from the result
-        ' whether the line was written.
+        ' Returns 0 once the line is written; a failed insert returns 1 from the Catch above.
         Return 0
 
     End Function
@@ -488,7 +489,12 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
 
             Else
 
-                CodigoTextBox.Text = Criar_Codigo_Pagamento()
+                ' A failed code check has already been shown; nothing is saved.
+                Try
+                    CodigoTextBox.Text = Criar_Codigo_Pagamento()
+                Catch
+                    Exit Sub
+                End Try
 
                 Dim New_Cod_Pagamento As String
                 New_Cod_Pagamento = CodigoTextBox.Text
@@ -553,7 +559,10 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
 
                 For i = 0 To DataGridView1.RowCount - 1
 
-                    If DataGridView1.Rows(i).Cells("Pagamento").Value <> 0 Then
+                    ' Lines are only written for rows that received a payment, and each one is
+                    ' stored under codauto. Any failure here is shown and logged inside the
+                    ' call, the document is left untouched, and the loop carries on with the next row.
+                    If DataGridView1.Rows(i).Cells("Pagamento").Value <> 0 AndAlso Copiar_Linhas_Pagamento(i) = 0 Then
 
                         If DataGridView1.Rows(i).Cells("VFinal2").Value = 0 Then
 
@@ -563,11 +572,6 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
                             Actualiza_Pendente_Documento(DataGridView1.Rows(i).Cells("CodRecibo").Value.ToString(), DataGridView1.Rows(i).Cells("VFinal2").Value.ToString())
 
                         End If
-
-                        ' Lines are only written for rows that received a payment, and each one is
-                        ' stored under codauto. Any failure here is shown and logged inside the
-                        ' call, and the loop carries on with the next row.
-                        Copiar_Linhas_Pagamento(i)
 
 
                     End If
