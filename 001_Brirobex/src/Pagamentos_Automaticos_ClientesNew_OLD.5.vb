@@ -9,6 +9,8 @@ Imports System.Drawing
 Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
     Inherits DevComponents.DotNetBar.Office2007Form
 
+    Private Falha_Reabrir_Documento As Boolean
+
 
 
     ''' <summary>
@@ -255,6 +257,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
 
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao actualizar documento não liquidado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Falha_Reabrir_Documento = True
         Finally
 
             objConnection.Close()
@@ -539,17 +542,19 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
             If frmDeletePass.ShowDialog = Windows.Forms.DialogResult.OK Then
                 ' Each linked document is reopened with the amount shown on its line before the
                 ' payment itself is deleted. This uses every row currently in the lines grid.
+                Falha_Reabrir_Documento = False
                 For I = 0 To PAGAMENTO_AUTO_Cli_LNDataGridView.RowCount - 1
                     NAO_Liquida_Documento(PAGAMENTO_AUTO_Cli_LNDataGridView.Rows(I).Cells("CodRecFor").Value.ToString, PAGAMENTO_AUTO_Cli_LNDataGridView.Rows(I).Cells("DataGridViewTextboxColumn1").Value.ToString)
                 Next
-                Apaga_Pagamento(PAGAMENTO_AUTO_Cli_CBDataGridView.CurrentRow.Cells("CodPag").Value.ToString)
-                ' The log entry reads CurrentRow before the refills below, because Fill
-                ' repopulates the grid and moves the current row.
-                Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Apaga Documento : " & PAGAMENTO_AUTO_Cli_CBDataGridView.CurrentRow.Cells("CodPag").Value.ToString)
-                Me.PAGAMENTO_AUTO_CLI_CBTableAdapter.Fill(Me.BrirobexDataSet.PAGAMENTO_AUTO_CLI_CB)
-                Me.PAGAMENTO_AUTO_CLI_LNTableAdapter.Fill(Me.BrirobexDataSet.PAGAMENTO_AUTO_CLI_LN)
-                frmDeletePass.Dispose()
+                If Not Falha_Reabrir_Documento AndAlso Apaga_Pagamento(PAGAMENTO_AUTO_Cli_CBDataGridView.CurrentRow.Cells("CodPag").Value.ToString) = 0 Then
+                    ' The log entry reads CurrentRow before the refills below, because Fill
+                    ' repopulates the grid and moves the current row.
+                    Funcoes_Partilhadas.Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "Apaga Documento : " & PAGAMENTO_AUTO_Cli_CBDataGridView.CurrentRow.Cells("CodPag").Value.ToString)
+                    Me.PAGAMENTO_AUTO_CLI_CBTableAdapter.Fill(Me.BrirobexDataSet.PAGAMENTO_AUTO_CLI_CB)
+                    Me.PAGAMENTO_AUTO_CLI_LNTableAdapter.Fill(Me.BrirobexDataSet.PAGAMENTO_AUTO_CLI_LN)
+                End If
             End If
+            frmDeletePass.Dispose()
         End If
 
 
@@ -591,6 +596,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
 
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao apagar pagamento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Return -1
         Finally
             ' Because this is in Finally, the counter reminder appears even when the delete
             ' failed.
