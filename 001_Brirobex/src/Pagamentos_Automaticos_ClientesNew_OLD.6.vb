@@ -67,12 +67,12 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
       End If
 
       If DataGridView1.CurrentRow.Cells("VFinal").Value < 0 Then
-          If Val(DataGridView1.CurrentRow.Cells("Pagamento").Value) > Val(DataGridView1.CurrentRow.Cells("VFinal").Value * -1) Then
+          If Val(DataGridView1.CurrentRow.Cells("Pagamento").Value.ToString.Replace(",", ".")) > Val(DataGridView1.CurrentRow.Cells("VFinal").Value * -1) Then
               DataGridView1.CurrentRow.Cells("Pagamento").Value = DataGridView1.CurrentRow.Cells("VFinal").Value
-          ElseIf Val(DataGridView1.CurrentRow.Cells("Pagamento").Value) = Val(DataGridView1.CurrentRow.Cells("VFinal").Value * -1) Then
+          ElseIf Val(DataGridView1.CurrentRow.Cells("Pagamento").Value.ToString.Replace(",", ".")) = Val(DataGridView1.CurrentRow.Cells("VFinal").Value * -1) Then
               DataGridView1.CurrentRow.Cells("Pagamento").Value = DataGridView1.CurrentRow.Cells("Pagamento").Value
           End If
-      ElseIf Val(DataGridView1.CurrentRow.Cells("Pagamento").Value) > Val(DataGridView1.CurrentRow.Cells("VFinal").Value) Then
+      ElseIf Val(DataGridView1.CurrentRow.Cells("Pagamento").Value.ToString.Replace(",", ".")) > Val(DataGridView1.CurrentRow.Cells("VFinal").Value) Then
           DataGridView1.CurrentRow.Cells("Pagamento").Value = DataGridView1.CurrentRow.Cells("VFinal").Value
       End If
 
@@ -82,9 +82,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
           If Val(DataGridView1.CurrentRow.Cells("VFinal").Value) > 0 Then
               ' Val reads only a period as the decimal separator and stops at a comma, so commas
               ' are swapped first: Val("12,50") gives 12 but Val("12.50") gives 12.5. VPendente
-              ' still holds the value from the previous edit here, because it is rebuilt only
-              ' further down.
-              If Val(DataGridView1.CurrentRow.Cells("Pagamento").Value) > Val(VPendente.Text.Replace(",", ".")) Then
+              ' already holds this row's earlier payment, added back in CellBeginEdit.
+              If Val(DataGridView1.CurrentRow.Cells("Pagamento").Value.ToString.Replace(",", ".")) > Val(VPendente.Text.Replace(",", ".")) Then
                   DataGridView1.CurrentRow.Cells("Pagamento").Value = Val(VPendente.Text.Replace(",", "."))
               End If
           End If
@@ -285,6 +284,9 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
 
               Case "pt-PT"
                   msg = "Não vai gerar nenhum documento de pagamento." & ControlChars.Lf & ControlChars.Cr & "Deseja continuar ?"
+
+              Case "es-ES"
+                  msg = "No se generará ningún documento de pago." & ControlChars.Lf & ControlChars.Cr & "¿Desea continuar ?"
 
           End Select
 
