@@ -93,6 +93,7 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew_OLD
         ' Opens modally in "Inserir" mode for the current document code.
         Dim Imagens_Recebimentos_Frm As Object = New Imagens_Recebimentos("Inserir", id_documento)
         Imagens_Recebimentos_Frm.ShowDialog()
+        Imagens_Recebimentos_Frm.Dispose()
 
     End Sub
 
