@@ -3,6 +3,8 @@ Imports System.Data.SqlClient
 Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
     Inherits DevComponents.DotNetBar.Office2007Form
 
+    Private objfontDivida As Font
+
     ''' <summary>
     ''' Logs who closed the screen and when.
     ''' </summary>
@@ -62,7 +64,8 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
         DGDocs.Columns("Total").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
         DGDocs.Columns("Divida").DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
 
-        Dim objfont As New Font(DGDocs.Font, FontStyle.Bold)
+        If objfontDivida Is Nothing Then objfontDivida = New Font(DGDocs.Font, FontStyle.Bold)
+        Dim objfont As Font = objfontDivida
         DGDocs.Columns("Divida").DefaultCellStyle.Font = objfont
         Dim ValorDivida As Double = 0
         For x = 0 To DGDocs.RowCount - 1
@@ -178,7 +181,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
     End Sub
 
     Private Sub btnReloadForn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReloadForn.Click
-        CLIENTESTableAdapter.Fill(BrirobexDataSet.CLIENTES)
+        FORNECEDORESTableAdapter.Fill(BrirobexDataSet.FORNECEDORES)
     End Sub
     Private Sub CódigoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CódigoToolStripMenuItem.Click
         CódigoToolStripMenuItem.Checked = True
@@ -208,7 +211,10 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
             Me.FORNECEDORESTableAdapter.FillByNomeForn(Me.BrirobexDataSet.FORNECEDORES, "%" & ToolStripTextBox1.Text & "%")
         ElseIf CódigoToolStripMenuItem.Checked Then
             'Procura por Código
-            Me.FORNECEDORESTableAdapter.FillByCodigoMan(Me.BrirobexDataSet.FORNECEDORES, CInt(ToolStripTextBox1.Text))
+            Dim codigo As Integer
+            If Integer.TryParse(ToolStripTextBox1.Text, codigo) Then
+                Me.FORNECEDORESTableAdapter.FillByCodigoMan(Me.BrirobexDataSet.FORNECEDORES, codigo)
+            End If
         End If
     End Sub
     ''' <summary>
@@ -237,6 +243,12 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
         PAGAMENTO_AUTO_FORN_CBBindingSource.CancelEdit()
         NovoPedido = False
         Panel1.Visible = True
+        Panel2.Visible = True 'documentos
+        ToolStripButton5.Enabled = False
+        Valor_PagamentoTextBox.ReadOnly = True
+
+        PAGAMENTO_AUTO_Cli_LNDataGridView.Visible = True
+        DataGridView1.Visible = False
         ToolStripButton1.Enabled = True
         ToolStripDropDownButton1.Enabled = True
         ToolStripButton2.Enabled = False
