@@ -42,7 +42,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
                 .CommandType = CommandType.Text
                 ' When nothing is left pending, CREDITO is also zeroed. Otherwise only
                 ' NAORECONCILIADO changes and CREDITO keeps its value.
-                If Val(VPendente.Text) = 0 Then
+                If Val(VPendente.Text.Replace(",", ".")) = 0 Then
                     .CommandText = "UPDATE PAGAMENTO_AUTO_FORN_CB SET CREDITO = 0, NAORECONCILIADO = 0 WHERE CODIGO = @Codigo"
                 Else
                     .CommandText = "UPDATE PAGAMENTO_AUTO_FORN_CB SET NAORECONCILIADO = @NaoReconciliado WHERE CODIGO = @Codigo"
@@ -509,6 +509,8 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
                     PAGAMENTO_AUTO_FORN_CBTableAdapter.Fill(BrirobexDataSet.PAGAMENTO_AUTO_FORN_CB)
 
                     PAGAMENTO_AUTO_FORN_LNTableAdapter.Fill(BrirobexDataSet.PAGAMENTO_AUTO_FORN_LN)
+                    PassWid.Dispose()
+                Else
                     PassWid.Dispose()
                 End If
             End If

@@ -308,6 +308,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
 
 
         End If
+        dele.Dispose()
 
 
     End Sub
