@@ -361,6 +361,8 @@ Partial Public Class Pagamentos_Automaticos_ClientesNew
                     ' over every row each time a cell is formatted.
                     If CDec(row.Cells("VDesconto").Value) > 0 Then
                         row.Cells("VDesconto").Style.ForeColor = Color.DarkGoldenrod
+                    Else
+                        row.Cells("VDesconto").Style.ForeColor = Color.Empty
                     End If
                 Catch ex As Exception
                 End Try

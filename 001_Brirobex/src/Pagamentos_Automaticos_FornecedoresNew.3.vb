@@ -325,6 +325,8 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
                 Try
                     If CDec(Linha.Cells("VDesconto").Value) > 0 Then
                         Linha.Cells("VDesconto").Style.ForeColor = Color.DarkGoldenrod
+                    Else
+                        Linha.Cells("VDesconto").Style.ForeColor = Color.Empty
                     End If
                 Catch
 
