@@ -159,6 +159,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
         ' All document updates and the status change share one transaction. Any failure rolls back
         ' everything written before it.
         If Not BeginTransaction() Then
+            Me.TstPagamentos.Enabled = True
             Exit Sub
         End If
 
@@ -175,6 +176,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
                 RollbackTransaction()
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO - Erro ao ler documento pago!")
                 BrirobexComponents.MessageBox.Show("Erro ao ler documento pago!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Me.TstPagamentos.Enabled = True
                 Exit Sub
             End If
 
@@ -196,6 +198,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
                 RollbackTransaction()
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO - Erro ao atualizar documento pago!")
                 BrirobexComponents.MessageBox.Show("Erro ao atualizar documento pago!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Me.TstPagamentos.Enabled = True
                 Exit Sub
             End If
 
@@ -209,15 +212,17 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
         _pagamentoAutoFornCb.PaymentStatusReason = Nothing
         _pagamentoAutoFornCb.PaymentStatusSourceID = Principal.lblUser.Text
 
-        If _pagamentoAutoFornCb.Save(New String() {"PaymentStatus"}) = False Then
+        If _pagamentoAutoFornCb.Save(New String() {"PaymentStatus", "PaymentStatusDate", "PaymentStatusReason", "PaymentStatusSourceID"}) = False Then
             RollbackTransaction()
             Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ERRO - Erro ao atualizar documento pago!")
             BrirobexComponents.MessageBox.Show("Erro ao atualizar estado do pagamento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Me.TstPagamentos.Enabled = True
             Exit Sub
         End If
 
         ' The success log and message appear only after the commit succeeds.
         If Not CommitTransaction() Then
+            Me.TstPagamentos.Enabled = True
             Exit Sub
         End If
 
