@@ -49,9 +49,9 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew
             ' as they were.
             If _pagamentoAutoFornCb.Save(New String() {"Cod_Letra", "Modificado"}) = False Then
                 'Error updating payment
-                TstPagamentos.Enabled = False
                 Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - ERRO - " & "Erro ao atualizar pagamento!")
                 MessageBox.Show("Erro ao atualizar pagamento!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                Return
             End If
 
             Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - " & "ATUALIZADO - " & "Pagamento " & _pagamentoAutoFornCb.Codigo & " Gravado!")
