@@ -201,8 +201,8 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
         Finally
             con.Close()
         End Try
-        ' Always returns 0. Failures are shown and logged, and the caller goes on to the next row.
-        Return 0
+        ' Returns the number of rows inserted, 0 on failure. Failures are shown and logged, and the caller goes on to the next row.
+        Return result
 
     End Function
 
@@ -303,7 +303,7 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
         extenso = extenso.Replace(" E ", " e ")
         If extenso.Length > 2 Then
             ' A leading "Um " is dropped only when the payment amount is above 10.
-            If extenso.Substring(0, 3) = "Um " And CDbl(Valor_PagamentoTextBox.Text) > 10 Then extenso = extenso.Substring(3, extenso.Length - 3)
+            If extenso.Substring(0, 3) = "Um " AndAlso Valor_PagamentoTextBox.Text.Length > 0 AndAlso CDbl(Valor_PagamentoTextBox.Text) > 10 Then extenso = extenso.Substring(3, extenso.Length - 3)
         End If
 
         ExtensoTextBox.Text = extenso
@@ -385,15 +385,15 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
                 For i = 0 To DataGridView1.RowCount - 1
 
                     If DataGridView1.Rows(i).Cells("Pagamento").Value <> 0 Then
-                        If DataGridView1.Rows(i).Cells("VFinal2").Value = 0 Then
-                            Liquida_Documento(DataGridView1.Rows(i).Cells("CodRecibo").Value.ToString)
-                        Else
-                            Actualiza_Pendente_Documento(DataGridView1.Rows(i).Cells("CodRecibo").Value.ToString, DataGridView1.Rows(i).Cells("VFinal2").Value.ToString)
+                        ' The line is written first. Its document is settled or reduced only
+                        ' when the insert succeeded.
+                        If Copiar_Linhas_Pagamento(i) > 0 Then
+                            If DataGridView1.Rows(i).Cells("VFinal2").Value = 0 Then
+                                Liquida_Documento(DataGridView1.Rows(i).Cells("CodRecibo").Value.ToString)
+                            Else
+                                Actualiza_Pendente_Documento(DataGridView1.Rows(i).Cells("CodRecibo").Value.ToString, DataGridView1.Rows(i).Cells("VFinal2").Value.ToString)
+                            End If
                         End If
-
-                        ' The line is written only after its document has been settled or reduced.
-                        ' If the insert fails, the document change remains.
-                        Copiar_Linhas_Pagamento(i)
                     End If
                 Next
                 Try
