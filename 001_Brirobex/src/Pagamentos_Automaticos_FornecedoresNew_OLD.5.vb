@@ -286,6 +286,8 @@ Partial Public Class Pagamentos_Automaticos_FornecedoresNew_OLD
                     msg = "This will not generate any payment document." & vbLf & vbCr & "Do you wish to continue ?"
                 Case "pt-PT"
                     msg = "Não vai gerar nenhum documento de pagamento." & vbLf & vbCr & "Deseja continuar ?"
+                Case "es-ES"
+                    msg = "No se generará ningún documento de pago." & vbLf & vbCr & "¿Desea continuar?"
             End Select
 
             If BrirobexComponents.MessageBox.Show(msg, Application.ProductName, MessageBoxButtons.YesNo, _
