@@ -259,6 +259,7 @@ Public Class Grupos_Clientes
             End If
          End If
       Catch ex As Exception
+         BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
    End Sub
 

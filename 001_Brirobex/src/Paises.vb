@@ -101,6 +101,7 @@ Public Class Paises
                 End If
             End If
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -297,6 +297,7 @@ Public Class Viaturas
             Else
             End If
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If icount >= 1 Then
             If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -339,6 +340,7 @@ Public Class Viaturas
             Else
             End If
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If icount >= 1 Then
             If Principal.User_Level.Text.Substring(0, 1) = "3" Then

@@ -229,6 +229,7 @@ Public Class Zonas
                     Exit Sub
                 End If
             Catch ex As Exception
+                BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             If Contador >= 1 Then
                 If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -283,6 +284,7 @@ Public Class Zonas
                     Exit Sub
                 End If
             Catch ex As Exception
+                BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             If Contador >= 1 Then
                 If Principal.User_Level.Text.Substring(0, 1) = "3" Then
