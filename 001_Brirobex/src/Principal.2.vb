@@ -10,6 +10,7 @@ Partial Public Class Principal
     Public LinhasLote(500) As Linhas_Lote
     Public m_ChildFormNumber As Integer = 0
     Dim msg As String = String.Empty
+    Dim fechoRegistado As Boolean = False
 
     Public ChildDocumentos As New Documentos
 
@@ -21,6 +22,7 @@ Partial Public Class Principal
     End Sub
 
     Private Sub Principal_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If fechoRegistado Then Return
         If sair = True Then
             ' SE ESTA SAIDA DO MÓDULO OCORREU POR FECHO AUTOMÁTICO, NÃO TEM EXIBIR AVISO, É ENCERRAMENTO AUTOMÁTICO
             Funcoes_Partilhadas.Escreve_Log(lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - " & "FECHAR")
@@ -33,6 +35,7 @@ Partial Public Class Principal
                         e.Cancel = True
                     Else
                         sair = True
+                        fechoRegistado = True
                         Funcoes_Partilhadas.Escreve_Log(lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - " & "FECHAR")
                         ON_USERSTableAdapter.DeleteUser(lblUser.Text)
                         ON_USERSTableAdapter.Update(Me.BrirobexDataSet.ON_USERS)
@@ -43,6 +46,7 @@ Partial Public Class Principal
                         e.Cancel = True
                     Else
                         sair = True
+                        fechoRegistado = True
                         Funcoes_Partilhadas.Escreve_Log(lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - " & "FECHAR")
                         ON_USERSTableAdapter.DeleteUser(lblUser.Text)
                         ON_USERSTableAdapter.Update(Me.BrirobexDataSet.ON_USERS)
@@ -53,6 +57,7 @@ Partial Public Class Principal
                         e.Cancel = True
                     Else
                         sair = True
+                        fechoRegistado = True
                         Funcoes_Partilhadas.Escreve_Log(lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - " & "FECHAR")
                         ON_USERSTableAdapter.DeleteUser(lblUser.Text)
                         ON_USERSTableAdapter.Update(Me.BrirobexDataSet.ON_USERS)
@@ -63,6 +68,7 @@ Partial Public Class Principal
                         e.Cancel = True
                     Else
                         sair = True
+                        fechoRegistado = True
                         Funcoes_Partilhadas.Escreve_Log(lblUser.Text & " : " & DateAndTime.Now.ToShortDateString & " - " & DateAndTime.Now.ToLongTimeString & " @ " & Me.Text & " - " & "FECHAR")
                         ON_USERSTableAdapter.DeleteUser(lblUser.Text)
                         ON_USERSTableAdapter.Update(Me.BrirobexDataSet.ON_USERS)
