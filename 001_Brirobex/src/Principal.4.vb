@@ -5,7 +5,7 @@ Partial Public Class Principal
     Private Sub ButtonItem2_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItem2.Click
         ' Log line format: "<user> : <short date> - <long time> @ <window title> - Click: <text>".
         ' Every handler in this class that logs builds the same layout.
-        Call Escreve_Log(lblUser.Text & " : " & Date.Now.ToShortDateString() & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - " & "Click: " & "Estilo " & ButtonItem15.Text)
+        Call Escreve_Log(lblUser.Text & " : " & Date.Now.ToShortDateString() & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - " & "Click: " & "Estilo " & ButtonItem2.Text)
         StyleManager1.ManagerStyle = DevComponents.DotNetBar.eStyle.Office2007Black
         ' Each style is stored under its own code in Estilo: 1 Silver, 2 Black, 3 VistaGlass, 8
         ' VisualStudio2010Blue, 9 Metro. A new style needs a code not already in this list.
@@ -16,14 +16,14 @@ Partial Public Class Principal
     End Sub
 
     Private Sub ButtonItem3_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItem3.Click
-        Call Escreve_Log(lblUser.Text & " : " & Date.Now.ToShortDateString() & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - " & "Click: " & "Estilo " & ButtonItem15.Text)
+        Call Escreve_Log(lblUser.Text & " : " & Date.Now.ToShortDateString() & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - " & "Click: " & "Estilo " & ButtonItem3.Text)
         StyleManager1.ManagerStyle = DevComponents.DotNetBar.eStyle.Office2007Silver
         My.Settings.Estilo = "1"
         My.Settings.Save()
     End Sub
 
     Private Sub ButtonItem4_Click(sender As System.Object, e As System.EventArgs) Handles ButtonItem4.Click
-        Call Escreve_Log(lblUser.Text & " : " & Date.Now.ToShortDateString() & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - " & "Click: " & "Estilo " & ButtonItem15.Text)
+        Call Escreve_Log(lblUser.Text & " : " & Date.Now.ToShortDateString() & " - " & Date.Now.ToLongTimeString & " @ " & Me.Text & " - " & "Click: " & "Estilo " & ButtonItem4.Text)
         StyleManager1.ManagerStyle = DevComponents.DotNetBar.eStyle.Office2007VistaGlass
         My.Settings.Estilo = "3"
         My.Settings.Save()
@@ -83,6 +83,7 @@ Partial Public Class Principal
                     Call BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case Else
             End Select
+            Graphic_Report.Dispose()
             Exit Sub
         End Try
 

@@ -55,6 +55,7 @@ Partial Public Class Principal
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Select
+            Report.Dispose()
 
             Exit Sub
         End Try
@@ -92,6 +93,7 @@ Partial Public Class Principal
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             End Select
+            Report.Dispose()
 
             Exit Sub
         End Try

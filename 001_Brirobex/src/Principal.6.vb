@@ -230,7 +230,7 @@ Partial Public Class Principal
 
 
     Private Sub ButtonItem98_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonItem98.Click
-        Escreve_Log(lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Click: Vendas por " & ButtonItem84.Text)
+        Escreve_Log(lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Click: " & ButtonItem98.Text)
         ' Incremented even when an existing window is reactivated.
         m_ChildFormNumber += 1
         AddChildForm(Of Vendas_Por_Cliente)(sender)
