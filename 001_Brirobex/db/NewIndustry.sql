@@ -3117,7 +3117,7 @@ GO
 -- Database backup (Principal, CommandType.StoredProcedure): @Param1 is the file name the server
 -- writes (CONFIGURACOES.PBACKUPLOCAL + "Iddmmyyyy.bak").
 CREATE PROCEDURE BackupBrirobex
-    @Param1 varchar(20)
+    @Param1 varchar(163)
 AS
 BACKUP DATABASE NewIndustry TO DISK = @Param1
 GO

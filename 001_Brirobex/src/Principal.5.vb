@@ -145,6 +145,7 @@ Partial Public Class Principal
         Dim strFinalFilename As String = String.Empty
 
         Dim strDay, strMonth As String
+        Dim conCopyBD As SqlClient.SqlConnection = Nothing
 
         Try
 
@@ -163,7 +164,7 @@ Partial Public Class Principal
             strFinalFilename = SaveFileDialog1.FileName
 
             '1º efectuar o backup
-            Dim conCopyBD As New SqlClient.SqlConnection(My.Settings.BrirobexConnectionString)
+            conCopyBD = New SqlClient.SqlConnection(My.Settings.BrirobexConnectionString)
             Dim cmdCopyBD As New SqlClient.SqlCommand
             With cmdCopyBD
                 .CommandType = CommandType.Text
@@ -186,9 +187,9 @@ Partial Public Class Principal
                 ' give "I0503" followed by the four-digit year and ".bak", 13 characters in all.
                 Dim _F_BD As String = strCopyBD + "I" + strDay + strMonth + DateTime.Now.Year.ToString + ".bak"
 
-                ' The parameter is declared as at most 20 characters. The 13-character name leaves
-                ' 7 characters for the PBACKUPLOCAL prefix.
-                .Parameters.Add("@Param1", SqlDbType.VarChar, 20).Value = _F_BD
+                ' The parameter size follows the length of the full path, so the PBACKUPLOCAL
+                ' prefix is passed whole.
+                .Parameters.Add("@Param1", SqlDbType.VarChar, _F_BD.Length).Value = _F_BD
                 .ExecuteNonQuery()
                 conCopyBD.Close()
             End With
@@ -196,6 +197,7 @@ Partial Public Class Principal
             Application.DoEvents()
         Catch
             blnError = True
+            If conCopyBD IsNot Nothing Then conCopyBD.Close()
 
             ' Only the four listed language codes get a message. Any other setting fails silently,
             ' and the copy is still skipped. The de-DE and fr-FR cases show the Portuguese text.
@@ -223,10 +225,17 @@ Partial Public Class Principal
                 ' names for the procedure.
                 .CommandText = "SELECT PBACKUP FROM CONFIGURACOES"
                 .Connection = conBackupServer
-                conBackupServer.Open()
             End With
-            Dim strBackupServer As String = cmdBackupServer.ExecuteScalar
-            conBackupServer.Close()
+            Dim strBackupServer As String = String.Empty
+            Try
+                conBackupServer.Open()
+                strBackupServer = cmdBackupServer.ExecuteScalar
+            Catch ex As Exception
+                BrirobexComponents.MessageBox.Show(ex.ToString, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Exit Sub
+            Finally
+                conBackupServer.Close()
+            End Try
 
             Dim strNewDay As String = DateTime.Now.Day.ToString
             If strNewDay.Length = 1 Then strNewDay = "0" + strNewDay
@@ -241,14 +250,16 @@ Partial Public Class Principal
                 My.Computer.FileSystem.CopyFile(strBackupServer + "I" + strNewDay + strNewMonth + DateTime.Now.Year.ToString + ".bak", strFinalFilename, True)
                 Application.DoEvents()
 
-                My.Computer.FileSystem.DeleteFile(strBackupServer + "I" + strNewDay + strNewMonth + DateTime.Now.Year.ToString + ".bak")
+                Try
+                    My.Computer.FileSystem.DeleteFile(strBackupServer + "I" + strNewDay + strNewMonth + DateTime.Now.Year.ToString + ".bak")
+                Catch
+                End Try
                 Application.DoEvents()
 
             Catch
 
-                ' If copying or deleting the ".bak" file throws, the same name with a ".b"
-                ' extension is tried. This also happens when the copy succeeded and only the
-                ' delete failed.
+                ' If copying the ".bak" file throws, the same name with a ".b"
+                ' extension is tried. A failed delete after a successful copy is ignored.
                 Try
                     My.Computer.FileSystem.CopyFile(strBackupServer + "I" + strNewDay + strNewMonth + DateTime.Now.Year.ToString + ".b", strFinalFilename, True)
                     Application.DoEvents()
@@ -351,7 +362,7 @@ Partial Public Class Principal
 
 #Region "RIBBON: Documentos de Venda"
     Private Sub ButtonItem61_Click(sender As Object, e As EventArgs) Handles ButtonItem61.Click
-        Escreve_Log(lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString & " @ " & Me.Text & " - Click: " + ButtonItem35.Text)
+        Escreve_Log(lblUser.Text + " : " + Now.ToShortDateString + " - " + Now.ToLongTimeString & " @ " & Me.Text & " - Click: " + ButtonItem61.Text)
         ' Same opening steps as the withholdings entry, with document type "9".
         TipoDocumento = "9"
         Me.ChildDocumentos = Me.AddChildForm(Of Documentos)(sender, True, sender.ToString & ":" & sender.GetHashCode())
