@@ -61,7 +61,7 @@ Partial Public Class Principal
             ON_USERSTableAdapter.DeleteUser(lblUser.Text)
             ON_USERSTableAdapter.Update(BrirobexDataSet.ON_USERS)
             Try
-                System.Windows.Forms.Application.Exit()
+                System.Windows.Forms.Application.Restart()
             Catch
             End Try
         End If

@@ -122,22 +122,22 @@ Partial Public Class Principal
     Private Sub ButtonX17_Click(sender As Object, e As EventArgs) Handles ButtonX17.Click
         ' The new language is saved before the prompt. It is kept even if the user answers No, and
         ' it applies at the next start. The stored string must match the Case labels in the report
-        ' handlers below. "es-ES" has no Case there, so a failed report load with that setting
-        ' returns without any message.
+        ' handlers below. "es-ES" has a Case in the four debt map handlers of this file; elsewhere a
+        ' failed report load with that setting returns without any message.
         My.Settings.idioma = "es-ES"
         My.Settings.Save()
 
         If BrirobexComponents.MessageBox.Show("Tenga di recomenzar el programa para cambiar la configuración." & vbCrLf & "Desea recomenzar ahora ?", System.Windows.Forms.Application.ProductName, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' The entry is deleted by the label text, so lblUser must hold exactly the name stored
             ' in ON_USERS. Update then sends the dataset's ON_USERS changes. Both steps run before
-            ' Exit.
+            ' Restart.
             ON_USERSTableAdapter.DeleteUser(lblUser.Text)
             ON_USERSTableAdapter.Update(BrirobexDataSet.ON_USERS)
 
-            ' An exception raised while exiting is swallowed by the empty Catch, and the handler
+            ' An exception raised while restarting is swallowed by the empty Catch, and the handler
             ' simply returns.
             Try
-                System.Windows.Forms.Application.Exit()
+                System.Windows.Forms.Application.Restart()
 
             Catch
             End Try
@@ -154,7 +154,7 @@ Partial Public Class Principal
             ON_USERSTableAdapter.Update(BrirobexDataSet.ON_USERS)
 
             Try
-                System.Windows.Forms.Application.Exit()
+                System.Windows.Forms.Application.Restart()
 
             Catch
             End Try
@@ -170,7 +170,7 @@ Partial Public Class Principal
             ON_USERSTableAdapter.Update(BrirobexDataSet.ON_USERS)
 
             Try
-                System.Windows.Forms.Application.Exit()
+                System.Windows.Forms.Application.Restart()
 
             Catch
             End Try
@@ -185,7 +185,7 @@ Partial Public Class Principal
             ON_USERSTableAdapter.DeleteUser(lblUser.Text)
             ON_USERSTableAdapter.Update(BrirobexDataSet.ON_USERS)
             Try
-                System.Windows.Forms.Application.Exit()
+                System.Windows.Forms.Application.Restart()
             Catch
             End Try
         End If
@@ -252,18 +252,21 @@ Partial Public Class Principal
 
         Catch
             ' Any exception from Load or from the connection loop lands here, not only a missing
-            ' file, and each branch shows a fixed "not found" text. Only four codes have a branch.
+            ' file, and each branch shows a fixed "not found" text. Only five codes have a branch.
             ' Any other value shows nothing and still leaves through Exit Sub.
             Select Case My.Settings.idioma
                 Case "de-DE"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "fr-FR"
-                    BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    BrirobexComponents.MessageBox.Show("Fichier de rapport introuvable!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "en-EN"
                     BrirobexComponents.MessageBox.Show("Report file not found!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Case "es-ES"
+                    BrirobexComponents.MessageBox.Show("¡Archivo de informe no encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Select
+            Rp.Dispose()
             Exit Sub
         End Try
 
@@ -300,12 +303,15 @@ Partial Public Class Principal
                 Case "de-DE"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "fr-FR"
-                    BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    BrirobexComponents.MessageBox.Show("Fichier de rapport introuvable!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "en-EN"
                     BrirobexComponents.MessageBox.Show("Report file not found!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Case "es-ES"
+                    BrirobexComponents.MessageBox.Show("¡Archivo de informe no encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Select
+            Rp.Dispose()
             Exit Sub
         End Try
 
@@ -353,12 +359,15 @@ Partial Public Class Principal
                 Case "de-DE"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "fr-FR"
-                    BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    BrirobexComponents.MessageBox.Show("Fichier de rapport introuvable!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "en-EN"
                     BrirobexComponents.MessageBox.Show("Report file not found!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Case "es-ES"
+                    BrirobexComponents.MessageBox.Show("¡Archivo de informe no encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Select
+            Rp.Dispose()
             Exit Sub
         End Try
 
@@ -394,12 +403,15 @@ Partial Public Class Principal
                 Case "de-DE"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "fr-FR"
-                    BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                    BrirobexComponents.MessageBox.Show("Fichier de rapport introuvable!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "en-EN"
                     BrirobexComponents.MessageBox.Show("Report file not found!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Case "pt-PT"
                     BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                Case "es-ES"
+                    BrirobexComponents.MessageBox.Show("¡Archivo de informe no encontrado!", System.Windows.Forms.Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Select
+            Rp.Dispose()
             Exit Sub
         End Try
 
