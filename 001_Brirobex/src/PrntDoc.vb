@@ -19,6 +19,7 @@ Public Class PrntDoc
     (ByVal sender As Object, ByVal e As PrintEventArgs) _
     Handles Me.BeginPrint
       T = New Thread(AddressOf RaisePPE)
+      T.IsBackground = True
       W1 = New EventWaitHandle(False, EventResetMode.AutoReset)
       W2 = New EventWaitHandle(False, EventResetMode.AutoReset)
    End Sub
