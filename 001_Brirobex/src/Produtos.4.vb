@@ -43,11 +43,11 @@ Partial Public Class Produtos
                 Me.Existen_MinTextBox.ReadOnly = True
                 Me.PesoTextBox.ReadOnly = True
                 Me.EspessuraTextBox.ReadOnly = True
-                Me.QtCaixaTextBox.ReadOnly = False
+                Me.QtCaixaTextBox.ReadOnly = True
                 Me.Med_XTextBox.ReadOnly = True
                 Me.Med_YTextBox.ReadOnly = True
                 CategoriaComboBox.Enabled = False
-                Me.NotasTextBox.ReadOnly = False
+                Me.NotasTextBox.ReadOnly = True
                 Me.PRODUTOSDataGridView.Enabled = True
                 ComboBox1.Enabled = False
                 ComboBox2.Enabled = False
@@ -430,8 +430,8 @@ Partial Public Class Produtos
 
         End Select
 
-        ' The close button stays disabled until the cancel button re-enables it.
-        m_blnCloseEnabled = False
+        ' Outside level 3, the close button stays disabled until the cancel button re-enables it.
+        m_blnCloseEnabled = (Principal.User_Level.Text.Substring(0, 1) = "3")
         modCloseBtn.EnableCloseButton(Me.Handle.ToInt32(), m_blnCloseEnabled)
     End Sub
 
@@ -491,7 +491,7 @@ Partial Public Class Produtos
 
         End Select
 
-        m_blnCloseEnabled = False
+        m_blnCloseEnabled = (Principal.User_Level.Text.Substring(0, 1) = "3")
         modCloseBtn.EnableCloseButton(Me.Handle.ToInt32(), m_blnCloseEnabled)
     End Sub
 
