@@ -365,6 +365,7 @@ Partial Public Class Produtos
             Me.Data_FinalDateTimePicker1.Text = Date.Today
             Me.Data_FinalDateTimePicker1.Text = Me.Data_FinalDateTimePicker1.Text.Remove(10, Me.Data_FinalDateTimePicker1.Text.Length - 10)
             Me.Data_FinalDateTimePicker1.DataBindings.Item(0).WriteValue()
+            Exit Sub
         Else
             ' EndEdit must come before Update, or the pending row is not yet in the table and is
             ' not written.
@@ -453,6 +454,7 @@ Partial Public Class Produtos
             DirectCast(Report1.GetDataSource("ADOQuery1"), FastReport.Data.TableDataSource).SelectCommand = "SELECT * FROM PRODUTOS where Visivel = 1 order by Descricao"
         Catch
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Report1.Dispose()
             Exit Sub
         End Try
         ' Turns on all preview buttons, such as print and export, for the preview window.
@@ -491,7 +493,7 @@ Partial Public Class Produtos
 
     Private Sub ArmazemComboBox_SelectedValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ArmazemComboBox.SelectedValueChanged
         ' Shows only the racks of the selected warehouse.
-        CAVALETESBindingSource.Filter = "Armazem = '" & ArmazemComboBox.Text & "'"
+        CAVALETESBindingSource.Filter = "Armazem = '" & ArmazemComboBox.Text.Replace("'", "''") & "'"
 
         ' Any sort error is ignored, so the filtered list is still shown unsorted.
         Try
