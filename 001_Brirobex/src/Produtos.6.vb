@@ -6,13 +6,17 @@ Partial Public Class Produtos
 
     Private Sub CodigoTextBox_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CodigoTextBox.TextChanged
 
+        Dim oldImage As Image = Me.PictureBox1.Image
         Try
             ' The image path is the product image folder plus the code plus ".png". Any failure,
             ' including a missing file or an empty code, falls back to the placeholder image.
-            Me.PictureBox1.Image = Image.FromFile(GetImgProds() & "\" & Me.CodigoTextBox.Text & ".png")
+            Using fileImage As Image = Image.FromFile(GetImgProds() & "\" & Me.CodigoTextBox.Text & ".png")
+                Me.PictureBox1.Image = New Bitmap(fileImage)
+            End Using
         Catch ex As Exception
             Me.PictureBox1.Image = My.Resources.noimage
         End Try
+        If oldImage IsNot Nothing Then oldImage.Dispose()
 
         'Artigos com código do sistema
         'NÃO VERIFICA EXISTÊNCIAS
@@ -64,13 +68,13 @@ Partial Public Class Produtos
         impRIQuant = -1
         impRDQuant = -1
         dmgQuant = -1
-        impIQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(DepreciationQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'I' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Imparidades de produto (I)!", "?")
-        impDQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(DepreciationQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'D' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Imparidades de produto (D)!", "?")
-        impRIQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(ReversalQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'RI' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Reversão de Imparidades de produto (RI)!", "?")
-        impRDQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(ReversalQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'RD' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Reversão de Imparidades de produto (RD)!", "?")
+        impIQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(DepreciationQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'I' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Imparidades de produto (I)!", "-1")
+        impDQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(DepreciationQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'D' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Imparidades de produto (D)!", "-1")
+        impRIQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(ReversalQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'RI' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Reversão de Imparidades de produto (RI)!", "-1")
+        impRDQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(ReversalQuantity), 0) FROM Product_ImpAndDep WHERE IsActive = 1 AND Type = 'RD' AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Reversão de Imparidades de produto (RD)!", "-1")
 
         'Testa Danificados
-        dmgQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(Quantity), 0) FROM StockDamaged WHERE IsActive = 1 AND IsDeleted = 0 AND IsArchived = 0 AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Danificados de produto!", "?")
+        dmgQuant = Executa_Query_Retorna_Scalar_String("SELECT ISNULL(SUM(Quantity), 0) FROM StockDamaged WHERE IsActive = 1 AND IsDeleted = 0 AND IsArchived = 0 AND ProductCode = '" & Me.CodigoTextBox.Text.Replace("'", "''") & "'", "", "Erro ao obter Danificados de produto!", "-1")
 
 
         ' A value of -1 in any quantity also shows the button, in addition to a positive balance.
@@ -285,7 +289,7 @@ Partial Public Class Produtos
         NewComposto = True
         Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Adicionar composição a Produto : " & CodigoTextBox.Text)
         ' The form's close button stays disabled while a new component row is pending. It is
-        ' re-enabled by a successful save or by cancel.
+        ' re-enabled when the row is saved, rejected on save, or cancelled.
         m_blnCloseEnabled = False
         modCloseBtn.EnableCloseButton(Me.Handle.ToInt32, m_blnCloseEnabled)
         Me.PRODUTOS_COMPOSTOSBindingSource.AddNew()
@@ -317,6 +321,9 @@ Partial Public Class Produtos
             ' grid changes.
             Me.PRODUTOS_COMPOSTOSTableAdapter.Fill(Me.BrirobexDataSet.PRODUTOS_COMPOSTOS)
             Me.PRODUTOS_COMPOSTOSDataGridView.SelectionMode = DataGridViewSelectionMode.FullRowSelect
+            NewComposto = False
+            m_blnCloseEnabled = True
+            modCloseBtn.EnableCloseButton(Me.Handle.ToInt32, m_blnCloseEnabled)
             ToolStripButton5.Enabled = True
             ToolStripButton6.Enabled = True
             ToolStripButton7.Enabled = False
@@ -356,6 +363,7 @@ Partial Public Class Produtos
     End Sub
 
     Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
+        If PRODUTOS_COMPOSTOSDataGridView.CurrentRow Is Nothing Then Exit Sub
         If MsgBox("Deseja apagar o composto " & PRODUTOS_COMPOSTOSDataGridView.CurrentRow.Cells("CodComposto").Value.ToString & " do produto " & PRODUTOS_COMPOSTOSDataGridView.CurrentRow.Cells("CodProd").Value.ToString & " ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, Application.ProductName) = MsgBoxResult.Yes Then
             Escreve_Log(Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Apagar composição de Produto : " & CodigoTextBox.Text)
             ' The CodAuto key is passed, so only that one component line is deleted.
