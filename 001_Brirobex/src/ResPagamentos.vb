@@ -56,9 +56,9 @@ Public Class ResPagamentos
 
             ' The upper bound is the day after the end date at 00:00, so the whole end day is
             ' included. Picking the 5th to the 7th gives an upper bound of the 8th at 00:00, and
-            ' BETWEEN also matches a row stamped exactly at that instant. The dd-MM-yyyy text must
-            ' match SQL style 105.
-            dbCommand = New SqlDataAdapter("SELECT Codigo, Cod_Cliente, Nome_Cliente as Nome, Data_Pago as Data, GrandTotal as Valor FROM RECIBOS_PAGOS_NEW where (Data_Pago BETWEEN CONVERT(SMALLDATETIME, '" & DateTimePicker1.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DateTimePicker2.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105))) Order by Data_Pago Asc", dbConnection)
+            ' that bound is excluded, so a row stamped exactly at that instant is not matched. The
+            ' dd-MM-yyyy text must match SQL style 105.
+            dbCommand = New SqlDataAdapter("SELECT Codigo, Cod_Cliente, Nome_Cliente as Nome, Data_Pago as Data, GrandTotal as Valor FROM RECIBOS_PAGOS_NEW where (Data_Pago >= CONVERT(SMALLDATETIME, '" & DateTimePicker1.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105) AND Data_Pago < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DateTimePicker2.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105))) Order by Data_Pago Asc", dbConnection)
 
             ' The report runs this exact text as its data source query, so the printout shows the
             ' same rows as the grid.
@@ -84,7 +84,7 @@ Public Class ResPagamentos
             dbConnectionString = My.Settings.BrirobexConnectionString
             dbConnection = New SqlConnection(dbConnectionString)
 
-            dbCommand = New SqlDataAdapter("SELECT Codigo, Cod_Cliente, Nome_Cliente as Nome, Data_Emissao as Data, GrandTotal as Valor FROM PAGAMENTO_AUTO_CLI_CB where PaymentStatus <> 'A' AND (Data_Emissao BETWEEN CONVERT(SMALLDATETIME, '" & DateTimePicker1.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DateTimePicker2.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105))) Order by Data_Emissao Asc", dbConnection)
+            dbCommand = New SqlDataAdapter("SELECT Codigo, Cod_Cliente, Nome_Cliente as Nome, Data_Emissao as Data, GrandTotal as Valor FROM PAGAMENTO_AUTO_CLI_CB where PaymentStatus <> 'A' AND (Data_Emissao >= CONVERT(SMALLDATETIME, '" & DateTimePicker1.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105) AND Data_Emissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DateTimePicker2.Value.ToString("dd-MM-yyyy", Globalization.CultureInfo.InvariantCulture) & "', 105))) Order by Data_Emissao Asc", dbConnection)
 
             strSelect = dbCommand.SelectCommand.CommandText.ToString
 
