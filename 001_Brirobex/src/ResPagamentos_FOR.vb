@@ -56,9 +56,9 @@ Public Class ResPagamentos_FOR
 
             vCnnVendas = New SqlConnection(ConnectionStringVendas)
             ' CONVERT style 105 reads dd-mm-yyyy, matching the ToString format. The upper bound
-            ' adds one day so the whole final day is included. BETWEEN is inclusive, so a row at
-            ' midnight of the following day also matches.
-            adapterVendas = New SqlDataAdapter("SELECT Codigo, Cod_Fornecedor, Nome_Fornecedor as Nome, Data_Pago as Data, GrandTotal as Valor FROM Recibos_Pagos_For_New where (Data_Pago BETWEEN CONVERT(SMALLDATETIME, '" + DateTimePicker1.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" + DateTimePicker2.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105))) Order by Data_Pago Asc", vCnnVendas)
+            ' adds one day so the whole final day is included. The upper bound is exclusive, so a
+            ' row at midnight of the following day does not match.
+            adapterVendas = New SqlDataAdapter("SELECT Codigo, Cod_Fornecedor, Nome_Fornecedor as Nome, Data_Pago as Data, GrandTotal as Valor FROM Recibos_Pagos_For_New where (Data_Pago >= CONVERT(SMALLDATETIME, '" + DateTimePicker1.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105) AND Data_Pago < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" + DateTimePicker2.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105))) Order by Data_Pago Asc", vCnnVendas)
             ' The exact SQL is kept so the report shows the same selection as the grid.
             strSelect = adapterVendas.SelectCommand.CommandText.ToString
             dsVendas = New DataSet
@@ -78,7 +78,7 @@ Public Class ResPagamentos_FOR
             vCnnVendas = New SqlConnection(ConnectionStringVendas)
             ' Rows with a NULL PaymentStatus are also dropped, since <> against NULL is never
             ' true.
-            adapterVendas = New SqlDataAdapter("SELECT Codigo, Cod_Fornecedor, Nome_Fornecedor as Nome, Data_Emissao as Data, GrandTotal as Valor FROM PAGAMENTO_AUTO_FORN_CB where PaymentStatus <> 'A' AND (Data_Emissao BETWEEN CONVERT(SMALLDATETIME, '" + DateTimePicker1.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" + DateTimePicker2.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105))) Order by Data_Emissao Asc", vCnnVendas)
+            adapterVendas = New SqlDataAdapter("SELECT Codigo, Cod_Fornecedor, Nome_Fornecedor as Nome, Data_Emissao as Data, GrandTotal as Valor FROM PAGAMENTO_AUTO_FORN_CB where PaymentStatus <> 'A' AND (Data_Emissao >= CONVERT(SMALLDATETIME, '" + DateTimePicker1.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105) AND Data_Emissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" + DateTimePicker2.Value.ToString("dd-MM-yyyy", CultureInfo.InvariantCulture) + "', 105))) Order by Data_Emissao Asc", vCnnVendas)
             strSelect = adapterVendas.SelectCommand.CommandText.ToString
             dsVendas = New DataSet
             adapterVendas.Fill(dsVendas, "PAGAMENTO_AUTO_FORN_CB")
