@@ -149,8 +149,9 @@ Public Class Resumo_Compras
                 Dim ds As New DataSet
 
                 ' Same as the by-date summary plus a filter that matches Cod_Cliente against the
-                ' selected supplier codes. With no supplier selected, Filtro is empty and the IN
-                ' list has no items.
+                ' selected supplier codes. With no supplier selected, the IN list holds only NULL
+                ' and matches no rows.
+                If Filtro = "" Then Filtro = "NULL"
                 Select_Por_Cliente = "SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', " & _
                             "SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total' " & _
                             "FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo " & _
@@ -215,6 +216,7 @@ Public Class Resumo_Compras
 
                 ' Same columns in the same order as the detailed by-date query, so the same
                 ' formatting indexes apply.
+                If Filtro = "" Then Filtro = "NULL"
                 Select_Por_Cliente = "SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo as CodDoc, DOCUMENTO_CB.CodDocFor as Codigo, " & _
                                     "DOCUMENTO_CB.DataDocFor as Data, DOCUMENTO_CB.Cod_Cliente As [Cod. Forn.], DOCUMENTO_CB.Nome_Cliente as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, " & _
                                     "DOCUMENTO_CB.GrandTotal AS [Valor Total]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE   (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND " & _
@@ -431,6 +433,7 @@ Public Class Resumo_Compras
         ' Reruns the filter first. This refreshes the totals, Filtro_Nome and the Select_ fields,
         ' which the supplier search handlers overwrite with their own list queries.
         BtnOk.PerformClick()
+        If btnImprimir.Enabled = False Then Exit Sub
 
         Dim Documento As New FastReport.Report
         Dim FR_Tabela As FastReport.Data.TableDataSource

@@ -138,8 +138,8 @@ Public Class Retencoes_Fornecedores
 
                 Next
 
-                ' At least one supplier must be selected. With an empty Filtro the query ends up
-                ' with "IN ()", which SQL Server rejects, and Fill throws.
+                ' With no supplier selected, the IN list holds only NULL and matches no rows.
+                If Filtro = "" Then Filtro = "NULL"
                 Dim ds As New DataSet
                 Dim da As New SqlClient.SqlDataAdapter("SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo", cn)
                 Select_Por_Cliente = "SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND   (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo"
@@ -187,6 +187,7 @@ Public Class Retencoes_Fornecedores
 
                 Next
 
+                If Filtro = "" Then Filtro = "NULL"
                 Dim ds As New DataSet
                 Dim da As New SqlClient.SqlDataAdapter("SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & "))  order by DOCUMENTO_CB.intnumero", cn)
                 Select_Por_Cliente = "SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & "))  order by DOCUMENTO_CB.intnumero"
@@ -817,7 +818,7 @@ Public Class Retencoes_Fornecedores
     ''' <summary>
     ''' Same as Cria_Select_Data, with the supplier IN list added to every arm. It reads Filtro as
     ''' left by the last Actualiza, so it must be called after Actualiza. With no supplier selected
-    ''' the IN list is empty, as in Actualiza.
+    ''' the IN list holds only NULL, as in Actualiza.
     ''' </summary>
     Private Function Cria_Select_Cliente()
 
