@@ -125,9 +125,9 @@ Partial Public Class Resumo_Vendas
                 Dim DatasetLicoes As New DataSet
                 Dim contador As Integer
 
-                Dim CmdSelect As New SqlDataAdapter("SELECT Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like @Filtro", DbConx)
+                Dim CmdSelect As New SqlDataAdapter("SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like @Filtro", DbConx)
                 CmdSelect.SelectCommand.Parameters.AddWithValue("@Filtro", Filtro)
-                Select_Por_Vendedor = "SELECT Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like '%" & TextoFiltro & "%'"
+                Select_Por_Vendedor = "SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Nome like '%" & TextoFiltro & "%'"
                 CmdSelect.Fill(DatasetLicoes, "FUNCIONARIOS")
                 FiltroDataGridView.DataSource = DatasetLicoes.Tables("FUNCIONARIOS")
             End If
@@ -161,9 +161,9 @@ Partial Public Class Resumo_Vendas
                 Dim DatasetLicoes As New DataSet
                 Dim contador As Integer
 
-                Dim CmdSelect As New SqlDataAdapter("SELECT Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Codigo like @Filtro", DbConx)
+                Dim CmdSelect As New SqlDataAdapter("SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  CodContabilistico like @Filtro", DbConx)
                 CmdSelect.SelectCommand.Parameters.AddWithValue("@Filtro", Filtro)
-                Select_Por_Vendedor = "SELECT Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  Codigo like '%" & TextoFiltro & "%'"
+                Select_Por_Vendedor = "SELECT CodContabilistico as Codigo, Nome as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1) and  CodContabilistico like '%" & TextoFiltro & "%'"
                 CmdSelect.Fill(DatasetLicoes, "FUNCIONARIOS")
                 FiltroDataGridView.DataSource = DatasetLicoes.Tables("FUNCIONARIOS")
             End If
@@ -183,12 +183,12 @@ Partial Public Class Resumo_Vendas
         End If
         ' Whenever this block runs, it comes after the filtered queries above. Its unfiltered list
         ' then replaces whatever they bound to the grid.
-        If NomeToolStripMenuItem.Text = "" Then
+        If ToolStripTextBox1.Text = "" Then
             If GbConsulta.Text = "Por Cliente" Or GbConsulta.Text = "By Customer" Then
                 Dim DatasetLicoes As New DataSet
 
                 Dim contador As Integer
-                Dim CmdSelect As New SqlDataAdapter("SELECT Codigo_Manual as Codigo, Nome_Cliente as Nome FROM CLIENTES", DbConx)
+                Dim CmdSelect As New SqlDataAdapter("SELECT Codigo_Manual as Codigo, Nome_Cliente FROM CLIENTES", DbConx)
                 Select_Por_Cliente = "SELECT Codigo_Manual as Codigo, Nome_Cliente as Nome FROM CLIENTES"
                 CmdSelect.Fill(DatasetLicoes, "CLIENTES")
                 FiltroDataGridView.DataSource = DatasetLicoes.Tables("CLIENTES")
@@ -199,8 +199,8 @@ Partial Public Class Resumo_Vendas
                 Dim DatasetLicoes As New DataSet
                 Dim contador As Integer
 
-                Dim CmdSelect As New SqlDataAdapter("SELECT     Codigo, Nome  as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1)", DbConx)
-                Select_Por_Vendedor = "SELECT     Codigo, Nome  as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1)"
+                Dim CmdSelect As New SqlDataAdapter("SELECT CodContabilistico as Codigo, Nome  as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1)", DbConx)
+                Select_Por_Vendedor = "SELECT CodContabilistico as Codigo, Nome  as Nome_Cliente FROM   FUNCIONARIOS  WHERE  (Vendedor = 1)"
                 CmdSelect.Fill(DatasetLicoes, "FUNCIONARIOS")
                 FiltroDataGridView.DataSource = DatasetLicoes.Tables("FUNCIONARIOS")
             End If
@@ -209,7 +209,7 @@ Partial Public Class Resumo_Vendas
                 Dim DatasetLicoes As New DataSet
 
                 Dim contador As Integer
-                Dim CmdSelect As New SqlDataAdapter("SELECT Codigo as Codigo, Descricao as Nome FROM Zonas", DbConx)
+                Dim CmdSelect As New SqlDataAdapter("SELECT Codigo as Codigo, Descricao as Nome_Cliente FROM Zonas", DbConx)
                 Select_Por_Zona = "SELECT Codigo as Codigo, Descricao as Nome FROM Zonas"
                 CmdSelect.Fill(DatasetLicoes, "Zonas")
                 FiltroDataGridView.DataSource = DatasetLicoes.Tables("Zonas")
