@@ -23,14 +23,14 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                 " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                 "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                 "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-                "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
 
@@ -43,7 +43,7 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = False Then
 
@@ -55,7 +55,7 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = False Then
 
@@ -68,7 +68,7 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = True Then
 
@@ -80,7 +80,7 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
 
@@ -94,7 +94,7 @@ Partial Class Resumo_Vendas
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-               " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+               " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = False Then
 
@@ -107,14 +107,14 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                 " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                 "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                 "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-                "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = True Then
 
             ' Invoices and debit notes in one IN list, all at stored sign.
@@ -125,7 +125,7 @@ Partial Class Resumo_Vendas
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-               " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+               " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -139,14 +139,14 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                 " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                 "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                 "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-                "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = True Then
 
             ' Sales receipts and debit notes in one IN list, all at stored sign.
@@ -157,7 +157,7 @@ Partial Class Resumo_Vendas
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-               " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+               " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = True Then
 
@@ -170,14 +170,14 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                 " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                 "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                 "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-                "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = False Then
 
             ' Invoices, sales receipts and credit notes: '1' and '13' at stored sign, '11' negated
@@ -189,14 +189,14 @@ Partial Class Resumo_Vendas
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-               " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+               " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-               "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+               "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = True Then
 
             ' Invoices, debit notes and credit notes: '1' and '10' at stored sign, '11' negated
@@ -208,14 +208,14 @@ Partial Class Resumo_Vendas
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-                " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+                " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                 " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                 "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                 "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                 " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                 " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                 " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-                "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+                "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = True Then
 
             ' Same type list as the four-box case, but with no credit-note SELECT because chkNTC
@@ -227,7 +227,7 @@ Partial Class Resumo_Vendas
               " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
               " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
               " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-              " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+              " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = True Then
 
@@ -240,14 +240,14 @@ Partial Class Resumo_Vendas
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Filtrotipodoc & ")) AND " & _
-               " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
+               " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " & _
                " union all SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " & _
                "  dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome, " & _
                "  dbo.DOCUMENTO_CB.ValorTotal*(-1) AS Valor, dbo.DOCUMENTO_CB.ValorIva*(-1) AS Iva, dbo.DOCUMENTO_CB.GrandTotal*(-1) AS [Valor Total] " & _
                " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
                " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
                " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " & _
-               "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+               "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         End If
 
         ' Stays String.Empty when no box is checked, because that branch assigns nothing, so the

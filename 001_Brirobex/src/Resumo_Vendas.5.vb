@@ -12,7 +12,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
                      " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " + _
@@ -20,7 +20,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -31,7 +31,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -42,7 +42,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -53,7 +53,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -64,7 +64,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -76,7 +76,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -87,7 +87,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      " union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
@@ -96,7 +96,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -107,7 +107,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -118,7 +118,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
@@ -127,7 +127,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -138,7 +138,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = True Then
@@ -149,7 +149,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
@@ -158,7 +158,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -169,7 +169,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
@@ -178,7 +178,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = True Then
@@ -189,7 +189,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
@@ -198,7 +198,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = True And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -209,7 +209,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = True Then
@@ -220,7 +220,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & valStr & ")) AND " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "union all " + _
                      "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
@@ -229,7 +229,7 @@ Partial Public Class Resumo_Vendas
                      " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
                      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
                      " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " + _
-                     " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
+                     " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " + _
                      " 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
                      "ORDER BY NOME,DATAEMISSAO"
         End If

@@ -99,13 +99,12 @@ Public Class Retencoes_Fornecedores
                 ' date as dd-mm-yyyy, so the pickers' short date text must come out in
                 ' day-month-year order under the current culture. The end bound is one day after
                 ' DtpData_Fim, so documents emitted at any time on the last day are included.
-                ' BETWEEN is inclusive, so a document stamped exactly at midnight of the following
-                ' day is counted too.
-                Dim da As New SqlClient.SqlDataAdapter("SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo", cn)
+                ' A document stamped exactly at midnight of the following day is left out.
+                Dim da As New SqlClient.SqlDataAdapter("SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo", cn)
 
                 ' Separate copy of the adapter's SQL, run later by the Geral report. Change both
                 ' together, or the printed rows will differ from the grid.
-                Select_Por_Data = "SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo"
+                Select_Por_Data = "SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo"
                 ' Fill opens and closes cn itself, so the connection is not left open here.
                 da.Fill(ds, "DOCUMENTO_CB")
                 ' One row per document type: the GROUP BY on description and code sums the four
@@ -141,8 +140,8 @@ Public Class Retencoes_Fornecedores
                 ' With no supplier selected, the IN list holds only NULL and matches no rows.
                 If Filtro = "" Then Filtro = "NULL"
                 Dim ds As New DataSet
-                Dim da As New SqlClient.SqlDataAdapter("SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo", cn)
-                Select_Por_Cliente = "SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND   (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo"
+                Dim da As New SqlClient.SqlDataAdapter("SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo", cn)
+                Select_Por_Cliente = "SELECT  TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', SUM(DOCUMENTO_CB.ValorTotal) AS 'Valor', SUM(DOCUMENTO_CB.ValorIva) AS 'Iva', SUM(DOCUMENTO_CB.GrandTotal) AS 'Valor Total', SUM(DOCUMENTO_CB.Valor_Retencao) AS 'Total Retencao' FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND   (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) GROUP BY TIPOS_DOCUMENTOS.Descricao, TIPOS_DOCUMENTOS.Codigo"
                 da.Fill(ds, "DOCUMENTO_CB")
                 ResumoVendasDataGridView.DataSource = ds.Tables("DOCUMENTO_CB")
                 ResumoVendasDataGridView.Columns(1).Visible = False
@@ -155,10 +154,10 @@ Public Class Retencoes_Fornecedores
                 ' Detailed layout: one row per document, ordered by intnumero, with the percentage
                 ' and the withheld value per document. The column order here fixes the indexes
                 ' used by the formatting at the end of the method.
-                Dim da As New SqlClient.SqlDataAdapter("SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao] FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND  DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) order by DOCUMENTO_CB.intnumero", cn)
+                Dim da As New SqlClient.SqlDataAdapter("SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao] FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND  dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) order by DOCUMENTO_CB.intnumero", cn)
 
                 ' Copy for the Geral report; keep it in step with the adapter SQL above.
-                Select_Por_Data = "SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao] FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105)))  order by DOCUMENTO_CB.intnumero"
+                Select_Por_Data = "SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao] FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105)))  order by DOCUMENTO_CB.intnumero"
 
                 da.Fill(ds, "DOCUMENTO_CB")
                 ResumoVendasDataGridView.DataSource = ds.Tables("DOCUMENTO_CB")
@@ -189,8 +188,8 @@ Public Class Retencoes_Fornecedores
 
                 If Filtro = "" Then Filtro = "NULL"
                 Dim ds As New DataSet
-                Dim da As New SqlClient.SqlDataAdapter("SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & "))  order by DOCUMENTO_CB.intnumero", cn)
-                Select_Por_Cliente = "SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & "))  order by DOCUMENTO_CB.intnumero"
+                Dim da As New SqlClient.SqlDataAdapter("SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND  (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & "))  order by DOCUMENTO_CB.intnumero", cn)
+                Select_Por_Cliente = "SELECT TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', DOCUMENTO_CB.Codigo, DOCUMENTO_CB.DataEmissao, DOCUMENTO_CB.Cod_Cliente As [Cod. Cliente], DOCUMENTO_CB.Nome as Nome, DOCUMENTO_CB.ValorTotal AS Valor, DOCUMENTO_CB.ValorIva AS Iva, DOCUMENTO_CB.GrandTotal AS [Valor Total], DOCUMENTO_CB.Percent_Retencao AS [Perc Retencao], DOCUMENTO_CB.Valor_Retencao AS [Total Retencao]  FROM DOCUMENTO_CB INNER JOIN TIPOS_DOCUMENTOS ON DOCUMENTO_CB.Tipo_Doc = TIPOS_DOCUMENTOS.Codigo WHERE  (DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND  (DOCUMENTO_CB.EMITIR = 1) AND (DOCUMENTO_CB.INVOICESTATUS <> 'A') AND   (DOCUMENTO_CB.Tipo_Doc IN (" & Tipos_Doc & ")) AND (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "', 105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & "))  order by DOCUMENTO_CB.intnumero"
                 da.Fill(ds, "DOCUMENTO_CB")
 
                 ResumoVendasDataGridView.DataSource = ds.Tables("DOCUMENTO_CB")
@@ -709,7 +708,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
  " union all " + _
  "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
   " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome AS Nome,  " + _
@@ -717,7 +716,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked And chkNTC.Checked = False And chkNTD.Checked = False Then
             Tip_Doc = "'14'"
@@ -727,7 +726,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) "
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) "
 
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked And chkNTD.Checked = False Then
@@ -738,7 +737,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked = False And chkNTD.Checked Then
@@ -749,7 +748,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
   " ORDER BY NOME,DATAEMISSAO"
 
 
@@ -769,7 +768,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
  " union all " + _
  "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
   " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome AS Nome,  " + _
@@ -777,7 +776,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked And chkNTC.Checked = False And chkNTD.Checked Then
             Tip_Doc = "'14','17'"
@@ -789,7 +788,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked And chkNTD.Checked Then
             Tip_Doc = "'17'"
@@ -800,7 +799,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) " + _
  " union all " + _
  "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
   " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome AS Nome,  " + _
@@ -808,7 +807,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) ORDER BY NOME,DATAEMISSAO"
         End If
 
 
@@ -832,7 +831,7 @@ Public Class Retencoes_Fornecedores
   " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
       " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
   " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) " + _
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) " + _
   "union all " + _
   "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
   " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome AS Nome,  " + _
@@ -840,7 +839,7 @@ Public Class Retencoes_Fornecedores
   " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
       " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
   " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked And chkNTC.Checked = False And chkNTD.Checked = False Then
             Tip_Doc = "'14'"
@@ -850,7 +849,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
 
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked And chkNTD.Checked = False Then
@@ -862,7 +861,7 @@ Public Class Retencoes_Fornecedores
   " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
       " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
   " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
 
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked = False And chkNTD.Checked Then
@@ -873,7 +872,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
 
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -892,7 +891,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) " + _
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) " + _
  "union all " + _
  "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
   " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome AS Nome,  " + _
@@ -900,7 +899,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked And chkNTC.Checked = False And chkNTD.Checked Then
             Tip_Doc = "'14','17'"
@@ -910,7 +909,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" + Filtro + ")) ORDER BY NOME,DATAEMISSAO"
 
 
         ElseIf chkFAC.Checked = False And chkNTC.Checked And chkNTD.Checked Then
@@ -922,7 +921,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & Tip_Doc & ")) AND " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) " + _
  "union all " + _
  "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " + _
   " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome AS Nome,  " + _
@@ -930,7 +929,7 @@ Public Class Retencoes_Fornecedores
  " FROM dbo.DOCUMENTO_CB INNER JOIN " + _
      " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " + _
  " WHERE (dbo.DOCUMENTO_CB.PERCENT_RETENCAO > 0) AND (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('18')) AND  " + _
-  " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
+  " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',   105))) and (DOCUMENTO_CB.Cod_Cliente IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
         End If
 
 
