@@ -12,7 +12,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -21,7 +21,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked And Not chkVD.Checked And Not chkNTC.Checked And Not chkNTD.Checked Then
@@ -32,7 +32,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " ORDER BY NOME,DATAEMISSAO"
 
@@ -44,7 +44,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " ORDER BY NOME,DATAEMISSAO"
 
@@ -56,7 +56,7 @@ Partial Class Resumo_Vendas
                & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-               & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+               & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                & " ORDER BY NOME,DATAEMISSAO"
 
@@ -68,7 +68,7 @@ Partial Class Resumo_Vendas
                & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-               & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+               & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                & " ORDER BY NOME,DATAEMISSAO"
 
@@ -81,7 +81,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " ORDER BY NOME,DATAEMISSAO"
 
@@ -93,7 +93,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) " _
                 & " union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -102,7 +102,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
             ElseIf chkFAC.Checked And Not chkVD.Checked And Not chkNTC.Checked And chkNTD.Checked Then
@@ -113,7 +113,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " ORDER BY NOME,DATAEMISSAO"
 
@@ -125,7 +125,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -134,7 +134,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
             ElseIf Not chkFAC.Checked And chkVD.Checked And Not chkNTC.Checked And chkNTD.Checked Then
@@ -145,7 +145,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " ORDER BY NOME,DATAEMISSAO"
 
@@ -157,7 +157,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -166,7 +166,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
             ElseIf chkFAC.Checked And chkVD.Checked And chkNTC.Checked And Not chkNTD.Checked Then
@@ -177,7 +177,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -186,7 +186,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
             ElseIf chkFAC.Checked And Not chkVD.Checked And chkNTC.Checked And chkNTD.Checked Then
@@ -197,7 +197,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -206,7 +206,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
             ElseIf chkFAC.Checked And chkVD.Checked And Not chkNTC.Checked And chkNTD.Checked Then
@@ -217,7 +217,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & "))" _
                 & " ORDER BY NOME,DATAEMISSAO"
 
@@ -229,7 +229,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & tiposDoc & ")) AND " _
-                & " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) " _
                 & "union all " _
                 & "SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo, " _
@@ -238,7 +238,7 @@ Partial Class Resumo_Vendas
                 & " FROM dbo.DOCUMENTO_CB INNER JOIN " _
                 & " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " _
                 & " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND " _
-                & "  (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
+                & "  (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " _
                 & " 105))) and (DOCUMENTO_CB.Vendedor IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
             End If
