@@ -12,7 +12,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -20,7 +20,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -31,7 +31,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -42,7 +42,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -53,7 +53,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -64,7 +64,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = False Then
@@ -77,7 +77,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -88,7 +88,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & "))  union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -96,7 +96,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -107,7 +107,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = False Then
@@ -118,7 +118,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -126,7 +126,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -137,7 +137,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
 
@@ -149,7 +149,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -157,7 +157,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
 
@@ -169,7 +169,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -177,7 +177,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = False And chkNTC.Checked = True And chkNTD.Checked = True Then
@@ -188,7 +188,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -196,7 +196,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = True And chkVD.Checked = True And chkNTC.Checked = False And chkNTD.Checked = True Then
@@ -207,7 +207,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         ElseIf chkFAC.Checked = False And chkVD.Checked = True And chkNTC.Checked = True And chkNTD.Checked = True Then
@@ -218,7 +218,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN (" & FILTRO_TIPOS & ")) AND " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) union all" & _
  " SELECT TOP (100) PERCENT dbo.TIPOS_DOCUMENTOS.Descricao AS 'Tipo Venda', dbo.TIPOS_DOCUMENTOS.Codigo AS 'TipoDoc', dbo.DOCUMENTO_CB.Codigo,  " & _
  " dbo.DOCUMENTO_CB.DataEmissao, dbo.DOCUMENTO_CB.Cod_Cliente AS [Cod. Cliente], dbo.DOCUMENTO_CB.Nome_Cliente AS Nome,  " & _
@@ -226,7 +226,7 @@ Partial Public Class Resumo_Vendas
  " FROM dbo.DOCUMENTO_CB INNER JOIN " & _
  " dbo.TIPOS_DOCUMENTOS ON dbo.DOCUMENTO_CB.Tipo_Doc = dbo.TIPOS_DOCUMENTOS.Codigo " & _
  " WHERE (dbo.DOCUMENTO_CB.Emitir = 1) AND (dbo.DOCUMENTO_CB.InvoiceStatus <> 'A') AND (dbo.DOCUMENTO_CB.Tipo_Doc IN ('11')) AND  " & _
- " (dbo.DOCUMENTO_CB.DataEmissao BETWEEN CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
+ " (dbo.DOCUMENTO_CB.DataEmissao >= CONVERT(SMALLDATETIME, '" & DtpData_Inicio.Text & "', 105) AND dbo.DOCUMENTO_CB.DataEmissao < DATEADD(DAY, 1, CONVERT(SMALLDATETIME, '" & DtpData_Fim.Text & "',  " & _
  " 105))) and COD_CLIENTE IN(SELECT CODIGO_MANUAL FROM CLIENTES WHERE ZONA_CLIENTE IN (" & Filtro & ")) ORDER BY NOME,DATAEMISSAO"
 
         End If
