@@ -265,6 +265,9 @@ Public Class Tabelas_Precos
                 Try
                     ' The image is "<code>.png" in the product image folder. A missing or
                     ' unreadable file falls back to the noimage resource.
+                    Dim OldImage As Image = PictureBox1.Image
+                    PictureBox1.Image = Nothing
+                    If OldImage IsNot Nothing Then OldImage.Dispose()
                     PictureBox1.Image = Image.FromFile(GetImgProds() & "\" & SubStr & ".png")
                 Catch
                     PictureBox1.Image = My.Resources.noimage
