@@ -280,7 +280,7 @@ Public Class Tipos_IVA
                 userInput = InputBox("Introduza o código do tipo de IVA a localizar : ", "Brirobex")
         End Select
 
-        ' An error during the search is caught and ignored, with no message.
+        ' An error during the search is caught and shown in a message.
         Try
             'procura pelo código que o utilizador introduziu
             Me.TIPOS_IVATableAdapter.FillByCodigo(Me.BrirobexDataSet.TIPOS_IVA, userInput)
@@ -311,7 +311,7 @@ Public Class Tipos_IVA
                 End Select
             End If
         Catch ex As Exception
-
+            BrirobexComponents.MessageBox.Show("Erro ao procurar tipos de IVA!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         'update dos botões
         If got_rows >= 1 Then
@@ -371,7 +371,7 @@ Public Class Tipos_IVA
                 End Select
             End If
         Catch ex As Exception
-
+            BrirobexComponents.MessageBox.Show("Erro ao procurar tipos de IVA!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         'update dos botões
         If got_rows >= 1 Then
@@ -386,24 +386,30 @@ Public Class Tipos_IVA
     End Sub
 
     ''' <summary>
-    ''' Search by rate. The InputBox text is converted to Double when it is assigned. The messages
+    ''' Search by rate. The InputBox text is converted to Double, and a cancelled or non-numeric
+    ''' input ends the search. The messages
     ''' append a percent sign, so an input of 23 shows as 23%.
     ''' </summary>
     Private Sub TaxaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TaxaToolStripMenuItem.Click
         Dim userInput As Double
         Dim got_rows As Integer
+        Dim taxaText As String = Nothing
 
         'impor
         Select Case My.Settings.idioma
             Case "de-DE"
-                userInput = InputBox("Introduza a taxa do IVA a localizar : ", "Brirobex")
+                taxaText = InputBox("Introduza a taxa do IVA a localizar : ", "Brirobex")
             Case "fr-FR"
-                userInput = InputBox("Introduire la taux de TVA à chercher : ", "Brirobex")
+                taxaText = InputBox("Introduire la taux de TVA à chercher : ", "Brirobex")
             Case "en-EN"
-                userInput = InputBox("Please enter the tax of the IVA to locate : ", "Brirobex")
+                taxaText = InputBox("Please enter the tax of the IVA to locate : ", "Brirobex")
             Case "pt-PT"
-                userInput = InputBox("Introduza a taxa do IVA a localizar : ", "Brirobex")
+                taxaText = InputBox("Introduza a taxa do IVA a localizar : ", "Brirobex")
         End Select
+
+        If taxaText IsNot Nothing AndAlso Not Double.TryParse(taxaText, userInput) Then
+            Exit Sub
+        End If
 
         Try
             'procura pela taxa que o utilizador introduziu
@@ -431,7 +437,7 @@ Public Class Tipos_IVA
                 End Select
             End If
         Catch ex As Exception
-
+            BrirobexComponents.MessageBox.Show("Erro ao procurar tipos de IVA!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
         'update dos botões
         If got_rows >= 1 Then

@@ -261,9 +261,10 @@ Public Class Tipos_Rappel
                 Exit Sub
             End If
         Catch ex As System.Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' If the search threw, CONT is still 0. The exception is swallowed, and neither this block
-        ' nor the reload runs, so the table keeps what it held before.
+        ' If the search threw, CONT is still 0. The exception is shown, and neither this block nor
+        ' the reload runs, so the table keeps what it held before.
         If CONT >= 1 Then
             If Principal.User_Level.Text.Substring(0, 1) = "3" Then
                 Me.TIPO_RAPPELBindingNavigatorSaveItem.Enabled = False
@@ -274,26 +275,28 @@ Public Class Tipos_Rappel
     End Sub
 
     ''' <summary>
-    ''' Searches for an exact discount value. taxa is a Double, so the answer is converted at the
-    ''' moment of assignment, using the current culture: in a pt-PT culture "2,5" gives 2.5. If the
-    ''' language is not in the list, taxa stays 0.
+    ''' Searches for an exact discount value. The answer is converted to Double using the current
+    ''' culture: in a pt-PT culture "2,5" gives 2.5. A cancelled or non-numeric answer ends the
+    ''' search. If the language is not in the list, taxa stays 0.
     ''' </summary>
     Private Sub DescontoToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DescontoToolStripMenuItem1.Click
         Dim taxa As Double
         Dim CONT As Integer
+        Dim taxaText As String = Nothing
         Select Case My.Settings.idioma
             Case "de-DE"
-                ' This conversion is outside the Try below, so an empty or non-numeric answer
-                ' raises here and not inside it.
-                taxa = InputBox("Introduza o valor exacto da taxa de desconto a localizar : ", "Brirobex")
+                taxaText = InputBox("Introduza o valor exacto da taxa de desconto a localizar : ", "Brirobex")
             Case "fr-FR"
-                taxa = InputBox("Introduire le valeur exacte du taux de réduction a chercher : ", "Brirobex")
+                taxaText = InputBox("Introduire le valeur exacte du taux de réduction a chercher : ", "Brirobex")
             Case "en-EN"
-                taxa = InputBox("Please enter the exact value of the discount tax : ", "Brirobex")
+                taxaText = InputBox("Please enter the exact value of the discount tax : ", "Brirobex")
             Case "pt-PT"
-                taxa = InputBox("Introduza o valor exacto da taxa de desconto a localizar : ", "Brirobex")
+                taxaText = InputBox("Introduza o valor exacto da taxa de desconto a localizar : ", "Brirobex")
             Case Else
         End Select
+        If taxaText IsNot Nothing AndAlso Not Double.TryParse(taxaText, taxa) Then
+            Exit Sub
+        End If
         Try
             Me.TIPO_RAPPELTableAdapter.FillByDescIgual(Me.BrirobexDataSet.TIPO_RAPPEL, taxa)
             CONT = Me.TIPO_RAPPELDataGridView.RowCount
@@ -318,6 +321,7 @@ Public Class Tipos_Rappel
                 Exit Sub
             End If
         Catch ex As System.Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If CONT >= 1 Then
             If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -329,8 +333,8 @@ Public Class Tipos_Rappel
     End Sub
 
     ''' <summary>
-    ''' Searches for discounts below the value entered. CDbl sits inside the Try, so an empty or
-    ''' non-numeric answer is swallowed and the table is left unchanged.
+    ''' Searches for discounts below the value entered. CDbl sits inside the Try, so an empty answer
+    ''' is ignored, a non-numeric one is shown as an error, and the table is left unchanged.
     ''' </summary>
     Private Sub DescontoToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DescontoToolStripMenuItem2.Click
         Dim CONT As Integer
@@ -370,6 +374,7 @@ Public Class Tipos_Rappel
                 Exit Sub
             End If
         Catch ex As System.Exception
+            If taxa <> "" Then BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If CONT >= 1 Then
             If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -422,6 +427,7 @@ Public Class Tipos_Rappel
                 Exit Sub
             End If
         Catch ex As System.Exception
+            If taxa <> "" Then BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         If CONT >= 1 Then
             If Principal.User_Level.Text.Substring(0, 1) = "3" Then
