@@ -111,8 +111,8 @@ Public Class Tipos_Moeda
 
 
         Try
-            ' An exception from the query is swallowed. Execution then falls through to the level
-            ' 3 lock below, with whatever the table holds.
+            ' An exception from the query is reported to the user. Execution then falls through to
+            ' the level 3 lock below, with whatever the table holds.
             Me.TIPO_MOEDATableAdapter.FillByDescricao(Me.BrirobexDataSet.TIPO_MOEDA, tipo)
             ' AllowUserToAddRows is False, so the grid has no placeholder row and RowCount equals
             ' the number of matching rows.
@@ -138,6 +138,7 @@ Public Class Tipos_Moeda
                 Exit Sub
             End If
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
 
@@ -203,6 +204,7 @@ Public Class Tipos_Moeda
                 Exit Sub
             End If
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -229,7 +231,7 @@ Public Class Tipos_Moeda
                 Pais = InputBox("Introduza o país da moeda a localizar : ", "Brirobex")
         End Select
 
-        ' An exception from the query is swallowed, as in the other searches.
+        ' An exception from the query is reported to the user, as in the other searches.
         Try
             Me.TIPO_MOEDATableAdapter.FillByPais(Me.BrirobexDataSet.TIPO_MOEDA, Pais)
             If TIPO_MOEDADataGridView.RowCount < 1 Then
@@ -252,6 +254,7 @@ Public Class Tipos_Moeda
                 Exit Sub
             End If
         Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         If Principal.User_Level.Text.Substring(0, 1) = "3" Then
