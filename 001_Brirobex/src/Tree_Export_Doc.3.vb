@@ -77,15 +77,14 @@ Partial Public Class Tree_Export_Doc
 
             If answer = Windows.Forms.DialogResult.Yes Then
 
-                ' An empty entity code leaves the reference unset, so the next document's code
-                ' becomes the reference.
-                Dim EntidadeAtual As String = String.Empty
+                ' The first document's entity code, even an empty one, becomes the reference.
+                Dim EntidadeAtual As String = Nothing
                 Dim _entidadeCodigo As String
                 For Each _documentId In _dataToExport.Keys
                     _entidadeCodigo = VerificaCodigoEntidade(_documentId)
                     ' Nothing from the entity lookup counts as a read error, not a mismatch.
                     If IsNothing(_entidadeCodigo) Then Return -1
-                    If EntidadeAtual = String.Empty Then
+                    If EntidadeAtual Is Nothing Then
                         EntidadeAtual = _entidadeCodigo
 
                     ElseIf EntidadeAtual <> _entidadeCodigo Then
@@ -139,7 +138,7 @@ Partial Public Class Tree_Export_Doc
             End If
 
             '-- Se existir código de barras pendente faz a actualização na BD
-            If Not Actualiza_CodBarras_Linha(_codDocAuto) Then Return 0
+            If Not Actualiza_CodBarras_Linha(_codDocAuto) Then Return -1
 
             Escreve_Log(My.Forms.Principal.lblUser.Text & " : " & Now.ToShortDateString & " - " & Now.ToLongTimeString & " @ " & Me.Text & " - Docs. " & _
                        _documentId & " - Linhas : " & _documentoCbLinhas)
