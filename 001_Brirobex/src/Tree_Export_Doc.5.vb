@@ -157,10 +157,10 @@ Partial Public Class Tree_Export_Doc
     Dim oSQLParameters As Dictionary(Of SqlClient.SqlParameter, Object) = Nothing
     Dim success As Boolean = False
     ' The old document's Requisicao is appended after ", " and cut to 100 characters. Its
-    ' Observacoes are appended after ". " and cut to 500. With SQL Server's default NULL
-    ' concatenation, a NULL on either side, or an OldDoc with no row, makes the field NULL. More
+    ' Observacoes are appended after ". " and cut to 500. A NULL on either side, or an OldDoc
+    ' with no row, keeps whichever value is present. More
     ' than one row for OldDoc makes the subquery fail.
-    Dim strSql As String = "UPDATE DOCUMENTO_CB SET Requisicao = LEFT(Requisicao + ', ' + (SELECT Requisicao from Documento_Cb WHERE Codigo = '" & EscapeSqlLiteral(OldDoc) & "'), 100), Observacoes = LEFT(Observacoes + '. ' + (SELECT Observacoes FROM Documento_Cb WHERE Codigo = '" & EscapeSqlLiteral(OldDoc) & "'), 500) WHERE Codigo = '" & EscapeSqlLiteral(NewDoc) & "'"
+    Dim strSql As String = "UPDATE DOCUMENTO_CB SET Requisicao = LEFT(COALESCE(Requisicao + ', ' + (SELECT Requisicao from Documento_Cb WHERE Codigo = '" & EscapeSqlLiteral(OldDoc) & "'), Requisicao, (SELECT Requisicao from Documento_Cb WHERE Codigo = '" & EscapeSqlLiteral(OldDoc) & "')), 100), Observacoes = LEFT(COALESCE(Observacoes + '. ' + (SELECT Observacoes FROM Documento_Cb WHERE Codigo = '" & EscapeSqlLiteral(OldDoc) & "'), Observacoes, (SELECT Observacoes FROM Documento_Cb WHERE Codigo = '" & EscapeSqlLiteral(OldDoc) & "')), 500) WHERE Codigo = '" & EscapeSqlLiteral(NewDoc) & "'"
 
     _modelContext.ExecuteNonQuery(strSql, oSQLParameters, success)
 
