@@ -14,7 +14,7 @@ Partial Public Class Tree_Export_Doc
         Dim xSql As String = ""
 
         ' Single quotes are doubled so a code with an apostrophe stays inside the SQL literal.
-        xSql = "SELECT Codigo_Auto FROM DOCUMENTO_CB where Codigo LIKE '" & Replace(Codigo, "'", "''") & "'"
+        xSql = "SELECT Codigo_Auto FROM DOCUMENTO_CB where Codigo = '" & Replace(Codigo, "'", "''") & "'"
 
         Dim ObjResut As Object = Nothing
         ObjResut = _modelContext.ExecuteScalar(xSql, ParameterList, IsExecuted)
