@@ -76,7 +76,7 @@ Partial Public Class Tree_Export_Doc
         myDataAdapter = New SqlClient.SqlDataAdapter("SELECT Top 1 Codigo_Auto, Codigo, Nome_Cliente, CONVERT(nvarchar(10), DataEmissao, 105) AS DataEmissao FROM dbo.DOCUMENTO_CB WHERE TIPO_DOC = '" & TipoDoc & "' AND EXPORT_FT = '0' AND EMITIR = '1' AND INVOICESTATUS <> 'A' AND Cod_Cliente NOT IN (SELECT Codigo_Manual  FROM CLIENTES WHERE TIPO_CLIENTE=4)" & filter & "ORDER BY CODIGO_AUTO DESC", sqlConnection1)
 
         'Linhas de Fatura
-        myDataAdapterLn = New SqlClient.SqlDataAdapter("SELECT Top 1 Codigo_Auto, Codigo, Cod_Prod, Descricao, TpProd, Linha, Quantidade, Largura, Altura FROM dbo.DOCUMENTO_LN WHERE Cod_Prod <> 'REFDOC' AND EXPORT_FT = '0' AND CODIGO IN (SELECT CODIGO_AUTO FROM dbo.DOCUMENTO_CB WHERE TIPO_DOC = '" & TipoDoc & "' AND INVOICESTATUS <> 'A' AND EXPORT_FT = '0' AND EMITIR = '1' AND Cod_Cliente NOT IN (SELECT Codigo_Manual  FROM CLIENTES WHERE TIPO_CLIENTE=4)" & filter & ")" & orderBy, sqlConnection1)
+        myDataAdapterLn = New SqlClient.SqlDataAdapter("SELECT Codigo_Auto, Codigo, Cod_Prod, Descricao, TpProd, Linha, Quantidade, Largura, Altura FROM dbo.DOCUMENTO_LN WHERE Cod_Prod <> 'REFDOC' AND EXPORT_FT = '0' AND CODIGO IN (SELECT Top 1 CODIGO_AUTO FROM dbo.DOCUMENTO_CB WHERE TIPO_DOC = '" & TipoDoc & "' AND INVOICESTATUS <> 'A' AND EXPORT_FT = '0' AND EMITIR = '1' AND Cod_Cliente NOT IN (SELECT Codigo_Manual  FROM CLIENTES WHERE TIPO_CLIENTE=4)" & filter & "ORDER BY CODIGO_AUTO DESC)" & orderBy, sqlConnection1)
 
         ' When _tpExportacao is not "EXPORTA" the Else branch lists every document of the type. A
         ' DocDestino with no Case below keeps the Top 1 queries built above.
@@ -325,6 +325,8 @@ Partial Public Class Tree_Export_Doc
             TreeListView.Nodes.Clear()
             TreeListView.BeginUpdate()
 
+            Dim boldFont As New Font(TreeListView.Font, FontStyle.Bold)
+
             For Each myRow As DataRow In myDataSet.Tables("DOCUMENTO_CB").Rows
                 Dim parentNode As New TreeListNode(myRow("Codigo").ToString(), 0, 1)
                 parentNode.SubItems.Add(myRow("Nome_Cliente").ToString())
@@ -333,7 +335,7 @@ Partial Public Class Tree_Export_Doc
                 parentNode.SubItems.Add(myRow("DataEmissao").ToString())
 
                 TreeListView.Nodes.Add(parentNode)
-                parentNode.Font = New Font(TreeListView.Font, FontStyle.Bold)
+                parentNode.Font = boldFont
 
                 For Each childRow As DataRow In myRow.GetChildRows(relCabecalho)
 
