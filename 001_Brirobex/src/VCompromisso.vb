@@ -23,6 +23,7 @@ Public Class VCompromisso
 
         Catch
             BrirobexComponents.MessageBox.Show("Relatório de impressão não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            Report.Dispose()
             Exit Sub
         End Try
 
