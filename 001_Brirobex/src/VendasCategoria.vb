@@ -21,6 +21,8 @@ Public Class VendasCategoria
             Me.ComboBoxEx1.ValueMember = "DESCRICAO"
             Me.ComboBoxEx1.SelectedIndex = 0
         Catch
+            BrirobexComponents.MessageBox.Show("Não foi possível carregar as categorias!", Application.ProductName, _
+            MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             objConn.Close()
         End Try
@@ -48,7 +50,7 @@ Public Class VendasCategoria
             "Valor_Iva, SUM(Preco_Total + Valor_Iva) AS Preco_C_IVA FROM dbo.DOCUMENTO_LN WHERE (Codigo IN (SELECT Codigo_Auto FROM " & _
             "dbo.DOCUMENTO_CB WHERE (Tipo_Doc IN ('1', '13')) AND (INVOICESTATUS <> 'A') AND (CONVERT(SMALLDATETIME,convert(varchar(10),DataEmissao,105),105) BETWEEN CONVERT(SMALLDATETIME, '" & dtpData_Inicio.Text & "', 105) AND  CONVERT(SMALLDATETIME, '" & dtpData_Fim.Text & "', 105)))) " & _
             "GROUP BY Cod_Prod, Descricao, Preco_M2 HAVING (Cod_Prod IN (SELECT Codigo FROM dbo.PRODUTOS WHERE (Categoria = '" & Me.ComboBoxEx1.Text.Replace("'", "''") & "'))) UNION ALL SELECT " & _
-            "Cod_Prod, Descricao, SUM(Quantidade) AS Quantidade, Preco_M2 as Preco, SUM(Preco_Total * -1) AS Preco_Total, SUM(Valor_Iva * -1) AS Valor_Iva, " & _
+            "Cod_Prod, Descricao, SUM(Quantidade * -1) AS Quantidade, Preco_M2 as Preco, SUM(Preco_Total * -1) AS Preco_Total, SUM(Valor_Iva * -1) AS Valor_Iva, " & _
             "SUM((Preco_Total + Valor_Iva) * -1) AS Preco_C_IVA FROM dbo.DOCUMENTO_LN WHERE (Codigo IN (SELECT Codigo_Auto FROM dbo.DOCUMENTO_CB " & _
             "WHERE (Tipo_Doc IN ('11')) AND (INVOICESTATUS <> 'A') AND (CONVERT(SMALLDATETIME,convert(varchar(10),DataEmissao,105),105) BETWEEN CONVERT(SMALLDATETIME, '" & dtpData_Inicio.Text & "', 105) AND  CONVERT(SMALLDATETIME, '" & dtpData_Fim.Text & "', 105)))) GROUP BY Cod_Prod, Descricao, Preco_M2 HAVING " & _
             "(Cod_Prod IN (SELECT Codigo FROM dbo.PRODUTOS WHERE (Categoria = '" & Me.ComboBoxEx1.Text.Replace("'", "''") & "'))) ORDER BY Descricao"
