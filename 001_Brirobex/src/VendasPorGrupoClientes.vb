@@ -66,6 +66,7 @@ Public Class VendasPorGrupoClientes
 
         Me.GRUPOS_CLIENTESDataGridView.Focus()
         Me.DataInicial.Refresh()
+        If Me.GRUPOS_CLIENTESDataGridView.CurrentRow Is Nothing Then Exit Sub
 
         Dim frx As New Report
         Dim Qry As FastReport.Data.TableDataSource
@@ -97,24 +98,28 @@ Public Class VendasPorGrupoClientes
             Next
         Catch
             BrirobexComponents.MessageBox.Show("Ficheiro de relatório não encontrado!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            frx.Dispose()
             Exit Sub
         End Try
 
         ' Both templates must define ADOQuery1 and the mmTitulo, mmVendedor and mmPeriodo objects.
-        Qry = frx.GetDataSource("ADOQuery1")
-        Qry.SelectCommand = strSQL
+        Try
+            Qry = frx.GetDataSource("ADOQuery1")
+            Qry.SelectCommand = strSQL
 
-        If Me.CheckBox1.Checked = True Then
-            DirectCast(frx.FindObject("mmTitulo"), TextObject).Text = "TOTAL VENDAS POR VENDEDOR" & Chr(10) & Chr(13) & "DOCUMENTOS LIQUIDADOS"
-        Else
-            DirectCast(frx.FindObject("mmTitulo"), TextObject).Text = "TOTAL VENDAS POR VENDEDOR"
-        End If
+            If Me.CheckBox1.Checked = True Then
+                DirectCast(frx.FindObject("mmTitulo"), TextObject).Text = "TOTAL VENDAS POR VENDEDOR" & Chr(10) & Chr(13) & "DOCUMENTOS LIQUIDADOS"
+            Else
+                DirectCast(frx.FindObject("mmTitulo"), TextObject).Text = "TOTAL VENDAS POR VENDEDOR"
+            End If
 
-        ' The group description from cell 1 is shown as the salesperson name.
-        DirectCast(frx.FindObject("mmVendedor"), TextObject).Text = "Vendedor : " & Me.GRUPOS_CLIENTESDataGridView.CurrentRow.Cells(1).Value.ToString
-        DirectCast(frx.FindObject("mmPeriodo"), TextObject).Text = "Periodo : " & Me.DataInicial.Text & " até " & Me.DataFinal.Text
-        frx.Show()
-        frx.Dispose()
+            ' The group description from cell 1 is shown as the salesperson name.
+            DirectCast(frx.FindObject("mmVendedor"), TextObject).Text = "Vendedor : " & Me.GRUPOS_CLIENTESDataGridView.CurrentRow.Cells(1).Value.ToString
+            DirectCast(frx.FindObject("mmPeriodo"), TextObject).Text = "Periodo : " & Me.DataInicial.Text & " até " & Me.DataFinal.Text
+            frx.Show()
+        Finally
+            frx.Dispose()
+        End Try
 
     End Sub
 
