@@ -38,12 +38,11 @@ Public Class Vendedores
             End Select
         End If
 
-        ' The photo is written before EndEdit and the table adapter update below.
-        GravarFotos()
-
         ' EndEdit commits the current row so Update sends it.
         Me.FUNCIONARIOSBindingSource.EndEdit()
         Me.FUNCIONARIOSTableAdapter.Update(Me.BrirobexDataSet.FUNCIONARIOS)
+        ' The photo is written after the table adapter update, once the row exists.
+        GravarFotos()
         ' Back to list mode. The toolbar states match those set by cancel for levels 1 and 2.
         TabControl1.Visible = False
         FUNCIONARIOSDataGridView1.Visible = True
@@ -69,7 +68,9 @@ Public Class Vendedores
                 ' Assign image to PictureBox control
                 With Me.FotoPictureBox
                     '-Passar ficheiro para o picture box
-                    .Image = System.Drawing.Image.FromFile(OpenFileDialog1.FileName)
+                    Dim oldImage As System.Drawing.Image = .Image
+                    .Image = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(OpenFileDialog1.FileName)))
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                     .SizeMode = PictureBoxSizeMode.Zoom
                 End With
             End If
@@ -77,7 +78,7 @@ Public Class Vendedores
     End Sub
     ''' <summary>
     ''' Writes the photo with its own UPDATE on the row whose Codigo is in CodigoTextBox, apart from
-    ''' the table adapter update. Errors are swallowed, and the connection is always closed in
+    ''' the table adapter update. Errors are shown to the user, and the connection is always closed in
     ''' Finally.
     ''' </summary>
     Private Sub GravarFotos()
@@ -89,15 +90,17 @@ Public Class Vendedores
         Dim arrImage() As Byte
 
         Try
-            ' With no image in the picture box, Save throws, the catch swallows it, and no UPDATE
-            ' is sent. RawFormat keeps the image's own encoding.
+            ' With no image in the picture box, no UPDATE is sent. RawFormat keeps the image's own
+            ' encoding.
+            If FotoPictureBox.Image Is Nothing Then Exit Try
             FotoPictureBox.Image.Save(mstream, FotoPictureBox.Image.RawFormat)
             arrImage = mstream.ToArray()
             mstream.Close()
             sqlcmd.Parameters.Add(New SqlParameter("@Foto", SqlDbType.Image)).Value = arrImage
             con.Open()
             sqlcmd.ExecuteNonQuery()
-        Catch
+        Catch ex As Exception
+            BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             con.Close()
             mstream.Dispose()
@@ -335,7 +338,7 @@ Public Class Vendedores
                 ToolStripDropDownButton1.Enabled = True
                 ToolStripButton1.Enabled = True
                 ToolStripButton2.Enabled = False
-                BindingNavigatorAddNewItem.Enabled = True
+                BindingNavigatorAddNewItem.Enabled = False
                 FUNCIONARIOSDataGridView1.Focus()
         End Select
     End Sub
@@ -358,10 +361,9 @@ Public Class Vendedores
         ' Only "" and a single space count as empty. Cancel in the InputBox returns "".
         If Resposta = "" Or Resposta = " " Then
         Else
-            ' The code is converted to Integer before FillByCodigo.
-            CodFunc = CInt(Resposta)
-
             Try
+                ' The code is converted to Integer before FillByCodigo.
+                CodFunc = CInt(Resposta)
                 FUNCIONARIOSTableAdapter.FillByCodigo(BrirobexDataSet.FUNCIONARIOS, CodFunc)
                 ' The grid has AllowUserToAddRows set to False, so RowCount equals the rows
                 ' loaded, with no placeholder row.
@@ -388,6 +390,7 @@ Public Class Vendedores
                     Exit Sub
                 End If
             Catch ex As Exception
+                BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
             If intRow >= 1 Then
                 If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -439,6 +442,7 @@ Public Class Vendedores
                     Exit Sub
                 End If
             Catch ex As Exception
+                BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
             If intRow >= 1 Then
                 If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -500,6 +504,7 @@ Public Class Vendedores
                     Exit Sub
                 End If
             Catch ex As Exception
+                BrirobexComponents.MessageBox.Show(ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End Try
             If intRow >= 1 Then
                 If Principal.User_Level.Text.Substring(0, 1) = "3" Then
@@ -578,6 +583,10 @@ Public Class Vendedores
                 J += 1
             End If
         Next q
+        If J = 0 Then
+            report.Dispose()
+            Exit Sub
+        End If
         If J > 1 Then
             For q = 0 To i - 1
                 If FUNCIONARIOSDataGridView1.Rows(q).Selected Then
@@ -679,6 +688,7 @@ Public Class Vendedores
         TabControl1.Visible = True
         FUNCIONARIOSDataGridView1.Visible = False
         Criado_porTextBox.Text = Principal.lblUser.Text()
+        Mod_By.Text = Principal.lblUser.Text()
         With Me.FotoPictureBox
             .Image = My.Resources.User
             .SizeMode = PictureBoxSizeMode.Zoom
