@@ -108,7 +108,7 @@ Partial Public Class frmSaft
         Dim conn As New SqlConnection(connstring)
         ' Each range ends at midnight after the final date, so the whole final day is included;
         ' for 01-01-2024 to 31-01-2024 the range runs up to 01-02-2024 00:00. Rows stamped exactly
-        ' at that midnight also match. UNION ALL duplicates do no harm inside IN.
+        ' at that midnight are excluded. UNION ALL duplicates do no harm inside IN.
         Dim sql As String = "SELECT TOP (100) PERCENT Codigo, Descricao, Categoria, Tipo, Cod_Auto" & _
 " FROM dbo.PRODUTOS " & _
 " WHERE CODIGO IN" & _
@@ -116,20 +116,20 @@ Partial Public Class frmSaft
 " SELECT CODIGO_AUTO FROM dbo.DOCFINAL_CB " & _
 " WHERE (Tipo_Doc = 11 OR Tipo_Doc = 19" & _
 "OR Tipo_Doc = 34 )" & _
-" AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105)))" & _
+" AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105)))" & _
 " AND INVOICESTATUS <> 'A'" & _
 " UNION ALL " & _
 " SELECT CODIGO_AUTO FROM dbo.DOCFINAL_CB AS DOCFINAL_CB_1 " & _
 " WHERE (Tipo_Doc = 1 OR Tipo_Doc = 10 OR Tipo_Doc = 13 OR Tipo_Doc = 33)" & _
-" AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A' " & _
+" AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A' " & _
 " UNION ALL " & _
 " SELECT CODIGO_AUTO FROM dbo.DOCFINAL_CB " & _
 " WHERE (Tipo_Doc = 11 OR Tipo_Doc = 19 OR Tipo_Doc = 34)" & _
-" AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) " & _
+" AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) " & _
 " UNION ALL " & _
 " SELECT CODIGO_AUTO FROM dbo.DOCFINAL_CB AS DOCFINAL_CB_1 " & _
 " WHERE (Tipo_Doc = 1 OR Tipo_Doc = 10 OR Tipo_Doc = 13 OR Tipo_Doc = 33 )" & _
-" AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) " & _
+" AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) " & _
 " ))" & _
 "ORDER BY CODIGO"
 

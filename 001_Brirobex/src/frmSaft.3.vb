@@ -35,23 +35,23 @@ Partial Public Class frmSaft
         ' Reordering the SELECTs changes what each grid row means.
         comandoSQL = "SELECT ISNULL(SUM(Valor_Base),0) AS Valor_Base, ISNULL(SUM(Descontos),0) AS Descontos, ISNULL(SUM(ValorTotal),0)  AS ValorTotal, ISNULL(SUM(ValorIva),0) AS ValorIva, COUNT(*) AS Contador " & _
         " FROM dbo.DOCFINAL_CB " & _
-        " WHERE (Tipo_Doc = 11 OR Tipo_Doc = 19 OR Tipo_Doc = 34) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A'" & _
+        " WHERE (Tipo_Doc = 11 OR Tipo_Doc = 19 OR Tipo_Doc = 34) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A'" & _
         " UNION ALL  SELECT ISNULL(SUM(Valor_Base),0) AS Valor_Base, ISNULL(SUM(Descontos),0) AS Descontos, ISNULL(SUM(ValorTotal),0)  AS ValorTotal, ISNULL(SUM(ValorIva),0) AS ValorIva, COUNT(*) AS Contador " & _
         " FROM dbo.DOCFINAL_CB AS DOCFINAL_CB_1 " & _
-        " WHERE (Tipo_Doc = 1 OR Tipo_Doc = 10 OR Tipo_Doc = 13  OR Tipo_Doc = 33) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A' " & _
+        " WHERE (Tipo_Doc = 1 OR Tipo_Doc = 10 OR Tipo_Doc = 13  OR Tipo_Doc = 33) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A' " & _
         " UNION ALL SELECT ISNULL(SUM(Valor_Base),0) AS Valor_Base, ISNULL(SUM(Descontos),0) AS Descontos, ISNULL(SUM(ValorTotal),0)  AS ValorTotal, ISNULL(SUM(ValorIva),0) AS ValorIva, COUNT(*) AS Contador " & _
         " FROM dbo.DOCFINAL_CB " & _
-        " WHERE (Tipo_Doc = 11 OR Tipo_Doc = 19  OR Tipo_Doc = 34) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) " & _
+        " WHERE (Tipo_Doc = 11 OR Tipo_Doc = 19  OR Tipo_Doc = 34) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) " & _
         " UNION ALL  SELECT ISNULL(SUM(Valor_Base),0) AS Valor_Base, ISNULL(SUM(Descontos),0) AS Descontos, ISNULL(SUM(ValorTotal),0)  AS ValorTotal, ISNULL(SUM(ValorIva),0) AS ValorIva, COUNT(*) AS Contador " & _
         " FROM dbo.DOCFINAL_CB AS DOCFINAL_CB_1 " & _
-        " WHERE (Tipo_Doc = 1 OR Tipo_Doc = 10 OR Tipo_Doc = 13  OR Tipo_Doc = 33) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) "
+        " WHERE (Tipo_Doc = 1 OR Tipo_Doc = 10 OR Tipo_Doc = 13  OR Tipo_Doc = 33) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) "
 
         DataConexao = New SqlConnection(StrConex)
         DataAdapter = New SqlDataAdapter(comandoSQL, DataConexao)
         ' CONVERT style 105 parses dd-mm-yyyy, so the first 10 characters of the picker text must
         ' be in that form. The upper bound is the day after the final date, so the whole final day
-        ' is included. For example, 31-01-2024 gives an upper bound of 01-02-2024 00:00, and
-        ' BETWEEN also includes that exact instant.
+        ' is included. For example, 31-01-2024 gives an upper bound of 01-02-2024 00:00, which is
+        ' itself excluded.
         DataAdapter.SelectCommand.Parameters.AddWithValue("@DataInicio", DtpInicio.Text.Substring(0, 10))
         DataAdapter.SelectCommand.Parameters.AddWithValue("@DataFinal", DtpFinal.Text.Substring(0, 10))
         DataSet = New DataSet()
@@ -72,7 +72,7 @@ Partial Public Class frmSaft
         ' also in the invoice sets, so those documents are counted in both places.
         comandoSQL = "SELECT '0' AS Valor_Base, '0' AS Descontos, '0' AS ValorTotal, '0' AS ValorIva, COUNT(*) AS Contador " & _
         " FROM dbo.DOCFINAL_CB " & _
-        " WHERE (Tipo_Doc = 7 OR Tipo_Doc = 8 OR Tipo_Doc = 9 OR Tipo_Doc = 15 OR Tipo_Doc = 19 OR Tipo_Doc = 20) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A' AND SENTAT = 0"
+        " WHERE (Tipo_Doc = 7 OR Tipo_Doc = 8 OR Tipo_Doc = 9 OR Tipo_Doc = 15 OR Tipo_Doc = 19 OR Tipo_Doc = 20) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND INVOICESTATUS <> 'A' AND SENTAT = 0"
 
         DataConexao = New SqlConnection(StrConex)
         DataAdapter = New SqlDataAdapter(comandoSQL, DataConexao)
@@ -99,7 +99,7 @@ Partial Public Class frmSaft
         ' adapter gives the second column a numbered name, Tipo_Doc1. val_SEM_Iva carries
         ' ValorTotal and val_COM_Iva carries Total_Sem_Retencao. Documents of every InvoiceStatus
         ' are included.
-        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 1 THEN 'FT' WHEN 10 THEN 'ND' WHEN 11 THEN 'NC'  WHEN 13 THEN 'FS' WHEN 19 THEN 'TD' WHEN 33 THEN 'FT' WHEN 34 THEN 'NC' ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Valor_Retencao,ATCUD FROM DOCFINAL_CB WHERE (Tipo_Doc in ('1','10','11','13','19','33','34')) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105)))"
+        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 1 THEN 'FT' WHEN 10 THEN 'ND' WHEN 11 THEN 'NC'  WHEN 13 THEN 'FS' WHEN 19 THEN 'TD' WHEN 33 THEN 'FT' WHEN 34 THEN 'NC' ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Valor_Retencao,ATCUD FROM DOCFINAL_CB WHERE (Tipo_Doc in ('1','10','11','13','19','33','34')) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105)))"
 
         DataConexao = New SqlConnection(StrConex)
         DataAdapter = New SqlDataAdapter(comandoSQL, DataConexao)
@@ -121,7 +121,7 @@ Partial Public Class frmSaft
 
         ' Types 8 and 9 both map to 'GT', and types 19 and 20 both map to 'GD'. Only rows with
         ' SENTAT = 0 are loaded.
-        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 7 THEN 'GR' WHEN 8 THEN 'GT' WHEN 9 THEN 'GT' WHEN 15 THEN 'GA' WHEN 19 THEN 'GD' WHEN 20 THEN 'GD'  ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Data_Carga,Hora_Carga,ATCUD FROM DOCFINAL_CB WHERE (Tipo_Doc in ('7','8','9','15','19','20')) AND (DataEmissao BETWEEN CONVERT(DATETIME, @DataInicio, 105) AND DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND SENTAT = 0"
+        comandoSQL = "SELECT Codigo, MONTH(DataEmissao) AS Mes, DataEmissao,   CASE Tipo_Doc WHEN 7 THEN 'GR' WHEN 8 THEN 'GT' WHEN 9 THEN 'GT' WHEN 15 THEN 'GA' WHEN 19 THEN 'GD' WHEN 20 THEN 'GD'  ELSE 'Unknown' END AS Tipo_Doc, DataEmissao as Systemdate,Cod_Cliente,Tipo_Doc , ValorIva, ValorTotal AS val_SEM_Iva, Total_Sem_Retencao AS val_COM_Iva ,hash,hashcontrol,InvoiceStatus,Morada,Localidade,Cod_Postal,Cidade,RIsencao,DataVencimento,Data_Carga,Hora_Carga,ATCUD FROM DOCFINAL_CB WHERE (Tipo_Doc in ('7','8','9','15','19','20')) AND (DataEmissao >= CONVERT(DATETIME, @DataInicio, 105) AND DataEmissao < DATEADD(DAY, 1, CONVERT(DATETIME, @DataFinal, 105))) AND SENTAT = 0"
 
         DataConexao = New SqlConnection(StrConex)
         DataAdapter = New SqlDataAdapter(comandoSQL, DataConexao)
