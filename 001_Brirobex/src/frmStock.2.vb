@@ -1,9 +1,22 @@
 Imports BrirobexComponents
+Imports System.Collections.Generic
 
 Partial Public Class FrmStock
  Inherits System.Windows.Forms.Form
 
 #Region "Form Members"
+
+ Private ReadOnly _cellFonts As New Dictionary(Of Tuple(Of Font, FontStyle, Single), Font)
+
+ Private Function GetCellFont(baseFont As Font, style As FontStyle, Optional size As Single = 0) As Font
+   Dim lKey = Tuple.Create(baseFont, style, size)
+   Dim lFont As Font = Nothing
+   If Not Me._cellFonts.TryGetValue(lKey, lFont) Then
+     lFont = If(size = 0, New Font(baseFont, style), New Font(baseFont.FontFamily, size, style))
+     Me._cellFonts.Add(lKey, lFont)
+   End If
+   Return lFont
+ End Function
 
 #End Region
 
@@ -185,19 +198,19 @@ Partial Public Class FrmStock
    ' bold, and 22-26 at size 8. Columns from 27 on are left unchanged. These bands depend on the
    ' column order set up by LoadFormStruct.
    If e.GridCell.ColumnIndex < 3 Then
-     e.Style.Font = New Font(e.Style.Font, FontStyle.Regular)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Regular)
    ElseIf e.GridCell.ColumnIndex < 10 Then
-     e.Style.Font = New Font(e.Style.Font, FontStyle.Bold)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Bold)
    ElseIf e.GridCell.ColumnIndex < 16 Then
-     e.Style.Font = New Font(e.Style.Font, FontStyle.Italic)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Italic)
    ElseIf e.GridCell.ColumnIndex < 18 Then
-     e.Style.Font = New Font(e.Style.Font, FontStyle.Bold)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Bold)
    ElseIf e.GridCell.ColumnIndex < 21 Then
-     e.Style.Font = New Font(e.Style.Font, FontStyle.Regular)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Regular)
    ElseIf e.GridCell.ColumnIndex < 22 Then
-     e.Style.Font = New Font(e.Style.Font, FontStyle.Bold)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Bold)
    ElseIf e.GridCell.ColumnIndex < 27 Then
-     e.Style.Font = New Font(e.Style.Font.FontFamily, 8, FontStyle.Regular)
+     e.Style.Font = GetCellFont(e.Style.Font, FontStyle.Regular, 8)
    End If
  End Sub
 
