@@ -85,6 +85,7 @@ Public Class ItemCollection : Inherits CollectionBase
     End Function
     Public Sub Insert(ByVal index As Integer, ByVal value As Item)
         List.Insert(index, value)
+        AddHandler value.MouseDown, AddressOf OnMouseDown
         OnChanged(Me, New EventArgs)
     End Sub
     Public Sub Remove(ByVal value As Item)
