@@ -175,10 +175,10 @@ Public Class Node
 
     Protected Friend Sub HitTest(e As System.Windows.Forms.MouseEventArgs)
 
-        ' Children are tested first. Only the direct parent's state decides whether this row
-        ' counts as visible.
+        ' Children are tested first. This row counts as visible only when every ancestor is
+        ' expanded.
         mNodes.HitTest(e)
-        If (mParentNode Is Nothing OrElse mParentNode.State = NodeState.Expanded) AndAlso _
+        If IsShown() AndAlso _
            (e.X >= mBounds.X AndAlso e.X <= mBounds.X + mBounds.Width AndAlso e.Y >= mBounds.Y AndAlso e.Y <= mBounds.Y + mBounds.Height) Then
             OnMouseDown(Me, e)
             ' A click toggles selection, so clicking a selected row deselects it.
@@ -188,7 +188,7 @@ Public Class Node
 
         ' The box test is separate from the row test, so a click on the box expands or collapses
         ' without selecting.
-        If BoxShown Then
+        If BoxShown AndAlso IsShown() Then
             If (e.X >= BoxBounds.X AndAlso e.X <= BoxBounds.X + BoxBounds.Width) AndAlso _
                (e.Y >= BoxBounds.Y AndAlso e.Y <= BoxBounds.Y + BoxBounds.Height) Then
                 If mState = NodeState.Expanded Then
@@ -204,4 +204,13 @@ Public Class Node
         Next
 
     End Sub
+
+    Friend Function IsShown() As Boolean
+        Dim p As Node = mParentNode
+        While p IsNot Nothing
+            If p.State <> NodeState.Expanded Then Return False
+            p = p.ParentNode
+        End While
+        Return True
+    End Function
 End Class

@@ -106,8 +106,8 @@ Public Class Item
         End Get
     End Property
     Protected Friend Sub HitTest(ByVal e As MouseEventArgs)
-        ' Clicks are ignored while the node above the parent node is collapsed.
-        If (mParentNode.ParentNode IsNot Nothing) AndAlso (mParentNode.ParentNode.State = NodeState.Collapsed) Then
+        ' Clicks are ignored while any node above the parent node is collapsed.
+        If Not mParentNode.IsShown() Then
             Return
         End If
         ' Both edges count as inside. With X = 10 and Width = 50, clicks at X from 10 through
