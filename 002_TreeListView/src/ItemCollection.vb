@@ -90,6 +90,7 @@ Public Class ItemCollection : Inherits CollectionBase
     End Sub
     Public Sub Remove(ByVal value As Item)
         List.Remove(value)
+        RemoveHandler value.MouseDown, AddressOf OnMouseDown
         OnChanged(Me, New EventArgs)
     End Sub
     Public Function Contains(ByVal value As Item) As Boolean
@@ -99,6 +100,9 @@ Public Class ItemCollection : Inherits CollectionBase
     ''' Items are never sorted, so they keep insertion order, which matches the column order.
     ''' </summary>
     Public Sub Clear()
+        For i As Integer = 0 To Me.Count - 1
+            RemoveHandler Me.Item(i).MouseDown, AddressOf OnMouseDown
+        Next
         MyBase.Clear()
         OnChanged(Me, New EventArgs)
     End Sub

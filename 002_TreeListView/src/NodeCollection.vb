@@ -110,6 +110,8 @@ Public Class NodeCollection : Inherits CollectionBase
     End Function
     Public Sub Insert(index As Integer, value As Node)
         List.Insert(index, value)
+        AddHandler value.Changed, AddressOf OnChanged
+        AddHandler value.MouseDown, AddressOf OnMouseDown
         OnChanged(Me, New EventArgs)
     End Sub
     Public Function Contains(value As Node) As Boolean
@@ -120,9 +122,15 @@ Public Class NodeCollection : Inherits CollectionBase
         ' has no view, so this does not recurse.
         If Not mView Is Nothing Then value.Selected = False
         List.Remove(value)
+        RemoveHandler value.Changed, AddressOf OnChanged
+        RemoveHandler value.MouseDown, AddressOf OnMouseDown
         OnChanged(Me, New EventArgs)
     End Sub
     Public Sub Clear()
+        For i As Integer = 0 To Me.Count - 1
+            RemoveHandler Me.Item(i).Changed, AddressOf OnChanged
+            RemoveHandler Me.Item(i).MouseDown, AddressOf OnMouseDown
+        Next
         MyBase.Clear()
         OnChanged(Me, New EventArgs)
     End Sub
