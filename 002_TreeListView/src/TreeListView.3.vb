@@ -67,7 +67,7 @@ Partial Public Class TreeListView : Inherits View
         Return New Rectangle( _
             NewNodeLeft + (mIndent * (n.Depth + 1)) - Me.HScroll.Value, _
             Me.HeaderHeight + 1 + LinesDrawn * Me.RowHeight - Me.VScroll.Value + 1, _
-            Me.Columns(0).Width - NewNodeLeft + (mIndent * (n.Depth + 1)) - 1, _
+            Me.Columns(0).Width - NewNodeLeft - (mIndent * (n.Depth + 1)) - 1, _
             Me.RowHeight - 2)
 
     End Function
