@@ -4,7 +4,7 @@ Public Class InEditPass
     Private _baseform As Documentos
     Public Property BaseForm() As Documentos
         Get
-            Return Documentos
+            Return _baseform
         End Get
         Set(ByVal Value As Documentos)
             _baseform = Value
@@ -53,6 +53,7 @@ Public Class InEditPass
             Variavel = Command.ExecuteScalar()
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar senha para desbloqueio de documento aberto!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            i = 3
         Finally
             If cn IsNot Nothing Then cn.Close()
 
