@@ -16,7 +16,7 @@ Public Class ConfsPass
 
     Public Function SimpleCrypt(ByVal Text As String) As String
         Dim b As String, a As Integer
-        b = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
+        b = "0" ' a first character of code 128 gives Chr(0), as SimpleCrypt stores it
         For a = 1 To Len(Text)
             If (Asc(Mid$(Text, a, 1))) < 128 Then
                 b = Asc(Mid$(Text, a, 1)) + 128

@@ -23,7 +23,7 @@ Public Class DBClientePass
 
     Public Function SimpleCrypt(ByVal Text As String) As String
 
-        Dim buf As String = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
+        Dim buf As String = "0" ' a first character of code 128 gives Chr(0), as SimpleCrypt stores it
         Dim i As Integer
 
         'encrypt

@@ -18,7 +18,7 @@ Public Class Delete_Pass
     Public Function SimpleCrypt(Text As String) As String
         Dim Length, Cont As Integer
         Dim Ch As String
-        Ch = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
+        Ch = "0" ' a first character of code 128 gives Chr(0), as SimpleCrypt stores it
         Length = Len(Text)
         For Cont = 1 To Length
             If Asc(Mid(Text, Cont, 1)) < 128 Then

@@ -165,7 +165,7 @@ Public Module Funcoes_Partilhadas
 
 #Region "SIMPLE_CRIPTOGRAFIA"
     Public Function SimpleCrypt(ByVal Text As String) As String
-        Dim stmp As String = ""
+        Dim stmp As String = "0" ' a first character of code 128 gives Chr(0), as Utilizadores stores it
         For iLen = 1 To Len(Text)
             If Asc(Mid(Text, iLen, 1)) < 128 Then
                 stmp = CStr(Asc(Mid(Text, iLen, 1)) + 128)

@@ -13,7 +13,7 @@ Public Class InEditPass
 
     Public Function SimpleCrypt(ByVal Text As String) As String
         Dim Pos As Integer = 0
-        Dim S As String = "0" ' a first character of code 128 gives Chr(0), which starts no stored code
+        Dim S As String = "0" ' a first character of code 128 gives Chr(0), as SimpleCrypt stores it
         For Pos = 1 To Len(Text)
             If Asc(Mid(Text, Pos, 1)) < 128 Then
                 S = Asc(Mid(Text, Pos, 1)) + 128
