@@ -522,6 +522,39 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A document issued before 2019 keeps its attachments in the archive database: its attachments
+    ''' window lists them from there, and the image deleted there is gone from there.
+    ''' </summary>
+    <Fact>
+    Public Sub AnexoDeDocumentoArquivadoApagado()
+        Dim id As Long = NovaFatura(NovoClienteDoc(), 10D)
+        Exec("UPDATE DOCUMENTO_CB SET DataEmissao = '2018-05-10' WHERE Codigo_Auto = @p0", id)
+        Dim arquivo As String = Ligacao.Replace("NewIndustry", "NewIndustryImages2018") & ";Pooling=false"
+        Using b As New Bitmap(4, 4), ms As New MemoryStream(), cn As New SqlConnection(arquivo),
+              cmd As New SqlCommand("INSERT INTO IMAGENS_DOCUMENTO2018 (Id_Documento, Imagem, Ficheiro, FileType) VALUES (@p0, @p1, 'arquivado.png', '.png')", cn)
+            b.Save(ms, System.Drawing.Imaging.ImageFormat.Png)
+            cmd.Parameters.AddWithValue("@p0", id)
+            cmd.Parameters.AddWithValue("@p1", ms.ToArray())
+            cn.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        Using d As New Dialogos(), anexos = Apoio.AbreFilho(New Global.Brirobex.Imagens_Doc("Consulta", CStr(id)))
+            d.Responde("Deseja apagar a imagem seleccionada?", DialogResult.Yes)
+            Dim imagens = Ctl(Of DataGridView)(anexos, "DataGridView1")
+            Assert.Equal("arquivado.png", CStr(imagens.Rows(0).Cells(0).Value))
+            Clica(anexos, "ToolStripButton2")
+            Espera()
+            Assert.Equal(0, imagens.RowCount)
+            Assert.Equal({"Deseja apagar a imagem seleccionada?"}, d.Mensagens.ToArray())
+        End Using
+        Using cn As New SqlConnection(arquivo), cmd As New SqlCommand("SELECT COUNT(*) FROM IMAGENS_DOCUMENTO2018 WHERE Id_Documento = @p0", cn)
+            cmd.Parameters.AddWithValue("@p0", id)
+            cn.Open()
+            Assert.Equal(0, CInt(cmd.ExecuteScalar()))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub GuiaDeTransporteComunicadaAAT()
         ' The company's AT access as Configuracoes keeps it (the AT stand-in's sub-user and certificate).
@@ -610,6 +643,45 @@ Public Class DocumentosTests
             Assert.True(codigo.StartsWith(abrev & " A/"), codigo & " : " & String.Join(" | ", d.Mensagens))
             Assert.Equal(49.2D, CDec(Valor("SELECT GrandTotal FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
             frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' Two quotes of one customer, the first without the customer's order reference (Requisição) and
+    ''' the second with it, exported together to one invoice (grouped mode): the invoice keeps the reference.
+    ''' </summary>
+    <Fact>
+    Public Sub OrcamentosAgrupadosNumaFaturaGuardamARequisicao()
+        Using d As New Dialogos("modo agrupado", DialogResult.Yes)
+            Dim cliente As String = NovoClienteDoc()
+            Dim produto As String = NovoProduto()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {produto, 2, "10", "0", "23"})
+            Dim orcamento As String = Emite(frm, id)
+            ' No reference, stored as NULL (the empty box leaves NULL or '', as its binding happens to run).
+            Exec("UPDATE DOCUMENTO_CB SET Requisicao = NULL WHERE Codigo_Auto = @p0", id)
+            frm = AbreDocumentos("ButtonItem28")
+            Dim outro As Long = NovoDocumento(frm, cliente, New Object() {produto, 1, "10", "0", "23"})
+            TB(frm, "RequisicaoTextBox").Text = "Obra 12"
+            Emite(frm, outro)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "FacturaToolStripMenuItem").PerformClick()
+            Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", orcamento))
+            ' Searched by the customer's code, both quotes are listed; both are chosen.
+            Ctl(Of ToolStripMenuItem)(exp, "CódigoClienteToolStripMenuItem").PerformClick()
+            Ctl(Of ToolStripTextBox)(exp, "ToolStripTextBox1").Text = cliente
+            Espera()
+            For Each linha As ListViewItem In Ctl(Of ListView)(exp, "TreeListView").Items
+                linha.Selected = True
+            Next
+            Ctl(Of Button)(exp, "btnOK").PerformClick()
+            Espera(500)
+            exp.Close()
+            frm.Close()
+            Assert.True(d.Viu("exportado com sucesso"), String.Join(" | ", d.Mensagens))
+            Dim fatura = Linhas("SELECT Requisicao FROM DOCUMENTO_CB WHERE Tipo_Doc = 1 AND Cod_Cliente = @p0", cliente)
+            Assert.Equal(1, fatura.Rows.Count)
+            Assert.Contains("Obra 12", Convert.ToString(fatura.Rows(0)("Requisicao")))
         End Using
     End Sub
 

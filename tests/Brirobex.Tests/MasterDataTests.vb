@@ -287,6 +287,35 @@ Public Class TabelasTests
         Ciclo(Of Global.Brirobex.Vendedores)("FUNCIONARIOS", {{"NomeTextBox", nome}, {"VendedorCheckBox", "True"}, {"ActivoCheckBox", "True"}, {"Comissao_1TextBox", "2"}}, "TelefoneTextBox", "219999999", "NomeToolStripMenuItem", nome)
     End Sub
 
+    <Fact>
+    Public Sub Vendedores_NovoGuardaQuemOCriou()
+        Dim nome As String = "Vendedor " & Numero()
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Vendedores)
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Escreve(frm.NomeTextBox, nome)
+            Escreve(frm.ActivoCheckBox, "True")
+            Escreve(frm.VendedorCheckBox, "True")
+            Clica(frm, "FUNCIONARIOSBindingNavigatorSaveItem")
+            SemMensagens(j)
+        End Using
+        Assert.StartsWith("admin a ", CStr(Valor("SELECT Criado_por FROM FUNCIONARIOS WHERE Nome = @p0", nome)))
+    End Sub
+
+    ''' <summary>A search by rate left empty (the box cancelled) searches nothing and doesn't fail.</summary>
+    <Fact>
+    Public Sub ProcuraPorTaxaSemValor_NaoFalha()
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Tipos_IVA)
+            j.Entradas.Enqueue("")
+            Clica(frm, "TaxaToolStripMenuItem")
+            SemMensagens(j)
+        End Using
+        Using j As New Dialogos, frm = Abre(New Global.Brirobex.Tipos_Rappel)
+            j.Entradas.Enqueue("")
+            Clica(frm, "DescontoToolStripMenuItem1")
+            SemMensagens(j)
+        End Using
+    End Sub
+
 End Class
 
 ''' <summary>Customers (Clientes): create, find, edit and delete, and a wrong NIF refused.</summary>
@@ -704,6 +733,39 @@ Public Class ProdutosTests
     End Sub
 
     <Fact>
+    Public Sub Produtos_NivelDeConsultaPodeFecharDepoisDoDuploClique()
+        Dim codigo As String = NovoProduto()
+        Prepara("3 - Visualização")
+        Try
+            Using j As New Dialogos, frm = AbreProdutos()
+                Procura(frm, codigo)
+                Assert.True(frm.ControlBox)
+                frm.Close()
+            End Using
+        Finally
+            Prepara()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Produtos_ComponenteComCodigoInvalidoDevolveOFecho()
+        Dim codigo As String = NovoProduto()
+        Using j As New Dialogos("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreProdutos()
+            Procura(frm, codigo)
+            Clica(frm, "ToolStripButton3")
+            Clica(frm, "ToolStripButton5")
+            Assert.False(frm.ControlBox)
+            Dim grelha = frm.PRODUTOS_COMPOSTOSDataGridView
+            Mostra(grelha)
+            grelha.Rows(frm.PRODUTOS_COMPOSTOSBindingSource.Position).Cells("CodComposto").Value = "NAO" & Numero()
+            Clica(frm, "ToolStripButton7")
+            Assert.True(j.Viu("Código de produto composto inválido!"), String.Join(" | ", j.Mensagens))
+            Assert.True(frm.ControlBox)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Produtos_RecusaUmProdutoSemDescricao()
         Dim codigo As String = "N" & Numero()
         Using j As New Dialogos, frm = AbreProdutos()
@@ -810,6 +872,20 @@ Public Class UtilizadoresTests
             Using j As New Dialogos, frm = Abre(New Global.Brirobex.Clientes)
                 Assert.False(frm.BindingNavigatorAddNewItem.Enabled)
                 Assert.False(frm.CLIENTESBindingNavigatorSaveItem.Enabled)
+            End Using
+        Finally
+            Prepara()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub NivelDeConsulta_AoCancelarUmVendedorNaoPodeCriar()
+        Prepara("3 - Visualização")
+        Try
+            Using j As New Dialogos, frm = Abre(New Global.Brirobex.Vendedores)
+                DuploClique(frm.FUNCIONARIOSDataGridView1, frm.FUNCIONARIOSDataGridView1.Rows(0).Cells(0))
+                Clica(frm, "ToolStripButton2")
+                Assert.False(frm.BindingNavigatorAddNewItem.Enabled)
             End Using
         Finally
             Prepara()

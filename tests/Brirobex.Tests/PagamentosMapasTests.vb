@@ -90,9 +90,12 @@ Public Class PagamentosMapasTests
         End Using
 
         Dim id As Long = CLng(Valor("SELECT ln.ID_CB FROM TALAO_DEPOSITO_LN ln INNER JOIN PAGAMENTO_AUTO_CLI_CB p ON p.Codigo = ln.Pagamento WHERE p.Num_Cheque = @p0", cheque))
-        Dim a = Linhas("SELECT Ficheiro, FileType FROM IMAGENS_TALOES_DEPOSITO WHERE Id_Documento = @p0", id).Rows.Cast(Of DataRow).Single()
+        Dim a = Linhas("SELECT Ficheiro, FileType, Imagem FROM IMAGENS_TALOES_DEPOSITO WHERE Id_Documento = @p0", id).Rows.Cast(Of DataRow).Single()
         Assert.Equal(Path.GetFileName(imagem), a("Ficheiro"))
         Assert.Equal(".png", a("FileType"))
+        ' The stored image is the PNG and nothing after it: its last chunk is IEND.
+        Dim guardada = CType(a("Imagem"), Byte())
+        Assert.Equal("IEND", System.Text.Encoding.ASCII.GetString(guardada, guardada.Length - 8, 4))
         Using d As New Dialogos, vista As New Global.Brirobex.Imagens_Taloes_Deposito("Consulta", id.ToString)
             Abre(vista)
             Assert.Equal(Path.GetFileName(imagem), vista.DataGridView1.Rows(0).Cells(0).Value)

@@ -352,17 +352,88 @@ Public Class RecebimentosTests
             frm.BtnPagamentosAnexoView.PerformClick() : Espera()
             Global.Brirobex.My.MyProject.Forms.Principal.MdiChildren.OfType(Of Global.Brirobex.Imagens_Recebimentos)().Single().Dispose()
         End Using
-        Using vista As New Global.Brirobex.Imagens_Recebimentos("Consulta", id.ToString)
+        Using d As New Dialogos, vista As New Global.Brirobex.Imagens_Recebimentos("Consulta", id.ToString)
             Abre(vista)
             ' The documents tab lists the attached files.
             Dim vistos = CType(vista.DataGridView2.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Ficheiro"))).ToList()
             Assert.Single(vistos)
             Assert.Equal("comprovativo_" & id & ".pdf", vistos(0))
+            ' With no image to select, "Imprimir" prints nothing.
+            vista.ToolStripButton1.PerformClick() : Espera()
+            Assert.Empty(d.Relatorios)
+            Assert.Empty(d.Mensagens)
         End Using
 
         Dim a = Linhas("SELECT FileType, Imagem FROM IMAGENS_RECEBIMENTOS WHERE Id_Documento = @p0", id).Rows.Cast(Of DataRow).Single()
         Assert.Equal(".pdf", a("FileType"))
         Assert.Equal("%PDF-1.4 comprovativo", Text.Encoding.ASCII.GetString(CType(a("Imagem"), Byte())))
+    End Sub
+
+    ''' <summary>
+    ''' A receipt made yesterday by another user: its void is refused while a commission is paid on
+    ''' it and the screen stays usable; once the commission is gone the void stores its date and user.
+    ''' </summary>
+    <Fact>
+    Public Sub Recibo_AnulacaoRecusadaPorComissao_EcraContinuaUtilizavelEAnulacaoGuardaDataEUtilizador()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 35D)
+        Dim id As Long = Recibo(cliente)
+        Exec("UPDATE PAGAMENTO_AUTO_CLI_CB SET PaymentStatusDate = @p1, PaymentStatusSourceID = 'vendas' WHERE Codigo_Auto = @p0", id, Date.Today.AddDays(-1))
+        Dim linha As Long = CLng(Valor("SELECT Codigo_Auto FROM PAGAMENTO_AUTO_CLI_LN WHERE Codigo = @p0", id))
+        Exec("INSERT INTO CommissionPayBody (ID, Code, PaymentLineID, IsActive) SELECT ISNULL(MAX(ID), 0) + 1, @p1, @p0, 1 FROM CommissionPayBody", linha, NovoCodigo("T"))
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            d.Responde("Deseja anular o pagamento seleccionado?", DialogResult.Yes)
+            Abre(frm)
+            Seleciona(frm, id)
+            DuploClique(frm.DgvPagamentos, frm.DgvPagamentos.CurrentCell)
+            frm.BtnToolbarRemove.PerformClick() : Espera()
+            Assert.Contains("Já foi paga uma comissão sobre este pagamento. Não é possível anular pagamento!", d.Mensagens)
+            Assert.True(frm.TstPagamentos.Enabled)
+
+            Exec("DELETE FROM CommissionPayBody WHERE PaymentLineID = @p0", linha)
+            frm.BtnToolbarRemove.PerformClick() : Espera()
+            Assert.Contains("Pagamento Anulado!", d.Mensagens)
+        End Using
+
+        Dim r = Linhas("SELECT PaymentStatus, PaymentStatusDate, PaymentStatusSourceID FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id).Rows(0)
+        Assert.Equal("A", r("PaymentStatus"))
+        Assert.Equal(Date.Today, CDate(r("PaymentStatusDate")).Date)
+        Assert.Equal("admin", r("PaymentStatusSourceID"))
+    End Sub
+
+    ''' <summary>A stored cash receipt with no cheque date opens in detail.</summary>
+    <Fact>
+    Public Sub ReciboSemDataDeCheque_AbreNoDetalhe()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 12D)
+        Dim id As Long = Recibo(cliente)
+        Exec("UPDATE PAGAMENTO_AUTO_CLI_CB SET DataCheque = NULL WHERE Codigo_Auto = @p0", id)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            Seleciona(frm, id)
+            DuploClique(frm.DgvPagamentos, frm.DgvPagamentos.CurrentCell)
+            Assert.True(frm.PnlDetail.Visible)
+            Assert.Equal(CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id)), frm.TxtPagamentoCodigo.Text)
+            SemMensagens(d)
+        End Using
+    End Sub
+
+    ''' <summary>An amount pasted as text that is not a number counts as no amount.</summary>
+    <Fact>
+    Public Sub NovoRecibo_ValorColadoQueNaoENumero_ContaComoZero()
+        Dim cliente As String = NovoCliente()
+        NovaFatura(cliente, 10D)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew
+            Abre(frm)
+            NovoRecibo(frm, cliente)
+            Dim antes As String = frm.TxtPagamentoValorNaoAtribuido.Text
+            frm.TxtPagamentoValor.Text = "doze"
+            Assert.Equal(antes, frm.TxtPagamentoValorNaoAtribuido.Text)
+            SemMensagens(d)
+        End Using
     End Sub
 
 End Class
@@ -458,6 +529,66 @@ Public Class PagamentosFornecedoresTests
         Assert.Equal(61.5D, CDec(r("Valor_Pagamento")))
     End Sub
 
+    ''' <summary>A stored cash payment with no cheque date opens in detail.</summary>
+    <Fact>
+    Public Sub PagamentoSemDataDeCheque_AbreNoDetalhe()
+        Dim fornecedor As String = NovoFornecedor()
+        NovaFaturaFornecedor(fornecedor, 40D)
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew
+            Abre(frm)
+            Dim linhas = NovoPagamento(frm, fornecedor)
+            frm.TxtPagamentoValor.Text = "49,20"
+            EditaCelula(linhas, 0, "Pagamento", "49,20")
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            SemMensagens(d)
+        End Using
+        Dim id As Long = CLng(Valor("SELECT Codigo_Auto FROM PAGAMENTO_AUTO_FORN_CB WHERE Cod_Fornecedor = @p0", fornecedor))
+        Exec("UPDATE PAGAMENTO_AUTO_FORN_CB SET DataCheque = NULL WHERE Codigo_Auto = @p0", id)
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew
+            Abre(frm)
+            Dim linha = frm.DgvPagamentos.Rows.Cast(Of DataGridViewRow)().First(Function(x) CLng(x.Cells("Codigo_Auto").Value) = id)
+            DuploClique(frm.DgvPagamentos, linha.Cells("Codigo"))
+            Assert.True(frm.PnlDetail.Visible)
+            Assert.Equal(CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_FORN_CB WHERE Codigo_Auto = @p0", id)), frm.TxtPagamentoCodigo.Text)
+            SemMensagens(d)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Pagamento_AnuladoGuardaQuandoEQuemEReabreAFatura()
+        Dim fornecedor As String = NovoFornecedor()
+        Dim ft As Long = NovaFaturaFornecedor(fornecedor, 50D)
+        Dim quando As Date
+
+        Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_FornecedoresNew
+            d.Responde("Deseja anular o pagamento seleccionado?", DialogResult.Yes)
+            Abre(frm)
+            Dim linhas = NovoPagamento(frm, fornecedor)
+            frm.TxtPagamentoValor.Text = "61,50"
+            EditaCelula(linhas, 0, "Pagamento", "61,50")
+            frm.BtnToolbarSave.PerformClick() : Espera()
+            Dim criado = Apoio.Linhas("SELECT Codigo_Auto, PaymentStatusDate FROM PAGAMENTO_AUTO_FORN_CB WHERE Cod_Fornecedor = @p0", fornecedor).Rows(0)
+            Dim id As Long = CLng(criado("Codigo_Auto"))
+            quando = CDate(criado("PaymentStatusDate"))
+            ' Another user annuls it later.
+            Principal.lblUser.Text = "gestor"
+            Dim linha = frm.DgvPagamentos.Rows.Cast(Of DataGridViewRow)().First(Function(x) CLng(x.Cells("Codigo_Auto").Value) = id)
+            frm.DgvPagamentos.CurrentCell = linha.Cells("Codigo")
+            DuploClique(frm.DgvPagamentos, frm.DgvPagamentos.CurrentCell)
+            frm.BtnToolbarRemove.PerformClick() : Espera()
+            Assert.Equal({"Deseja anular o pagamento seleccionado?", "Pagamento Anulado!"}, d.Mensagens)
+        End Using
+
+        Dim r = Linhas("SELECT PaymentStatus, PaymentStatusDate, PaymentStatusSourceID FROM PAGAMENTO_AUTO_FORN_CB WHERE Cod_Fornecedor = @p0", fornecedor).Rows(0)
+        Assert.Equal("A", r("PaymentStatus"))
+        Assert.True(CDate(r("PaymentStatusDate")) > quando)
+        Assert.Equal("gestor", r("PaymentStatusSourceID"))
+        Dim f = Linhas("SELECT VPendente, Liquidado FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", ft).Rows(0)
+        Assert.Equal(61.5D, CDec(f("VPendente")))
+        Assert.False(CBool(f("Liquidado")))
+    End Sub
+
 End Class
 
 ''' <summary>
@@ -537,6 +668,11 @@ Public Class ChequesEResumosTests
         Dim recibo As String = CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", RecebimentosTests.Recibo(cliente)))
         Dim pagamento As String = "PGF T" & NovoCodigo() & "/1"
         Exec("INSERT INTO PAGAMENTO_AUTO_FORN_CB (Codigo, Data_Emissao, Cod_Fornecedor, Nome_Fornecedor, Numerario, Valor_Pagamento, GrandTotal, PaymentStatus) VALUES (@p0, @p1, @p2, 'Fornecedor', 1, 77, 77, 'N')", pagamento, Date.Today, NovoFornecedor())
+        ' Made on the day after the period (a date without time): in neither summary.
+        Dim reciboDepois As String = "RC T" & NovoCodigo() & "/1"
+        Exec("INSERT INTO PAGAMENTO_AUTO_CLI_CB (Codigo, Data_Emissao, Cod_Cliente, Nome_Cliente, Numerario, Valor_Pagamento, GrandTotal, PaymentStatus) VALUES (@p0, @p1, @p2, 'Cliente', 1, 5, 5, 'N')", reciboDepois, Date.Today.AddDays(1), cliente)
+        Dim pagamentoDepois As String = "PGF T" & NovoCodigo() & "/1"
+        Exec("INSERT INTO PAGAMENTO_AUTO_FORN_CB (Codigo, Data_Emissao, Cod_Fornecedor, Nome_Fornecedor, Numerario, Valor_Pagamento, GrandTotal, PaymentStatus) VALUES (@p0, @p1, @p2, 'Fornecedor', 1, 5, 5, 'N')", pagamentoDepois, Date.Today.AddDays(1), NovoFornecedor())
 
         Using d As New Dialogos, resumo As New Global.Brirobex.ResPagamentos
             Abre(resumo)
@@ -546,6 +682,7 @@ Public Class ChequesEResumosTests
             resumo.DateTimePicker2.Value = Date.Today
             resumo.Button1.PerformClick() : Espera()
             Assert.Contains(recibo, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo"))))
+            Assert.DoesNotContain(reciboDepois, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo"))))
             resumo.ToolStripButton1.PerformClick() : Espera()
             Assert.Equal({"Recibos_Pagos"}, d.Relatorios)
             Assert.Contains(recibo, d.Textos(0))
@@ -557,6 +694,7 @@ Public Class ChequesEResumosTests
             resumo.DateTimePicker2.Value = Date.Today
             resumo.Button1.PerformClick() : Espera()
             Assert.Contains(pagamento, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo"))))
+            Assert.DoesNotContain(pagamentoDepois, CType(resumo.dgvBalancete.DataSource, DataTable).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("Codigo"))))
             resumo.ToolStripButton1.PerformClick() : Espera()
             Assert.Equal({"Recibos_Pagos_Fornecedor"}, d.Relatorios)
             Assert.Contains(pagamento, d.Textos(0))
@@ -1006,6 +1144,20 @@ Public Class LetrasTests
             frm.LETRAS_CBBindingNavigatorSaveItem.PerformClick() : Espera()
             Assert.Equal({"Não seleccionou nenhum banco!", "A data de vencimento não pode ser inferior à data da letra!"}, d.Mensagens)
             Assert.False(frm.LETRAS_CBDataGridView.Visible)
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM LETRAS_CB WHERE Codigo = @p0", letra)))
+    End Sub
+
+    <Fact>
+    Public Sub Letra_SoComEspacosNoValor_NaoEGravada()
+        Dim letra As String = "L" & NovoCodigo()
+        Using d As New Dialogos, frm As New Global.Brirobex.Letras("Create", letra, "Cliente das letras", "120")
+            Abre(frm)
+            frm.BindingNavigatorAddNewItem.PerformClick() : Espera()
+            frm.BancoComboBox.SelectedIndex = 0
+            Escreve(frm.ValorTextBox, "   ")
+            frm.LETRAS_CBBindingNavigatorSaveItem.PerformClick() : Espera()
+            Assert.Equal({"Não introduziu o valor da letra!"}, d.Mensagens)
         End Using
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM LETRAS_CB WHERE Codigo = @p0", letra)))
     End Sub

@@ -190,6 +190,65 @@ Public Class ResumosTests
         End Using
     End Sub
 
+    ''' <summary>A salesperson found by name in the list gives the totals of the invoices they sold.</summary>
+    <Fact>
+    Public Sub IntrastatPorVendedorProcuradoPeloNomeSomaAsSuasVendas()
+        Dim nome As String = "Vendedor " & Numero()
+        Dim conta As Integer = CInt(Numero())
+        Exec("INSERT INTO FUNCIONARIOS (Nome, Activo, Vendedor, CodContabilistico) VALUES (@p0, 1, 1, @p1)", nome, conta)
+        NovaFaturaArtigo(NovoClienteNum(), NovoProduto("Geral"), 7D, 10D, vendedor:=conta)
+        Using j As New Dialogos, frm As New Brirobex.Intrastat
+            Abre(frm)
+            Periodo(frm, Date.Today.AddDays(-30), Date.Today)
+            Ctl(Of ComboBox)(frm, "GbConsulta").SelectedIndex = 1
+            Espera()
+            Ctl(Of ToolStripTextBox)(frm, "ToolStripTextBox1").Text = nome
+            Espera()
+            Dim lista = Ctl(Of DataGridView)(frm, "FiltroDataGridView")
+            lista.ClearSelection()
+            lista.Rows(0).Selected = True
+            Ctl(Of Button)(frm, "BtnOk").PerformClick()
+            Espera()
+            Dim vd = Ctl(Of DataGridView)(frm, "ResumoVendasDataGridView").Rows(0)
+            Assert.Equal("VD", CStr(vd.Cells(0).Value))
+            Assert.Equal(7D, CDec(vd.Cells(2).Value))
+        End Using
+    End Sub
+
+    ''' <summary>The listings printed with no line picked in their list run no broken query.</summary>
+    <Fact>
+    Public Sub ListagensSemLinhaEscolhidaNaoFalham()
+        Using j As New Dialogos, frm As New Brirobex.ListaClientesZona
+            Abre(frm)
+            Ctl(Of DataGridView)(frm, "ZONASDataGridView").ClearSelection()
+            Ctl(Of ToolStripItem)(frm, "ToolStripButton1").PerformClick()
+            Espera()
+            Assert.Empty(j.Relatorios)
+        End Using
+        Using j As New Dialogos, frm As New Brirobex.ListaClientesVendedor
+            Abre(frm)
+            Ctl(Of DataGridView)(frm, "GRUPOS_CLIENTESDataGridView").ClearSelection()
+            Ctl(Of ToolStripItem)(frm, "ToolStripButton1").PerformClick()
+            Espera()
+            Assert.Empty(j.Relatorios)
+        End Using
+        Using j As New Dialogos, frm As New Brirobex.MapaClienteProduto
+            Abre(frm)
+            Ctl(Of DataGridView)(frm, "PRODUTOSDataGridView").ClearSelection()
+            Ctl(Of ToolStripItem)(frm, "ToolStripButton1").PerformClick()
+            Espera()
+            Assert.Equal({"Nenhum produto seleccionado!"}, j.Mensagens)
+            Assert.Empty(j.Relatorios)
+        End Using
+        Using j As New Dialogos, frm As New Brirobex.Vendedores
+            Abre(frm)
+            Ctl(Of DataGridView)(frm, "FUNCIONARIOSDataGridView1").ClearSelection()
+            Ctl(Of ToolStripItem)(frm, "ToolStripButton3").PerformClick()
+            Espera()
+            Assert.Empty(j.Relatorios)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub SaftDeFaturacaoDoMesTemAEstruturaDoFicheiro()
         Dim cliente As String = NovoClienteNum()
@@ -222,6 +281,153 @@ Public Class ResumosTests
         Assert.Equal("80.00", linha.Element(ns + "CreditAmount").Value)
         Assert.Equal("98.40", fatura.Element(ns + "DocumentTotals").Element(ns + "GrossTotal").Value)
         File.Delete(ficheiro)
+    End Sub
+
+    <Fact>
+    Public Sub SaftDeixaDeForaODiaSeguinteAoFim()
+        Dim cliente As String = NovoClienteNum()
+        Dim dentro As String = NovoProduto("Geral")
+        Dim fora As String = NovoProduto("Geral")
+        Dim ftDentro As String = Codigo(NovaFaturaArtigo(cliente, dentro, 1D, 10D, tabela:="DOCFINAL"), "DOCFINAL")
+        Exec("UPDATE DOCFINAL_CB SET DataEmissao = @p0 WHERE Codigo = @p1", Date.Today.AddDays(-5), ftDentro)
+        ' Issued (date only) the day after the period's end.
+        Dim ftFora As String = Codigo(NovaFaturaArtigo(cliente, fora, 1D, 10D, tabela:="DOCFINAL"), "DOCFINAL")
+        Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "saft_" & Numero() & ".xml")
+        Using j As New Dialogos, frm As New Brirobex.frmSaft
+            j.Outros = Function(f) AceitaFicheiro(f, ficheiro)
+            Abre(frm)
+            Periodo(frm, Date.Today.AddDays(-20), Date.Today.AddDays(-3), "DtpInicio", "DtpFinal")
+            Ctl(Of Button)(frm, "Button1").PerformClick()
+            Espera()
+            Assert.True(j.Viu("Ficheiro SAF-T criado com sucesso!"), String.Join(" / ", j.Mensagens))
+        End Using
+        Dim ns As XNamespace = "urn:OECD:StandardAuditFile-Tax:PT_1.04_01"
+        Dim doc = XDocument.Load(ficheiro)
+        Dim produtos = doc.Root.Element(ns + "MasterFiles").Elements(ns + "Product").Select(Function(e) e.Element(ns + "ProductCode").Value).ToList()
+        Dim faturas = doc.Root.Element(ns + "SourceDocuments").Element(ns + "SalesInvoices").Elements(ns + "Invoice").Select(Function(e) e.Element(ns + "InvoiceNo").Value).ToList()
+        Assert.Contains(dentro, produtos)
+        Assert.Contains(ftDentro, faturas)
+        Assert.DoesNotContain(fora, produtos)
+        Assert.DoesNotContain(ftFora, faturas)
+        File.Delete(ficheiro)
+    End Sub
+
+    <Fact>
+    Public Sub ResumoDeVendasPorDataDeixaDeForaODiaSeguinteAoFim()
+        Dim cliente As String = NovoClienteNum()
+        Dim dentro As String = Codigo(NovaFatura(cliente, 50D, dias:=3))
+        Dim fora As String = Codigo(NovaFatura(cliente, 70D, dias:=1))
+        Using j As New Dialogos, frm As New Brirobex.Resumo_Vendas
+            Abre(frm)
+            Periodo(frm, Date.Today.AddDays(-30), Date.Today.AddDays(-2))
+            Dim grelha = Ctl(Of DataGridView)(frm, "ResumoVendasDataGridView")
+            ' All four types (the default), then invoices only.
+            For Each tipo As String In {"chkVD", "chkNTC", "chkNTD", Nothing}
+                Ctl(Of Button)(frm, "BtnOk").PerformClick()
+                Espera()
+                Dim codigos = grelha.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells("Codigo").Value)).ToList()
+                Assert.Contains(dentro, codigos)
+                Assert.DoesNotContain(fora, codigos)
+                If tipo Is Nothing Then Exit For
+                For Each outro As String In {"chkVD", "chkNTC", "chkNTD"}
+                    Ctl(Of CheckBox)(frm, outro).Checked = False
+                Next
+            Next
+            SemMensagens(j)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResumoDeVendasPorVendedorProcuraEListaPeloCodigoDaGrelha()
+        Dim contab As Integer = CInt(Numero().Substring(3))
+        Dim nome As String = "Vendedor " & contab
+        Exec("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo, Vendedor, CodContabilistico) VALUES (@p0, @p1, 2, 1, 1, @p2)", nome, "v" & contab, contab)
+        ' A document carries the salesperson's accounting code, as Documentos' salesperson box stores it.
+        Dim cliente As String = NovoClienteNum()
+        Dim ft As String = Codigo(NovaFaturaArtigo(cliente, NovoProduto("Geral"), 1D, 30D, vendedor:=contab))
+        Using j As New Dialogos, frm As New Brirobex.Resumo_Vendas
+            Abre(frm)
+            Periodo(frm, Date.Today.AddDays(-30), Date.Today)
+            Ctl(Of ComboBox)(frm, "GbConsulta").SelectedIndex = 2
+            Espera()
+            Dim filtro = Ctl(Of DataGridView)(frm, "FiltroDataGridView")
+            Dim caixa = Ctl(Of ToolStripTextBox)(frm, "ToolStripTextBox1")
+            Ctl(Of ToolStripMenuItem)(frm, "CódigoToolStripMenuItem").PerformClick()
+            caixa.Text = contab.ToString()
+            Espera()
+            Assert.Contains(filtro.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = contab.ToString() AndAlso CStr(r.Cells(1).Value) = nome)
+            Ctl(Of ToolStripMenuItem)(frm, "NomeToolStripMenuItem").PerformClick()
+            caixa.Text = nome
+            Espera()
+            Dim linha = filtro.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(1).Value) = nome)
+            Assert.Equal(contab.ToString(), CStr(linha.Cells(0).Value))
+            filtro.ClearSelection()
+            linha.Selected = True
+            Ctl(Of CheckBox)(frm, "chkResumido").Checked = False
+            Ctl(Of Button)(frm, "BtnOk").PerformClick()
+            Espera()
+            Assert.Contains(Ctl(Of DataGridView)(frm, "ResumoVendasDataGridView").Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells("Codigo").Value) = ft)
+            ' A cleared box lists everyone again, with the grid's code and the name.
+            caixa.Text = ""
+            Espera()
+            Assert.Contains(filtro.Rows.Cast(Of DataGridViewRow)(), Function(r) Convert.ToString(r.Cells(0).Value) = contab.ToString() AndAlso Convert.ToString(r.Cells(1).Value) = nome)
+            Ctl(Of ComboBox)(frm, "GbConsulta").SelectedIndex = 1
+            caixa.Text = cliente : Espera()
+            caixa.Text = "" : Espera()
+            Assert.Contains(filtro.Rows.Cast(Of DataGridViewRow)(), Function(r) Convert.ToString(r.Cells(0).Value) = cliente AndAlso Convert.ToString(r.Cells(1).Value) = "Cliente " & cliente)
+            SemMensagens(j)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ResumoDeComprasPorFornecedorSemFornecedorEscolhidoNaoListaNada()
+        Using j As New Dialogos, frm As New Brirobex.Resumo_Compras
+            Abre(frm)
+            Periodo(frm, Date.Today.AddDays(-30), Date.Today)
+            Ctl(Of ComboBox)(frm, "GbConsulta").SelectedIndex = 1
+            Espera()
+            ' Summary, then detailed.
+            For Each resumido As Boolean In {True, False}
+                Ctl(Of CheckBox)(frm, "chkResumido").Checked = resumido
+                Ctl(Of DataGridView)(frm, "FiltroDataGridView").ClearSelection()
+                Ctl(Of Button)(frm, "BtnOk").PerformClick()
+                Espera()
+                Assert.Equal(0, Ctl(Of DataGridView)(frm, "ResumoVendasDataGridView").Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Next
+            SemMensagens(j)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VendasPorCategoriaNotaDeCreditoTiraAQuantidade()
+        Dim categoria As String = "Cat" & Numero()
+        Dim produto As String = NovoProduto(categoria)
+        NovaFaturaArtigo(NovoClienteNum(), produto, 3D, 10D, tipo:=11)
+        Using j As New Dialogos, frm As New Brirobex.VendasCategoria
+            Abre(frm)
+            Periodo(frm, Date.Today.AddDays(-30), Date.Today, "dtpData_Inicio", "dtpData_Fim")
+            Ctl(Of Control)(frm, "ComboBoxEx1").Text = categoria
+            Ctl(Of DevComponents.DotNetBar.ButtonX)(frm, "ButtonX1").PerformClick()
+            Espera()
+            Dim linha = Ctl(Of DataGridView)(frm, "DataGridViewX1").Rows(0)
+            Assert.Equal(-30D, CDec(linha.Cells("Preco_Total").Value))
+            Assert.Equal(-3D, CDec(linha.Cells("Quantidade").Value))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub VendasPorVendedorSemGrupoNaGrelhaNaoImprime()
+        Using j As New Dialogos, frm As New Brirobex.VendasPorGrupoClientes
+            Abre(frm)
+            Ctl(Of ToolStripMenuItem)(frm, "NomeClienteToolStripMenuItem").PerformClick()
+            Ctl(Of ToolStripTextBox)(frm, "ToolStripTextBox1").Text = "Nenhum grupo " & Numero()
+            Espera()
+            Assert.Equal(0, Ctl(Of DataGridView)(frm, "GRUPOS_CLIENTESDataGridView").Rows.Cast(Of DataGridViewRow)().Count(Function(r) Not r.IsNewRow))
+            Ctl(Of ToolStripItem)(frm, "ToolStripButton1").PerformClick()
+            Espera()
+            Assert.Empty(j.Relatorios)
+            SemMensagens(j)
+        End Using
     End Sub
 
     <Fact>
@@ -322,6 +528,27 @@ Public Class ResumosTests
         End Using
         Assert.True(File.Exists(ficheiro))
         Assert.True(New FileInfo(ficheiro).Length > 0)
+        File.Delete(ficheiro)
+    End Sub
+
+    ''' <summary>A backup folder of more than seven characters (PBACKUPLOCAL/PBACKUP) gets the whole file name.</summary>
+    <Fact>
+    Public Sub CopiaDeSegurancaNumaPastaDeNomeLongo()
+        Dim pasta As String = Apoio.Pasta("copias") & "/"
+        Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "copia_" & Numero() & ".bak")
+        Dim antes = Linhas("SELECT PBACKUP, PBACKUPLOCAL FROM CONFIGURACOES").Rows(0)
+        Exec("UPDATE CONFIGURACOES SET PBACKUP = @p0, PBACKUPLOCAL = @p0", pasta)
+        Try
+            Using j As New Dialogos
+                j.Outros = Function(f) AceitaFicheiro(f, ficheiro)
+                Clica(Ctl(Of Control)(Apoio.Principal, "ButtonX28"))
+                Espera()
+                Assert.DoesNotContain(j.Mensagens, Function(m) m.Contains("Erro") OrElse m.Contains("Exception"))
+            End Using
+        Finally
+            Exec("UPDATE CONFIGURACOES SET PBACKUP = @p0, PBACKUPLOCAL = @p1", antes(0), antes(1))
+        End Try
+        Assert.True(File.Exists(ficheiro))
         File.Delete(ficheiro)
     End Sub
 

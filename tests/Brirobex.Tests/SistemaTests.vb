@@ -339,6 +339,23 @@ Public Class SistemaTests
         Next
     End Sub
 
+    ''' <summary>When the edit code can't be read (the database doesn't answer), an empty code unlocks nothing.</summary>
+    <Fact>
+    Public Sub CodigoDeEdicaoIlegivel_CodigoVazioNaoDesbloqueia()
+        Dim antes As String = Ligacao
+        Definicoes("BrirobexConnectionString") = New System.Data.SqlClient.SqlConnectionStringBuilder(antes) With {.DataSource = "127.0.0.1,1", .ConnectTimeout = 2}.ConnectionString
+        Try
+            Using j As New Dialogos, frm = Abre(New Global.Brirobex.InEditPass)
+                Assert.True(j.Viu("Erro ao verificar senha"), String.Join(" / ", j.Mensagens))
+                Digita(frm, "")
+                Espera(150)
+                Assert.NotEqual(DialogResult.OK, frm.DialogResult)
+            End Using
+        Finally
+            Definicoes("BrirobexConnectionString") = antes
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AlertasDoMenuPrincipalAbremAsListasQueRepresentam()
         Using j As New Dialogos, frm As New Global.Brirobex.MenuPrincipal

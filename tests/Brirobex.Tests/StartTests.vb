@@ -141,7 +141,9 @@ Public Class StartTests
     <Fact>
     Public Sub MenuPrincipal_OpensAsPrincipalsChild_AndAlertsTheProductsAtMinimumStock()
         Scalar("INSERT INTO PRODUTOS (Codigo, Descricao, Existencias, Existen_Min, Visivel) VALUES ('MIN-' + CONVERT(VARCHAR(20), GETDATE(), 114), 'Artigo sem stock', 0, 5, 1)")
-        Dim atMinimum = CInt(Scalar("SELECT COUNT(*) FROM PRODUTOS WHERE (EXISTENCIAS < 0 AND VISIVEL = 1) OR (EXISTENCIAS = 0 AND VISIVEL = 1) OR (EXISTENCIAS = EXISTEN_MIN AND VISIVEL = 1)"))
+        ' Stock 2 with a minimum of 5: below the minimum, so it counts too.
+        Scalar("INSERT INTO PRODUTOS (Codigo, Descricao, Existencias, Existen_Min, Visivel) VALUES ('MINB-' + CONVERT(VARCHAR(20), GETDATE(), 114), 'Artigo abaixo do minimo', 2, 5, 1)")
+        Dim atMinimum = CInt(Scalar("SELECT COUNT(*) FROM PRODUTOS WHERE (EXISTENCIAS < 0 AND VISIVEL = 1) OR (EXISTENCIAS = 0 AND VISIVEL = 1) OR (EXISTENCIAS <= EXISTEN_MIN AND VISIVEL = 1)"))
         Dim principal = Forms.Principal
         principal.lblUser.Text = "admin"
         principal.lbluserLevel.Text = "1 - Administrador"

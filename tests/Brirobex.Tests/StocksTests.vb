@@ -55,6 +55,20 @@ Public Class StocksTests
         End Using
     End Sub
 
+    ''' <summary>"Seleccionadas" with no order selected (the right click on a header clears the selection) runs no report.</summary>
+    <Fact>
+    Public Sub OrdensPendentesSeleccionadasSemNenhumaAvisa()
+        NovaOrdem(NovoProduto("Geral"), 1D)
+        Using j As New Dialogos, frm As New Brirobex.OrdensPendentes
+            Abre(frm)
+            Ctl(Of DataGridView)(frm, "DataGridViewX1").ClearSelection()
+            Ctl(Of ToolStripMenuItem)(frm, "SeleccionadasToolStripMenuItem").PerformClick()
+            Espera()
+            Assert.Equal({"Nenhuma linha seleccionada!"}, j.Mensagens)
+            Assert.Empty(j.Relatorios)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MapaDeNecessidadesSomaOQueAsOrdensPedem()
         Dim produto As String = NovoProduto("Geral", 4D)
@@ -94,6 +108,36 @@ Public Class StocksTests
         Assert.Equal(1, r.Count)
         Assert.Equal("admin", r(0)("Utilizador"))
         Assert.Equal(inicio, CDate(r(0)("DataInicio")))
+    End Sub
+
+    ''' <summary>
+    ''' The work calendar: an order due today (at 10:00) is yellow, and a new compromisso whose message
+    ''' box is cancelled is not made.
+    ''' </summary>
+    <Fact>
+    Public Sub MapaDeTrabalhosOrdemDeHojeAmarelaECompromissoCanceladoNaoGravado()
+        Dim ordem As String = NovaOrdem(NovoProduto("Geral"), 1D)
+        Exec("UPDATE DOCUMENTO_CB SET Data_Entrega = @p0 WHERE Codigo = @p1", Date.Today.AddHours(10), ordem)
+        Dim inicio As Date = Date.Today.AddDays(400 + CInt(CLng(Numero()) Mod 3000)).AddHours(10)
+        Using j As New Dialogos, frm As New Brirobex.Mapa_Trabalhos
+            j.Outros = Function(f)
+                           Dim cancelar = Todos(f).OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Cancel")
+                           If cancelar Is Nothing OrElse Not Todos(f).OfType(Of TextBox)().Any() Then Return False
+                           cancelar.PerformClick()
+                           Return True
+                       End Function
+            Abre(frm)
+            Dim calendario As Object = Ctl(Of Object)(frm, "CalendarView1")
+            Dim marcacoes As Object = calendario.CalendarModel.Appointments
+            Dim marcacao = CType(marcacoes.GetType().GetField("List", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(marcacoes), IEnumerable(Of DevComponents.Schedule.Model.Appointment)).Single(Function(a) a.Subject = ordem)
+            Assert.Equal(DevComponents.Schedule.Model.Appointment.CategoryYellow, marcacao.CategoryColor)
+            calendario.DateSelectionStart = inicio
+            calendario.DateSelectionEnd = inicio.AddHours(1)
+            Ctl(Of Object)(frm, "InContentAddAppContextItem").RaiseClick()
+            Espera()
+            Assert.Empty(j.Mensagens)
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM COMPROMISSOS WHERE DataInicio = @p0", inicio)))
     End Sub
 
     <Fact>
