@@ -303,19 +303,8 @@ Partial Public Class StockHeaderTable
                     exception = New Exception("Erro: Associação produtos/fornecedores não encontrada!")
                     Return Nothing
                 ElseIf IsNothing(productSupplier2) Then
-                    productSupplier2 = New ProdutosFornecedoresTable(Me.ModelContext)
-                    productSupplier2.Init()
-                    productSupplier2.CodPrdAuto = product.EntityId
-                    productSupplier2.CodFornAuto = Nothing
-                    productSupplier2.CodProduto = product.EntityId2
-                    productSupplier2.CodFornecedor = Nothing
-                    productSupplier2.NomeFornecedor = Nothing
-                    productSupplier2.Ref_Forn = product.EntityId2
-                    productSupplier2.Stock = New Decimal(0)
-                    productSupplier2.PrecoValor = New Decimal(0)
-                    productSupplier2.PrecoData = Nothing
-                    productSupplier2.PrecoDoc = Nothing
-                    If productSupplier2.Save() = False Then
+                    productSupplier2 = CreateProductSupplierWithoutSupplier(product)
+                    If IsNothing(productSupplier2) Then
                         exception = New Exception("Erro ao criar associação de produtos/fornecedores!")
                         Return Nothing
                     End If
@@ -574,19 +563,8 @@ Partial Public Class StockHeaderTable
                             exception = New Exception("Erro: Associação produtos/fornecedores não encontrada!")
                             Return Nothing
                         Else
-                            produtoFornecedor2 = New ProdutosFornecedoresTable(Me.ModelContext)
-                            produtoFornecedor2.Init()
-                            produtoFornecedor2.CodPrdAuto = produto.EntityId
-                            produtoFornecedor2.CodFornAuto = Nothing
-                            produtoFornecedor2.CodProduto = produto.EntityId2
-                            produtoFornecedor2.CodFornecedor = Nothing
-                            produtoFornecedor2.NomeFornecedor = Nothing
-                            produtoFornecedor2.Ref_Forn = produto.EntityId2
-                            produtoFornecedor2.Stock = New Decimal(0)
-                            produtoFornecedor2.PrecoValor = New Decimal(0)
-                            produtoFornecedor2.PrecoData = Nothing
-                            produtoFornecedor2.PrecoDoc = Nothing
-                            If produtoFornecedor2.Save() = False Then
+                            produtoFornecedor2 = CreateProductSupplierWithoutSupplier(produto)
+                            If IsNothing(produtoFornecedor2) Then
                                 exception = New Exception("Erro ao criar associação de produtos/fornecedores!")
                                 Return Nothing
                             End If
@@ -1619,6 +1597,27 @@ Partial Public Class StockHeaderTable
         ' Only the main header is returned. The requisition header and the new document reach the
         ' caller through requestStockHeader and documentoCb2.
         Return stockHeader
+    End Function
+
+    ''' <summary>
+    ''' Creates and saves a product-supplier row of the product without a supplier, with zero stock
+    ''' and zero price. Returns Nothing when the save fails.
+    ''' </summary>
+    Private Function CreateProductSupplierWithoutSupplier(product As ProdutosTable) As ProdutosFornecedoresTable
+        Dim productSupplier As New ProdutosFornecedoresTable(Me.ModelContext)
+        productSupplier.Init()
+        productSupplier.CodPrdAuto = product.EntityId
+        productSupplier.CodFornAuto = Nothing
+        productSupplier.CodProduto = product.EntityId2
+        productSupplier.CodFornecedor = Nothing
+        productSupplier.NomeFornecedor = Nothing
+        productSupplier.Ref_Forn = product.EntityId2
+        productSupplier.Stock = New Decimal(0)
+        productSupplier.PrecoValor = New Decimal(0)
+        productSupplier.PrecoData = Nothing
+        productSupplier.PrecoDoc = Nothing
+        If productSupplier.Save() = False Then Return Nothing
+        Return productSupplier
     End Function
 
 End Class
