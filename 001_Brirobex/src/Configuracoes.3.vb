@@ -105,30 +105,21 @@ Partial Public Class Configuracoes
     End Sub
 
     Private Sub BtnImageToFile_Click(sender As System.Object, e As System.EventArgs) Handles BtnImageToFile.Click
-        Dim colImagem As Integer = 0
-        Dim cnImageReader As New SqlConnection(My.Settings.BrirobexConnectionString)
-        Dim cmdImageReader As New SqlCommand("SELECT ImagemDoc FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)
-        cmdImageReader.Parameters.AddWithValue("@empresa", Convert.ToString(Funcoes_Partilhadas.Verifica_Empresa()))
-        Dim outByte() As Byte = Nothing
-        cnImageReader.Open()
-        Try
-            Using drImageReader As SqlDataReader = cmdImageReader.ExecuteReader()
-                If Not drImageReader.Read() OrElse drImageReader.IsDBNull(colImagem) Then Return
-                ReDim outByte(CInt(drImageReader.GetBytes(colImagem, 0, Nothing, 0, Integer.MaxValue) - 1))
-                drImageReader.GetBytes(colImagem, 0, outByte, 0, outByte.Length)
-            End Using
-        Finally
-            cnImageReader.Close()
-        End Try
-        Dim oFile As New FileStream("C:\Brirobex\Brirobex-ImagemEmpresa-ImagemDoc.dat", FileMode.Create, FileAccess.Write)
-        oFile.Write(outByte, 0, outByte.Length)
-        oFile.Close()
+        GravaImagemEmpresa("ImagemDoc", "C:\Brirobex\Brirobex-ImagemEmpresa-ImagemDoc.dat")
     End Sub
 
     Private Sub BtnLogoToFile_Click(sender As System.Object, e As System.EventArgs) Handles BtnLogoToFile.Click
+        GravaImagemEmpresa("Logotipo", "C:\Brirobex\Brirobex-ImagemEmpresa-Logotipo.dat")
+    End Sub
+
+    ''' <summary>
+    ''' Writes one image column (ImagemDoc or Logotipo) of the company's ImagemEmpresa row to a file.
+    ''' With no row or no image, nothing is written.
+    ''' </summary>
+    Private Sub GravaImagemEmpresa(ByVal coluna As String, ByVal ficheiro As String)
         Dim colImagem As Integer = 0
         Dim cnImageReader As New SqlConnection(My.Settings.BrirobexConnectionString)
-        Dim cmdImageReader As New SqlCommand("SELECT Logotipo FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)
+        Dim cmdImageReader As New SqlCommand("SELECT " & coluna & " FROM ImagemEmpresa WHERE Empresa=@empresa", cnImageReader)
         cmdImageReader.Parameters.AddWithValue("@empresa", Convert.ToString(Funcoes_Partilhadas.Verifica_Empresa()))
         Dim outByte() As Byte = Nothing
         cnImageReader.Open()
@@ -141,7 +132,7 @@ Partial Public Class Configuracoes
         Finally
             cnImageReader.Close()
         End Try
-        Dim oFile As New FileStream("C:\Brirobex\Brirobex-ImagemEmpresa-Logotipo.dat", FileMode.Create, FileAccess.Write)
+        Dim oFile As New FileStream(ficheiro, FileMode.Create, FileAccess.Write)
         oFile.Write(outByte, 0, outByte.Length)
         oFile.Close()
     End Sub
