@@ -697,10 +697,10 @@ Namespace At
                         .Created = Convert.ToBase64String(createdStream.ToArray())
                     End Using
                 End Using
-                Using rsa As New RSACryptoServiceProvider()
+                Using rsa As New RSACryptoServiceProvider(), certificate As New X509Certificate2(strChavePublica)
                     ' Only the public key is taken from the certificate file, by round-tripping it
                     ' through XML into this provider.
-                    rsa.FromXmlString(New X509Certificate2(strChavePublica).PublicKey.Key.ToXmlString(False))
+                    rsa.FromXmlString(certificate.PublicKey.Key.ToXmlString(False))
                     ' False selects PKCS#1 v1.5 padding rather than OAEP. The output is as long as
                     ' the key modulus; for a 2048-bit key that is 256 bytes, or 344 Base64
                     ' characters.

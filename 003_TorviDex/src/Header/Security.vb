@@ -77,6 +77,7 @@ Namespace Header
 
                 dim pcertificate as new X509Certificate2(publicKeyFileName)
                 dim RSAPuK as String = pcertificate.PublicKey.Key.ToXmlString(false)
+                pcertificate.Reset()
 
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
                 ' CRYPT DATA
@@ -123,6 +124,9 @@ Namespace Header
                 dim RSA as new RSACryptoServiceProvider()
                 RSA.FromXmlString(RSAPuK)
                 dim symKeyEncryp() as Byte = RSA.Encrypt(sc.Key, false)
+                RSA.Clear()
+                sc.Clear()
+                symKey.Clear()
                 
                 ''''''''''''''''''''''''''''''''''''''''''''''''''
                 ' CONVERTION VARS TO STRING TO RETURN
