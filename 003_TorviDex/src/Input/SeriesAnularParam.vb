@@ -128,8 +128,11 @@ Public Class SeriesAnularParam
    Return
   End If
 
-  ' Only pairs of two different separators are rejected; "..", "__" and "--" pass this check.
+  ' Every pair of separators is rejected, "..", "__" and "--" included.
   If serie.Trim().IndexOf("._") <> -1 Or
+   serie.Trim().IndexOf("..") <> -1 Or
+   serie.Trim().IndexOf("__") <> -1 Or
+   serie.Trim().IndexOf("--") <> -1 Or
    serie.Trim().IndexOf(".-") <> -1 Or
    serie.Trim().IndexOf("_.") <> -1 Or
    serie.Trim().IndexOf("_-") <> -1 Or

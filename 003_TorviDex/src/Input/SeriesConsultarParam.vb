@@ -239,9 +239,11 @@ Namespace Input
                     _errors = "O campo <Serie> não pode terminar com caracteres separadores!"
                     Return
                 End If
-                ' Only pairs of two different separators are listed. "A..B" and "A--B" pass this
-                ' check.
+                ' Every pair of separators is listed, so "A..B" and "A--B" also fail this check.
                 If serie.Trim.IndexOf("._") <> -1 Or
+                        serie.Trim.IndexOf("..") <> -1 Or
+                        serie.Trim.IndexOf("__") <> -1 Or
+                        serie.Trim.IndexOf("--") <> -1 Or
                         serie.Trim.IndexOf(".-") <> -1 Or
                             serie.Trim.IndexOf("_.") <> -1 Or
                                 serie.Trim.IndexOf("_-") <> -1 Or

@@ -131,9 +131,10 @@ Public Class SeriesFinalizarParam
             Me._errors = "o campo <Serie> não pode terminar com caracteres separadores!"
             Return
         ElseIf serie.Trim.IndexOf("._") <> -1 Or serie.Trim.IndexOf(".-") <> -1 _
+            Or serie.Trim.IndexOf("..") <> -1 Or serie.Trim.IndexOf("__") <> -1 Or serie.Trim.IndexOf("--") <> -1 _
             Or serie.Trim.IndexOf("_.") <> -1 Or serie.Trim.IndexOf("_-") <> -1 _
             Or serie.Trim.IndexOf("-.") <> -1 Or serie.Trim.IndexOf("-_") <> -1 Then
-            ' Rejects two different separators in a row, e.g. "A.-B" or "A_.B".
+            ' Rejects any two separators in a row, e.g. "A.-B" or "A..B".
             Me._errors = "o campo <Serie> não pode conter dois separadores consecutivos!"
             Return
         ElseIf Not IsNothing(justificacao) AndAlso justificacao.Trim.Length > 4000 Then

@@ -231,6 +231,9 @@ Namespace Input
             End If
 
             If serie.Trim().IndexOf("._") <> -1 Or
+           serie.Trim().IndexOf("..") <> -1 Or
+           serie.Trim().IndexOf("__") <> -1 Or
+           serie.Trim().IndexOf("--") <> -1 Or
            serie.Trim().IndexOf(".-") <> -1 Or
            serie.Trim().IndexOf("_.") <> -1 Or
            serie.Trim().IndexOf("_-") <> -1 Or
