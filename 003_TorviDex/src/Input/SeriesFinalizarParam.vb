@@ -109,7 +109,7 @@ Public Class SeriesFinalizarParam
         ElseIf codValidacaoSerie.Trim.Length > 35 Then
             Me._errors = "o campo <CodValidacaoSerie> não pode conter mais que 35 caracteres!"
             Return
-        ElseIf ((seqUltimoDocEmitido < 1) Or (seqUltimoDocEmitido > 1147483648)) Then
+        ElseIf ((seqUltimoDocEmitido < 1) Or (seqUltimoDocEmitido > Integer.MaxValue)) Then
             Me._errors = "o campo <SeqUltimoDocEmitido> está fora do intervalo permitido!"
             Return
         End If

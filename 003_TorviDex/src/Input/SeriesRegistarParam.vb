@@ -177,9 +177,9 @@ Namespace Input
                 Exit Sub
             End If
 
-            ' Both bounds are inclusive, so 1 and 2146483648 pass. numInicialSeq always has a
+            ' Both bounds are inclusive, so 1 and Integer.MaxValue pass. numInicialSeq always has a
             ' value here because the null check above already returned.
-            If numInicialSeq < 1 Or numInicialSeq > 2146483648 Then
+            If numInicialSeq < 1 Or numInicialSeq > Integer.MaxValue Then
                 Me._errors = "o campo <NumInicialSeq> está fora do intervalo permitido!"
                 Exit Sub
             End If
