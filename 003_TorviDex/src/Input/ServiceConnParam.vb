@@ -184,7 +184,7 @@ Namespace Input
         ' verifica se a url possui um formato válido
         Private Function _IsFormatoURLValido(url As String) As Boolean
 
-            Dim pattern = "http(s)?://([\w+?\.\w+])+([a-zA-Z0-9\~\!\@\#\$\%\^\&\*\(\)_\-\=\+\\\/\?\.\:\;\'\,]*)?"
+            Dim pattern = "\Ahttp(s)?://([\w+?\.\w+])+([a-zA-Z0-9\~\!\@\#\$\%\^\&\*\(\)_\-\=\+\\\/\?\.\:\;\'\,]*)?\z"
 
             If Regex.IsMatch(url, pattern) Then
                 Return True
