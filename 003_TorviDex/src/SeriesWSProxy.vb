@@ -562,7 +562,8 @@ Public Class SeriesWSProxy
         ' Inicia Transação
         Dim newTransaction As Boolean = False
         ' The transaction is passed ByRef. When the caller passes none, one is begun here and
-        ' written back into the caller's variable. This method commits or rolls back only a
+        ' held in the caller's variable until this method commits or rolls it back, after which
+        ' the variable is Nothing again. This method commits or rolls back only a
         ' transaction it began itself. On failure it leaves a caller's transaction open for the
         ' caller to roll back.
         If IsNothing(transaction) = True Then
@@ -606,7 +607,7 @@ Public Class SeriesWSProxy
             Catch ex As Exception
                 _errors = ex.Message
                 ' Only a transaction begun in this call is rolled back here.
-                If newTransaction = True Then transaction.Rollback()
+                If newTransaction = True Then transaction.Rollback() : transaction = Nothing
                 Return False
             End Try
 
@@ -771,7 +772,7 @@ Public Class SeriesWSProxy
                 Catch ex As Exception
                     _errors = "Erro ao actualizar Tabela [SeriesInfo] (" & ex.Message & ")!"
                     ' Only a transaction begun in this call is rolled back here.
-                    If newTransaction = True Then transaction.Rollback()
+                    If newTransaction = True Then transaction.Rollback() : transaction = Nothing
                     Return False
                 End Try
             End If
@@ -786,6 +787,8 @@ Public Class SeriesWSProxy
             Catch ex As Exception
                 _errors = "Erro ao submeter Transação (" & ex.Message & ")!"
                 Return False
+            Finally
+                transaction = Nothing
             End Try
         End If
 
