@@ -56,4 +56,13 @@ Public Class TorviDexTests
         Assert.Null(proxy.ConsultarSeries(consultar))
     End Sub
 
+    <Fact>
+    Public Sub SerieWithDoubledSeparator_IsRefusedBeforeConsultAndRegister()
+        Dim consultar As New SeriesConsultarParam("A..B", Nothing, Nothing, SeriesWSProxy.TipoDocEnum.FT, Nothing, Nothing, Nothing, Nothing, Nothing)
+        Dim registar As New SeriesRegistarParam("A--B", SeriesWSProxy.SerieTipoEnum.N, SeriesWSProxy.TipoDocEnum.FT, 1, Date.Today)
+
+        Assert.Contains("separadores consecutivos", consultar.Errors)
+        Assert.Contains("separadores consecutivos", registar.Errors)
+    End Sub
+
 End Class
