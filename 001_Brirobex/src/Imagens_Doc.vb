@@ -120,15 +120,7 @@ Public Class Imagens_Doc
         Try
             cn.Open()
 
-            Dim cmdyear As New SqlCommand()
-            cmdyear.CommandType = CommandType.Text
-            cmdyear.CommandText = "SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento"
-            cmdyear.Parameters.AddWithValue("@Documento", Documento)
-            cmdyear.Connection = cn
-            ' ExecuteScalar gives Nothing when no Documento_Cb row matches, which converts to 0
-            ' and so selects the archive database. A null DataEmissao cannot convert to Integer
-            ' and throws, landing in the Catch.
-            Dim year As Integer = cmdyear.ExecuteScalar()
+            Dim year As Integer = AnoDoDocumento(cn)
             If year < 2019 Then
                 ' Every occurrence of NewIndustry in the connection string is replaced, which
                 ' points the connection at the archive database. The year is always read from the
@@ -207,6 +199,17 @@ Public Class Imagens_Doc
         End Using
 
     End Sub
+
+    ' The issue year of this form's document, read on the open connection cn. Documents from
+    ' before 2019 keep their attachments in the archive database. ExecuteScalar gives Nothing
+    ' when no Documento_Cb row matches, which converts to 0 and so selects the archive database.
+    ' A null DataEmissao cannot convert to Integer and throws, landing in the caller's Catch.
+    Private Function AnoDoDocumento(ByVal cn As SqlConnection) As Integer
+        Using cmdyear As New SqlCommand("SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento", cn)
+            cmdyear.Parameters.AddWithValue("@Documento", Documento)
+            Return cmdyear.ExecuteScalar()
+        End Using
+    End Function
 
     Private Function ReadFile(ByVal sPath As String) As Byte()
         ' Initialize byte array with a null value initially.
@@ -317,12 +320,7 @@ Public Class Imagens_Doc
 
         Try
             cn.Open()
-            Dim cmdyear As New SqlCommand()
-            cmdyear.CommandType = CommandType.Text
-            cmdyear.CommandText = "SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento"
-            cmdyear.Parameters.AddWithValue("@Documento", Documento)
-            cmdyear.Connection = cn
-            Dim year As Integer = cmdyear.ExecuteScalar()
+            Dim year As Integer = AnoDoDocumento(cn)
             If year < 2019 Then
                 strConnString = My.Settings.BrirobexConnectionString.Replace("NewIndustry", "NewIndustryImages2018")
                 cn.Close()
@@ -385,12 +383,7 @@ Public Class Imagens_Doc
         cn = New SqlConnection(strConnString)
         Try
             cn.Open()
-            Dim cmdyear As New SqlCommand()
-            cmdyear.CommandType = CommandType.Text
-            cmdyear.CommandText = "SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento"
-            cmdyear.Parameters.AddWithValue("@Documento", Documento)
-            cmdyear.Connection = cn
-            Dim year As Integer = cmdyear.ExecuteScalar()
+            Dim year As Integer = AnoDoDocumento(cn)
             If year < 2019 Then
                 strConnString = My.Settings.BrirobexConnectionString.Replace("NewIndustry", "NewIndustryImages2018")
                 cn.Close()
@@ -541,9 +534,7 @@ Public Class Imagens_Doc
         Try
             cn = New SqlConnection(strConnString)
             cn.Open()
-            Dim cmdyear As New SqlCommand("SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento", cn)
-            cmdyear.Parameters.AddWithValue("@Documento", Documento)
-            Dim year As Integer = cmdyear.ExecuteScalar()
+            Dim year As Integer = AnoDoDocumento(cn)
             cn.Close()
             If year < 2019 Then
                 strConnString = My.Settings.BrirobexConnectionString.Replace("NewIndustry", "NewIndustryImages2018")
@@ -616,12 +607,7 @@ Public Class Imagens_Doc
             cmdref.Parameters.AddWithValue("@Documento", Documento)
             cmdref.Connection = cn
             docreference = cmdref.ExecuteScalar()
-            Dim cmdyear As New SqlCommand()
-            cmdyear.CommandType = CommandType.Text
-            cmdyear.CommandText = "SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento"
-            cmdyear.Parameters.AddWithValue("@Documento", Documento)
-            cmdyear.Connection = cn
-            year = cmdyear.ExecuteScalar()
+            year = AnoDoDocumento(cn)
             If year < 2019 Then
                 strConnString = My.Settings.BrirobexConnectionString.Replace("NewIndustry", "NewIndustryImages2018")
                 cn.Close()
@@ -733,12 +719,7 @@ Public Class Imagens_Doc
 
 
             cn.Open()
-            Dim cmdyear As New SqlCommand()
-            cmdyear.CommandType = CommandType.Text
-            cmdyear.CommandText = "SELECT YEAR(DataEmissao) FROM Documento_Cb WHERE Codigo_Auto = @Documento"
-            cmdyear.Parameters.AddWithValue("@Documento", Documento)
-            cmdyear.Connection = cn
-            Dim year As Integer = cmdyear.ExecuteScalar()
+            Dim year As Integer = AnoDoDocumento(cn)
             If year < 2019 Then
                 strConnString = My.Settings.BrirobexConnectionString.Replace("NewIndustry", "NewIndustryImages2018")
                 cn.Close()
