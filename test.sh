@@ -27,6 +27,8 @@ run_tests() {
 # test fails the run.
 for attempt in 1 2 3; do
   if run_tests; then exit 0; fi
+  # the failed tests again, at the end where a shortened log still shows them
+  grep -A12 "^ *Failed [A-Za-z]" "$log" | cut -c1-300 || true
   grep -q "Test host process crashed" "$log" || exit 1
   if grep -q "Finished: *Brirobex.Tests" "$log" && ! grep -q "\[FAIL\]" "$log"; then
     echo "The test host crashed in Mono's native code after every test had passed."

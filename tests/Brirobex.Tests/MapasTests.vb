@@ -302,6 +302,10 @@ Public Class MapasTests
         For Each f As Form In Principal.MdiChildren.OfType(Of Global.Brirobex.Smss)().ToList()
             f.Dispose()
         Next
+        ' A notice from an earlier tick of the 5-minute clock tells an older count.
+        For Each f As Form In Application.OpenForms.OfType(Of Global.Brirobex.ToastFormSMS)().ToList()
+            f.Close()
+        Next
         Dim aviso As Global.Brirobex.ToastFormSMS = Nothing
         Principal.smsTimer.Interval = 50
         Try
