@@ -341,9 +341,7 @@ namespace SyleNex
                 request.Q = query;
                 request.Fields = "files(id, name)";
 
-                int count = request.Execute().Files.Count;
-
-                return count;
+                return request.Execute().Files.Count;
             }
             catch (Exception ex)
             {
