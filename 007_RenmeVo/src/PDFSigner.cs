@@ -203,7 +203,7 @@ public class PDFSigner
         byte[] authAttr = sign.GetAuthenticatedAttributeBytes(docHash, signDate, null);
         sign.Update(authAttr, 0, authAttr.Length);
 
-        byte[] sh;
+        byte[] encodedSig;
         if (_tsaServers.Count > 0)
         {
             // Only the first entry is used, and it must be a NetworkCredential. Its Domain is
@@ -215,7 +215,7 @@ public class PDFSigner
             {
                 // A failure while contacting the timestamp server is reported through ErrorMessage
                 // instead of being thrown.
-                sh = sign.GetEncodedPKCS7(docHash, signDate, tsc, null);
+                encodedSig = sign.GetEncodedPKCS7(docHash, signDate, tsc, null);
             }
             catch (Exception ex)
             {
@@ -225,10 +225,10 @@ public class PDFSigner
         }
         else
         {
-            sh = sign.GetEncodedPKCS7(docHash, signDate, null, null);
+            encodedSig = sign.GetEncodedPKCS7(docHash, signDate, null, null);
         }
 
-        if (contentEstimated + 2 < sh.Length)
+        if (contentEstimated + 2 < encodedSig.Length)
         {
             _errorMessage = "Not enough space!";
             return false;
@@ -239,7 +239,7 @@ public class PDFSigner
         byte[] paddedSig = new byte[contentEstimated];
         try
         {
-            Array.Copy(sh, 0, paddedSig, 0, sh.Length);
+            Array.Copy(encodedSig, 0, paddedSig, 0, encodedSig.Length);
         }
         catch (Exception ex)
         {
