@@ -60,7 +60,7 @@ update_user=brirobex update_password=atualizacoes                         # CONF
 update_build=${BRIROBEX_UPDATE_BUILD:-build: 01.01.2027-00.00}             # build that the update file offers
 mkdir -p "$state/log"
 # The file server's share where the receipts' archive files copies (\\fileserver.example\Public\Temp\{XML,PDF},
-# Pagamentos_Automaticos_ClientesNew.18.vb): with MONO_IOMAP=all a UNC path is read as /fileserver.example/...
+# Pagamentos_Automaticos_ClientesNew.StoreFormMode.vb): with MONO_IOMAP=all a UNC path is read as /fileserver.example/...
 mkdir -p /fileserver.example/Public/Temp/XML /fileserver.example/Public/Temp/PDF
 
 for h in servicos.portaldasfinancas.gov.pt freetsa.org www.googleapis.com oauth2.googleapis.com \
@@ -134,7 +134,7 @@ CONF
   nginx -c "$state/nginx/nginx.conf"
 fi
 
-# FTP server with the user the program names (Pagamentos_Automaticos_ClientesNew.18.vb). ProFTPD, because
+# FTP server with the user the program names (Pagamentos_Automaticos_ClientesNew.StoreFormMode.vb). ProFTPD, because
 # the program takes a failed NLST as "folder missing" and then makes it: ProFTPD refuses NLST of a missing
 # folder (450) and lists an empty one.
 if ! listening 21; then

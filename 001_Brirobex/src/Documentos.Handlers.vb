@@ -173,7 +173,7 @@ Partial Public Class Documentos
         NewReg = False
         EditReg = False
         DOCUMENTO_LNTableAdapter.FillLinhasDoc(BrirobexDataSet.DOCUMENTO_LN, CLng(Codigo_AutoTextBox.Text))
-        ' The unbound customer box that the save checks (Documentos.5.vb) shows the document's customer.
+        ' The unbound customer box that the save checks (Documentos.TabControlSelecting.vb) shows the document's customer.
         txtNomeCliente.Text = Nome_ClienteTextBox.Text
         SelectCmbSerialValue()
         SelectCmbAddressTo()

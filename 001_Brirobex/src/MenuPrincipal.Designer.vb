@@ -5,7 +5,7 @@ Partial Class MenuPrincipal
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
-    'MenuPrincipal.2.vb handles its MouseEnter; it stays hidden
+    'MenuPrincipal.CarregaAvisos.vb handles its MouseEnter; it stays hidden
     Friend WithEvents PictureBox16 As System.Windows.Forms.PictureBox
     Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
 

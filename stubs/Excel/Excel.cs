@@ -1,4 +1,4 @@
-// Stands in for the Excel interop types (Microsoft.Office.Interop.Excel) as Documentos.28.vb drives Excel:
+// Stands in for the Excel interop types (Microsoft.Office.Interop.Excel) as Documentos.IsencaoRetencaoExcel.vb drives Excel:
 // New Application, Workbooks.Add, Sheets("Folha1"), Visible = True, Cells(r, c).Value, Range("A1:B1")
 // .MergeCells / .Font.Bold / .HorizontalAlignment, ActiveCell.Worksheet.Cells(r, c).AutoFormat(...).
 // There is no Excel here: the workbook is a real .xlsx written with ClosedXML. While the application is

@@ -294,7 +294,7 @@ Friend Module Apoio
     End Function
 
     ''' <summary>
-    ''' What the receipt archive (Pagamentos_Automaticos_ClientesNew.18.vb) needs on this machine beside
+    ''' What the receipt archive (Pagamentos_Automaticos_ClientesNew.StoreFormMode.vb) needs on this machine beside
     ''' the file server's folders (scripts/services.sh makes them): its work folder "D:\Temp", the
     ''' PDF-sealing certificate where the code opens it (the program's folder followed by
     ''' "\506122590.pfx") and its password in CONFIGURACOES.

@@ -68,7 +68,7 @@ public class PDFSignerTests
         Assert.Equal("Recibo", pkcs7.Reason);
     }
 
-    // The URL the program uses (Pagamentos_Automaticos_ClientesNew.17.vb) reaches this machine's
+    // The URL the program uses (Pagamentos_Automaticos_ClientesNew.StoreReportFile.vb) reaches this machine's
     // timestamp stand-in (stubs/Tsa, started by scripts/services.sh).
     [Fact]
     public void Sign_WithATimestampServer_EmbedsAVerifiedTimestampToken()
