@@ -5,9 +5,9 @@
 # where there is none, under Xvfb.
 set -euo pipefail
 cd "$(dirname "$0")"
-dotnet build 001_Brirobex/src/Brirobex.vbproj -nologo -v:q
+dotnet build Brirobex/src/Brirobex.vbproj -nologo -v:q
 scripts/services.sh
-cd 001_Brirobex/src/bin/Debug/net48
+cd Brirobex/src/bin/Debug/net48
 export MONO_IOMAP=all LANG=pt_PT.UTF-8
 # The receipts' archive writes to D:\Temp: Mono's FileStream reads its backslashes as "/" and File.Exists does
 # not, so the folder stands under both names, in the program's folder.

@@ -2,9 +2,9 @@
 # Starts, on this machine, the services the program talks to (each on 127.0.0.1), so that the
 # program and the tests reach them as they would reach the real ones:
 #   - the host names fixed in the code are pointed at 127.0.0.1 in /etc/hosts;
-#   - NTP: Debian's chrony, serving this machine's clock (part 005 and document issuing ask it);
+#   - NTP: Debian's chrony, serving this machine's clock (NorriTix and document issuing ask it);
 #   - SQL Server: the stand-in in stubs/SqlServer over a PostgreSQL cluster of the project's own; the
-#     program's databases (001_Brirobex/db) are loaded on first use;
+#     program's databases (Brirobex/db) are loaded on first use;
 #   - the stand-ins in stubs/ and the Debian servers for the other services (see the sections below).
 # Usage: scripts/services.sh        (idempotent: what already runs is left running)
 set -euo pipefail
@@ -36,7 +36,7 @@ fi
 "$root/stubs/SqlServer/run.sh" >/dev/null
 if ! runuser -u postgres -- /usr/lib/postgresql/15/bin/psql -h 127.0.0.1 -p "${SQLSTUB_PGPORT:-55432}" -U postgres -Atqc \
      "SELECT 1 FROM pg_database WHERE lower(datname) = 'newindustry'" postgres | grep -q 1; then
-  db=$root/001_Brirobex/db
+  db=$root/Brirobex/db
   for d in NewIndustryImages NewIndustryImages2018 NewIndustryDoc; do
     "$root/stubs/SqlServer/run.sh" --load $d "$db/$d.sql" >"$state/load-$d.log"
   done

@@ -1,8 +1,8 @@
 // Stand-in for the tax authority's (AT) SOAP web services that the program calls:
-//   - SeriesWSService, https://servicos.portaldasfinancas.gov.pt:422/SeriesWSService (part 003 TorviDex):
+//   - SeriesWSService, https://servicos.portaldasfinancas.gov.pt:422/SeriesWSService (TorviDex):
 //     registarSerie, consultarSeries, anularSerie, finalizarSerie (Series.cs);
 //   - documentosTransporte, https://servicos.portaldasfinancas.gov.pt:401/sgdtws/documentosTransporte
-//     (001 At/Reference.vb): envioDocumentoTransporte (Transport.cs).
+//     (Brirobex/src/At/Reference.vb): envioDocumentoTransporte (Transport.cs).
 // TLS on 127.0.0.1 with the certificate in certs/server.*; the client must present a certificate issued by
 // the local CA (certs/ca.crt). Each request's WS-Security UsernameToken is decrypted with the AT private key
 // (certs/at.key, the pair of certs/ChaveCifraPublicaAT2027.cer): Nonce is the AES-128 key under RSA PKCS#1

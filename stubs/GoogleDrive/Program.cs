@@ -1,4 +1,4 @@
-// Stand-in for Google sign-in and Google Drive v3 as part 004 SyleNex uses them (GoogleDriveService.cs):
+// Stand-in for Google sign-in and Google Drive v3 as SyleNex uses them (GoogleDriveService.cs):
 //   - POST /token (oauth2.googleapis.com): refresh_token grant for the client id, secret and refresh token
 //     given on the command line; hands out a new access token valid for an hour;
 //   - GET /drive/v3/files?q=...: files.list with the query forms the part sends (name = '..', mimeType = '..',

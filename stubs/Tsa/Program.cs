@@ -1,5 +1,5 @@
 // Stand-in for the RFC 3161 timestamp server that the program's PDF sealing asks
-// (https://freetsa.org/tsr, Pagamentos_Automaticos_ClientesNew.StoreReportFile.vb; part 007 RenmeVo): takes a POSTed
+// (https://freetsa.org/tsr, Pagamentos_Automaticos_ClientesNew.StoreReportFile.vb; RenmeVo): takes a POSTed
 // application/timestamp-query and answers application/timestamp-reply made by `openssl ts -reply` with
 // its own signer (tsa.crt/tsa.key, issued by the local CA; configuration tsa.cnf). Plain HTTP on
 // 127.0.0.1; nginx (scripts/services.sh) serves it over HTTPS for freetsa.org.

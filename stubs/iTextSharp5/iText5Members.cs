@@ -1,4 +1,4 @@
-// Stand-in for the iText 5 (iTextSharp 5.x) members that part 007 (RenmeVo.PDFSigner) calls and
+// Stand-in for the iText 5 (iTextSharp 5.x) members that RenmeVo.PDFSigner calls and
 // that no served package has. Each one hands the work on to the served iTextSharp.LGPLv2.Core
 // package, whose types carry the same jobs under other names.
 using System;

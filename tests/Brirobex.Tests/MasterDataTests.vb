@@ -979,7 +979,7 @@ Public Class ConfiguracoesTests
 
 End Class
 
-''' <summary>Document series (FrmSerial): saved, and communicated to the tax authority (part 003, to the AT stand-in).</summary>
+''' <summary>Document series (FrmSerial): saved, and communicated to the tax authority (TorviDex, to the AT stand-in).</summary>
 Public Class SeriesTests
 
     Public Sub New()

@@ -3,7 +3,7 @@ Imports System.Runtime.CompilerServices
 Imports TorviDex
 Imports TorviDex.Input
 
-' Part 003 against the tax authority's series service as FrmSerial.SerialComunicate.vb reaches it; the name resolves to
+' TorviDex against the tax authority's series service as FrmSerial.SerialComunicate.vb reaches it; the name resolves to
 ' this machine's stand-in (stubs/AtWebServices), started by scripts/services.sh with the sub-user below.
 Public Class TorviDexTests
 

@@ -4,7 +4,7 @@ using Google.Apis.Auth.OAuth2.Responses;
 using SyleNex;
 using Xunit;
 
-// Part 004 in its cloud modes. The Token table is in the database that the start script prepares; Google's
+// SyleNex in its cloud modes. The Token table is in the database that the start script prepares; Google's
 // sign-in and Drive hosts reach this machine's stand-in (stubs/GoogleDrive), which scripts/services.sh starts
 // with the client id, secret and refresh token used here.
 public class SyleNexCloudTests

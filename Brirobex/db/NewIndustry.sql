@@ -1146,7 +1146,7 @@ CREATE TABLE SerialDocType (
 )
 GO
 
--- Series as registered at the tax authority (part 003, SeriesWSProxy.AtualizaBaseDados).
+-- Series as registered at the tax authority (TorviDex, SeriesWSProxy.AtualizaBaseDados).
 CREATE TABLE SeriesInfo (
     ID                      varchar(100) NULL,
     Serie                   varchar(60)  NULL,
@@ -2617,8 +2617,8 @@ CREATE TABLE ImpairmentBody_T9 (
 GO
 
 ------------------------------------------------------------------------------------------------
--- Tables of the libraries: documents kept as PDF (part 004, DocHeader/DocBody, Google sign-in
--- tokens in Token) and the licence register of part 006 (Lic; no rows are shipped).
+-- Tables of the libraries: documents kept as PDF (SyleNex, DocHeader/DocBody, Google sign-in
+-- tokens in Token) and the licence register of GarvaNix (Lic; no rows are shipped).
 ------------------------------------------------------------------------------------------------
 
 CREATE TABLE DocHeader (
