@@ -38,7 +38,7 @@ Partial Public Class Documentos
         Dim IsAnulado As String = Get_Documento_Anulado(DOCUMENTO_CBDataGridView.Rows(Nrow).Cells("CodDoc").Value.ToString)
         ' Its result prefixes the certification footer on the listed document types when the
         ' document year is after 2010.
-        Dim CodCliente As String = Get_Digitos_Hash(DOCUMENTO_CBDataGridView.Rows(Nrow).Cells("CodDoc").Value.ToString)
+        Dim DigitosHash As String = Get_Digitos_Hash(DOCUMENTO_CBDataGridView.Rows(Nrow).Cells("CodDoc").Value.ToString)
         ' The document code is concatenated into the SQL, so every single quote is doubled to keep
         ' it inside the string literal. When AddressTo_Detail is non-empty, the unloading place is
         ' built from the address parts instead of Local_Descarga. For example, detail "Rua X",
@@ -410,7 +410,7 @@ Partial Public Class Documentos
                     ' Val yields 0 for text that is not numeric, so a year that cannot be read
                     ' falls into the 2010-or-earlier branch.
                     If Val(Verifica_Ano_Doc(DOCUMENTO_CBDataGridView.Rows(Nrow).Cells("CodDoc").Value.ToString)) > Val("2010") Then
-                        txtUtilizadores2.Text = CodCliente & "-Processado por Programa Certificado n.º 666/AT"
+                        txtUtilizadores2.Text = DigitosHash & "-Processado por Programa Certificado n.º 666/AT"
                         ' Without the certification module, type 8 loses both the prefix and the
                         ' watermark text. This check uses TpDoc, while the older-document check
                         ' below uses lblTipoDoc.Text.
@@ -478,7 +478,7 @@ Partial Public Class Documentos
                 Case "1", "7", "8", "9", "10", "11", "12", "13", "15", "19", "20", "33", "34"
                     txtUtilizadores3 = CType(Report.FindObject("mmNCert"), FastReport.TextObject)
                     If Val(Verifica_Ano_Doc(DOCUMENTO_CBDataGridView.Rows(Nrow).Cells("CodDoc").Value.ToString)) > Val("2010") Then
-                        txtUtilizadores3.Text = CodCliente & "-Processado por Programa Certificado n.º 666/AT"
+                        txtUtilizadores3.Text = DigitosHash & "-Processado por Programa Certificado n.º 666/AT"
                         If Get_Modulo_Certificacao_Abril_2012() = False And TpDoc = "8" Then
                             wm.Text = " "
                             txtUtilizadores3.Text = "Processado por Programa Certificado n.º 666/AT"
