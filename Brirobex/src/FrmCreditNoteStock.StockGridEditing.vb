@@ -20,17 +20,17 @@ Partial Public Class FrmCreditNoteStock
             ElseIf CDec(value.ToString.Replace(".", ",")) > docLineIDocQty Then
                 cell.Value = DBNull.Value
             Else
-                Dim ivaAmount As Decimal = 0D
+                Dim incomingQuantity As Decimal = 0D
                 ' Several rows can share one document line, so all their numeric incoming entries
                 ' are summed, including this one. Example: two rows for the same line with 3 and 4
                 ' against a line quantity of 6 give 7, and only the edited cell is cleared.
                 For x As Integer = 0 To DgvStock.RowCount - 1
                     If DgvStock.Rows(x).Cells("DgcDocLineID").Value.Equals(docLineID) AndAlso IsNumeric(DgvStock.Rows(x).Cells("DgcIQuantity2").Value) Then
-                        ivaAmount += CDec(DgvStock.Rows(x).Cells("DgcIQuantity2").Value.ToString.Replace(".", ","))
+                        incomingQuantity += CDec(DgvStock.Rows(x).Cells("DgcIQuantity2").Value.ToString.Replace(".", ","))
                     End If
                 Next
                 ' The summed amount must not exceed any of the three line quantities.
-                If ivaAmount > docLineQuantity Or ivaAmount > docLineInvQuantity Or ivaAmount > docLineODocQty Then
+                If incomingQuantity > docLineQuantity Or incomingQuantity > docLineInvQuantity Or incomingQuantity > docLineODocQty Then
                     cell.Value = DBNull.Value
                 End If
             End If
