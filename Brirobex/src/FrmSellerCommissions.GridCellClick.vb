@@ -316,10 +316,10 @@ Partial Public Class FrmSellerCommissions
                             _paramList.Add(New System.Data.SqlClient.SqlParameter("@Year", SqlDbType.SmallInt), _Year)
                             _paramList.Add(New System.Data.SqlClient.SqlParameter("@Month", SqlDbType.TinyInt), _Month)
 
-                            Dim _Error As Boolean = False
-                            Dim _DataTable As DataTable = _modelContext.ExecuteReader(_Query, _paramList, _Error)
+                            Dim _Success As Boolean = False
+                            Dim _DataTable As DataTable = _modelContext.ExecuteReader(_Query, _paramList, _Success)
 
-                            If Not _Error Then
+                            If Not _Success Then
                                 _modelContext.LogException(_modelContext.LastException)
 
                                 MessageBox.Show("Erro ao carregar Detalhe de Registo de Vendas Mensais!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
