@@ -18,7 +18,7 @@ Partial Public Class FrmStock
         Dim productCode As String = String.Empty
         Dim productDescription As String = String.Empty
         Dim quantity As String = String.Empty
-        Dim Find As String = String.Empty
+        Dim stockBodyIsArchived As String = String.Empty
 
         ' Runs only with exactly one selected row and an active row.
         If SgcStockHeader.PrimaryGrid.Rows.Count = 0 OrElse SgcStockHeader.PrimaryGrid.SelectedRowCount <> 1 OrElse
@@ -36,9 +36,9 @@ Partial Public Class FrmStock
         If IsNothing(docType) OrElse docType.Trim.Length = 0 OrElse docType.Trim <> "R" Then _
             Exit Sub
 
-        Find = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 28).Value
+        stockBodyIsArchived = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 28).Value
         ' Column 28 must be "N" and column 27 a positive number; otherwise nothing happens.
-        If IsNothing(Find) OrElse Find.Trim.Length = 0 OrElse Find.Trim <> "N" Then
+        If IsNothing(stockBodyIsArchived) OrElse stockBodyIsArchived.Trim.Length = 0 OrElse stockBodyIsArchived.Trim <> "N" Then
             Exit Sub
         Else
             productID = SgcStockHeader.PrimaryGrid.GetCell(SgcStockHeader.PrimaryGrid.ActiveRow.RowIndex, 27).Value
