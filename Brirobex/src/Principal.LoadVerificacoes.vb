@@ -362,7 +362,7 @@ Partial Public Class Principal
     Private Function Verifica_Mensagens_Novas(ByVal UserID As String)
 
         Dim strConn As SqlConnection = Nothing
-        Dim intStock As Integer = 0
+        Dim intMensagens As Integer = 0
         Dim strConnectionString As String = My.Settings.BrirobexConnectionString
         Try
             strConn = New SqlConnection(strConnectionString)
@@ -374,14 +374,14 @@ Partial Public Class Principal
             strSQLCmd.Connection = strConn
             strConn.Open()
 
-            intStock = strSQLCmd.ExecuteScalar()
+            intMensagens = strSQLCmd.ExecuteScalar()
         Catch ex As Exception
             BrirobexComponents.MessageBox.Show("Erro ao verificar mensagens novas!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             strConn.Close()
         End Try
 
-        Return intStock
+        Return intMensagens
 
     End Function
 
