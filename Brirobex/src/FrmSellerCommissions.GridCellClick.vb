@@ -143,12 +143,10 @@ Partial Public Class FrmSellerCommissions
                             Dim _SellerID As Int32 = 0
 
                             ' Para obtenção do PK o Ano, Mês e Vendedor é obtido pelo código
-                            Dim _Year1 As String = DgvData.Rows(e.RowIndex).Cells("DgcID").Value.ToString().Trim.Substring(0, 4)
-                            If Not Int32.TryParse(_Year1, _Year) Then Exit Sub
+                            If Not Int32.TryParse(DgvData.Rows(e.RowIndex).Cells("DgcID").Value.ToString().Trim.Substring(0, 4), _Year) Then Exit Sub
                             If Not Int16.TryParse(DgvData.Rows(e.RowIndex).Cells("DgcID").Value.ToString().Trim.Substring(4, 2), _Month) Then Exit Sub
 
-                            Dim _SellerID1 As String = DgvData.Rows(e.RowIndex).Cells("DgcID").Value.ToString().Trim.Substring(6, 4)
-                            If Not Int16.TryParse(_SellerID1, _SellerID) Then Exit Sub
+                            If Not Int16.TryParse(DgvData.Rows(e.RowIndex).Cells("DgcID").Value.ToString().Trim.Substring(6, 4), _SellerID) Then Exit Sub
 
                             ' Define a Query
                             _Query = String.Empty
