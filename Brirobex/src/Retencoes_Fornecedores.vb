@@ -210,7 +210,7 @@ Public Class Retencoes_Fornecedores
         ' AllowUserToAddRows is False, so Rows.Count has no trailing new-row placeholder to skip.
         For k As Integer = 0 To ResumoVendasDataGridView.Rows.Count - 1
 
-            If ResumoVendasDataGridView.Rows(k).Cells("TipoDoc").Value = "11" Then
+            If ResumoVendasDataGridView.Rows(k).Cells("TipoDoc").Value = "18" Then
 
                 vTotalValor = vTotalValor - CType(ResumoVendasDataGridView.Rows(k).Cells("Valor").Value, Double)
                 vTotalIva = vTotalIva - CType(ResumoVendasDataGridView.Rows(k).Cells("Iva").Value, Double)

@@ -868,6 +868,34 @@ Public Class RetencoesTests
         End Using
     End Sub
 
+    ''' <summary>A supplier's credit note (type 18) takes its amounts off the totals of its invoice.</summary>
+    <Fact>
+    Public Sub RetencoesDeFornecedores_NotaDeCreditoAbateAosTotais()
+        Dim fornecedor As String = NovoFornecedor()
+        Dim ft As Long = NovaFaturaFornecedor(fornecedor, 400D, retencao:=100D)
+        Dim nc As Long = NovaFaturaFornecedor(fornecedor, 160D, tipo:=18, retencao:=40D)
+        Try
+            Using d As New Dialogos, frm As New Global.Brirobex.Retencoes_Fornecedores
+                Abre(frm)
+                frm.GbConsulta.SelectedIndex = 1
+                frm.DtpData_Inicio.Value = Date.Today.AddDays(-5)
+                frm.DtpData_Fim.Value = Date.Today.AddDays(-5)
+                frm.FiltroDataGridView.ClearSelection()
+                frm.FiltroDataGridView.Rows.Cast(Of DataGridViewRow)().Single(Function(r) CStr(r.Cells(0).Value) = fornecedor).Selected = True
+                For Each resumido As Boolean In {True, False}
+                    frm.chkResumido.Checked = resumido
+                    frm.BtnOk.PerformClick() : Espera()
+                    Assert.Equal(240D, CDec(frm.TxtValor.Text.Replace("€", "").Trim()))
+                    Assert.Equal(60D, CDec(frm.txtTotalRetencao.Text.Replace("€", "").Trim()))
+                Next
+                Assert.Empty(d.Mensagens)
+            End Using
+        Finally
+            Exec("DELETE FROM DOCUMENTO_CB WHERE Codigo_Auto IN (@p0, @p1)", ft, nc)
+            Exec("DELETE FROM FORNECEDORES WHERE Codigo_Manual = @p0", fornecedor)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub RetencoesDeClientes_ListadasEImpressas()
         Dim cliente As String = NovoCliente()
