@@ -60,6 +60,8 @@ Partial Class ListaDePrecos
         Me.MODO_CALCULOTableAdapter = New Brirobex.BrirobexDatasetTableAdapters.MODO_CALCULOTableAdapter
         Me.TableAdapterManager = New Brirobex.BrirobexDatasetTableAdapters.TableAdapterManager
         Me.UMEDIDATableAdapter = New Brirobex.BrirobexDatasetTableAdapters.UMEDIDATableAdapter
+        Me.TRANSFORM_CBTableAdapter = New Brirobex.BrirobexDatasetTableAdapters.TRANSFORM_CBTableAdapter
+        Me.TRANSFORM_LNTableAdapter = New Brirobex.BrirobexDatasetTableAdapters.TRANSFORM_LNTableAdapter
         Me.TabControl1.SuspendLayout()
         CType(Me.PRODUTOSBindingSource, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.BrirobexDataSet, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -375,6 +377,8 @@ Partial Class ListaDePrecos
         Me.TableAdapterManager.TIPOS_DESCONTOSTableAdapter = Nothing
         Me.TableAdapterManager.TIPOS_DOCUMENTOSTableAdapter = Nothing
         Me.TableAdapterManager.TIPOS_IVATableAdapter = Nothing
+        Me.TableAdapterManager.TRANSFORM_CBTableAdapter = Me.TRANSFORM_CBTableAdapter
+        Me.TableAdapterManager.TRANSFORM_LNTableAdapter = Me.TRANSFORM_LNTableAdapter
         Me.TableAdapterManager.UMEDIDATableAdapter = Me.UMEDIDATableAdapter
         Me.TableAdapterManager.UpdateOrder = Brirobex.BrirobexDatasetTableAdapters.TableAdapterManager.UpdateOrderOption.InsertUpdateDelete
         Me.TableAdapterManager.VIATURASTableAdapter = Nothing
@@ -383,6 +387,14 @@ Partial Class ListaDePrecos
         'UMEDIDATableAdapter
         '
         Me.UMEDIDATableAdapter.ClearBeforeFill = True
+        '
+        'TRANSFORM_CBTableAdapter
+        '
+        Me.TRANSFORM_CBTableAdapter.ClearBeforeFill = True
+        '
+        'TRANSFORM_LNTableAdapter
+        '
+        Me.TRANSFORM_LNTableAdapter.ClearBeforeFill = True
         '
         'ListaDePrecos
         '
@@ -449,4 +461,6 @@ Partial Class ListaDePrecos
     Friend WithEvents ToolStripDropDownButton2 As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents ComLogotipoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SemLogotipoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TRANSFORM_CBTableAdapter As Brirobex.BrirobexDatasetTableAdapters.TRANSFORM_CBTableAdapter
+    Friend WithEvents TRANSFORM_LNTableAdapter As Brirobex.BrirobexDatasetTableAdapters.TRANSFORM_LNTableAdapter
 End Class

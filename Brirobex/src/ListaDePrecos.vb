@@ -78,6 +78,8 @@ Public Class ListaDePrecos
         Me.UMEDIDATableAdapter.Fill(Me.BrirobexDataSet.UMEDIDA)
         Me.MODO_CALCULOTableAdapter.Fill(Me.BrirobexDataSet.MODO_CALCULO)
         Me.PRODUTOSTableAdapter.Fill(Me.BrirobexDataSet.PRODUTOS)
+        Me.TRANSFORM_CBTableAdapter.Fill(Me.BrirobexDataSet.TRANSFORM_CB)
+        Me.TRANSFORM_LNTableAdapter.Fill(Me.BrirobexDataSet.TRANSFORM_LN)
 
         EditTR = False
         EditPR = False
@@ -175,6 +177,8 @@ Public Class ListaDePrecos
             ' row.
             Me.ModificadoTextBox1.Text = Principal.lblUser.Text + " a " + Date.Now.Date.Day.ToString() + "/" + Date.Now.Date.Month.ToString() + "/" + Date.Now.Date.Year.ToString() + " às " + Date.Now.Hour.ToString() + ":" + HoraMinutos_String
             Me.Validate()
+            Me.TRANSFORM_CBBindingSource.EndEdit()
+            Me.TableAdapterManager.UpdateAll(Me.BrirobexDataSet)
 
             Me.txtCalculo2.Enabled = False
             Me.PRODUTOSBindingNavigatorSaveItem.Enabled = False
@@ -315,6 +319,8 @@ Public Class ListaDePrecos
         ' Unlike load, the reload leaves UMEDIDA as it was.
         Me.MODO_CALCULOTableAdapter.Fill(Me.BrirobexDataSet.MODO_CALCULO)
         Me.PRODUTOSTableAdapter.Fill(Me.BrirobexDataSet.PRODUTOS)
+        Me.TRANSFORM_CBTableAdapter.Fill(Me.BrirobexDataSet.TRANSFORM_CB)
+        Me.TRANSFORM_LNTableAdapter.Fill(Me.BrirobexDataSet.TRANSFORM_LN)
 
         Arvore2()
 

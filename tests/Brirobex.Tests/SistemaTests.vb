@@ -203,6 +203,42 @@ Public Class SistemaTests
         End Using
     End Sub
 
+    ''' <summary>A transformation clicked in the tree shows its values; its mode of calculation, changed and saved, is written.</summary>
+    <Fact>
+    Public Sub ListaDePrecosGravaOModoDeCalculoDaTransformacao()
+        Dim tipo As String = "TT" & NovoCodigo().Substring(5)
+        Exec("INSERT INTO Tipos_Transform (Codigo, Descricao) VALUES (@p0, 'Tipo de teste')", tipo)
+        Dim transformacao As Long = CLng(Valor("INSERT INTO Transform_CB (Descricao, TipoTR) VALUES (@p0, @p1); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", "Biselar " & tipo, tipo))
+        Exec("INSERT INTO Transform_LN (CodigoCB, Descricao, Valor) VALUES (@p0, @p1, 2.5)", transformacao, "Aresta " & tipo)
+        Try
+            Using j As New Dialogos, tabelas As New Global.Brirobex.Tabelas_Precos
+                Dim frm = PeloBotao(Of Global.Brirobex.ListaDePrecos)(Sub() Ctl(Of ToolStripItem)(tabelas, "Button1").PerformClick())
+                Dim arvore = Ctl(Of TreeView)(frm, "TreeView2")
+                Dim no = arvore.Nodes.Cast(Of TreeNode)().Single(Function(n) n.Text = tipo).Nodes(0)
+                Dim clique As New TreeNodeMouseClickEventArgs(no, MouseButtons.Left, 1, 0, 0)
+                Chama(arvore, "OnNodeMouseClick", clique)
+                Chama(arvore, "OnNodeMouseDoubleClick", clique)
+                Assert.Equal("Biselar " & tipo, Ctl(Of TextBox)(frm, "DescricaoTextBox").Text)
+                Assert.Equal({"Aresta " & tipo}, Ctl(Of BindingSource)(frm, "TRANSFORM_LNBindingSource").Cast(Of DataRowView)().Select(Function(r) CStr(r("Descricao"))).ToArray())
+                Dim modo = Ctl(Of ComboBox)(frm, "txtCalculo2")
+                Chama(modo, "OnDropDown", EventArgs.Empty)
+                Escolhe(modo, "Área")
+                ' The mode's code box takes the pick. .NET's EndEdit writes a changed box to the row; Mono's writes none, and
+                ' its binding writes the box when the box is left. (The save's stamp is not written here: Mono writes the box
+                ' without opening the row's edit, and the stand-in form writes the boxes of a row only while its edit is open.)
+                Deixa(Ctl(Of TextBox)(frm, "MdCalculoTextBox1"))
+                Clica(frm, "PRODUTOSBindingNavigatorSaveItem")
+                SemMensagens(j)
+                frm.Close()
+            End Using
+            Assert.Equal(CInt(Valor("SELECT Cod_Modo FROM Modo_Calculo WHERE Descricao = 'Área'")), CInt(Valor("SELECT MdCalculo FROM Transform_CB WHERE CodigoCB = @p0", transformacao)))
+        Finally
+            Exec("DELETE FROM Transform_LN WHERE CodigoCB = @p0", transformacao)
+            Exec("DELETE FROM Transform_CB WHERE CodigoCB = @p0", transformacao)
+            Exec("DELETE FROM Tipos_Transform WHERE Codigo = @p0", tipo)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ListaDePrecosImprimeAsTransformacoesComESemLogotipo()
         Dim tipo As String = "TT" & NovoCodigo().Substring(5)
