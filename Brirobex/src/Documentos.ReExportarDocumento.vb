@@ -637,7 +637,7 @@ Partial Public Class Documentos
                     cmd.ExecuteNonQuery()
 
                     cmd.CommandType = CommandType.Text
-                    cmd.CommandText = "UPDATE DOCUMENTO_CB SET Export_NC = 1, CodNC = Codigo WHERE CODIGO_AUTO = @CodDocumento"
+                    cmd.CommandText = "UPDATE DOCUMENTO_CB SET Export_NC = 1, Cod_NC = Codigo WHERE CODIGO_AUTO = @CodDocumento"
                     cmd.Connection = cn
                     cmd.ExecuteNonQuery()
 
@@ -648,7 +648,7 @@ Partial Public Class Documentos
 
                     With cmd
                         .CommandType = CommandType.Text
-                        .CommandText = "UPDATE DOCUMENTO_LN SET Export_NC = 1, CodNC = (SELECT CODIGO FROM DOCUMENTO_CB WHERE CODIGO_AUTO = @CodDocumento) WHERE CODIGO = @CodDocumento"
+                        .CommandText = "UPDATE DOCUMENTO_LN SET Export_NC = 1, Cod_NC = (SELECT CODIGO FROM DOCUMENTO_CB WHERE CODIGO_AUTO = @CodDocumento) WHERE CODIGO = @CodDocumento"
                         .Connection = cn
                     End With
                     cmd.ExecuteNonQuery()

@@ -330,6 +330,33 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>A non-conformity (type 25) allowed to be re-exported: it and its line end marked with its code in Cod_NC.</summary>
+    <Fact>
+    Public Sub NaoConformidadeComReexportacaoPermitidaFicaMarcada()
+        Dim fornecedor As String = NovoCodigo("8").Substring(0, 9)
+        Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email) VALUES (@p0, @p1, '123456789', 'Rua Dois', 'Porto', '4000-001', 'Porto', 'Portugal', 'fornecedor@example.com')", "Fornecedor " & fornecedor, fornecedor)
+        Using d As New Dialogos()
+            d.Outros = Function(f As Form)
+                           If f.Tag IsNot Nothing OrElse Not TypeOf f Is Global.Brirobex.Desbloqueia Then Return False
+                           f.Tag = "visto"
+                           Ctl(Of TextBox)(f, "TextBox1").Text = "desbloquear"
+                           f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "Button1").PerformClick()))
+                           Return True
+                       End Function
+            Dim frm = AbreDocumentos("ButtonItem60")
+            Assert.Equal("25", Ctl(Of Label)(frm, "lblTipoDoc").Text)
+            Dim id As Long = NovoDocumento(frm, fornecedor, New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "PermitirReexportarToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.True(d.Viu("Documento actualizado com sucesso"), String.Join(" | ", d.Mensagens))
+            Dim codigo As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id))
+            Assert.Equal(codigo, Convert.ToString(Valor("SELECT Cod_NC FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0 AND Export_NC = 1", id)))
+            Assert.Equal(codigo, Convert.ToString(Valor("SELECT MAX(Cod_NC) FROM DOCUMENTO_LN WHERE Codigo = @p0 AND Export_NC = 1", id)))
+            frm.Close()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The audit of today's documents (Principal's BtnAuditarDocs): the total (TxtTotalValid,
     ''' TxtTotalInvalid or TxtTotalUnknown) that grew with the document's row; Nothing when not audited.
