@@ -165,11 +165,11 @@ Partial Public Class DocumentosController
 
             Case Inovaxe.DocumentType.FaturasAdiantamentoCliente
 
-                campoExport_DocOrigem = "Export_FTA"
+                campoExport_DocOrigem = "Export_FT"
 
             Case Inovaxe.DocumentType.NotaCreditoClienteAdiantamento
 
-                campoExport_DocOrigem = "Export_NTCA"
+                campoExport_DocOrigem = "Export_NTC"
 
             Case Else
 

@@ -461,6 +461,50 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>The advance credit note (34) of an advance invoice (33), issued and cancelled: the advance invoice and its line are free to be credited again.</summary>
+    <Fact>
+    Public Sub NotaDeCreditoDeAdiantamentoAnuladaLibertaAFaturaDeAdiantamento()
+        Using d As New Dialogos()
+            d.Responde("Tem a certeza", DialogResult.Yes).Responde("não existem entradas para stock", DialogResult.Yes)
+            d.Outros = Function(f As Form)
+                           If TypeOf f Is Global.Brirobex.FrmCreditNoteStock AndAlso f.Tag Is Nothing Then
+                               f.Tag = "visto"
+                               f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "BtnSubmit").PerformClick()))
+                               Return True
+                           End If
+                           Return CodigoApagar(f)
+                       End Function
+            Dim cliente As String = NovoClienteDoc()
+            Dim frm = AbreDocumentos("ButtonItem40")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Dim adiantamento As String = Emite(frm, id)
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "NotasDeCréditoToolStripMenuItem").PerformClick()
+            Assert.Equal(34, Principal.TpDocDestino)
+            Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", adiantamento))
+            Ctl(Of ListView)(exp, "TreeListView").Items(0).Selected = True
+            Ctl(Of Button)(exp, "btnOK").PerformClick()
+            Espera(500)
+            exp.Close()
+            frm.Close()
+            Assert.True(d.Viu("exportado com sucesso"), String.Join(" | ", d.Mensagens))
+            Dim nota As Long = CLng(Valor("SELECT MAX(Codigo_Auto) FROM DOCUMENTO_CB WHERE Tipo_Doc = 34 AND Cod_Cliente = @p0", cliente))
+            Assert.True(1 = CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_LN WHERE Codigo = @p0 AND Export_NTC = 1", id)))
+            frm = AbreDocumentos("ButtonItem96")
+            Seleciona(frm, nota)
+            Clica(frm, "ToolStripButton1")
+            Ctl(Of CheckBox)(frm, "Mesmo_DestinoCheckBox").Checked = True
+            Emite(frm, nota)
+            Seleciona(frm, nota)
+            Clica(frm, "btnDeleteFactura")
+            Espera(500)
+            Assert.True("A" = CStr(Valor("SELECT InvoiceStatus FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", nota)), String.Join(" | ", d.Mensagens))
+            Assert.True(0 = CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_LN WHERE Codigo = @p0 AND (Export_NTC = 1 OR CodNTC IS NOT NULL)", id)))
+            Assert.True(0 = CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0 AND (Export_NTC = 1 OR CodNTC IS NOT NULL)", id)))
+            frm.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RastreioMostraAOrigemEODestino()
         Using d As New Dialogos()
