@@ -308,7 +308,8 @@ Partial Public Class Clientes
         query &= ") dt2 ON Clientes.Codigo_Manual = dt2.Codigo_Manual" & vbNewLine
 
         ' This listing uses the visible (filtered) rows, not the selected ones. More than one row
-        ' builds an IN list; otherwise an equality on the single code.
+        ' builds an IN list; otherwise an equality on the single code. With no row visible the
+        ' code is '', so no customer is listed.
         RowCount = SuperGridControl1.PrimaryGrid.Rows.Count
 
         If RowCount > 1 Then
@@ -318,7 +319,7 @@ Partial Public Class Clientes
                     Wheres &= "'" & gvRow.Cells("Codigo_Manual").Value.ToString.Replace("'", "''") & "',"
                 End If
             Next
-            Wheres = Wheres.Remove(Wheres.Length - 1, 1)
+            If Wheres <> "" Then Wheres = Wheres.Remove(Wheres.Length - 1, 1) Else Wheres = "''"
 
             Select Case clickedColumn
                 Case "NADA"
@@ -338,6 +339,7 @@ Partial Public Class Clientes
                     Wheres &= "'" & gvRow.Cells("Codigo_Manual").Value.ToString.Replace("'", "''") & "'"
                 End If
             Next
+            If Wheres = "" Then Wheres = "''"
             Select Case clickedColumn
                 Case "NADA"
                     query &= "WHERE Clientes.CODIGO_MANUAL = " & Wheres & " ORDER BY CAST(Clientes.CODIGO_MANUAL as int)"

@@ -444,6 +444,25 @@ Public Class ClientesTests
         Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM CLIENTES WHERE Codigo_Manual = @p0", codigo)))
     End Sub
 
+    ''' <summary>The table listing with every customer hidden by the grid's filter: the listing shows no customer.</summary>
+    <Fact>
+    Public Sub Clientes_TabelaSemClientesVisiveis()
+        Dim codigo As String = NovoCliente()
+        Using j As New Dialogos, frm = AbreClientes()
+            Dim grelha = frm.SuperGridControl1
+            Dim vista = Todos(grelha).OfType(Of DataGridView)().First()
+            Dim coluna As Integer = Enumerable.Range(0, vista.ColumnCount).First(Function(i) grelha.PrimaryGrid.Columns(i).Name = "Nome_Cliente")
+            Todos(grelha).OfType(Of TextBox)().ElementAt(coluna).Text = "Nenhum " & codigo
+            Espera()
+            Assert.Equal(0, vista.RowCount)
+            Clica(frm, "TabelaToolStripMenuItem")
+            SemMensagens(j)
+            Dim folha As String = j.Relatorio("ListagemClientesTabela")
+            Assert.NotNull(folha)
+            Assert.DoesNotContain("Cliente " & codigo, folha)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Clientes_RecusaUmNovoClienteComNifInvalido()
         Using j As New Dialogos, frm = AbreClientes()
