@@ -170,10 +170,12 @@ Public Class Etiquetas_Artigos
             For _pos = 0 To (i - 1)
                 If PRODUTOSDataGridView.Rows(_pos).Cells.Item("Quant").Value.ToString <> "0" Then
                     ' Each match overwrites sFiltro, so the last matching row wins. With at most
-                    ' one nonzero row, that row is the one printed.
+                    ' one nonzero row, that row is the one printed; with none, NULL matches no
+                    ' product.
                     sFiltro = "'" + PRODUTOSDataGridView.Rows(_pos).Cells(0).Value.ToString.Replace("'", "''") + "'"
                 End If
             Next _pos
+            If sFiltro = "" Then sFiltro = "NULL"
 
             strSQL = "SELECT *,'http://fichas.example/fichastecnicas/' + REPLACE(replace(REPLACE(Codigo,'AP.I','AP.M'),'AP.B','AP.M'),'AP.V','AP.M') + '.pdf' as Ficha FROM PRODUTOS WHERE CODIGO = " + sFiltro + " AND Quant_Etiq_Print > 0 ORDER BY CATEGORIA"
 
@@ -247,6 +249,7 @@ Public Class Etiquetas_Artigos
                     sFiltro = "'" + PRODUTOSDataGridView.Rows(_pos).Cells(0).Value.ToString.Replace("'", "''") + "'"
                 End If
             Next _pos
+            If sFiltro = "" Then sFiltro = "NULL"
 
             strSQL = "SELECT *,'http://fichas.example/fichastecnicas/' + REPLACE(replace(REPLACE(Codigo,'AP.I','AP.M'),'AP.B','AP.M'),'AP.V','AP.M') + '.pdf' as Ficha FROM PRODUTOS WHERE CODIGO = " + sFiltro + " AND Quant_Etiq_Print > 0 ORDER BY CATEGORIA"
 

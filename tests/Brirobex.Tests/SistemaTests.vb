@@ -178,6 +178,12 @@ Public Class SistemaTests
             Espera()
             Dim grelha = Ctl(Of DataGridView)(frm, "PRODUTOSDataGridView")
             Assert.Equal(1, grelha.Rows.Count)
+            ' Every quantity still 0: the QR labels show no product.
+            Ctl(Of ToolStripItem)(frm, "ComCódigoQRToolStripMenuItem").PerformClick()
+            Espera()
+            Dim vazia As String = j.Relatorio("Etiqueta_Produtos_QR")
+            Assert.NotNull(vazia)
+            Assert.DoesNotContain(produto, vazia)
             EditaCelula(grelha, 0, "Quant", 3)
             Ctl(Of ToolStripItem)(frm, "SemCódigoQRToolStripMenuItem").PerformClick()
             Espera()
