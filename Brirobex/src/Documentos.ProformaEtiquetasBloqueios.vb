@@ -421,6 +421,8 @@ Partial Public Class Documentos
                 x += 1
             End If
         Next
+        ' With no line selected there is no label to print.
+        If x = 0 Then Exit Sub
 
         ' Commas are added after every node but the last whenever more than one node is selected,
         ' even after unselected nodes, so the string can hold stray commas. For example, with

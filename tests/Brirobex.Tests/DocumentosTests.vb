@@ -997,6 +997,23 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>The small label with no line of the document selected: nothing to print, and no error.</summary>
+    <Fact>
+    Public Sub EtiquetaPequenaSemLinhaSeleccionada()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem28")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 2, "10", "0", "23"})
+            Seleciona(frm, id)
+            Ctl(Of TreeView)(frm, "AdvTree1").SelectedNode = Nothing
+            Espera(200)
+            Ctl(Of ToolStripMenuItem)(frm, "EtiquetaPequenaBToolStripMenuItem").PerformClick()
+            Espera(500)
+            Assert.Empty(d.Relatorios)
+            SemMensagens(d)
+            frm.Close()
+        End Using
+    End Sub
+
     ''' <summary>A line edited in a document of two lines: each line keeps its own product's type.</summary>
     <Fact>
     Public Sub LinhaEditadaNaoMudaAOutraLinha()
