@@ -275,7 +275,7 @@ Partial Public Class Documentos
             Case 24 ' ORCAMENTO
                 TpCod = "CodVND"
             Case 25 ' ENCOMENDA CLIENTE
-                TpCod = "CodNC"
+                TpCod = "Cod_NC"
             Case 28 ' NTC BCP
                 TpCod = "CodNTB"
         End Select

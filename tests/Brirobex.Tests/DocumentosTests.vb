@@ -346,6 +346,7 @@ Public Class DocumentosTests
             Dim frm = AbreDocumentos("ButtonItem60")
             Assert.Equal("25", Ctl(Of Label)(frm, "lblTipoDoc").Text)
             Dim id As Long = NovoDocumento(frm, fornecedor, New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM DOCUMENTO_LN WHERE Codigo = @p0 AND Cod_NC IS NOT NULL", id)))
             Seleciona(frm, id)
             Ctl(Of ToolStripMenuItem)(frm, "PermitirReexportarToolStripMenuItem").PerformClick()
             Espera(300)
