@@ -246,8 +246,8 @@ Partial Public Class frmSaft
             con = New SqlConnection(dbconn)
             cmd = New SqlCommand
             cmd.CommandType = System.Data.CommandType.Text
-            ' SUM over zero matching lines is NULL, not 0.
-            cmd.CommandText = "select SUM(Quantidade) from DOCFINAL_LN where Codigo =" & _
+            ' SUM over zero matching lines is NULL; ISNULL makes it 0, as in carregaDoDB_Val_Factur.
+            cmd.CommandText = "select ISNULL(SUM(Quantidade),0) from DOCFINAL_LN where Codigo =" & _
              "(select codigo_auto from DOCFINAL_CB where Codigo = @Documento)"
             cmd.Parameters.AddWithValue("@Documento", If(Documento, String.Empty))
             cmd.Connection = con

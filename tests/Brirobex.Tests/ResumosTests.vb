@@ -313,6 +313,38 @@ Public Class ResumosTests
     End Sub
 
     <Fact>
+    Public Sub SaftDeGuiasComUmaGuiaSemLinhasSomaAsOutras()
+        Dim cliente As String = NovoClienteNum()
+        Dim comLinha As Long = NovaFaturaArtigo(cliente, NovoProduto("Geral"), 3D, 10D, tipo:=8, tabela:="DOCFINAL")
+        Dim semLinhas As Long = NovaFaturaArtigo(cliente, NovoProduto("Geral"), 1D, 10D, tipo:=8, tabela:="DOCFINAL")
+        Exec("DELETE FROM DOCFINAL_LN WHERE Codigo = @p0", semLinhas)
+        ' A day of its own, so that no other test's guides are in the period.
+        Dim dia As New Date(2009, 2, 17)
+        Exec("UPDATE DOCFINAL_CB SET DataEmissao = @p0 WHERE Codigo_Auto IN (@p1, @p2)", dia, comLinha, semLinhas)
+        Dim ficheiro As String = Path.Combine(Path.GetTempPath(), "saft_" & Numero() & ".xml")
+        Try
+            Using j As New Dialogos, frm As New Brirobex.frmSaft
+                j.Outros = Function(f) AceitaFicheiro(f, ficheiro)
+                Abre(frm)
+                Periodo(frm, dia, dia, "DtpInicio", "DtpFinal")
+                Ctl(Of RadioButton)(frm, "RadioButton2").Checked = True
+                Ctl(Of Button)(frm, "Button1").PerformClick()
+                Espera()
+                Assert.True(j.Viu("Ficheiro SAF-T criado com sucesso!"), String.Join(" / ", j.Mensagens))
+            End Using
+            Dim ns As XNamespace = "urn:OECD:StandardAuditFile-Tax:PT_1.04_01"
+            Dim guias = XDocument.Load(ficheiro).Root.Element(ns + "SourceDocuments").Element(ns + "MovementOfGoods")
+            Assert.Equal("1", guias.Element(ns + "NumberOfMovementLines").Value)
+            Assert.Equal("3.00", guias.Element(ns + "TotalQuantityIssued").Value)
+            Assert.Equal(2, guias.Elements(ns + "StockMovement").Count())
+        Finally
+            Exec("DELETE FROM DOCFINAL_LN WHERE Codigo IN (@p0, @p1)", comLinha, semLinhas)
+            Exec("DELETE FROM DOCFINAL_CB WHERE Codigo_Auto IN (@p0, @p1)", comLinha, semLinhas)
+            File.Delete(ficheiro)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub ResumoDeVendasPorDataDeixaDeForaODiaSeguinteAoFim()
         Dim cliente As String = NovoClienteNum()
         Dim dentro As String = Codigo(NovaFatura(cliente, 50D, dias:=3))
