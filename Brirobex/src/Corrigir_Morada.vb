@@ -268,9 +268,8 @@ Public Class Corrigir_Morada
 
     ''' <summary>
     ''' Writes the same six values to DOCUMENTO_CB and then to DOCFINAL_CB. The two statements are
-    ''' not in a transaction, so if the second one fails, the first stays committed. Exceptions are
-    ''' swallowed. The result is the row count of the last statement that ran, as a string, or "" if
-    ''' none ran.
+    ''' not in a transaction, so if the second one fails, the first stays committed. An exception is
+    ''' shown and gives "". Otherwise the result is the row count of the last statement, as a string.
     ''' </summary>
     Private Function SetDadosEnvio(ByVal CodDoc As String)
         ' get connection
@@ -318,7 +317,8 @@ Public Class Corrigir_Morada
             Model.DocFinalCbTable.SignAgain(ConnStr, CodDoc)
 
         Catch ex As Exception
-
+            aStr = ""
+            BrirobexComponents.MessageBox.Show("Erro ao gravar os dados de envio!" & vbCrLf & ex.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             myConnection.Close()
         End Try
@@ -327,8 +327,8 @@ Public Class Corrigir_Morada
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        ' The result is ignored, and the dialog closes whether or not the save worked.
-        SetDadosEnvio(CodigoDocumento)
+        ' A failed save keeps the dialog open, so the values can be corrected and saved again.
+        If SetDadosEnvio(CodigoDocumento) = "" Then Exit Sub
         Application.DoEvents()
         Me.Close()
     End Sub

@@ -905,6 +905,7 @@ Public Class DocumentosTests
     <Fact>
     Public Sub DadosDeEnvioCorrigidosComOCodigoDeDesbloqueio()
         Using d As New Dialogos()
+            Dim abertoDepoisDoErro As Boolean = False
             d.Outros = Function(f As Form)
                            If f.Tag IsNot Nothing Then Return False
                            If TypeOf f Is Global.Brirobex.Desbloqueia Then
@@ -916,8 +917,15 @@ Public Class DocumentosTests
                                f.Tag = "visto"
                                f.BeginInvoke(New Action(Sub()
                                                             Ctl(Of TextBox)(f, "txtMorada").Text = "Avenida Nova, 5"
+                                                            ' A country longer than the column (30): the save fails.
+                                                            Ctl(Of TextBox)(f, "txtPais").Text = "Ilhas Geórgia do Sul e Sandwich do Sul"
                                                             Ctl(Of Button)(f, "Button1").PerformClick()
-                                                            If f.Visible Then f.Close()
+                                                            f.BeginInvoke(New Action(Sub()
+                                                                                         abertoDepoisDoErro = f.Visible
+                                                                                         Ctl(Of TextBox)(f, "txtPais").Text = "Portugal"
+                                                                                         Ctl(Of Button)(f, "Button1").PerformClick()
+                                                                                         If f.Visible Then f.Close()
+                                                                                     End Sub))
                                                         End Sub))
                                Return True
                            End If
@@ -929,6 +937,8 @@ Public Class DocumentosTests
             Seleciona(frm, id)
             Ctl(Of ToolStripMenuItem)(frm, "AlterarDadosDeEnvioToolStripMenuItem").PerformClick()
             Espera(300)
+            Assert.True(d.Viu("Erro ao gravar os dados de envio!"), String.Join(" | ", d.Mensagens))
+            Assert.True(abertoDepoisDoErro)
             Assert.True("Avenida Nova, 5" = CStr(Valor("SELECT Morada FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)), String.Join(" | ", d.Mensagens))
             Assert.Equal("Avenida Nova, 5", CStr(Valor("SELECT Morada FROM DOCFINAL_CB WHERE Codigo = @p0", fatura)))
             Assert.Equal("TxtTotalValid", Auditoria(fatura))
