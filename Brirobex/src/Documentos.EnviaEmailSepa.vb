@@ -374,7 +374,7 @@ Partial Public Class Documentos
         _exporterEmail.Account.UserName = Get_Notify_USERNAME()
         _exporterEmail.Account.Password = Get_Notify_USERPASS()
         _exporterEmail.Account.Port = 25
-        _exporterEmail.Account.EnableSSL = False
+        _exporterEmail.Account.EnableSSL = True
 
         Dim rs As Object = Brirobex.Funcoes_Partilhadas.Verifica_Empresa()
 

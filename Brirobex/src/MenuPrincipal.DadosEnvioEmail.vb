@@ -98,7 +98,7 @@ Partial Public Class MenuPrincipal
         email.Account.Password = Get_Notify_USERPASS()
         ' Port and SSL are fixed here rather than read from CONFIGURACOES.
         email.Account.Port = 25
-        email.Account.EnableSSL = False
+        email.Account.EnableSSL = True
         ' This address is overwritten for each recipient in the loops below.
         email.Address = Get_Notify_EMAILNOTIFICARSEPA()
         ' Subject is set only for these two company names. Any other name leaves the export's

@@ -144,7 +144,7 @@ Partial Public Class MenuPrincipal
                 ' notification settings.
                 email.Account.Port = 25
 
-                email.Account.EnableSSL = False
+                email.Account.EnableSSL = True
                 ' For any other return value the subject is not set here.
                 Select Case Verifica_Empresa()
                     Case "Empresa Alfa, Lda"

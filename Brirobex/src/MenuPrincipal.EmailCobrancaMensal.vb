@@ -95,8 +95,8 @@ Partial Public Class MenuPrincipal
                 Email.Account.Password = Get_Notify_USERPASS()
                 Email.Account.Port = 25
 
-                ' Disable ssl(By default this is true) 
-                Email.Account.EnableSSL = False
+                ' Enable ssl (STARTTLS on port 25), so the credentials and data travel encrypted
+                Email.Account.EnableSSL = True
 
                 ' Setup an Email addresses 
                 Select Case Verifica_Empresa()

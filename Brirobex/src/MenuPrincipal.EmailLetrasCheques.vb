@@ -107,9 +107,9 @@ Partial Public Class MenuPrincipal
         Email.Account.Address = Get_Notify_FROMEMAIL()
         Email.Account.UserName = Get_Notify_USERNAME()
         Email.Account.Password = Get_Notify_USERPASS()
-        ' Port 25 without SSL is used whatever server is configured.
+        ' Port 25 with SSL (STARTTLS) is used whatever server is configured.
         Email.Account.Port = 25
-        Email.Account.EnableSSL = False
+        Email.Account.EnableSSL = True
 
         ' For any other company the subject is left unset.
         Select Case Verifica_Empresa()
@@ -213,7 +213,7 @@ Partial Public Class MenuPrincipal
         Email.Account.UserName = Get_Notify_USERNAME()
         Email.Account.Password = Get_Notify_USERPASS()
         Email.Account.Port = 25
-        Email.Account.EnableSSL = False
+        Email.Account.EnableSSL = True
 
         Select Case Verifica_Empresa()
             Case "Norval Metalurgia, Lda"

@@ -837,6 +837,23 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>The notice of an invoice emitted with direct debit reaches the customer's address, encrypted (STARTTLS).</summary>
+    <Fact>
+    Public Sub AvisoSepaDaFaturaEmitidaSegueCifrado()
+        Dim cliente As String = NovoClienteDoc()
+        Dim email As String = "sepa" & cliente & "@example.com"
+        Exec("UPDATE CLIENTES SET Email = @p1, ContratoSEPA = 1, DataSEPA = '2020-01-01', IBAN = 'PT50000201231234567890154', SWIFT = 'CGDIPTPL', Mandato_SEPA = @p2 WHERE Codigo_Manual = @p0", cliente, email, "MND" & cliente)
+        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 1, "100", "0", "23"})
+            Ctl(Of CheckBox)(frm, "SEPACheckBox").Checked = True
+            Assert.True(ResumosTests.PorStartTls(Sub() Emite(frm, id)), String.Join(" | ", d.Mensagens))
+            Assert.True(Directory.GetFiles(pasta, "*.eml").Any(Function(f) File.ReadAllText(f).Contains("X-Envelope-To: " & email)), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub DocumentoExportadoEmXml()
         ' The dialog shows the Desktop's folders (RootFolder).

@@ -1,4 +1,6 @@
 Imports System.IO
+Imports System.Net
+Imports System.Net.Security
 Imports System.Reflection
 Imports System.Xml.Linq
 
@@ -16,6 +18,25 @@ Public Class ResumosTests
         Ctl(Of DateTimePicker)(frm, nomeInicio).Value = inicio
         Ctl(Of DateTimePicker)(frm, nomeFim).Value = fim
     End Sub
+
+    ''' <summary>
+    ''' Runs a send and tells whether a mail server's certificate was checked meanwhile: the mail went
+    ''' over an encrypted connection (STARTTLS). The stand-in keeps the messages but not how they came.
+    ''' </summary>
+    Friend Shared Function PorStartTls(ByVal envio As Action) As Boolean
+        Dim cifrado As Boolean = False
+        Dim antes = ServicePointManager.ServerCertificateValidationCallback
+        ServicePointManager.ServerCertificateValidationCallback = Function(s, c, cadeia, erros)
+                                                                      If TypeOf s Is SslStream Then cifrado = True
+                                                                      Return erros = SslPolicyErrors.None
+                                                                  End Function
+        Try
+            envio()
+        Finally
+            ServicePointManager.ServerCertificateValidationCallback = antes
+        End Try
+        Return cifrado
+    End Function
 
     <Fact>
     Public Sub ResumoDeVendasPorDataListaAFaturaEImprimeODetalhe()
@@ -481,10 +502,14 @@ Public Class ResumosTests
     Public Sub MenuPrincipalAlertaLetrasAVencerEMostraAsLetras()
         Dim letra As String = "LT " & Numero()
         Exec("INSERT INTO LETRAS_CB (Codigo, Cliente, DataVencimento, Valor) VALUES (@p0, 'Cliente das letras', @p1, 321.5)", letra, Date.Today)
+        Exec("UPDATE CONFIGURACOES SET NOTIFICALETRAS = NULL")
+        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim inicio As DateTime = DateTime.Now
         ' The alert compares the culture's short date with style 105 (dd-mm-yyyy): the program's start
-        ' gives that form (Prepara).
+        ' gives that form (Prepara). The notice of the bills goes by mail, encrypted, as the screen opens.
         Using j As New Dialogos, frm As New Brirobex.MenuPrincipal
-            Abre(frm)
+            Assert.True(PorStartTls(Sub() Abre(frm)))
+            Assert.True(Directory.GetFiles(pasta).Any(Function(f) File.GetLastWriteTime(f) >= inicio AndAlso File.ReadAllText(f).Contains("RepLetras.pdf")))
             Assert.Contains("letra(s) a vencer hoje", Ctl(Of Control)(frm, "LabelX8").Text)
             Clica(Ctl(Of Control)(frm, "LabelX9"))
             Espera()
@@ -500,16 +525,47 @@ Public Class ResumosTests
         Dim inicio As DateTime = DateTime.Now
         Exec("UPDATE CONFIGURACOES SET NOTIFICACHEQUES = NULL")
         Exec("INSERT INTO PAGAMENTO_AUTO_CLI_CB (Codigo, Cod_Cliente, Nome_Cliente, Cheque, Num_Cheque, DataCheque, Depositado, PaymentStatus, Valor_Pagamento, Data_Emissao) VALUES (@p0, '1', 'Cliente cheque', 1, 'CH-77', @p1, 0, 'N', 55, @p1)", "RG T" & Numero(), Date.Today)
-        Using j As New Dialogos, frm As New Brirobex.MenuPrincipal
-            Abre(frm)
-            Assert.Contains("cheque(s) a depositar hoje", Ctl(Of Control)(frm, "LabelX2").Text)
-            Dim fim As DateTime = DateTime.Now.AddSeconds(20)
-            Do While DateTime.Now < fim AndAlso Not (Directory.Exists(pasta) AndAlso Directory.GetFiles(pasta).Any(Function(f) File.GetLastWriteTime(f) >= inicio AndAlso File.ReadAllText(f).Contains("RepCheques.pdf")))
-                Espera(200)
-            Loop
-        End Using
+        Dim cifrado As Boolean = PorStartTls(
+            Sub()
+                Using j As New Dialogos, frm As New Brirobex.MenuPrincipal
+                    Abre(frm)
+                    Assert.Contains("cheque(s) a depositar hoje", Ctl(Of Control)(frm, "LabelX2").Text)
+                    Dim fim As DateTime = DateTime.Now.AddSeconds(20)
+                    Do While DateTime.Now < fim AndAlso Not (Directory.Exists(pasta) AndAlso Directory.GetFiles(pasta).Any(Function(f) File.GetLastWriteTime(f) >= inicio AndAlso File.ReadAllText(f).Contains("RepCheques.pdf")))
+                        Espera(200)
+                    Loop
+                End Using
+            End Sub)
         Assert.Equal(Date.Today, CDate(Valor("SELECT NOTIFICACHEQUES FROM CONFIGURACOES")).Date)
         Assert.True(Directory.GetFiles(pasta).Any(Function(f) File.GetLastWriteTime(f) >= inicio AndAlso File.ReadAllText(f).Contains("RepCheques.pdf")))
+        Assert.True(cifrado)
+    End Sub
+
+    <Fact>
+    Public Sub MenuPrincipalEnviaACobrancaDiariaPorEmailCifrado()
+        Dim cliente As String = NovoClienteNum()
+        Dim email As String = "cobranca" & cliente & "@example.com"
+        Exec("UPDATE CLIENTES SET Email = @p1, Email_Cobr_Diario = 1, Tipo_Cliente = 2 WHERE Codigo_Manual = @p0", cliente, email)
+        Exec("UPDATE DOCUMENTO_CB SET Contencioso = 0 WHERE Codigo_Auto = @p0", NovaFatura(cliente, 80D, dias:=45))
+        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim antes As Object = Valor("SELECT CobrancasDiarias FROM CONFIGURACOES")
+        Exec("UPDATE CONFIGURACOES SET CobrancasDiarias = 1, COBRADIARIO = NULL")
+        Try
+            Assert.True(PorStartTls(
+                Sub()
+                    Using j As New Dialogos, frm As New Brirobex.MenuPrincipal
+                        Abre(frm)
+                        Dim fim As DateTime = DateTime.Now.AddSeconds(20)
+                        Do While DateTime.Now < fim AndAlso Not Directory.GetFiles(pasta).Any(Function(f) File.ReadAllText(f).Contains("X-Envelope-To: " & email))
+                            Espera(200)
+                        Loop
+                    End Using
+                End Sub))
+            Assert.True(Directory.GetFiles(pasta).Any(Function(f) File.ReadAllText(f).Contains("X-Envelope-To: " & email)))
+        Finally
+            Exec("UPDATE CONFIGURACOES SET CobrancasDiarias = @p0", antes)
+            Exec("UPDATE CLIENTES SET Email_Cobr_Diario = 0 WHERE Codigo_Manual = @p0", cliente)
+        End Try
     End Sub
 
     <Fact>
