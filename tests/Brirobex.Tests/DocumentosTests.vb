@@ -303,16 +303,19 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>Answers the unlock code dialog, once, with the code of the seed ("desbloquear").</summary>
+    Private Shared Function CodigoDesbloquear(ByVal f As Form) As Boolean
+        If f.Tag IsNot Nothing OrElse Not TypeOf f Is Global.Brirobex.Desbloqueia Then Return False
+        f.Tag = "visto"
+        Ctl(Of TextBox)(f, "TextBox1").Text = "desbloquear"
+        f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "Button1").PerformClick()))
+        Return True
+    End Function
+
     <Fact>
     Public Sub OrcamentoComReexportacaoPermitidaEConvertidoOutraVez()
         Using d As New Dialogos()
-            d.Outros = Function(f As Form)
-                           If f.Tag IsNot Nothing OrElse Not TypeOf f Is Global.Brirobex.Desbloqueia Then Return False
-                           f.Tag = "visto"
-                           Ctl(Of TextBox)(f, "TextBox1").Text = "desbloquear"
-                           f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "Button1").PerformClick()))
-                           Return True
-                       End Function
+            d.Outros = AddressOf CodigoDesbloquear
             Dim cliente As String = NovoClienteDoc()
             Dim frm = AbreDocumentos("ButtonItem28")
             Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 2, "10", "0", "23"})
@@ -336,13 +339,7 @@ Public Class DocumentosTests
         Dim fornecedor As String = NovoCodigo("8").Substring(0, 9)
         Exec("INSERT INTO FORNECEDORES (Nome, Codigo_Manual, NIF, Morada, Localidade, Cod_Postal, Cidade, Pais, Email) VALUES (@p0, @p1, '123456789', 'Rua Dois', 'Porto', '4000-001', 'Porto', 'Portugal', 'fornecedor@example.com')", "Fornecedor " & fornecedor, fornecedor)
         Using d As New Dialogos()
-            d.Outros = Function(f As Form)
-                           If f.Tag IsNot Nothing OrElse Not TypeOf f Is Global.Brirobex.Desbloqueia Then Return False
-                           f.Tag = "visto"
-                           Ctl(Of TextBox)(f, "TextBox1").Text = "desbloquear"
-                           f.BeginInvoke(New Action(Sub() Ctl(Of Button)(f, "Button1").PerformClick()))
-                           Return True
-                       End Function
+            d.Outros = AddressOf CodigoDesbloquear
             Dim frm = AbreDocumentos("ButtonItem60")
             Assert.Equal("25", Ctl(Of Label)(frm, "lblTipoDoc").Text)
             Dim id As Long = NovoDocumento(frm, fornecedor, New Object() {NovoProduto(), 1, "10", "0", "23"})
