@@ -1,6 +1,8 @@
 Imports System.Collections
 Imports System.Data.SqlClient
 Imports System.IO
+Imports System.Net
+Imports System.Net.Security
 Imports System.Reflection
 Imports System.Threading
 
@@ -40,6 +42,32 @@ Friend Module Apoio
             Return Global.Brirobex.My.MySettings.Default
         End Get
     End Property
+
+    ''' <summary>The folder where the mail stand-in (stubs/Smtp) keeps each message it receives.</summary>
+    Public ReadOnly Property PastaCorreio As String
+        Get
+            Return Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' Runs a send and tells whether a mail server's certificate was checked meanwhile: the mail went
+    ''' over an encrypted connection (STARTTLS). The stand-in keeps the messages but not how they came.
+    ''' </summary>
+    Public Function PorStartTls(ByVal envio As Action) As Boolean
+        Dim cifrado As Boolean = False
+        Dim antes = ServicePointManager.ServerCertificateValidationCallback
+        ServicePointManager.ServerCertificateValidationCallback = Function(s, c, cadeia, erros)
+                                                                      If TypeOf s Is SslStream Then cifrado = True
+                                                                      Return erros = SslPolicyErrors.None
+                                                                  End Function
+        Try
+            envio()
+        Finally
+            ServicePointManager.ServerCertificateValidationCallback = antes
+        End Try
+        Return cifrado
+    End Function
 
     ''' <summary>Principal's default instance, as the program's code reaches it.</summary>
     Public ReadOnly Property Principal As Global.Brirobex.Principal

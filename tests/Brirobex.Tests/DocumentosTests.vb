@@ -195,7 +195,7 @@ Public Class DocumentosTests
 
     <Fact>
     Public Sub EnviaPorEmailComOPdfEmAnexo()
-        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim pasta As String = PastaCorreio
         Using d As New Dialogos()
             d.Outros = Function(f As Form)
                            If TypeOf f Is Global.Brirobex.EnderecosEmail Then
@@ -254,6 +254,11 @@ Public Class DocumentosTests
     ''' <summary>Exports the selected document to an invoice (menu Factura, then OK in Tree_Export_Doc with its first document chosen).</summary>
     Private Shared Sub ExportaParaFatura(ByVal frm As Global.Brirobex.Documentos, ByVal codigo As String)
         Ctl(Of ToolStripMenuItem)(frm, "FacturaToolStripMenuItem").PerformClick()
+        ExportaPrimeiro(codigo)
+    End Sub
+
+    ''' <summary>OK in Tree_Export_Doc, opened on the document after an export menu, with its first document chosen.</summary>
+    Private Shared Sub ExportaPrimeiro(ByVal codigo As String)
         Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", codigo))
         Ctl(Of ListView)(exp, "TreeListView").Items(0).Selected = True
         Ctl(Of Button)(exp, "btnOK").PerformClick()
@@ -479,11 +484,7 @@ Public Class DocumentosTests
             Seleciona(frm, id)
             Ctl(Of ToolStripMenuItem)(frm, "NotasDeCréditoToolStripMenuItem").PerformClick()
             Assert.Equal(34, Principal.TpDocDestino)
-            Dim exp = AbreFilho(Function() New Global.Brirobex.Tree_Export_Doc("EXPORTA", adiantamento))
-            Ctl(Of ListView)(exp, "TreeListView").Items(0).Selected = True
-            Ctl(Of Button)(exp, "btnOK").PerformClick()
-            Espera(500)
-            exp.Close()
+            ExportaPrimeiro(adiantamento)
             frm.Close()
             Assert.True(d.Viu("exportado com sucesso"), String.Join(" | ", d.Mensagens))
             Dim nota As Long = CLng(Valor("SELECT MAX(Codigo_Auto) FROM DOCUMENTO_CB WHERE Tipo_Doc = 34 AND Cod_Cliente = @p0", cliente))
@@ -840,12 +841,12 @@ Public Class DocumentosTests
         Dim cliente As String = NovoClienteDoc()
         Dim email As String = "sepa" & cliente & "@example.com"
         Exec("UPDATE CLIENTES SET Email = @p1, ContratoSEPA = 1, DataSEPA = '2020-01-01', IBAN = 'PT50000201231234567890154', SWIFT = 'CGDIPTPL', Mandato_SEPA = @p2 WHERE Codigo_Manual = @p0", cliente, email, "MND" & cliente)
-        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim pasta As String = PastaCorreio
         Using d As New Dialogos()
             Dim frm = AbreDocumentos("ButtonItem30")
             Dim id As Long = NovoDocumento(frm, cliente, New Object() {NovoProduto(), 1, "100", "0", "23"})
             Ctl(Of CheckBox)(frm, "SEPACheckBox").Checked = True
-            Assert.True(ResumosTests.PorStartTls(Sub() Emite(frm, id)), String.Join(" | ", d.Mensagens))
+            Assert.True(PorStartTls(Sub() Emite(frm, id)), String.Join(" | ", d.Mensagens))
             Assert.True(Directory.GetFiles(pasta, "*.eml").Any(Function(f) File.ReadAllText(f).Contains("X-Envelope-To: " & email)), String.Join(" | ", d.Mensagens))
             frm.Close()
         End Using

@@ -214,7 +214,7 @@ Public Class RecebimentosTests
         Dim id As Long = Recibo(cliente)
         Dim codigo As String = CStr(Valor("SELECT Codigo FROM PAGAMENTO_AUTO_CLI_CB WHERE Codigo_Auto = @p0", id))
         Dim email As String = CStr(Valor("SELECT Email FROM CLIENTES WHERE Codigo_Manual = @p0", cliente))
-        Dim caixa As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim caixa As String = PastaCorreio
         Dim antes As Integer = If(Directory.Exists(caixa), Directory.GetFiles(caixa).Length, 0)
 
         Using d As New Dialogos, frm As New Global.Brirobex.Pagamentos_Automaticos_ClientesNew

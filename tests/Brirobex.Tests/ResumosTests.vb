@@ -1,6 +1,4 @@
 Imports System.IO
-Imports System.Net
-Imports System.Net.Security
 Imports System.Reflection
 Imports System.Xml.Linq
 
@@ -18,25 +16,6 @@ Public Class ResumosTests
         Ctl(Of DateTimePicker)(frm, nomeInicio).Value = inicio
         Ctl(Of DateTimePicker)(frm, nomeFim).Value = fim
     End Sub
-
-    ''' <summary>
-    ''' Runs a send and tells whether a mail server's certificate was checked meanwhile: the mail went
-    ''' over an encrypted connection (STARTTLS). The stand-in keeps the messages but not how they came.
-    ''' </summary>
-    Friend Shared Function PorStartTls(ByVal envio As Action) As Boolean
-        Dim cifrado As Boolean = False
-        Dim antes = ServicePointManager.ServerCertificateValidationCallback
-        ServicePointManager.ServerCertificateValidationCallback = Function(s, c, cadeia, erros)
-                                                                      If TypeOf s Is SslStream Then cifrado = True
-                                                                      Return erros = SslPolicyErrors.None
-                                                                  End Function
-        Try
-            envio()
-        Finally
-            ServicePointManager.ServerCertificateValidationCallback = antes
-        End Try
-        Return cifrado
-    End Function
 
     <Fact>
     Public Sub ResumoDeVendasPorDataListaAFaturaEImprimeODetalhe()
@@ -503,7 +482,7 @@ Public Class ResumosTests
         Dim letra As String = "LT " & Numero()
         Exec("INSERT INTO LETRAS_CB (Codigo, Cliente, DataVencimento, Valor) VALUES (@p0, 'Cliente das letras', @p1, 321.5)", letra, Date.Today)
         Exec("UPDATE CONFIGURACOES SET NOTIFICALETRAS = NULL")
-        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim pasta As String = PastaCorreio
         Dim inicio As DateTime = DateTime.Now
         ' The alert compares the culture's short date with style 105 (dd-mm-yyyy): the program's start
         ' gives that form (Prepara). The notice of the bills goes by mail, encrypted, as the screen opens.
@@ -521,7 +500,7 @@ Public Class ResumosTests
 
     <Fact>
     Public Sub MenuPrincipalEnviaOAvisoDeChequesADepositarPorEmail()
-        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim pasta As String = PastaCorreio
         Dim inicio As DateTime = DateTime.Now
         Exec("UPDATE CONFIGURACOES SET NOTIFICACHEQUES = NULL")
         Exec("INSERT INTO PAGAMENTO_AUTO_CLI_CB (Codigo, Cod_Cliente, Nome_Cliente, Cheque, Num_Cheque, DataCheque, Depositado, PaymentStatus, Valor_Pagamento, Data_Emissao) VALUES (@p0, '1', 'Cliente cheque', 1, 'CH-77', @p1, 0, 'N', 55, @p1)", "RG T" & Numero(), Date.Today)
@@ -547,7 +526,7 @@ Public Class ResumosTests
         Dim email As String = "cobranca" & cliente & "@example.com"
         Exec("UPDATE CLIENTES SET Email = @p1, Email_Cobr_Diario = 1, Tipo_Cliente = 2 WHERE Codigo_Manual = @p0", cliente, email)
         Exec("UPDATE DOCUMENTO_CB SET Contencioso = 0 WHERE Codigo_Auto = @p0", NovaFatura(cliente, 80D, dias:=45))
-        Dim pasta As String = Path.Combine(If(Environment.GetEnvironmentVariable("BRIROBEX_STATE"), "/tmp/brirobex"), "mail")
+        Dim pasta As String = PastaCorreio
         Dim antes As Object = Valor("SELECT CobrancasDiarias FROM CONFIGURACOES")
         Exec("UPDATE CONFIGURACOES SET CobrancasDiarias = 1, COBRADIARIO = NULL")
         Try
