@@ -106,10 +106,8 @@ public class PDFSigner
 
     public bool Sign(string inFileName, string outFileName)
     {
-        // Once any error is recorded, every later call returns false at once, because nothing
-        // clears the message.
-        if (!string.IsNullOrWhiteSpace(_errorMessage))
-            return false;
+        // The message of an earlier call is cleared, so it only ever tells why this call failed.
+        _errorMessage = "";
 
         X509Certificate2 cert = null;
         try

@@ -90,6 +90,25 @@ public class PDFSignerTests
         Assert.True(Math.Abs((pkcs7.TimeStampDate.ToUniversalTime() - DateTime.UtcNow).TotalMinutes) < 5);
     }
 
+    static PDFSigner WithAnUnreachableTimestampServer(string folder)
+    {
+        var signer = new PDFSigner(MakePfx(folder, "segredo"), "segredo", "SHA-256");
+        signer.TsaServers = new System.Collections.Specialized.OrderedDictionary();
+        signer.TsaServers.Add(0, new System.Net.NetworkCredential("", "", "http://127.0.0.1:1/tsr"));
+        return signer;
+    }
+
+    [Fact]
+    public void Sign_AfterAFailure_SignsTheNextDocument()
+    {
+        string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
+        var signer = WithAnUnreachableTimestampServer(folder);
+        Assert.False(signer.Sign(MakePdf(folder), Path.Combine(folder, "out.pdf")));
+
+        signer.TsaServers.Clear();
+        Assert.True(signer.Sign(MakePdf(folder), Path.Combine(folder, "out2.pdf")), signer.ErrorMessage);
+    }
+
     [Fact]
     public void Sign_WithAWrongPassword_ReportsAndStaysFailed()
     {
