@@ -135,6 +135,7 @@ public class PDFSigner
         catch (Exception ex)
         {
             _errorMessage = ex.Message;
+            reader.Close();
             return false;
         }
 
@@ -189,6 +190,8 @@ public class PDFSigner
         catch (Exception ex)
         {
             _errorMessage = ex.Message;
+            fs.Close();
+            reader.Close();
             return false;
         }
 
@@ -218,6 +221,8 @@ public class PDFSigner
             catch (Exception ex)
             {
                 _errorMessage = ex.Message;
+                fs.Close();
+                reader.Close();
                 return false;
             }
         }
@@ -229,6 +234,8 @@ public class PDFSigner
         if (contentEstimated + 2 < encodedSig.Length)
         {
             _errorMessage = "Not enough space!";
+            fs.Close();
+            reader.Close();
             return false;
         }
 
@@ -242,6 +249,8 @@ public class PDFSigner
         catch (Exception ex)
         {
             _errorMessage = ex.Message;
+            fs.Close();
+            reader.Close();
             return false;
         }
 

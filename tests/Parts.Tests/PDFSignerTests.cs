@@ -99,6 +99,18 @@ public class PDFSignerTests
     }
 
     [Fact]
+    public void Sign_WhenTheTimestampServerFails_ReleasesTheOutput()
+    {
+        string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
+        var signer = WithAnUnreachableTimestampServer(folder);
+        string output = Path.Combine(folder, "out.pdf");
+
+        Assert.False(signer.Sign(MakePdf(folder), output));
+
+        File.Open(output, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Close();
+    }
+
+    [Fact]
     public void Sign_AfterAFailure_SignsTheNextDocument()
     {
         string folder = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
