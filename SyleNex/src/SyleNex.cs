@@ -280,7 +280,7 @@ namespace SyleNex
 
         public bool SetPrinted(string docCode, string username)
         {
-            // The empty hash and signature are not used by _ChangeState for any state.
+            // The empty hash and signature are only written for the signed state.
             return _ChangeState(docCode, username, 'P', "", "");
         }
 
@@ -291,8 +291,6 @@ namespace SyleNex
 
         public bool SetSigned(string docCode, string username, string hash, string signature)
         {
-            // The hash and signature are passed through, but the UPDATE built in _ChangeState only
-            // sets the flag, the date and the user.
             return _ChangeState(docCode, username, 'S', hash, signature);
         }
 
@@ -314,7 +312,7 @@ namespace SyleNex
                     break;
 
                 case 'S':
-                    SQL += "IsSigned=1, SignedAt=GETDATE(), SignedBy=@Username ";
+                    SQL += "IsSigned=1, SignedAt=GETDATE(), SignedBy=@Username, Hash=@Hash, Signature=@Signature ";
                     break;
 
                 case 'E':
@@ -341,6 +339,8 @@ namespace SyleNex
                         // names elsewhere in this class.
                         command.Parameters.Add(new SqlParameter("@DocCode", System.Data.SqlDbType.VarChar, 16)).Value = docCode;
                         command.Parameters.Add(new SqlParameter("@Username", System.Data.SqlDbType.VarChar, 32)).Value = username;
+                        command.Parameters.Add(new SqlParameter("@Hash", System.Data.SqlDbType.VarChar, 512)).Value = hash;
+                        command.Parameters.Add(new SqlParameter("@Signature", System.Data.SqlDbType.VarChar, -1)).Value = signature;
 
                         command.ExecuteNonQuery();
                     }

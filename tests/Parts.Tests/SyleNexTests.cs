@@ -28,4 +28,23 @@ public class SyleNexTests
         Assert.Equal(docId, found.DocId);
         Assert.Equal(File.ReadAllBytes(created), found.Body.DocData);
     }
+
+    [Fact]
+    public void SetSigned_KeepsTheHashAndTheSignature()
+    {
+        string server = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName;
+        string temp = Path.Combine(server, "tmp.pdf");
+        File.WriteAllText(temp, "%PDF-1.4");
+        var manager = new SyleNex.SyleNex(new DocumentManagerConfig { Mode = PrintMode.ServerDatabase, AppName = "Brirobex", Username = "admin", ServerPath = server, Database = Database.Connection });
+        long docId = DateTime.Now.Ticks / 10000 % 10000000000 + 1;
+        string docCode = "FT S/" + docId;
+        Assert.False(string.IsNullOrEmpty(manager.Create(new[] { temp }, "01.001 - Fatura\\2026\\12", "T", 1, docId, docCode, DateTime.Now, "admin")), manager.ErrorMessage);
+
+        Assert.True(manager.SetSigned(docCode, "admin", "ab12", "MIIB"), manager.ErrorMessage);
+
+        DocumentEntity found = manager.GetDocument(docCode);
+        Assert.True(found.IsSigned);
+        Assert.Equal("ab12", found.Hash);
+        Assert.Equal("MIIB", found.Signature);
+    }
 }
