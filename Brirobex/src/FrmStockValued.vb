@@ -305,8 +305,8 @@ Public Class FrmStockValued
             sqlCommandText += "	dtx0.SubCategory," & vbNewLine
             sqlCommandText += "    dtx0.ProductCode" & vbNewLine
         End If
-        ' Impairment rows carry Type 'I' and a negated amount, so they reduce the total. Only
-        ' @BeginDate bounds them; @EndDate is not applied.
+        ' Impairment rows carry Type 'I' and a negated amount, so they reduce the total. Like the
+        ' product rows, they are bounded by @BeginDate and @EndDate.
         If ChkImpairments.Checked = True Then
             sqlCommandText += "INSERT INTO @StockValuedTemp" & vbNewLine
             sqlCommandText += "SELECT" & vbNewLine
@@ -325,7 +325,7 @@ Public Class FrmStockValued
             sqlCommandText += "WHERE" & vbNewLine
             sqlCommandText += "    piad.Type = 'I'" & vbNewLine
             sqlCommandText += "    AND piad.IsActive = 1" & vbNewLine
-            sqlCommandText += "    AND piad.DepreciationDate >= @BeginDate" & vbNewLine
+            sqlCommandText += "    AND piad.DepreciationDate BETWEEN @BeginDate AND @EndDate" & vbNewLine
             If TxtProductCode.Text.Trim().Length > 0 Then
                 sqlCommandText += "    AND piad.ProductCode = @ProductCode" & vbNewLine
             End If
@@ -347,7 +347,7 @@ Public Class FrmStockValued
             sqlCommandText += "WHERE" & vbNewLine
             sqlCommandText += "    piad.Type = 'D'" & vbNewLine
             sqlCommandText += "    AND piad.IsActive = 1" & vbNewLine
-            sqlCommandText += "    AND piad.DepreciationDate >= @BeginDate" & vbNewLine
+            sqlCommandText += "    AND piad.DepreciationDate BETWEEN @BeginDate AND @EndDate" & vbNewLine
             If TxtProductCode.Text.Trim().Length > 0 Then
                 sqlCommandText += "    AND piad.ProductCode = @ProductCode" & vbNewLine
             End If
@@ -371,7 +371,7 @@ Public Class FrmStockValued
             sqlCommandText += "WHERE" & vbNewLine
             sqlCommandText += "    piad.Type LIKE 'R%'" & vbNewLine
             sqlCommandText += "    AND piad.IsActive = 1" & vbNewLine
-            sqlCommandText += "    AND piad.ReversalDate >= @BeginDate" & vbNewLine
+            sqlCommandText += "    AND piad.ReversalDate BETWEEN @BeginDate AND @EndDate" & vbNewLine
             If TxtProductCode.Text.Trim().Length > 0 Then
                 sqlCommandText += "    AND piad.ProductCode = @ProductCode" & vbNewLine
             End If
@@ -394,7 +394,7 @@ Public Class FrmStockValued
             sqlCommandText += "LEFT OUTER JOIN Documento_Ln dln ON sd.InvDocLineID = dln.Codigo_Auto" & vbNewLine
             sqlCommandText += "WHERE" & vbNewLine
             sqlCommandText += "    sd.IsActive = 1" & vbNewLine
-            sqlCommandText += "    AND sd.StockDate >= @BeginDate" & vbNewLine
+            sqlCommandText += "    AND sd.StockDate BETWEEN @BeginDate AND @EndDate" & vbNewLine
             If TxtProductCode.Text.Trim().Length > 0 Then
                 sqlCommandText += "    AND sd.ProductCode = @ProductCode" & vbNewLine
             End If
