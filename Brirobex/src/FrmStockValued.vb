@@ -400,10 +400,10 @@ Public Class FrmStockValued
             End If
         End If
 
-        ' The displayed Type becomes 'G', but GROUP BY Type still uses the stored type. A product
-        ' with both 'P' and 'I' rows therefore yields two 'G' rows, one for each source type.
+        ' The displayed Type becomes 'G' and the stored type is left out of GROUP BY, so a product
+        ' with both 'P' and 'I' rows yields one 'G' row that nets them.
         If ChkGroup.Checked = True Then
-            sqlCommandText += "SELECT 'G' AS Type, Category, SubCategory, ProductCode, ProductDescription, (SELECT TOP 1 UPPER(um.Descricao) FROM UMedida um WHERE um.Cod_UM = (SELECT TOP 1 p.UM_Compra FROM Produtos p WHERE p.codigo = ProductCode)) AS UM, ISNULL(SUM(Stock), 0) AS Stock, CASE WHEN ISNULL(SUM(Stock), 0) = 0 THEN 0 ELSE CAST(ROUND(ISNULL(SUM(Total), 0) / ISNULL(SUM(Stock), 0), 3) AS DECIMAL(18,3)) END AS Amount, ISNULL(SUM(Total), 0) AS Total FROM @StockValuedTemp GROUP BY Type, ProductCode, ProductDescription, Category, SubCategory ORDER BY ProductCode, ProductDescription, Category, SubCategory" & vbNewLine
+            sqlCommandText += "SELECT 'G' AS Type, Category, SubCategory, ProductCode, ProductDescription, (SELECT TOP 1 UPPER(um.Descricao) FROM UMedida um WHERE um.Cod_UM = (SELECT TOP 1 p.UM_Compra FROM Produtos p WHERE p.codigo = ProductCode)) AS UM, ISNULL(SUM(Stock), 0) AS Stock, CASE WHEN ISNULL(SUM(Stock), 0) = 0 THEN 0 ELSE CAST(ROUND(ISNULL(SUM(Total), 0) / ISNULL(SUM(Stock), 0), 3) AS DECIMAL(18,3)) END AS Amount, ISNULL(SUM(Total), 0) AS Total FROM @StockValuedTemp GROUP BY ProductCode, ProductDescription, Category, SubCategory ORDER BY ProductCode, ProductDescription, Category, SubCategory" & vbNewLine
         Else
             ' Amount is not summed. It is recomputed as SUM(Total) / SUM(Stock), or 0 when the
             ' stock sum is 0. For example, Total 23.331 over Stock 7 gives 3.333. Rows sort as P,

@@ -324,4 +324,28 @@ Public Class StocksTests
         Assert.Equal(entrega.AddDays(dias), CDate(Valor("SELECT Data_Entrega FROM DOCUMENTO_CB WHERE Codigo = @p0", ordem)))
     End Sub
 
+    ''' <summary>
+    ''' Stock valued, grouped, to yesterday: a product's impairment and depreciation make one 'G' row, and an
+    ''' impairment of today, after the end date, is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub StockValorizadoAgrupadoJuntaOsAjustesAteAoFim()
+        Dim produto As String = NovoProduto("Stock", 0D, 1D)
+        Dim id As Long = CLng(Valor("SELECT Cod_Auto FROM PRODUTOS WHERE Codigo = @p0", produto))
+        For Each a In {New Object() {"I", Date.Today.AddDays(-3), 3D}, New Object() {"D", Date.Today.AddDays(-2), 2D}, New Object() {"I", Date.Today.AddHours(10), 7D}}
+            Exec("INSERT INTO Product_ImpAndDep (ProductID, ProductCode, Type, DepreciationDate, DepreciationQuantity, DepreciationAmount, IsActive) VALUES (@p0, @p1, @p2, @p3, 1, @p4, 1)", id, produto, a(0), a(1), a(2))
+        Next
+        Using j As New Dialogos, frm As New Brirobex.FrmStockValued
+            Abre(frm)
+            Ctl(Of DateTimePicker)(frm, "DtpEnd").Value = Date.Today.AddDays(-1)
+            Ctl(Of CheckBox)(frm, "ChkGroup").Checked = True
+            Ctl(Of TextBox)(frm, "TxtProductCode").Text = produto
+            Ctl(Of Button)(frm, "BtnRefresh").PerformClick()
+            Espera()
+            Assert.Empty(j.Mensagens)
+            Dim grelha = Ctl(Of DataGridView)(frm, "DgvData")
+            Assert.Equal({"G " & produto & " -5"}, grelha.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("DgcType").Value & " " & r.Cells("DgcProductCode").Value & " " & CDec(r.Cells("DgcTotal").Value).ToString("0.##")).ToArray())
+        End Using
+    End Sub
+
 End Class
