@@ -108,7 +108,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 ' second select only, so the credit line above is never dropped by the 180-day
                 ' option.
                 Select_Por_Data_Dentro_Prazo += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                "Pago,Divida,Tipo_doc, '' as Dias, '' as Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and " & _
+                "Pago,Divida,Tipo_doc, '' as Dias, '' as Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and " & _
                 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
                 ' This variant has no Pagamento condition, so it holds in-term and overdue
@@ -124,7 +124,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 Select_Por_Data_Dentro_Prazo2 = vbLf & vbCr & Select_Por_Data_Dentro_Prazo2 & vbLf & vbCr & "union all" & vbLf & vbCr
 
                 Select_Por_Data_Dentro_Prazo2 += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             Else
                 Select_Por_Data_Dentro_Prazo = "with Pagamentos as (select * from pagamento_auto_cli_cb " & _
                 "where Codigo_Auto in (select MAX(codigo_auto) from pagamento_auto_cli_cb " & _
@@ -135,7 +135,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 Select_Por_Data_Dentro_Prazo = vbLf & vbCr & Select_Por_Data_Dentro_Prazo & vbLf & vbCr & "union all" & vbLf & vbCr
 
                 Select_Por_Data_Dentro_Prazo += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                "Pago,Divida,Tipo_doc, '' as Dias, '' as Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and " & _
+                "Pago,Divida,Tipo_doc, '' as Dias, '' as Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and " & _
                 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
 
@@ -148,7 +148,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 Select_Por_Data_Dentro_Prazo2 = vbLf & vbCr & Select_Por_Data_Dentro_Prazo2 & vbLf & vbCr & "union all" & vbLf & vbCr
 
                 Select_Por_Data_Dentro_Prazo2 += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+                "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             End If
             ' Only the first query string fills the in-term grid.
             Dim DA_QueryData As SqlDataAdapter = New SqlDataAdapter(Select_Por_Data_Dentro_Prazo, DB)
@@ -166,11 +166,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
             If chkContencioso.Checked Then
                 ' Overdue means Pagamento < today; a document due today is still in term.
                 Select_Por_Data_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and " & _
+                "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105) and " & _
                 "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)))" & WhereExtra & "   ORDER BY Cliente asc, Emissao asc "
             Else
                 Select_Por_Data_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105) and " & _
 "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0)" & WhereExtra & "   ORDER BY Cliente asc, Emissao asc "
             End If
             Dim DA_QueryData_2 As SqlDataAdapter = New SqlDataAdapter(Select_Por_Data_Fora_Prazo, DB)
@@ -234,7 +234,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo & vbLf & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc,datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
+"Pago,Divida,Tipo_doc,datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
 
 
@@ -246,7 +246,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo2 = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo2 & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo2 += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
                 Else
                     ' vw_creditos_anteriores is matched on its own Codigo column against the same
@@ -258,7 +258,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo & vbLf & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc,'' as Dias, '' as Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
+"Pago,Divida,Tipo_doc,'' as Dias, '' as Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
 
 
@@ -268,7 +268,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo2 = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo2 & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo2 += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                    "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+                    "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
                 End If
             Else
@@ -282,7 +282,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo & vbLf & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc,datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
+"Pago,Divida,Tipo_doc,datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
 
 
@@ -294,7 +294,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo2 = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo2 & vbLf & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo2 += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
                 Else
                     Select_Por_Cliente_Dentro_Prazo = "SELECT 'Crédito C. Corrente' as Documento, Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
@@ -303,7 +303,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo & vbLf & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc,'' as Dias, '' as Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
+"Pago,Divida,Tipo_doc,'' as Dias, '' as Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & "))and " & _
 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
 
 
@@ -313,7 +313,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
                     Select_Por_Cliente_Dentro_Prazo2 = vbLf & vbCr & Select_Por_Cliente_Dentro_Prazo2 & vbCr & "union all" & vbLf & vbCr
 
                     Select_Por_Cliente_Dentro_Prazo2 += "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                    "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+                    "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE  (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
                 End If
             End If
@@ -335,11 +335,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
             Dim Dados_QueryRef_Por_Cliente_2 As New DataSet
             If chkContencioso.Checked Then
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and " & _
 "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
             Else
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(datetime, '" & Data_Fim & "', 105)) and (Cod_Cliente IN (" & Filtro & ")) and " & _
                 "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             End If
             Dim DA_QueryRef_Por_Cliente_2 As SqlDataAdapter = New SqlDataAdapter(Select_Por_Cliente_Fora_Prazo, DB)
@@ -384,19 +384,19 @@ Partial Public Class Controlo_Deb_ClientesNEW
                 ' branch those fields hold salesman SQL. These selects have ten columns and no
                 ' credit line, so column 9 is still Tipo_doc.
                 Select_Por_Cliente_Dentro_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
                 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
 
                 Select_Por_Cliente_Dentro_Prazo2 = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & "))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
+                "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & "))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
 
             Else
                 Select_Por_Cliente_Dentro_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(datetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
                 "(Pagamento >= CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
                 Select_Por_Cliente_Dentro_Prazo2 = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+"Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             End If
             Dim DA_QueryRef_Por_Vendedor As SqlDataAdapter = New SqlDataAdapter(Select_Por_Cliente_Dentro_Prazo, DB)
 
@@ -408,11 +408,11 @@ Partial Public Class Controlo_Deb_ClientesNEW
             Dim Dados_QueryRef_Por_Vendedor_2 As New DataSet
             If chkContencioso.Checked Then
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-            "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
+            "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(datetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
                     "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105))" & WhereExtra & "  ORDER BY Cliente asc, Emissao asc"
             Else
                 Select_Por_Cliente_Fora_Prazo = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-        "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(smalldatetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
+        "Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105)) and (Emissao < CONVERT(datetime, '" & Data_Fim & "', 105)) and (Vendedor IN (" & Filtro & ")) and " & _
             "(Pagamento < CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 0" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
             End If
             Dim DA_QueryRef_Por_Vendedor_2 As SqlDataAdapter = New SqlDataAdapter(Select_Por_Cliente_Fora_Prazo, DB)
@@ -429,13 +429,13 @@ Partial Public Class Controlo_Deb_ClientesNEW
             ' Litigation mode shows only Contencioso = 1. It ignores both the filter grid and
             ' chkContencioso.
             Dim DA_QueryRef_Por_Cliente As SqlDataAdapter = New SqlDataAdapter("SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and (Pagamento >= " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105) and (Pagamento >= " & _
 "CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 1)" & WhereExtra & "   ORDER BY Cliente asc, Emissao  asc", DB)
 
             ' This stored query covers in-term and overdue together and adds Dias. It is not bound
             ' in this method.
             Select_Contencioso = "SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-                    "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105))  and Contencioso = 1" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
+                    "Pago,Divida,Tipo_doc, datediff(day,GETDATE(),PAGAMENTO) as Dias, Contencioso FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105))  and Contencioso = 1" & WhereExtra & " ORDER BY Cliente asc, Emissao asc"
 
             DA_QueryRef_Por_Cliente.Fill(Dados_QueryRef_Por_Cliente, View)
             Controlo_DEbitos_Dentro_ValidadeDataGridView.DataSource = Dados_QueryRef_Por_Cliente.Tables(View)
@@ -443,7 +443,7 @@ Partial Public Class Controlo_Deb_ClientesNEW
 
             Dim Dados_QueryRef_Por_Cliente_2 As New DataSet
             Dim DA_QueryRef_Por_Cliente_2 As SqlDataAdapter = New SqlDataAdapter("SELECT Codigo as Documento, Cod_Cliente as Codigo,Cliente,Emissao,Pagamento,Credito,Debito," & _
-"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(smalldatetime, '" & Data_Fim & "', 105) and (Pagamento < " & _
+"Pago,Divida,Tipo_doc FROM " & View & " WHERE (Emissao >= CONVERT(smalldatetime, '" & Data_Inicio & "', 105))and (Emissao <= CONVERT(datetime, '" & Data_Fim & "', 105) and (Pagamento < " & _
 "CONVERT(smalldatetime, '" & Date.Today & "', 105)) and Contencioso = 1)" & WhereExtra & "   ORDER BY Cliente asc, Emissao  asc", DB)
 
             DA_QueryRef_Por_Cliente_2.Fill(Dados_QueryRef_Por_Cliente_2, View)
