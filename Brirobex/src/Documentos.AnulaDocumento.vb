@@ -210,10 +210,10 @@ Partial Public Class Documentos
                 Return False
             End If
 
-            ' At this point only a Nothing result stops the cancellation.
-            If (IsNothing(nssTable.DeleteDocument(Principal.lblUser.Text, exception))) Then
+            ' A Nothing result (failure) or False (refused) stops the cancellation.
+            If (Not nssTable.DeleteDocument(Principal.lblUser.Text, exception).GetValueOrDefault()) Then
                 _modelContext.RollbackTransaction()
-                MessageBox.Show("Erro ao apagar Nota de Entrada de Stock!" & ControlChars.CrLf & exception.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                MessageBox.Show("Erro ao apagar Nota de Saída de Stock!" & ControlChars.CrLf & exception.Message, Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
             End If
 

@@ -436,6 +436,36 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' A production order (type 3) marked ready whose stock exit note (NSS) cannot be cancelled: the
+    ''' entry line it took stock from shows less out (1) than the exit (3). The order stays, and so does the note.
+    ''' </summary>
+    <Fact>
+    Public Sub OrdemComSaidaDeStockQueNaoSePodeAnularFica()
+        Using d As New Dialogos()
+            d.Responde("Tem a certeza", DialogResult.Yes)
+            d.Outros = AddressOf CodigoApagar
+            Dim produto As String = NovoProduto()
+            Dim frm = AbreDocumentos("ButtonItem29")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {produto, 3, "10", "0", "23"})
+            Dim codigo As String = CStr(Valor("SELECT Codigo FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id))
+            Exec("UPDATE DOCUMENTO_CB SET Pronto = 1 WHERE Codigo_Auto = @p0", id)
+            Dim nes As Long = CLng(Valor("INSERT INTO StockHeader (Code, DocDate, DocTypeID, DocTypeCode, Lines, IsActive, IsDeleted, IsArchived) VALUES (@p0, GETDATE(), 37, 'NES', 1, 1, 0, 0); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", NovoCodigo("NES T")))
+            Dim entrada As Long = CLng(Valor("INSERT INTO StockBody (Code, StockHeaderID, StockHeaderCode, Type, ProductCode, StockDate, IQuantity, OQuantity, Quantity, IsActive, IsDeleted, IsArchived) " &
+                                             "SELECT @p0, ID, Code, 'I', @p1, GETDATE(), 10, 1, 9, 1, 0, 0 FROM StockHeader WHERE ID = @p2; SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", NovoCodigo("E"), produto, nes))
+            Dim nss As Long = CLng(Valor("INSERT INTO StockHeader (Code, DocDate, DocTypeID, DocTypeCode, FromDocID, FromDocCode, Lines, IsActive, IsDeleted, IsArchived) VALUES (@p0, GETDATE(), 38, 'NSS', @p1, @p2, 1, 1, 0, 0); SELECT CAST(SCOPE_IDENTITY() AS BIGINT)", NovoCodigo("NSS T"), id, codigo))
+            Exec("INSERT INTO StockBody (Code, StockHeaderID, StockHeaderCode, Type, IID, ProductCode, StockDate, IQuantity, OQuantity, Quantity, IsActive, IsDeleted, IsArchived) " &
+                 "SELECT @p0, ID, Code, 'O', @p1, @p2, GETDATE(), 0, 3, 0, 1, 0, 0 FROM StockHeader WHERE ID = @p3", NovoCodigo("S"), entrada, produto, nss)
+            Seleciona(frm, id)
+            Assert.True(Ctl(Of CheckBox)(frm, "ChkPronto").Checked)
+            Clica(frm, "btnDeleteFactura")
+            Espera(500)
+            Assert.True("A" <> CStr(Valor("SELECT ISNULL(InvoiceStatus, '') FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)), String.Join(" | ", d.Mensagens))
+            Assert.True(CBool(Valor("SELECT IsActive FROM StockHeader WHERE ID = @p0", nss)))
+            frm.Close()
+        End Using
+    End Sub
+
     ''' <summary>The invoice of a quote, cancelled: only its own code leaves the quote's list of invoices.</summary>
     <Fact>
     Public Sub FaturaDeOrcamentoAnuladaSaiSoElaDaListaDoOrcamento()
