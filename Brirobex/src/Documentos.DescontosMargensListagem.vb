@@ -336,8 +336,9 @@ Partial Public Class Documentos
                 Dim TIPO As String
                 ' GetModoCalculo picks the measure that rebuilds PRECO_TOTAL from PRECO_M2: "1"
                 ' uses peso_tl, "2" QUANTIDADE and "3" AREA. For example, PRECO_M2 20 by AREA 2.5
-                ' gives 50, and a 10% DESCONTO_1 then gives DESCONTOS 5. In this path PRECO_TOTAL
-                ' keeps the gross value and the discount is held only in DESCONTOS.
+                ' gives 50, and a 10% DESCONTO_1 then gives DESCONTOS 5. Mode 4 and any other mode
+                ' keep the total restored above. After the loop PRECO_TOTAL becomes 45, net of
+                ' DESCONTOS.
                 TIPO = GetModoCalculo(row.Item("COD_PROD").ToString)
 
                 If TIPO = CStr(1) Then ' preco por kilo
@@ -382,8 +383,20 @@ Partial Public Class Documentos
                 End If
             Next
 
+            ' As in Aplica_Desconto_Total_Linha, every line's discount is taken from its gross
+            ' total and the total is left net of it.
             SqlCMD.CommandType = CommandType.Text
-            ' VAT runs after the loop, so it is taken from the rebuilt totals of every line.
+            SqlCMD.CommandText = "UPDATE DOCUMENTO_LN SET DESCONTOS=PRECO_TOTAL*DESCONTO_1/100 WHERE CODIGO = @codigo"
+            SqlCMD.Connection = Sqlconn
+            SqlReturn = SqlCMD.ExecuteNonQuery()
+
+            SqlCMD.CommandType = CommandType.Text
+            SqlCMD.CommandText = "UPDATE DOCUMENTO_LN SET PRECO_TOTAL=round(PRECO_TOTAL-DESCONTOS,2) WHERE CODIGO = @codigo"
+            SqlCMD.Connection = Sqlconn
+            SqlReturn = SqlCMD.ExecuteNonQuery()
+
+            SqlCMD.CommandType = CommandType.Text
+            ' VAT runs after the loop, so it is taken from the net totals of every line.
             SqlCMD.CommandText = "UPDATE DOCUMENTO_LN SET VALOR_IVA=round(PRECO_TOTAL*TAXA_IVA/100,2) WHERE CODIGO = @codigo"
             SqlCMD.Connection = Sqlconn
             SqlReturn = SqlCMD.ExecuteNonQuery()

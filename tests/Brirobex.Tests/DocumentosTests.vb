@@ -1157,6 +1157,31 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ' The discount given to all the lines of a document (btnAdicionaDesconto).
+
+    ''' <summary>
+    ''' The same 10% discount given twice to two lines of 10 already at 10%, one of them of a product priced
+    ''' by volume (calculation mode 4): each line stays at 9 with 1 off, and the document at 18.
+    ''' </summary>
+    <Fact>
+    Public Sub DescontoDadoDuasVezesNaoMudaOsTotais()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim volume As String = NovoProduto()
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "10", "23"}, New Object() {volume, 1, "10", "10", "23"})
+            Exec("INSERT INTO TBPRECOS_LN (CodProduto, Preco, MdCalculo) VALUES (@p0, 10, 4)", volume)
+            For vez As Integer = 1 To 2
+                d.Entradas.Enqueue("10")
+                Clica(frm, "btnAdicionaDesconto")
+                Espera(300)
+            Next
+            Dim doc = Linhas("SELECT Preco_Total, Descontos FROM DOCUMENTO_LN WHERE Codigo = @p0", id).Rows.Cast(Of DataRow)()
+            Assert.True(doc.All(Function(r) CDec(r("Preco_Total")) = 9D AndAlso CDec(r("Descontos")) = 1D), String.Join(" | ", doc.Select(Function(r) r("Preco_Total").ToString & "/" & r("Descontos").ToString)) & " | " & String.Join(" | ", d.Mensagens))
+            Assert.Equal(18D, CDec(Valor("SELECT ValorTotal FROM DOCUMENTO_CB WHERE Codigo_Auto = @p0", id)))
+            frm.Close()
+        End Using
+    End Sub
+
     ' The lines' VAT exemption for the whole document, and the list's month filter.
 
     ''' <summary>Cancelling the exemption picker leaves the lines' VAT as it was.</summary>
