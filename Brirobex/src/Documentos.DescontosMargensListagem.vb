@@ -206,18 +206,18 @@ Partial Public Class Documentos
             End If
         Loop
         ' tenta verificar percentagem desconto maior que 100.
-        If Val(xdesc) > 100 Then
+        If Val(xdesc.Replace(",", ".")) > 100 Then
             BrirobexComponents.MessageBox.Show("Percentagem de desconto inválida!", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
 
         ' verifica se factor de desconto por total se linha ou por precp_vidro
         If Verifica_Descontos_Totais() = True Then
-            ' The string is converted to the Double parameter with the current culture, so the
-            ' comma only reads as a decimal mark where that culture uses one.
-            Aplica_Desconto_Total_Linha(xdesc.Replace(".", ","))
+            ' A comma or a period reads as the decimal mark in any culture, so the value applied
+            ' is the one checked against 100 above.
+            Aplica_Desconto_Total_Linha(Val(xdesc.Replace(",", ".")))
         Else
-            Aplica_Desconto_Preco_Vidro(xdesc.Replace(".", ","))
+            Aplica_Desconto_Preco_Vidro(Val(xdesc.Replace(",", ".")))
         End If
 
     End Sub

@@ -1159,6 +1159,26 @@ Public Class DocumentosTests
 
     ' The discount given to all the lines of a document (btnAdicionaDesconto).
 
+    ''' <summary>A discount of 12.5 typed under a culture with a dot as decimal point (en-US): the lines get 12.5%, the value checked against 100.</summary>
+    <Fact>
+    Public Sub DescontoDecimalComPontoAplicadoAsLinhas()
+        Dim cultura = Thread.CurrentThread.CurrentCulture
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "100", "0", "23"})
+            d.Entradas.Enqueue("12.5")
+            Try
+                Thread.CurrentThread.CurrentCulture = New CultureInfo("en-US")
+                Clica(frm, "btnAdicionaDesconto")
+                Espera(300)
+            Finally
+                Thread.CurrentThread.CurrentCulture = cultura
+            End Try
+            Assert.True(12.5D = CDec(Valor("SELECT Desconto_1 FROM DOCUMENTO_LN WHERE Codigo = @p0", id)), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The same 10% discount given twice to two lines of 10 already at 10%, one of them of a product priced
     ''' by volume (calculation mode 4): each line stays at 9 with 1 off, and the document at 18.
