@@ -660,6 +660,8 @@ Partial Public Class Documentos
             If cn.State = ConnectionState.Open Then
                 cmd.CommandText = "UPDATE DocumentExport SET IsExportedForce = 1 WHERE SId = @CodDocumento"
                 cmd.ExecuteNonQuery()
+                ' Success is told only here, once every statement of the type's branch has run.
+                BrirobexComponents.MessageBox.Show("Documento actualizado com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
         Catch ex As Exception
@@ -671,7 +673,6 @@ Partial Public Class Documentos
             ' either way. Closing a connection that was never opened, as for an unmatched type,
             ' does nothing.
             cn.Close()
-            BrirobexComponents.MessageBox.Show("Documento actualizado com sucesso.", Application.ProductName, MessageBoxButtons.OK, MessageBoxIcon.Information)
         End Try
         ' Every path returns 0, so the result does not tell whether the updates ran.
         Return 0

@@ -360,6 +360,22 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>A customer withholding (type 15, which has no export marks) allowed to be re-exported: nothing is updated, so no success is shown.</summary>
+    <Fact>
+    Public Sub RetencaoComReexportacaoPermitidaNaoDizQueActualizou()
+        Using d As New Dialogos()
+            d.Outros = AddressOf CodigoDesbloquear
+            Dim frm = AbreDocumentos("ButtonItem10")
+            Assert.Equal("15", Ctl(Of Label)(frm, "lblTipoDoc").Text)
+            Dim id As Long = NovoDocumento(frm, NovoClienteDoc(), New Object() {NovoProduto(), 1, "10", "0", "23"})
+            Seleciona(frm, id)
+            Ctl(Of ToolStripMenuItem)(frm, "PermitirReexportarToolStripMenuItem").PerformClick()
+            Espera(300)
+            Assert.False(d.Viu("Documento actualizado com sucesso"), String.Join(" | ", d.Mensagens))
+            frm.Close()
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The audit of today's documents (Principal's BtnAuditarDocs): the total (TxtTotalValid,
     ''' TxtTotalInvalid or TxtTotalUnknown) that grew with the document's row; Nothing when not audited.
