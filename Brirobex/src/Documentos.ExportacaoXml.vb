@@ -7,10 +7,13 @@ Partial Public Class Documentos
     ''' <summary>
     ''' This exports each selected document to its own XML file and flags it as exported. The run
     ''' stops at the first document that is already flagged, or at a cancelled folder choice.
+    ''' With no row selected, an empty list included, there is nothing to export.
     ''' </summary>
     Private Sub ToolStripButton10_Click(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         Dim Documentos_Exportar As String = String.Empty
         Dim Codigos_Exportar As New List(Of String)
+
+        If DOCUMENTO_CBDataGridView.SelectedRows.Count = 0 Then Exit Sub
 
         If DOCUMENTO_CBDataGridView.RowCount > 0 Then
             For i = 0 To DOCUMENTO_CBDataGridView.RowCount - 1

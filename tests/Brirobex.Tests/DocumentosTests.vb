@@ -931,6 +931,21 @@ Public Class DocumentosTests
         End Using
     End Sub
 
+    ''' <summary>The XML export with the list empty (a search that finds nothing): nothing to export, and no error.</summary>
+    <Fact>
+    Public Sub ExportacaoXmlComAListaVazia()
+        Using d As New Dialogos()
+            Dim frm = AbreDocumentos("ButtonItem30")
+            Ctl(Of ToolStripMenuItem)(frm, "RequisiçãoToolStripMenuItem").PerformClick()
+            Ctl(Of ToolStripTextBox)(frm, "txtPesquisa").Text = NovoCodigo("REQ")
+            Espera()
+            Assert.Equal(0, Ctl(Of DataGridView)(frm, "DOCUMENTO_CBDataGridView").RowCount)
+            Clica(frm, "ToolStripButton10")
+            SemMensagens(d)
+            frm.Close()
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ControloDeLinhasMostraAsEncomendasDoPeriodo()
         Using d As New Dialogos()
