@@ -16,8 +16,8 @@ Partial Public Class Documentos
     ''' already rolled back the transaction and shown a warning.
     ''' </summary>
     Private Function Anula_Documento(ByVal CodigoDoc As String) As Boolean
-        ' InputBox returns an empty string on Cancel, so the cancellation still goes ahead, with
-        ' an empty reason.
+        ' InputBox returns an empty string on Cancel. DocumentExportCancel below refuses an empty
+        ' reason, so the cancellation is then rolled back, with its warning.
         Dim motivo As String = InputBox("Qual o motivo para anular o documento ?", Application.ProductName, "Engano")
         Dim stockTable As Model.StockHeaderTable = Nothing
         Dim nssTable As Model.StockHeaderTable = Nothing
