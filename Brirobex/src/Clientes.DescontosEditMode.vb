@@ -298,9 +298,9 @@ Partial Public Class Clientes
         query &= "                , ISNULL(SUM(CAST(Divida AS DECIMAL(18, 3))), 0) AS 'Saldo'" & vbNewLine
         query &= "            FROM vw_creditos_anteriores" & vbNewLine
         query &= "            GROUP BY Codigo" & vbNewLine
-        ' Previous credits are joined on cd.Cod_Cliente. A customer only gets a CA_Saldo when they
-        ' also have rows in Controlo_Debito_Clientes_NEW.
-        query &= "        ) ca ON cd.Cod_Cliente = ca.Codigo" & vbNewLine
+        ' Previous credits are joined on the customer's code, so a customer with no rows in
+        ' Controlo_Debito_Clientes_NEW still gets a CA_Saldo.
+        query &= "        ) ca ON cl.Codigo_Manual = ca.Codigo" & vbNewLine
         query &= "    ) dt" & vbNewLine
         query &= "    GROUP BY" & vbNewLine
         query &= "        dt.Codigo_Manual" & vbNewLine
