@@ -31,11 +31,12 @@ Partial Public Class Produtos
             'Verifica o tipo de inventário do produto para alterar informações sobre existência
             If Not EditReg AndAlso (CodigoTextBox.Text.Trim.Length > 0) Then
                 Dim product = New ProdutosTable(_modelContext, Nothing, CodigoTextBox.Text.Trim)
-                ' On a failed load, ToolStripButton5's click handler runs before leaving.
+                ' On a failed load, the cancel button (ToolStripButton3) is clicked before leaving, as on
+                ' a failed save, so the screen is left in browse mode.
                 If Not product.Refresh() Then
                     BrirobexComponents.MessageBox.Show("erro ao obter produto!", Application.ProductName, MessageBoxButtons.OK, _
                                           MessageBoxIcon.Warning)
-                    Me.ToolStripButton5.PerformClick()
+                    Me.ToolStripButton3.PerformClick()
                     Exit Sub
                 Else
                     ' Products with inventory type "F" get the same stock-less layout as system
