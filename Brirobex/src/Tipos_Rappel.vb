@@ -112,6 +112,14 @@ Public Class Tipos_Rappel
         Me.CodigoTextBox.Focus()
     End Sub
 
+    ''' <summary>
+    ''' The navigator's delete removes the row from the DataTable only, so this enables Save, which
+    ''' writes the deletion. Level 3 never gets here, as its delete button stays disabled.
+    ''' </summary>
+    Private Sub BindingNavigatorDeleteItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindingNavigatorDeleteItem.Click
+        Me.TIPO_RAPPELBindingNavigatorSaveItem.Enabled = True
+    End Sub
+
 
     ''' <summary>
     ''' Clicking the grid can change position, and the navigator then resets its add and delete
