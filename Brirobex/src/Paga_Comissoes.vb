@@ -437,8 +437,9 @@ Public Class Paga_Comissoes
     ''' </summary>
     Private Sub ToolStripButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton1.Click
         Panel3.Visible = True
-        VendedorTextBox.Text = cboVendedores.Text
-        Valor_TotalTextBox.Text = txtTotalSelec.Text
+        ' Vendedor holds the seller's code and Valor_Total a number, not the name and the euro text shown.
+        VendedorTextBox.Text = GetCodigoVendedor(cboVendedores.Text)
+        Valor_TotalTextBox.Text = txtTotalSelec.Text.Replace(" €", "")
         DataDateTimePicker.Value = CDate(Date.Today.ToString)
         ' These values are set from code, so the bindings have not pushed them yet. WriteValue
         ' copies them into the row before EndEdit commits it.
