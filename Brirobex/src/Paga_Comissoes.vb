@@ -347,9 +347,10 @@ Public Class Paga_Comissoes
     End Sub
 
     ''' <summary>
-    ''' Inserts one payment line for each selected row. It takes the line's CODIGO from
-    ''' IDENT_CURRENT, so the header must be inserted just before this call. A failed row shows a
-    ''' message and makes the result False, but the remaining rows are still inserted.
+    ''' Inserts one payment line for each selected row. It takes the line's CODIGO from the current
+    ''' header row, whose Id the adapter's insert read back, so the header must be saved just before
+    ''' this call. A failed row shows a message and makes the result False, but the remaining rows
+    ''' are still inserted.
     ''' </summary>
     Private Function Criar_Lista_Recibos_Pagos()
         Dim sqlConn As SqlConnection = Nothing
@@ -364,13 +365,8 @@ Public Class Paga_Comissoes
                 Try
                     sqlConn = New SqlConnection(strConn)
                     sqlComm = New SqlCommand()
-                    With sqlComm
-                        .CommandType = CommandType.Text
-                        .CommandText = "SELECT IDENT_CURRENT('PAGAMENTOS_COMISSOES_CB')"
-                        .Connection = sqlConn
-                    End With
                     sqlConn.Open()
-                    respose = sqlComm.ExecuteScalar()
+                    respose = CType(Me.PAGAMENTOS_COMISSOES_CBBindingSource.Current, DataRowView)("Id").ToString
                     With sqlComm
                         .CommandType = CommandType.Text
                         ' Style 103 reads the date as dd/mm/yyyy. Numeric values are sent with '.'
