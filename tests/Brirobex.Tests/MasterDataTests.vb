@@ -170,6 +170,30 @@ Public Class TabelasTests
         Ciclo(Of Global.Brirobex.Tipos_Rappel)("TIPO_RAPPEL", {{"CodigoTextBox", codigo}, {"Limite_InfTextBox", "0"}, {"Limite_SupTextBox", "1000"}, {"DescontoTextBox", "2"}}, "DescontoTextBox", "3,00", "CódigoToolStripMenuItem", codigo)
     End Sub
 
+    ''' <summary>A tier saved, then deleted with the navigator on the same screen: Gravar writes the deletion.</summary>
+    <Fact>
+    Public Sub TiposDeRappel_ApagaDepoisDeGravar()
+        Dim codigo As String = "Y" & Chr(65 + CInt(Numero()) Mod 26)
+        Exec("DELETE FROM TIPO_RAPPEL WHERE Codigo = @p0", codigo)
+        Using j As New Dialogos, frm As New Global.Brirobex.Tipos_Rappel
+            Abre(frm)
+            Clica(frm, "BindingNavigatorAddNewItem")
+            Escreve(frm.CodigoTextBox, codigo)
+            Escreve(frm.Limite_InfTextBox, "0")
+            Escreve(frm.Limite_SupTextBox, "1000")
+            Escreve(frm.DescontoTextBox, "2")
+            Clica(frm, "TIPO_RAPPELBindingNavigatorSaveItem")
+            Assert.Equal(1, CInt(Valor("SELECT COUNT(*) FROM TIPO_RAPPEL WHERE Codigo = @p0", codigo)))
+            VaiPara(frm.TIPO_RAPPELBindingSource, "Codigo", codigo)
+            Clica(frm, "BindingNavigatorDeleteItem")
+            ' The user can only click Gravar when it is on (Mono's PerformClick also clicks an item that is off).
+            Assert.True(frm.TIPO_RAPPELBindingNavigatorSaveItem.Enabled)
+            Clica(frm, "TIPO_RAPPELBindingNavigatorSaveItem")
+            SemMensagens(j)
+        End Using
+        Assert.Equal(0, CInt(Valor("SELECT COUNT(*) FROM TIPO_RAPPEL WHERE Codigo = @p0", codigo)))
+    End Sub
+
     <Fact>
     Public Sub TiposDeMoeda_CriaAlteraProcuraEApaga()
         Dim codigo As String = "Z" & Chr(65 + CInt(Numero()) Mod 26) & Chr(65 + CInt(Numero()) \ 26 Mod 26)
@@ -460,6 +484,25 @@ Public Class ClientesTests
             Dim folha As String = j.Relatorio("ListagemClientesTabela")
             Assert.NotNull(folha)
             Assert.DoesNotContain("Cliente " & codigo, folha)
+        End Using
+    End Sub
+
+    ''' <summary>A customer with credit left by a receipt and no documents: the table listing's balance counts the credit.</summary>
+    <Fact>
+    Public Sub Clientes_TabelaContaOCreditoDeClienteSemDocumentos()
+        Dim codigo As String = NovoCliente()
+        Exec("INSERT INTO PAGAMENTO_AUTO_CLI_CB (Codigo, Cod_Cliente, Nome_Cliente, Data_Emissao, Credito, PaymentStatus) VALUES (@p0, @p1, @p2, GETDATE(), 37.25, 'N')", "RC T" & codigo & "/1", codigo, "Cliente " & codigo)
+        Using j As New Dialogos, frm = AbreClientes()
+            Dim grelha = frm.SuperGridControl1
+            Dim vista = Todos(grelha).OfType(Of DataGridView)().First()
+            Dim coluna As Integer = Enumerable.Range(0, vista.ColumnCount).First(Function(i) grelha.PrimaryGrid.Columns(i).Name = "Nome_Cliente")
+            Todos(grelha).OfType(Of TextBox)().ElementAt(coluna).Text = "Cliente " & codigo
+            Espera()
+            Assert.Equal(1, vista.RowCount)
+            Clica(frm, "TabelaToolStripMenuItem")
+            SemMensagens(j)
+            Dim folha As String = j.Relatorio("ListagemClientesTabela")
+            Assert.True(folha.Contains("-37,25"), folha)
         End Using
     End Sub
 
@@ -779,6 +822,23 @@ Public Class ProdutosTests
             grelha.Rows(frm.PRODUTOS_COMPOSTOSBindingSource.Position).Cells("CodComposto").Value = "NAO" & Numero()
             Clica(frm, "ToolStripButton7")
             Assert.True(j.Viu("Código de produto composto inválido!"), String.Join(" | ", j.Mensagens))
+            Assert.True(frm.ControlBox)
+            frm.Close()
+        End Using
+    End Sub
+
+    ''' <summary>A product deleted by another user, then reached in the list: its read fails with a message, and no component is started.</summary>
+    <Fact>
+    Public Sub Produtos_ProdutoApagadoPorOutroNaoComecaUmComponente()
+        Dim codigo As String = NovoProduto()
+        Using j As New Dialogos("Deseja marcar como produto composto", DialogResult.Yes), frm = AbreProdutos()
+            Exec("DELETE FROM PRODUTOS WHERE Codigo = @p0", codigo)
+            Dim componentes As Integer = frm.PRODUTOS_COMPOSTOSBindingSource.Count
+            frm.ToolStripTextBox1.Text = codigo
+            Espera()
+            Assert.Equal(codigo, frm.CodigoTextBox.Text)
+            Assert.Equal({"erro ao obter produto!"}, j.Mensagens)
+            Assert.Equal(componentes, frm.PRODUTOS_COMPOSTOSBindingSource.Count)
             Assert.True(frm.ControlBox)
             frm.Close()
         End Using

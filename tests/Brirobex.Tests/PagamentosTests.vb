@@ -1074,6 +1074,42 @@ Public Class ComissoesTests
         Assert.Equal(400D, CDec(Valor("SELECT Amount FROM Commission WHERE SellerID = @p0 AND Correction IS NOT NULL", vendedor)))
     End Sub
 
+    ''' <summary>
+    ''' The older commission payment (Paga_Comissoes): a settled invoice's commission paid while
+    ''' another user saves a payment just after this one's header: the line goes to this header, which
+    ''' holds the seller's code and the commission paid.
+    ''' </summary>
+    <Fact>
+    Public Sub PagamentoDeComissoes_LinhasNoCabecalhoGravado()
+        Dim codigo As String = NovoCodigo()
+        Dim vendedor As Integer = CInt(Valor("INSERT INTO FUNCIONARIOS (Nome, Apelido, Nivel, Activo, Vendedor, CodContabilistico, TComissoes, Data_Criacao, Criado_por) VALUES (@p0, @p1, 2, 1, 1, @p1, @p1, GETDATE(), 'admin'); SELECT CAST(SCOPE_IDENTITY() AS INT)", "Vendedor " & codigo, codigo))
+        Exec("INSERT INTO LIMITES_COMISSOES (Codigo, Limite_Inf, Limite_Sup, Percentagem) VALUES (@p0, 0, 999999, 2)", codigo)
+        Dim ft As Long = NovaFatura(NovoCliente(), 500D)
+        Exec("UPDATE DOCUMENTO_CB SET Vendedor = @p1, Liquidado = 1 WHERE Codigo_Auto = @p0", ft, vendedor)
+        Dim cabecalho As Object = Nothing
+        Using d As New Dialogos, frm = AbreFilho(New Global.Brirobex.Paga_Comissoes)
+            ' Another user saves a payment as soon as this one's header has its Id.
+            AddHandler frm.BrirobexDataSet.PAGAMENTOS_COMISSOES_CB.RowChanged,
+                Sub(s, e)
+                    If cabecalho IsNot Nothing OrElse CLng(e.Row("Id")) < 0 Then Return
+                    cabecalho = e.Row("Id")
+                    Exec("INSERT INTO PAGAMENTOS_COMISSOES_CB (Vendedor, Data, Valor_Total) VALUES (@p0, GETDATE(), 1)", vendedor)
+                End Sub
+            frm.btnAdicionar.PerformClick() : Espera()
+            Escolhe(frm.cboVendedores, "Vendedor " & codigo) : Espera()
+            Assert.Equal(1, frm.GridComissoes.RowCount)
+            frm.GridComissoes.ClearSelection()
+            frm.GridComissoes.Rows(0).Selected = True
+            Assert.Equal("10 €", frm.txtTotalSelec.Text)
+            frm.ToolStripButton1.PerformClick() : Espera()
+            SemMensagens(d)
+        End Using
+        Assert.Equal(CLng(cabecalho), CLng(Valor("SELECT Codigo FROM PAGAMENTOS_COMISSOES_LN WHERE CodRec = @p0", Apoio.Codigo(ft))))
+        Dim h = Linhas("SELECT Vendedor, Valor_Total FROM PAGAMENTOS_COMISSOES_CB WHERE Id = @p0", cabecalho).Rows(0)
+        Assert.Equal(vendedor, CInt(h("Vendedor")))
+        Assert.Equal(10D, CDec(h("Valor_Total")))
+    End Sub
+
 End Class
 
 ''' <summary>
