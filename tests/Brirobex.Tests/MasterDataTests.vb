@@ -472,38 +472,33 @@ Public Class ClientesTests
     <Fact>
     Public Sub Clientes_TabelaSemClientesVisiveis()
         Dim codigo As String = NovoCliente()
+        Dim folha As String = TabelaFiltrada("Nenhum " & codigo, 0)
+        Assert.NotNull(folha)
+        Assert.DoesNotContain("Cliente " & codigo, folha)
+    End Sub
+
+    ''' <summary>The customers' grid filtered by name to the rows expected, then its table listing, as the user asks for it.</summary>
+    Private Function TabelaFiltrada(ByVal nome As String, ByVal linhas As Integer) As String
         Using j As New Dialogos, frm = AbreClientes()
             Dim grelha = frm.SuperGridControl1
             Dim vista = Todos(grelha).OfType(Of DataGridView)().First()
             Dim coluna As Integer = Enumerable.Range(0, vista.ColumnCount).First(Function(i) grelha.PrimaryGrid.Columns(i).Name = "Nome_Cliente")
-            Todos(grelha).OfType(Of TextBox)().ElementAt(coluna).Text = "Nenhum " & codigo
+            Todos(grelha).OfType(Of TextBox)().ElementAt(coluna).Text = nome
             Espera()
-            Assert.Equal(0, vista.RowCount)
+            Assert.Equal(linhas, vista.RowCount)
             Clica(frm, "TabelaToolStripMenuItem")
             SemMensagens(j)
-            Dim folha As String = j.Relatorio("ListagemClientesTabela")
-            Assert.NotNull(folha)
-            Assert.DoesNotContain("Cliente " & codigo, folha)
+            Return j.Relatorio("ListagemClientesTabela")
         End Using
-    End Sub
+    End Function
 
     ''' <summary>A customer with credit left by a receipt and no documents: the table listing's balance counts the credit.</summary>
     <Fact>
     Public Sub Clientes_TabelaContaOCreditoDeClienteSemDocumentos()
         Dim codigo As String = NovoCliente()
         Exec("INSERT INTO PAGAMENTO_AUTO_CLI_CB (Codigo, Cod_Cliente, Nome_Cliente, Data_Emissao, Credito, PaymentStatus) VALUES (@p0, @p1, @p2, GETDATE(), 37.25, 'N')", "RC T" & codigo & "/1", codigo, "Cliente " & codigo)
-        Using j As New Dialogos, frm = AbreClientes()
-            Dim grelha = frm.SuperGridControl1
-            Dim vista = Todos(grelha).OfType(Of DataGridView)().First()
-            Dim coluna As Integer = Enumerable.Range(0, vista.ColumnCount).First(Function(i) grelha.PrimaryGrid.Columns(i).Name = "Nome_Cliente")
-            Todos(grelha).OfType(Of TextBox)().ElementAt(coluna).Text = "Cliente " & codigo
-            Espera()
-            Assert.Equal(1, vista.RowCount)
-            Clica(frm, "TabelaToolStripMenuItem")
-            SemMensagens(j)
-            Dim folha As String = j.Relatorio("ListagemClientesTabela")
-            Assert.True(folha.Contains("-37,25"), folha)
-        End Using
+        Dim folha As String = TabelaFiltrada("Cliente " & codigo, 1)
+        Assert.True(folha.Contains("-37,25"), folha)
     End Sub
 
     <Fact>
